@@ -1,0 +1,64 @@
+Partial Class Erp_Catalogos_Sat_Cfdi_3_3
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents BtnExportarAExcel As Button
+
+    Private WithEvents cmdRefrescar As Button
+    Private WithEvents CmdSalir As Button
+    Friend WithEvents SsTab As TabControl
+    Friend WithEvents Tabc_MetodoPago As TabPage
+    Friend WithEvents Gridc_MetodoPago As DataGridView
+    Friend WithEvents Tabc_CodigoPostal As TabPage
+    Friend WithEvents Gridc_CodigoPostal As DataGridView
+    Friend WithEvents Tabc_Pais As TabPage
+    Friend WithEvents Gridc_Pais As DataGridView
+    Friend WithEvents Tabc_FormaPago As TabPage
+    Friend WithEvents Gridc_FormaPago As DataGridView
+    Friend WithEvents Tabc_UsoCfdi As TabPage
+    Friend WithEvents Gridc_UsoCfdi As DataGridView
+    Friend WithEvents Tabc_Moneda As TabPage
+    Friend WithEvents Gridc_Moneda As DataGridView
+    Friend WithEvents Tabc_TipoRelacion As TabPage
+    Friend WithEvents Gridc_TipoRelacion As DataGridView
+    Friend WithEvents Tabc_tipoDeComprobante As TabPage
+    Friend WithEvents Gridc_TipoDeComprobante As DataGridView
+    Friend WithEvents Tabc_Impuesto As TabPage
+    Friend WithEvents Gridc_Impuesto As DataGridView
+    Friend WithEvents Tabc_TasaOCuota As TabPage
+    Friend WithEvents Gridc_TasaOCuota As DataGridView
+    Friend WithEvents Tabc_PatenteAduanal As TabPage
+    Friend WithEvents Gridc_PatenteAduanal As DataGridView
+    Friend WithEvents Tabc_ClaveUnidad As TabPage
+    Friend WithEvents Tabc_TipoFactor As TabPage
+    Friend WithEvents Tabc_Aduana As TabPage
+    Friend WithEvents Tabc_NumPedimentoAduana As TabPage
+    Friend WithEvents cboTipoCatalogoConsulta As ComboBox
+    Friend WithEvents LblTextoBusqueda As Label
+    Public WithEvents txtFiltrosCatalogos As TextBox
+    Friend WithEvents Gridc_Aduana As DataGridView
+    Friend WithEvents Gridc_ClaveUnidad As DataGridView
+    Friend WithEvents Colc_MetodoPago As DataGridViewTextBoxColumn
+    Friend WithEvents ColDescripcionc_TipoRelacion As DataGridViewTextBoxColumn
+    Friend WithEvents ColFechaInicioDeVigenciac_MetodoPago As DataGridViewTextBoxColumn
+    Friend WithEvents ColFechaFinDeVigenciac_MetodoPago As DataGridViewTextBoxColumn
+    Friend WithEvents Gridc_NumPedimentoAduana As DataGridView
+    Friend WithEvents Colc_Aduanac_PatenteAduanal As DataGridViewTextBoxColumn
+    Friend WithEvents ColPatentec_APatenteAduanal As DataGridViewTextBoxColumn
+    Friend WithEvents ColEjercicioc_PatenteAduanal As DataGridViewTextBoxColumn
+    Friend WithEvents Tabc_RegimenFiscal As TabPage
+    Friend WithEvents Gridc_RegimenFiscal As DataGridView
+    Friend WithEvents Colc_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents ColDescripcionc_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents ColFisicac_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents ColMoralc_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents ColFechaInicioDeVigenciac_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents ColFechaFinDeVigenciac_RegimenFiscal As DataGridViewTextBoxColumn
+    Friend WithEvents Gridc_TipoFactor As DataGridView
+    Friend WithEvents Colc_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents ColDescripcionc_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents ColFormatoDeCodigoPostalc_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents ColFormatoDeRegistroDeIdentidadTributariac_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents ColValidacionDelRegistroDeidentidadTributariac_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents ColAgrupacionesc_Pais As DataGridViewTextBoxColumn
+    Friend WithEvents MenuAuxiliarGrid As ContextMenuStrip
+End Class
