@@ -17,7 +17,7 @@ Public Class ABC_Blobs_Perfil
         TraerLlave()
 
         Dim credential = New StorageSharedKeyCredential(_storageAccount, _accesKey)
-        Dim blobUri = $"https://{_storageAccount}.blob.core.windows.net"
+        Dim blobUri = If(System.Configuration.ConfigurationManager.AppSettings("AzureBlobEndpoint"), "https://{account}.blob.core.windows.net").Replace("{account}", _storageAccount)
         _blobServiceClient = New BlobServiceClient(New Uri(blobUri), credential)
     End Sub
 

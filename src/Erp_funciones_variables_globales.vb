@@ -250,9 +250,9 @@ Module Erp_funciones_variables_globales
     Public glb_direccion_mac_4 As String
     Public glb_direccion_mac_gen As String
     Public glb_num_id_usuario As String
-    Public glb_nombre_usuario As String
-    Public glb_correo_usuario As String
-    Public glb_estatus_usuario As String
+    Public Glb_NombreUsuario As String
+    Public Glb_MailUsuario As String
+    Public Glb_EstatusUsuario As String
 
     Public glb_nombre_reporte_crystal As String
     Public glb_contador As Integer

@@ -128,7 +128,7 @@ Public Class MdiPrincipal
         lblUsuario.Text = Trim(NetVariables.Glb_Usuario)
 
         '==========================Cargar Comobox Empresas y Seleccionar Ultima Empresa Usada=========================================
-        Conexiones.CargaEmpresas(CboEmpresas, False)
+        Rellenar_lista_empresas(CboEmpresas, False)
         ' Enabled only after the combo is filled; the direct call then applies the selected
         ' company once.
         iOpcEmpresa = 1
@@ -725,7 +725,6 @@ Public Class MdiPrincipal
     Sub TerminarHilo()
         ' Se cierra el core el cual mantiene a flote al hilo. 
         If (thLoading IsNot Nothing) AndAlso thLoading.IsAlive Then
-            thLoading.Abort()
             If modal IsNot Nothing Then
                 ' Close must run on the thread that owns the splash window, so it goes through
                 ' Invoke.
@@ -733,6 +732,7 @@ Public Class MdiPrincipal
                                               modal.Close()
                                           End Sub))
             End If
+            thLoading.Abort()
         End If
     End Sub
 

@@ -37,12 +37,12 @@ Partial Module VOficina
         Dim rsCliente As SqlDataReader = cmd.ExecuteReader
 
         Glb_Proveedor = ""
-        Glb_RfcProveedor = ""
-        Glb_NombreProveedor = ""
-        Glb_TelefonoProveedor = ""
-        Glb_CelularProveedor = ""
-        Glb_EstatusProveedor = ""
-        Glb_PlazoProveedor = "0"
+        glb_rfc_proveedor = ""
+        glb_nombre_proveedor = ""
+        glb_telefono_proveedor = ""
+        glb_celular_proveedor = ""
+        glb_estatus_proveedor = ""
+        glb_plazo_proveedor = "0"
         Glb_DireccionProveedor = ""
         Glb_NoExteriorProveedor = ""
         Glb_ColoniaProveedor = ""
@@ -59,8 +59,8 @@ Partial Module VOficina
             Do While rsCliente.Read
 
                 Glb_Proveedor = Trim(rsCliente!Proveedor)
-                Glb_RfcProveedor = Trim(rsCliente!Rfc)
-                Glb_NombreProveedor = Trim(rsCliente!Nombre)
+                glb_rfc_proveedor = Trim(rsCliente!Rfc)
+                glb_nombre_proveedor = Trim(rsCliente!Nombre)
                 Glb_DireccionProveedor = Trim(rsCliente!Direccion)
                 Glb_ColoniaProveedor = Trim(rsCliente!Colonia)
                 Glb_EntreCallesProveedor = Trim(rsCliente!EntreCalles)
@@ -68,11 +68,11 @@ Partial Module VOficina
                 Glb_CiudadProveedor = Trim(rsCliente!Ciudad)
                 Glb_EstadoProveedor = Trim(rsCliente!Estado)
                 Glb_PaisProveedor = Trim(rsCliente!Pais)
-                Glb_PlazoProveedor = Trim(rsCliente!Plazo)
-                Glb_TelefonoProveedor = Trim(rsCliente!Telefono)
-                Glb_CelularProveedor = Trim(rsCliente!Celular)
-                Glb_PlazoProveedor = Trim(rsCliente!Plazo)
-                Glb_EstatusProveedor = Trim(rsCliente!Estatus)
+                glb_plazo_proveedor = Trim(rsCliente!Plazo)
+                glb_telefono_proveedor = Trim(rsCliente!Telefono)
+                glb_celular_proveedor = Trim(rsCliente!Celular)
+                glb_plazo_proveedor = Trim(rsCliente!Plazo)
+                glb_estatus_proveedor = Trim(rsCliente!Estatus)
 
             Loop
             rsCliente.Close() : rsCliente = Nothing
@@ -83,7 +83,7 @@ Partial Module VOficina
         rsCliente.Close()
         rsCliente = Nothing
 
-        Glb_NombreProveedor = "CLIENTE NO LOCALIZADO"
+        glb_nombre_proveedor = "CLIENTE NO LOCALIZADO"
         Exit Function
 
 OErr:   TraeDatosProveedor = False
@@ -419,7 +419,7 @@ OErr:
         Exit Function
 
 OErr:
-        ExisteCuenta = False
+        DameClaveEmpresa = False
 
         DameClaveEmpresa = "00"
         MsgBox(Err.Description, vbCritical, "Error ( DameClaveEmpresa )")

@@ -210,7 +210,7 @@ Err_Saldos_Anteriores:
         sqlConsulta = sqlConsulta & " And MID.Articulo      = '" & Replace(Trim(Articulo), "'", "''") & "'      "
         If TipoKardex = True Then
             sqlConsulta = sqlConsulta & " And Year  (MI.Fecha) = '" & Replace(Trim(Ejercicio), "'", "''") & "'  "
-            sqlConsulta = sqlConsulta & " And Month (MI.Fecha) = '" & NumMes(Periodo) & "'  "
+            sqlConsulta = sqlConsulta & " And Month (MI.Fecha) = '" & NumeroMes(Periodo) & "'  "
         Else
             sqlConsulta = sqlConsulta & " And MI.Fecha  >= '" & Replace(Trim(FechaIni), "'", "''") & "'"
             sqlConsulta = sqlConsulta & " And MI.Fecha  <= '" & Replace(Trim(FechaFin), "'", "''") & "'"
@@ -259,7 +259,7 @@ Err_Saldos_Anteriores:
         sqlConsulta = sqlConsulta & " And MID.Articulo      = '" & Replace(Trim(Articulo), "'", "''") & "'      "
         If TipoKardex = True Then
             sqlConsulta = sqlConsulta & " And Year  (MI.Fecha) = '" & Replace(Trim(Ejercicio), "'", "''") & "'  "
-            sqlConsulta = sqlConsulta & " And Month (MI.Fecha) = '" & NumMes(Periodo) & "'  "
+            sqlConsulta = sqlConsulta & " And Month (MI.Fecha) = '" & NumeroMes(Periodo) & "'  "
         Else
             sqlConsulta = sqlConsulta & " And MI.Fecha  >= '" & Replace(Trim(FechaIni), "'", "''") & "'"
             sqlConsulta = sqlConsulta & " And MI.Fecha  <= '" & Replace(Trim(FechaFin), "'", "''") & "'"

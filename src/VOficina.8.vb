@@ -76,7 +76,7 @@ Err_DocumentoProveedorNetTieneAplicacion:
 
         ' Checar el cierre, ver si el usuario tiene permiso de salirse.
         If Glb_ValidaPeriodo = True Then
-            If PubParametro("CIERRE_CONTABLE", Nothing, Id_Empresa, "", "Todas", "") = "SI" Then
+            If PubParametroAuto("CIERRE_CONTABLE", Id_Empresa, "", "Todas", "") = "SI" Then
                 If pub_PeriodoAbierto("CLIENTES", "CIERREMES", Id_Empresa, "Todas", Format(Fecha, "MMMYY"), "", CDate(Format(Fecha, "dd/MM/yyyy")), Nothing) = False Then
                     MsgBox("No se puede actualizar el saldo del cliente pues el período contable ha sido cerrado.", _
                            MsgBoxStyle.Critical, "ACTUALIZAR POLIZA")

@@ -473,7 +473,7 @@ MyError:
         Return Cuantos
 
 MyError:
-        ExistePedido = False
+        ExistePedidoNetFacturacion = False
         MsgBox(Err.Description, vbOKOnly, "Error ( ExistePedidoFacturacion )")
         Exit Function
     End Function

@@ -24,13 +24,13 @@ Partial Module VOficina
         Comando.Parameters.AddWithValue("@Mes", Trim(Mes))
         Comando.Parameters.AddWithValue("@Articulo", Trim(Articulo))
         Comando.ExecuteNonQuery()
-        ActualizaAlimCostosTodos = True
+        glb_actualiza_costos_todos = True
 
         Return True
 
 MalActAlimCosMen:
 
-        ActualizaVistaColumnasTodos = False
+        glb_actualiza_vista_columnas_todos = False
         ActualizaAlimCostoMes = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( ActualizaAlimCostoMes )")
 
@@ -157,7 +157,7 @@ ErrorAgr:
 
 ErrAgregar:
 
-        InsertaIngredientesTodos = False
+        AgregarAlimentoBook = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( AgregarAlimentoBook )")
         Return AgregarAlimentoBook
 

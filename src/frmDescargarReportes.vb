@@ -203,6 +203,10 @@ L0:
         thLoading.Start()
     End Sub
 
+    Private Sub MostrarBoxLoading()
+        Application.Run(New frmIntroSistema())
+    End Sub
+
     Public Sub TerminarHilo()
         If thLoading.ThreadState = System.Threading.ThreadState.Running Then thLoading.Abort()
     End Sub

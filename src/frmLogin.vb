@@ -4,6 +4,7 @@ Imports System.IO
 
 Public Class frmLogin
     Dim sIni As String = ""
+    Dim IntentosLogin As Integer
 
     Private Sub frmLogin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.lblTitulo.Text = My.Application.Info.ProductName
@@ -336,14 +337,14 @@ Public Class frmLogin
                     End If
 
                     'Cargar parametros
-                    Call RevisaNetParametros()
+                    Call Global_revisa_parametros()
                     Call GlbNetParametros()
 
 
                     Call Declarar_Dt_Empresas()
                     Call Declarar_Dt_Sucursales()
                     Call aTipoSucursales()
-                    Call GlbInfoEquipo()
+                    Call Global_get_informacion_equipo()
 
                     If Glb_iACTUALIZA_CONN_BD = 1 Then
                         Call CTRL_SP_ACT_CNN_BD()

@@ -1,0 +1,302 @@
+Imports System.Data.SqlClient
+Imports System.IO
+
+'=============================================================================================
+'//  Conexion compartida a SQL Server, archivo de conexion, datos de sesion del login,      ====
+'//  empresas, sucursales y envolturas de procedimientos almacenados                        ====
+'=============================================================================================
+Module Conexiones
+
+    Private cnnServer As SqlConnection
+    Public dtEmpresas As DataTable
+    Public dtSucursales As DataTable
+
+    '=============================================================================================
+    '//  Conexion compartida: se abre con Glb_ConStr (ValidaConexion) y se reabre si se cerro ====
+    '=============================================================================================
+    Public Function Glb_cnnServer() As SqlConnection
+        If cnnServer Is Nothing OrElse cnnServer.State = ConnectionState.Closed OrElse cnnServer.ConnectionString = "" Then
+            cnnServer = New SqlConnection(NetVariables.Glb_ConStr)
+            cnnServer.Open()
+        End If
+        Return cnnServer
+    End Function
+
+    '=============================================================================================
+    '//  Archivo de conexion: servidor, usuario, contraseña y base de datos, un dato por linea ==
+    '=============================================================================================
+    Public Function RutaArchivoConexion() As String
+        Return Path.Combine(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location), "Conexion.cnn")
+    End Function
+
+    Public Function ValidaArchivoConexion() As Boolean
+        Try
+            If Not File.Exists(RutaArchivoConexion()) Then Return False
+            Dim l() As String = File.ReadAllLines(RutaArchivoConexion())
+            If l.Length < 4 OrElse Trim(l(0)) = "" Then Return False
+            If ValidaConexion(Trim(l(0)), Trim(l(1)), Trim(l(2)), Trim(l(3))) = False Then Return False
+            If cnnServer IsNot Nothing Then cnnServer.Dispose()
+            cnnServer = Nothing
+            Glb_cnnServer()
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( ValidaArchivoConexion )")
+            Return False
+        End Try
+    End Function
+
+    '=============================================================================================
+    '//  Login                                                                                 ====
+    '=============================================================================================
+    Public Sub dtAccesos()
+        NetVariables.Glb_dtAccesos_Perfil = New DataTable("dtAccesos")
+        With NetVariables.Glb_dtAccesos_Perfil.Columns
+            .Add("Grupo", GetType(String))
+            .Add("Forma", GetType(String))
+            .Add("Descripcion", GetType(String))
+            .Add("InsertarDatos", GetType(Integer))
+            .Add("ActualizarDatos", GetType(Integer))
+            .Add("EliminarDatos", GetType(Integer))
+            .Add("LeerDatos", GetType(Integer))
+        End With
+    End Sub
+
+    Public Function ExisteModulo(Modulo As String) As Boolean
+        Dim Cmd As New SqlCommand("Select Id_Modulo From Modulos Where Modulo = @Modulo And Estatus = 1", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Modulo", Trim(Modulo))
+        Dim Id As Object = Cmd.ExecuteScalar()
+        Cmd.Dispose()
+        If Id Is Nothing OrElse IsDBNull(Id) Then Return False
+        NetVariables.Glb_Id_Modulo = CStr(Id)
+        Return True
+    End Function
+
+    Public Function AccesosPerfil() As Boolean
+        Dim Sql As String = " Select F.Grupo, F.Forma, F.Descripcion, D.InsertarDatos, D.ActualizarDatos, D.EliminarDatos, D.LeerDatos " &
+                            " From Gob_PerfilesDet D " &
+                            " Inner Join Gob_Usuarios U On U.Id_Perfil = D.Id_Perfil " &
+                            " Inner Join Formas F On F.Id_Forma = D.Id_Forma " &
+                            " Where U.Usuario = @Usuario And F.Id_Modulo = @Id_Modulo And F.Tipo = 'WIN' And D.LeerDatos = 1 " &
+                            " Order By F.Grupo, F.Orden, F.Descripcion "
+        Dim Cmd As New SqlCommand(Sql, Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(NetVariables.Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@Id_Modulo", CInt(NetVariables.Glb_Id_Modulo))
+        If NetVariables.Glb_dtAccesos_Perfil Is Nothing Then dtAccesos()
+        NetVariables.Glb_dtAccesos_Perfil.Rows.Clear()
+        Using da As New SqlDataAdapter(Cmd)
+            da.Fill(NetVariables.Glb_dtAccesos_Perfil)
+        End Using
+        Return NetVariables.Glb_dtAccesos_Perfil.Rows.Count > 0
+    End Function
+
+    Public Sub GlbNetParametros()
+        Global_get_parametros(False)
+        NetVariables.GlbRutaAccesoReportes = glb_ruta_reportes
+        Dim Cmd As New SqlCommand("Select Parametro, Valor From NetParametros", Glb_cnnServer())
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            While Rs.Read
+                Dim Valor As String = Trim(Rs("Valor") & "")
+                Select Case UCase(Trim(Rs("Parametro")))
+                    Case "ACTUALIZA_CONN_BD" : NetVariables.Glb_iACTUALIZA_CONN_BD = Val(Valor)
+                    Case "SINCRONIZA_ARCHIVOS_RPT" : NetVariables.Glb_iSincronizaArchivosRPT = Val(Valor)
+                    Case "SINCRONIZA_ARCHIVOS_SAT" : NetVariables.Glb_iSincronizaArchivosSAT = Val(Valor)
+                    Case "URL_TI_INC" : NetVariables.Glb_sURL_TI_INC = Valor
+                    Case "RUTA_IMG_LOGO" : NetVariables.Glb_rutaImgLogo = Valor
+                End Select
+            End While
+        End Using
+        Cmd.Dispose()
+    End Sub
+
+    Public Sub Declarar_Dt_Empresas()
+        dtEmpresas = New DataTable("dtEmpresas")
+    End Sub
+
+    Public Sub Declarar_Dt_Sucursales()
+        dtSucursales = New DataTable("dtSucursales")
+    End Sub
+
+    Public Sub aTipoSucursales()
+        NetVariables.Glb_TipoSucursales_RH = {NetVariables.Glb_GrupoUsuario, True, "'Sucursal','Coorporativo'"}
+    End Sub
+
+    '// Registra en la bitacora de conexiones el equipo que entro al sistema
+    Public Sub CTRL_SP_ACT_CNN_BD()
+        Dim Cmd As New SqlCommand("CTRL_SP_ACT_CNN_BD", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(NetVariables.Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@Modulo", Trim(NetVariables.Glb_Modulo))
+        Cmd.Parameters.AddWithValue("@Equipo", glb_nombre_equipo_pc & "")
+        Cmd.Parameters.AddWithValue("@Ip", glb_direccion_ip & "")
+        Cmd.Parameters.AddWithValue("@Version", My.Application.Info.Version.ToString)
+        Cmd.ExecuteNonQuery()
+        Cmd.Dispose()
+    End Sub
+
+    '// Permisos del perfil sobre las formas (los lee TienePermiso y EvaluarAcciones)
+    Public Sub Var_PermisosUsuario()
+        NetVariables.Glb_Permiso_Ins = 0
+        NetVariables.Glb_Permiso_Con = 0
+        NetVariables.Glb_Permiso_Mod = 0
+        NetVariables.Glb_Permiso_Eli = 0
+        For Each fila As DataRow In NetVariables.Glb_dtAccesos_Perfil.Rows
+            NetVariables.Glb_Permiso_Ins = Math.Max(NetVariables.Glb_Permiso_Ins, CInt(fila("InsertarDatos")))
+            NetVariables.Glb_Permiso_Con = Math.Max(NetVariables.Glb_Permiso_Con, CInt(fila("LeerDatos")))
+            NetVariables.Glb_Permiso_Mod = Math.Max(NetVariables.Glb_Permiso_Mod, CInt(fila("ActualizarDatos")))
+            NetVariables.Glb_Permiso_Eli = Math.Max(NetVariables.Glb_Permiso_Eli, CInt(fila("EliminarDatos")))
+        Next
+    End Sub
+
+    '=============================================================================================
+    '//  Empresas y sucursales                                                                 ====
+    '=============================================================================================
+    Public Sub Carga_dtEmpresas()
+        If dtEmpresas Is Nothing Then Declarar_Dt_Empresas()
+        dtEmpresas.Clear()
+        Using da As New SqlDataAdapter("Select Id, Id_Empresa, Empresa, Rfc, Clave, Estatus, Tipo_Empresa From Gob_Empresas Order By Id", Glb_cnnServer())
+            da.Fill(dtEmpresas)
+        End Using
+    End Sub
+
+    Public Sub Carga_dtSucursales()
+        If dtSucursales Is Nothing Then Declarar_Dt_Sucursales()
+        dtSucursales.Clear()
+        Using da As New SqlDataAdapter("Select Id, Id_Empresa, Id_Sucursal, Sucursal, Tipo, Estatus From Gob_Sucursales Order By Id_Empresa, Id_Sucursal", Glb_cnnServer())
+            da.Fill(dtSucursales)
+        End Using
+    End Sub
+
+    Public Function DatosEmpresa(Id_Empresa As String) As Boolean
+        If dtEmpresas Is Nothing OrElse dtEmpresas.Rows.Count = 0 Then Carga_dtEmpresas()
+        Dim Filas() As DataRow = dtEmpresas.Select("Id_Empresa = '" & Replace(Trim(Id_Empresa), "'", "''") & "'")
+        If Filas.Length = 0 Then Return False
+        NetVariables.Glb_Id_Empresa = Trim(Filas(0)("Id_Empresa") & "")
+        NetVariables.GLb_NombreEmpresa = Trim(Filas(0)("Empresa") & "")
+        NetVariables.Glb_Rfc_Empresa = Trim(Filas(0)("Rfc") & "")
+        NetVariables.Glb_Estatus_Empresa = Trim(Filas(0)("Estatus") & "")
+        NetVariables.Glb_CveTipoEmpresa = Trim(Filas(0)("Tipo_Empresa") & "")
+        Return True
+    End Function
+
+    '=============================================================================================
+    '//  Reloj checador                                                                        ====
+    '=============================================================================================
+    Public Function Nom_SP_TrerInformacionChecador(iOpcion As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("Nom_SP_TrerInformacionChecador", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@iOpcion", iOpcion)
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(NetVariables.Glb_Usuario))
+        Return Cmd.ExecuteReader
+    End Function
+
+    Public Function NOM_SP_ImportarRegistroCheckInOut(dtRegistros As DataTable, Id_Empresa As String, Id_Checador As Integer) As Boolean
+        Try
+            Dim Cmd As New SqlCommand("NOM_SP_ImportarRegistroCheckInOut", Glb_cnnServer())
+            Cmd.CommandType = CommandType.StoredProcedure
+            Cmd.Parameters.Add("@Registros", SqlDbType.Structured).Value = dtRegistros
+            Cmd.Parameters.Item("@Registros").TypeName = "dbo.TipoRegistroCheckInOut"
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Id_Empresa))
+            Cmd.Parameters.AddWithValue("@Id_Checador", Id_Checador)
+            Cmd.ExecuteNonQuery()
+            Cmd.Dispose()
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    '=============================================================================================
+    '//  Numeros, meses y claves de empresa y sucursal (los usa VOficina)                      ====
+    '=============================================================================================
+    '// Importe numerico de un campo o texto: Null, Nothing o un valor no numerico dan 0
+    Public Function Valor(ByVal Importe As Object) As Decimal
+        If Importe Is Nothing OrElse IsDBNull(Importe) OrElse Not IsNumeric(Importe) Then Return 0
+        Return CDec(Importe)
+    End Function
+
+    '// Nombre corto del mes (1 = "Ene" ... 12 = "Dic"), sufijo de las columnas mensuales
+    Public Function pubMesCorto(ByVal Mes As Integer) As String
+        Dim Meses() As String = {"Ene", "Feb", "Mar", "Abr", "May", "Jun", "Jul", "Ago", "Sep", "Oct", "Nov", "Dic"}
+        If Mes < 1 Or Mes > 12 Then Return ""
+        Return Meses(Mes - 1)
+    End Function
+
+    '// Clave numerica de la empresa (Gob_Empresas.Clave, la que tiene dtEmpresas); 0 si no existe
+    Public Function PubTraerClaveEmpresa(ByVal Id_Empresa As String) As Integer
+        If dtEmpresas Is Nothing OrElse dtEmpresas.Rows.Count = 0 Then Carga_dtEmpresas()
+        Dim Filas() As DataRow = dtEmpresas.Select("Id_Empresa = '" & Replace(Trim(Id_Empresa), "'", "''") & "'")
+        If Filas.Length = 0 Then Return 0
+        Return CInt(Valor(Filas(0)("Clave")))
+    End Function
+
+    '// Clave numerica de la sucursal (Sucursales.Clave); 0 si no existe. Se lee en una conexion
+    '// propia porque quien llama puede tener una transaccion abierta en la conexion compartida
+    Public Function pubTraerClaveSucursal(ByVal Id_Sucursal As String) As Integer
+        Try
+            Using Cnn As New SqlConnection(NetVariables.Glb_ConStr)
+                Cnn.Open()
+                Dim Cmd As New SqlCommand("Select Clave From Sucursales Where Id_Sucursal = @Id_Sucursal", Cnn)
+                Cmd.Parameters.AddWithValue("@Id_Sucursal", Trim(Id_Sucursal))
+                Return CInt(Valor(Cmd.ExecuteScalar()))
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubTraerClaveSucursal )")
+            Return 0
+        End Try
+    End Function
+
+    '// Exporta_a_Excel(Grid) es la exportacion de Erp_funciones_variables_globales (Exporta_a_Excel_G)
+    Public Sub Exporta_a_Excel(Grid As DataGridView)
+        Exporta_a_Excel_G(Grid)
+    End Sub
+
+    '// Al entrar a una caja de texto se selecciona todo su contenido
+    Public Sub pubResalta(Txt As TextBox)
+        Txt.SelectionStart = 0
+        Txt.SelectionLength = Len(Txt.Text)
+    End Sub
+
+    '=============================================================================================
+    '//  Vistas de columnas de los grids por usuario (usuarios_grids_vistas)                   ====
+    '=============================================================================================
+    Public Sub ActualizaVistaColumnas(Formulario As String, Columna As String, Id_Usuario As String, Valor As String,
+                                      Orden As Integer, Descripcion As String, Transa As SqlTransaction)
+        Try
+            Dim Cmd As New SqlCommand("Update usuarios_grids_vistas Set valor = @valor, orden = @orden, descripcion = @descripcion " &
+                                      "Where formulario = @formulario And columna = @columna And id_usuario = @id_usuario And glb_usuario_hosting = @hosting", Glb_cnnServer(), Transa)
+            Cmd.Parameters.AddWithValue("@valor", Valor)
+            Cmd.Parameters.AddWithValue("@orden", Orden)
+            Cmd.Parameters.AddWithValue("@descripcion", Descripcion)
+            Cmd.Parameters.AddWithValue("@formulario", Formulario)
+            Cmd.Parameters.AddWithValue("@columna", Columna)
+            Cmd.Parameters.AddWithValue("@id_usuario", Id_Usuario)
+            Cmd.Parameters.AddWithValue("@hosting", glb_usuario_hosting)
+            Cmd.ExecuteNonQuery()
+            Cmd.Dispose()
+        Catch ex As Exception
+            glb_actualiza_vista_columnas_todos = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( ActualizaVistaColumnas )")
+        End Try
+    End Sub
+
+    Public Function InsertaColumna(Formulario As String, Columna As String, Descripcion As String, Grid As String, Valor As String,
+                                   Id_Usuario As String, Orden As Integer, Transa As SqlTransaction) As Boolean
+        Try
+            Dim Cmd As New SqlCommand("Insert Into usuarios_grids_vistas (formulario, columna, descripcion, grid, valor, id_usuario, orden, glb_usuario_hosting) " &
+                                      "Values (@formulario, @columna, @descripcion, @grid, @valor, @id_usuario, @orden, @hosting)", Glb_cnnServer(), Transa)
+            Cmd.Parameters.AddWithValue("@formulario", Formulario)
+            Cmd.Parameters.AddWithValue("@columna", Columna)
+            Cmd.Parameters.AddWithValue("@descripcion", Descripcion)
+            Cmd.Parameters.AddWithValue("@grid", Grid)
+            Cmd.Parameters.AddWithValue("@valor", Valor)
+            Cmd.Parameters.AddWithValue("@id_usuario", Id_Usuario)
+            Cmd.Parameters.AddWithValue("@orden", Orden)
+            Cmd.Parameters.AddWithValue("@hosting", glb_usuario_hosting)
+            Return Cmd.ExecuteNonQuery() > 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( InsertaColumna )")
+            Return False
+        End Try
+    End Function
+
+End Module

@@ -1,0 +1,62 @@
+Imports System.Reflection
+
+''' <summary>
+''' Contesta las ventanas modales (ShowDialog, MsgBox) que el programa abre durante una prueba:
+''' un Timer de WinForms revisa Application.OpenForms desde el ciclo modal del mismo hilo y, a cada
+''' forma nueva cuyo nombre de tipo o titulo coincide, le aplica la respuesta registrada. Guarda el
+''' texto de cada MsgBox visto, para que la prueba lo revise.
+''' </summary>
+Public Class Contestador
+    Implements IDisposable
+
+    Private WithEvents Reloj As New Timer With {.Interval = 100}
+    Private ReadOnly Respuestas As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    Private ReadOnly Vistas As New HashSet(Of Form)
+    Public ReadOnly Mensajes As New List(Of String)
+
+    Public Sub New()
+        Reloj.Start()
+    End Sub
+
+    ''' <summary>Cuando se abra una forma cuyo tipo o titulo contenga "clave", se le aplica "respuesta".</summary>
+    Public Function Al(clave As String, respuesta As Action(Of Form)) As Contestador
+        Respuestas.Add(New KeyValuePair(Of String, Action(Of Form))(clave, respuesta))
+        Return Me
+    End Function
+
+    ''' <summary>Cierra un MsgBox cuyo texto o titulo contenga "clave" con el resultado dado.</summary>
+    Public Function MsgBox(clave As String, resultado As DialogResult) As Contestador
+        Return Al(clave, Sub(f) f.DialogResult = resultado)
+    End Function
+
+    ''' <summary>Un control privado de una forma (los WithEvents del diseñador son propiedades).</summary>
+    Public Shared Function Control(Of T)(f As Object, nombre As String) As T
+        Return DirectCast(f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), T)
+    End Function
+
+    Public Shared Function TextoDe(f As Form) As String
+        Dim campo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return f.Text & " | " & If(campo Is Nothing, "", CStr(campo.GetValue(f)))
+    End Function
+
+    Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Vistas.Contains(f) OrElse Not f.Visible Then Continue For
+            Dim esMensaje = f.GetType().Name = "MessageBoxForm"
+            Dim texto = If(esMensaje, TextoDe(f), f.GetType().Name & " | " & f.Text)
+            For Each r In Respuestas
+                If texto.IndexOf(r.Key, StringComparison.OrdinalIgnoreCase) >= 0 Then
+                    Vistas.Add(f)
+                    If esMensaje Then Mensajes.Add(texto)
+                    r.Value.Invoke(f)
+                    Exit For
+                End If
+            Next
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Reloj.Stop()
+        Reloj.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,99 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports misaNix
+
+''' <summary>
+''' Inicio de sesion contra la base sembrada y la ventana principal (jobs.md §1 y §3.1).
+''' </summary>
+<Collection("Programa")>
+Public Class LoginTests
+    Implements IDisposable
+
+    Private ReadOnly Servidor As ServidorPrograma
+
+    Private Shared ReadOnly Property Formas As misaNix.My.MyProject.MyForms
+        Get
+            Return misaNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Sub New(servidor As ServidorPrograma)
+        Me.Servidor = servidor
+        servidor.Conectar()
+    End Sub
+
+    Private Shared Sub Ejecutar(sql As String, ParamArray valores() As Object)
+        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Un usuario nuevo con el perfil y grupo del administrador sembrado.</summary>
+    Private Shared Sub CrearUsuario(usuario As String, estatus As Integer, diasContraseña As Integer)
+        Ejecutar("INSERT INTO Gob_Usuarios (Usuario, Contraseña, Nombre, Correo, TipoPerfil, Id_Perfil, Id_Grupo, Estatus, Id_Empresa_Default, Id_Sucursal_Default, fum_pass, chk_Log) " &
+                 "SELECT @p0, 'clave1', @p0, '', TipoPerfil, Id_Perfil, Id_Grupo, @p1, Id_Empresa_Default, Id_Sucursal_Default, DATEADD(DAY, -@p2, GETDATE()), 0 FROM Gob_Usuarios WHERE Usuario = 'admin'",
+                 usuario, estatus, diasContraseña)
+    End Sub
+
+    Private Shared Function Entrar(usuario As String, contraseña As String, c As Contestador) As frmLogin
+        Dim login = Formas.frmLogin
+        login.Show()
+        login.txtUsuario.Text = usuario
+        login.txtPassword.Text = contraseña
+        Contestador.Control(Of Button)(login, "cmdAceptar").PerformClick()
+        Return login
+    End Function
+
+    <Fact>
+    Public Sub ElUsuarioSembradoEntraYTrabajaEnLaVentanaPrincipal()
+        Using c As New Contestador()
+            Entrar("admin", "admin", c)
+            Dim mdi = Formas.MdiPrincipal
+            Assert.True(mdi.Visible)
+            Assert.Contains("01", mdi.CboEmpresas.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("ID_EMPRESA"))))
+            Assert.Equal("admin", mdi.lblUsuario.Text)
+            Assert.Equal("   misaNix", mdi.lblTituloAplicacion.Text)
+            Assert.StartsWith(" V-", mdi.lblVersionApp.Text)
+            Assert.Equal("   " & NetVariables.GLb_NombreEmpresa, mdi.lblEmpresaAplicacion.Text)
+            Assert.NotEqual("", NetVariables.GLb_NombreEmpresa)
+
+            Dim filas = NetVariables.Glb_dtAccesos_Perfil.Rows.Cast(Of DataRow).ToList()
+            For Each par In {("btnGeneral", "panelGeneralSubMenu", "GENERAL"), ("btnOperaciones", "panelOperacionesSubMenu", "OPERACIONES"),
+                             ("btnComisiones", "panelComisionesSubMenu", "COMISIONES"), ("btnReportes", "panelReportesSubMenu", "REPORTES")}
+                Dim grupo = par.Item3
+                Dim panel = Contestador.Control(Of Panel)(mdi, par.Item2)
+                Contestador.Control(Of Button)(mdi, par.Item1).PerformClick()
+                Assert.True(panel.Visible)
+                Assert.Equal(filas.Where(Function(f) UCase(f("Grupo")) = grupo).Select(Function(f) CStr(f("Forma"))).OrderBy(Function(n) n),
+                             panel.Controls.OfType(Of Button).Select(Function(b) b.Name).OrderBy(Function(n) n))
+            Next
+            mdi.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaContraseñaEquivocadaCuentaElIntentoYUnUsuarioInactivoNoEntra()
+        CrearUsuario("inactivo", 0, 0)
+        Using c As New Contestador()
+            c.MsgBox("Intento #", DialogResult.Yes).MsgBox("INACTIVO", DialogResult.OK)
+            Dim login = Entrar("admin", "equivocada", c)
+            Assert.Equal(1, GetType(frmLogin).GetField("IntentosLogin", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(login))
+            Assert.Equal("", login.txtPassword.Text)
+            Entrar("inactivo", "clave1", c)
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("Intento # 1", c.Mensajes(0))
+            Assert.Contains("se encuentra INACTIVO", c.Mensajes(1))
+            Assert.False(Formas.MdiPrincipal.Visible)
+            login.Close()
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
