@@ -390,3 +390,28 @@ BEGIN
      WHERE Id_Empresa = @Id_Empresa AND Id_Checador = @Id_Checador
 END
 GO
+
+-- Cuentas de Azure Storage que lee ABC_Blobs_Perfil (fotos de los empleados).
+CREATE SCHEMA azure
+GO
+CREATE TABLE azure.Conexiones (
+    Id_Conexion    INT IDENTITY(1,1) PRIMARY KEY,
+    NameAccount    NVARCHAR(100) NOT NULL,
+    StorageAccount NVARCHAR(100) NOT NULL,
+    AccessKey      NVARCHAR(200) NOT NULL,
+    Estatus        INT NOT NULL DEFAULT 1
+)
+GO
+CREATE PROCEDURE azure.ConsultaConexiones
+    @nameAccount NVARCHAR(100),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    SET @iError = 0
+    SET @msg = ''
+    SELECT Id_Conexion, NameAccount, StorageAccount, AccessKey
+      FROM azure.Conexiones
+     WHERE NameAccount = @nameAccount AND Estatus = 1
+END
+GO

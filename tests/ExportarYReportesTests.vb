@@ -1,9 +1,5 @@
-Imports System.Collections.Specialized
-Imports System.Configuration
 Imports System.Data.SqlClient
-Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Threading.Tasks
 Imports CrystalDecisions.CrystalReports.Engine
@@ -21,12 +17,9 @@ Public Class ExportarYReportesTests
     Friend Shared Function Renglones(ruta As String, hoja As String) As List(Of String())
         Using p As New ExcelPackage(New FileInfo(ruta))
             Dim h = If(hoja Is Nothing, p.Workbook.Worksheets.First(), p.Workbook.Worksheets(hoja))
-            Dim res As New List(Of String())
-            For r = 1 To h.Dimension.End.Row
-                Dim fila = Enumerable.Range(1, h.Dimension.End.Column).Select(Function(c) h.Cells(r, c).Text).Where(Function(t) t <> "").ToArray()
-                If fila.Length > 0 Then res.Add(fila)
-            Next
-            Return res
+            Return Enumerable.Range(1, h.Dimension.End.Row).
+                Select(Function(r) Enumerable.Range(1, h.Dimension.End.Column).Select(Function(c) h.Cells(r, c).Text).Where(Function(t) t <> "").ToArray()).
+                Where(Function(fila) fila.Length > 0).ToList()
         End Using
     End Function
 
@@ -116,4 +109,65 @@ Public Class ExportarYReportesTests
         End Using
     End Sub
 
+End Class
+
+''' <summary>
+''' Foto del empleado (ABC_Blobs_Perfil): la cuenta y la llave salen de azure.ConsultaConexiones en
+''' la base del programa, el servicio de blobs es Azurite (AzureBlobEndpoint apunta a el).
+''' </summary>
+<Collection("Programa")>
+Public Class FotoEmpleadoTests
+    Implements IClassFixture(Of AzuriteFixture)
+
+    Private ReadOnly Azurite As AzuriteFixture
+
+    Public Sub New(servidor As ServidorPrograma, azurite As AzuriteFixture)
+        Me.Azurite = azurite
+        servidor.Conectar()
+    End Sub
+
+    ''' <summary>Sube y baja la foto con ABC_Blobs_Perfil en un dominio cuyo archivo de
+    ''' configuracion es el que se le da (el del proceso es el del corredor de pruebas).</summary>
+    Public Class FotoEnDominio
+        Inherits MarshalByRefObject
+
+        Public Function SubirYBajar(foto As Byte()) As Object()
+            If Not Conexiones.ValidaArchivoConexion() Then Return Nothing
+            Dim perfil As New ABC_Blobs_Perfil()
+            ' Fuera del contexto de las formas: las esperas del programa siguen en otro hilo
+            Dim uris = Task.Run(Function() perfil.UploadFilesAsyncProfile("IMAGE_125_.png", "IMAGE", foto, "profile")).Result
+            Return {uris.Single().ToString(), Task.Run(Function() perfil.GetBlobContentAsync("125")).Result}
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub LaFotoSubidaAlContenedorProfileRegresaIgual()
+        Using cmd As New SqlCommand("DELETE FROM azure.Conexiones WHERE NameAccount = @p0; " &
+                                    "INSERT INTO azure.Conexiones (NameAccount, StorageAccount, AccessKey) VALUES (@p0, @p1, @p2)", Conexiones.Glb_cnnServer())
+            cmd.Parameters.AddWithValue("@p0", "archivosjoker")
+            cmd.Parameters.AddWithValue("@p1", AzuriteFixture.Cuenta)
+            cmd.Parameters.AddWithValue("@p2", AzuriteFixture.Llave)
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim foto As Byte()
+        Using bmp As New Bitmap(4, 3), ms As New MemoryStream()
+            bmp.SetPixel(1, 1, Color.Red)
+            bmp.Save(ms, Imaging.ImageFormat.Png)
+            foto = ms.ToArray()
+        End Using
+        Dim cfg = Path.Combine(Path.GetTempPath(), "misaNix_foto_" & Guid.NewGuid().ToString("N") & ".config")
+        File.WriteAllText(cfg, "<?xml version=""1.0"" encoding=""utf-8""?><configuration><appSettings>" &
+                               "<add key=""AzureBlobEndpoint"" value=""" & Azurite.Endpoint() & "/{account}"" /></appSettings></configuration>")
+        Dim tipo = GetType(FotoEnDominio)
+        Dim dominio = AppDomain.CreateDomain("Foto", Nothing, New AppDomainSetup With {
+            .ApplicationBase = Path.GetDirectoryName(tipo.Assembly.Location), .ConfigurationFile = cfg})
+        Try
+            Dim r = CType(dominio.CreateInstanceAndUnwrap(tipo.Assembly.FullName, tipo.FullName), FotoEnDominio).SubirYBajar(foto)
+            Assert.Equal(Azurite.Endpoint() & "/" & AzuriteFixture.Cuenta & "/profile/profile/IMAGE/IMAGE_125_.png", r(0))
+            Assert.Equal(foto, r(1))
+        Finally
+            AppDomain.Unload(dominio)
+            File.Delete(cfg)
+        End Try
+    End Sub
 End Class
