@@ -48,7 +48,9 @@ Public Class Contestador
                 If texto.IndexOf(r.Key, StringComparison.OrdinalIgnoreCase) >= 0 Then
                     Vistas.Add(f)
                     If esMensaje Then Mensajes.Add(texto)
-                    r.Value.Invoke(f)
+                    ' Fuera del Tick: la respuesta puede abrir otra ventana modal que este mismo reloj contesta
+                    Dim respuesta = r.Value
+                    f.BeginInvoke(Sub() respuesta.Invoke(f))
                     Exit For
                 End If
             Next

@@ -70,6 +70,11 @@ Public Class LoginTests
                 Assert.Equal(filas.Where(Function(f) UCase(f("Grupo")) = grupo).Select(Function(f) CStr(f("Forma"))).OrderBy(Function(n) n),
                              panel.Controls.OfType(Of Button).Select(Function(b) b.Name).OrderBy(Function(n) n))
             Next
+            Contestador.Control(Of Button)(mdi, "btnGeneral").PerformClick()
+            CType(Contestador.Control(Of Panel)(mdi, "panelGeneralSubMenu").Controls("Erp_Busqueda_CatProdServ_General"), Button).PerformClick()
+            Dim pestaña = Contestador.Control(Of TabControl)(mdi, "TabControlX").SelectedTab
+            Assert.IsType(Of Erp_Busqueda_CatProdServ_General)(pestaña.Tag)
+            Assert.Same(pestaña, pestaña.Controls.OfType(Of Erp_Busqueda_CatProdServ_General).Single().Tag)
             mdi.Close()
         End Using
     End Sub
@@ -88,6 +93,56 @@ Public Class LoginTests
             Assert.Contains("se encuentra INACTIVO", c.Mensajes(1))
             Assert.False(Formas.MdiPrincipal.Visible)
             login.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaContraseñaVencidaSeCambiaAntesDeEntrarYLaNuevaEntraDespues()
+        CrearUsuario("vencido", 1, 400)
+        Using c As New Contestador()
+            c.Al("frmCambiarContraseña", Sub(f)
+                                             Contestador.Control(Of TextBox)(f, "txtNueva").Text = "clave2"
+                                             Contestador.Control(Of TextBox)(f, "txtConfirmar").Text = "clave2"
+                                             Contestador.Control(Of Button)(f, "cmdAceptar").PerformClick()
+                                         End Sub).MsgBox("correctamente", DialogResult.OK)
+            Entrar("vencido", "clave1", c)
+            Assert.Single(c.Mensajes)
+            Assert.Equal(0, NetVariables.Glb_iRaibmac_ssap)
+            Assert.True(Formas.MdiPrincipal.Visible)
+            Formas.MdiPrincipal.Close()
+            Using cmd As New SqlCommand("SELECT Contraseña, ult_pass FROM Gob_Usuarios WHERE Usuario = 'vencido'", Conexiones.Glb_cnnServer()),
+                  r = cmd.ExecuteReader()
+                Assert.True(r.Read())
+                Assert.Equal({"clave2", "clave1"}, {r.GetString(0), r.GetString(1)})
+            End Using
+            Entrar("vencido", "clave2", c)
+            Assert.True(Formas.MdiPrincipal.Visible)
+            Assert.Single(c.Mensajes)
+            Formas.MdiPrincipal.Close()
+            ' ShowDialog la deja oculta con su dueño; se libera aqui y no en el finalizador
+            Formas.frmCambiarContraseña.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CambiarDeEmpresaCargaSusDatosCierraLasVentanasYVuelveAVestirLaVentana()
+        Ejecutar("INSERT INTO Gob_Empresas (Id_Empresa, Empresa, Rfc, Clave, Estatus, Tipo_Empresa) VALUES ('02', 'SEGUNDA EMPRESA', 'XAXX010101000', '02', 'ACTIVO', 'T02'); " &
+                 "INSERT INTO Gob_GruposDet (Grupo, Tipo, Elemento) VALUES ('ADMINISTRADORES', 'EMPRESA', '02')")
+        Using c As New Contestador()
+            Entrar("admin", "admin", c)
+            Dim mdi = Formas.MdiPrincipal
+            Dim hija As New Form With {.MdiParent = mdi}
+            hija.Show()
+            Dim cliente = mdi.Controls.OfType(Of MdiClient).Single()
+            cliente.BackColor = Color.Black
+            mdi.CboEmpresas.SelectedIndex = mdi.CboEmpresas.FindStringExact("02")
+            Assert.Equal("02", NetVariables.Glb_Id_Empresa)
+            Assert.Equal("SEGUNDA EMPRESA", NetVariables.GLb_NombreEmpresa)
+            Assert.Equal("T02", NetVariables.Glb_CveTipoEmpresa)
+            Assert.Equal("   SEGUNDA EMPRESA", mdi.lblEmpresaAplicacion.Text)
+            Assert.True(hija.IsDisposed)
+            Assert.Equal(ColorTranslator.FromHtml("#336984").ToArgb(), cliente.BackColor.ToArgb())
+            mdi.Close()
         End Using
     End Sub
 
