@@ -27,6 +27,20 @@ Falla:
     End Function
 
     '-----------------------------------------------------------------------------
+    ' Borra de Tabla los registros que cumplen SqlCondicion. Regresa los registros borrados,
+    ' o -1 si hubo error.
+    '-----------------------------------------------------------------------------
+    Public Function Elimina_TablaOFI(ByVal Tabla As String, ByVal SqlCondicion As String, ByVal Transa As SqlClient.SqlTransaction) As Integer
+        On Error GoTo Falla
+        Dim Cmd As New SqlClient.SqlCommand(" Delete From " & Tabla & " Where " & SqlCondicion, Glb_cnnServer, Transa)
+        RecAfe = Cmd.ExecuteNonQuery
+        Return RecAfe
+Falla:
+        MsgBox("Error al borrar de " & Tabla & vbCr & Err.Description, MsgBoxStyle.Critical, "Error ( Elimina_TablaOFI )")
+        Return -1
+    End Function
+
+    '-----------------------------------------------------------------------------
     ' Inserta el registro de existencias de un articulo en una tienda. SqlValores trae, en este
     ' orden y terminados en coma, los valores de los campos hasta UltSalida; Fum e Id_Usuario
     ' se agregan aqui. Regresa los registros insertados, o -1 si hubo error.
