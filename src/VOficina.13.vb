@@ -14,11 +14,7 @@ Partial Module VOficina
         If GrabaFum Then SqlStr = SqlStr & ", Fum = @Fum, Id_Usuario = @Id_Usuario "
         SqlStr = SqlStr & " Where " & SqlCondicion
 
-        Dim Cmd As New SqlClient.SqlCommand(SqlStr, Glb_cnnServer, Transa)
-        If GrabaFum Then
-            Cmd.Parameters.AddWithValue("@Fum", Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
-            Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
-        End If
+        Dim Cmd = If(GrabaFum, ComandoConFum(SqlStr, Transa), New SqlClient.SqlCommand(SqlStr, Glb_cnnServer, Transa))
         RecAfe = Cmd.ExecuteNonQuery
         Return RecAfe
 Falla:
@@ -72,10 +68,7 @@ Falla:
         SqlCampos += " Id_Usuario    "
 
         SqlStr = "Insert Into Existencias (" & SqlCampos & ") Values (" & SqlValores & " @Fum, @Id_Usuario)"
-        Dim Cmd As New SqlClient.SqlCommand(SqlStr, Glb_cnnServer, Transa)
-        Cmd.Parameters.AddWithValue("@Fum", Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
-        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
-        RecAfe = Cmd.ExecuteNonQuery
+        RecAfe = ComandoConFum(SqlStr, Transa).ExecuteNonQuery
         Return RecAfe
 Falla:
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Proceso de Inserta Existencias")
@@ -112,10 +105,7 @@ Falla:
         SqlCampos += " Id_Usuario    "
 
         SqlStr = "Insert Into NetExistencias (" & SqlCampos & ") Values (" & SqlValores & " @Fum, @Id_Usuario)"
-        Dim Cmd As New SqlClient.SqlCommand(SqlStr, Glb_cnnServer, Transa)
-        Cmd.Parameters.AddWithValue("@Fum", Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
-        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
-        RecAfe = Cmd.ExecuteNonQuery
+        RecAfe = ComandoConFum(SqlStr, Transa).ExecuteNonQuery
         Return RecAfe
 Falla:
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Proceso de Inserta NetExistencias")
@@ -227,10 +217,8 @@ Falla:
         Sql = Sql & " And Id_Sucursal   = @Id_Sucursal   "
         Sql = Sql & " And Tipo          = @Tipo          "
 
-        Dim Cmd As New SqlClient.SqlCommand(Sql, Glb_cnnServer, Transa)
+        Dim Cmd = ComandoConFum(Sql, Transa)
         Cmd.Parameters.AddWithValue("@Folio", VarFolio)
-        Cmd.Parameters.AddWithValue("@Fum", Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
-        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
         Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(VarId_Empresa))
         Cmd.Parameters.AddWithValue("@Id_Sucursal", Trim(VarId_Sucursal))
         Cmd.Parameters.AddWithValue("@Tipo", Trim(VarTipo))
@@ -243,6 +231,16 @@ Falla:
 Falla:
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( ActualizaFolioOperacion )")
         Return False
+    End Function
+
+    '-----------------------------------------------------------------------------
+    ' Comando sobre la conexion del programa con @Fum (fecha-hora actual) e @Id_Usuario ya puestos
+    '-----------------------------------------------------------------------------
+    Private Function ComandoConFum(ByVal SqlStr As String, ByVal Transa As SqlClient.SqlTransaction) As SqlClient.SqlCommand
+        Dim Cmd As New SqlClient.SqlCommand(SqlStr, Glb_cnnServer, Transa)
+        Cmd.Parameters.AddWithValue("@Fum", Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
+        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
+        Return Cmd
     End Function
 
     '-----------------------------------------------------------------------------
