@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports Azure.Storage.Blobs
 
 ''' <summary>
@@ -19,10 +17,7 @@ Public Class AzuriteFixture
     Private ReadOnly Carpeta As String = Path.Combine(Path.GetTempPath(), "misaNix_azurite_" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Puerto = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
+        Puerto = SqlServerFixture.PuertoLibre()
         Directory.CreateDirectory(Carpeta)
         Dim psi As New ProcessStartInfo("azurite-blob", $"--blobHost 127.0.0.1 --blobPort {Puerto} --location ""{Carpeta}"" --skipApiVersionCheck") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
@@ -33,17 +28,7 @@ Public Class AzuriteFixture
         End Try
         Proceso.BeginOutputReadLine()
         Proceso.BeginErrorReadLine()
-        Dim limite = Date.Now.AddSeconds(60)
-        Do
-            Try
-                Using c As New TcpClient("127.0.0.1", Puerto)
-                    Exit Do
-                End Using
-            Catch ex As SocketException
-                If Proceso.HasExited OrElse Date.Now > limite Then Throw New InvalidOperationException("Azurite no arranco en el puerto " & Puerto, ex)
-                Threading.Thread.Sleep(200)
-            End Try
-        Loop
+        If Not SqlServerFixture.PuertoAbierto(Proceso, Puerto, 60) Then Throw New InvalidOperationException("Azurite no arranco en el puerto " & Puerto)
         Dim cadena = $"DefaultEndpointsProtocol=http;AccountName={Cuenta};AccountKey={Llave};BlobEndpoint={Endpoint()}/{Cuenta};"
         Dim servicio As New BlobServiceClient(cadena)
         servicio.GetBlobContainerClient("profile").CreateIfNotExists()

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Threading
 Imports System.Threading.Tasks
@@ -142,13 +141,9 @@ Public Class FotoEmpleadoTests
 
     <Fact>
     Public Sub LaFotoSubidaAlContenedorProfileRegresaIgual()
-        Using cmd As New SqlCommand("DELETE FROM azure.Conexiones WHERE NameAccount = @p0; " &
-                                    "INSERT INTO azure.Conexiones (NameAccount, StorageAccount, AccessKey) VALUES (@p0, @p1, @p2)", Conexiones.Glb_cnnServer())
-            cmd.Parameters.AddWithValue("@p0", "archivosjoker")
-            cmd.Parameters.AddWithValue("@p1", AzuriteFixture.Cuenta)
-            cmd.Parameters.AddWithValue("@p2", AzuriteFixture.Llave)
-            cmd.ExecuteNonQuery()
-        End Using
+        LoginTests.Ejecutar("DELETE FROM azure.Conexiones WHERE NameAccount = @p0; " &
+                            "INSERT INTO azure.Conexiones (NameAccount, StorageAccount, AccessKey) VALUES (@p0, @p1, @p2)",
+                            "archivosjoker", AzuriteFixture.Cuenta, AzuriteFixture.Llave)
         Dim foto As Byte()
         Using bmp As New Bitmap(4, 3), ms As New MemoryStream()
             bmp.SetPixel(1, 1, Color.Red)

@@ -22,7 +22,7 @@ Public Class LoginTests
         servidor.Conectar()
     End Sub
 
-    Private Shared Sub Ejecutar(sql As String, ParamArray valores() As Object)
+    Friend Shared Sub Ejecutar(sql As String, ParamArray valores() As Object)
         Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
             For i = 0 To valores.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, valores(i))

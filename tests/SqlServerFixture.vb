@@ -71,7 +71,7 @@ Public Class SqlServerFixture
         Throw New DirectoryNotFoundException("No se encontro stubs/SqlServer sobre " & AppDomain.CurrentDomain.BaseDirectory)
     End Function
 
-    Private Shared Function PuertoLibre() As Integer
+    Friend Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim p = CType(l.LocalEndpoint, IPEndPoint).Port
@@ -80,20 +80,26 @@ Public Class SqlServerFixture
     End Function
 
     Private Sub EsperarPuerto()
-        Dim limite = DateTime.Now.AddSeconds(90)
-        While DateTime.Now < limite
-            If Proceso.HasExited Then Throw New InvalidOperationException("El sustituto de SQL Server termino al arrancar:" & vbLf & Salida)
+        If PuertoAbierto(Proceso, Port, 90) Then Return
+        If Proceso.HasExited Then Throw New InvalidOperationException("El sustituto de SQL Server termino al arrancar:" & vbLf & Salida)
+        Throw New TimeoutException("El sustituto de SQL Server no abrio el puerto " & Port & ":" & vbLf & Salida)
+    End Sub
+
+    ''' <summary>Espera a que el proceso abra el puerto en 127.0.0.1; False si termino antes o se acabo el tiempo.</summary>
+    Friend Shared Function PuertoAbierto(proceso As Process, puerto As Integer, segundos As Integer) As Boolean
+        Dim limite = DateTime.Now.AddSeconds(segundos)
+        While DateTime.Now < limite AndAlso Not proceso.HasExited
             Try
                 Using c As New TcpClient()
-                    c.Connect(IPAddress.Loopback, Port)
-                    Return
+                    c.Connect(IPAddress.Loopback, puerto)
+                    Return True
                 End Using
             Catch ex As SocketException
                 Threading.Thread.Sleep(100)
             End Try
         End While
-        Throw New TimeoutException("El sustituto de SQL Server no abrio el puerto " & Port & ":" & vbLf & Salida)
-    End Sub
+        Return False
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
