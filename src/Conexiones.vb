@@ -221,6 +221,53 @@ Module Conexiones
         Return Meses(Mes - 1)
     End Function
 
+    '// Nombre del mes (1 = "Enero" ... 12 = "Diciembre"), el texto de los combos de meses
+    Public Function NombreMes(ByVal Mes As Integer) As String
+        Dim Meses() As String = {"Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre"}
+        If Mes < 1 Or Mes > 12 Then Return ""
+        Return Meses(Mes - 1)
+    End Function
+
+    '// Numero del mes de su nombre en mayusculas ("ENERO" = 1) o de su numero en texto ("12" = 12); 0 si no es mes
+    Public Function NumMes(ByVal Mes As String) As Integer
+        If IsNumeric(Mes) Then Return IIf(CInt(Mes) >= 1 And CInt(Mes) <= 12, CInt(Mes), 0)
+        For i As Integer = 1 To 12
+            If UCase(NombreMes(i)) = UCase(Trim(Mes)) Then Return i
+        Next
+        Return 0
+    End Function
+
+    '// Ceros a la izquierda del folio: los que faltan para 6 digitos a un contador de Digitos digitos
+    Public Function FormatoNumFolio(ByVal Digitos As Integer) As String
+        If Digitos >= 6 Then Return ""
+        Return New String("0"c, 6 - Digitos)
+    End Function
+
+    '// Fecha en texto para SQL: Tipo 0 = solo fecha (yyyy-MM-dd), otro = fecha y hora (yyyy-MM-dd HH:mm:ss)
+    Public Function Pub_FechayHora_Str(ByVal Fecha As Date, ByVal Tipo As Integer) As String
+        If Tipo = 0 Then Return Format(Fecha, "yyyy-MM-dd")
+        Return Format(Fecha, "yyyy-MM-dd HH:mm:ss")
+    End Function
+
+    '// Importe en letra (1234 = "MIL DOSCIENTOS TREINTA Y CUATRO"), para recibos y pagares
+    Public Function NumeroToLetra(ByVal Numero As Long) As String
+        Dim Unidades() As String = {"", "UN", "DOS", "TRES", "CUATRO", "CINCO", "SEIS", "SIETE", "OCHO", "NUEVE", "DIEZ",
+                                    "ONCE", "DOCE", "TRECE", "CATORCE", "QUINCE", "DIECISEIS", "DIECISIETE", "DIECIOCHO", "DIECINUEVE", "VEINTE",
+                                    "VEINTIUN", "VEINTIDOS", "VEINTITRES", "VEINTICUATRO", "VEINTICINCO", "VEINTISEIS", "VEINTISIETE", "VEINTIOCHO", "VEINTINUEVE"}
+        Dim Decenas() As String = {"", "", "", "TREINTA", "CUARENTA", "CINCUENTA", "SESENTA", "SETENTA", "OCHENTA", "NOVENTA"}
+        Dim Centenas() As String = {"", "CIENTO", "DOSCIENTOS", "TRESCIENTOS", "CUATROCIENTOS", "QUINIENTOS", "SEISCIENTOS", "SETECIENTOS", "OCHOCIENTOS", "NOVECIENTOS"}
+        If Numero < 0 Then Return "MENOS " & NumeroToLetra(-Numero)
+        If Numero = 0 Then Return "CERO"
+        If Numero < 30 Then Return Unidades(Numero)
+        If Numero < 100 Then Return Decenas(Numero \ 10) & IIf(Numero Mod 10 > 0, " Y " & Unidades(Numero Mod 10), "")
+        If Numero = 100 Then Return "CIEN"
+        If Numero < 1000 Then Return Trim(Centenas(Numero \ 100) & " " & IIf(Numero Mod 100 > 0, NumeroToLetra(Numero Mod 100), ""))
+        If Numero < 2000 Then Return Trim("MIL " & IIf(Numero Mod 1000 > 0, NumeroToLetra(Numero Mod 1000), ""))
+        If Numero < 1000000 Then Return Trim(NumeroToLetra(Numero \ 1000) & " MIL " & IIf(Numero Mod 1000 > 0, NumeroToLetra(Numero Mod 1000), ""))
+        If Numero < 2000000 Then Return Trim("UN MILLON " & IIf(Numero Mod 1000000 > 0, NumeroToLetra(Numero Mod 1000000), ""))
+        Return Trim(NumeroToLetra(Numero \ 1000000) & " MILLONES " & IIf(Numero Mod 1000000 > 0, NumeroToLetra(Numero Mod 1000000), ""))
+    End Function
+
     '// Clave numerica de la empresa (Gob_Empresas.Clave, la que tiene dtEmpresas); 0 si no existe
     Public Function PubTraerClaveEmpresa(ByVal Id_Empresa As String) As Integer
         If dtEmpresas Is Nothing OrElse dtEmpresas.Rows.Count = 0 Then Carga_dtEmpresas()

@@ -47,9 +47,9 @@ Module NetVariables
     Public Glb_Modulo As String = ""
     Public Glb_Id_Modulo As String = "0"
     Public hexColorBackModulo As String = "#336984"
-    Public hexColorForeModulo As String = "#FFFFFF"
+    Public hexColorForeModulo As String = "#424242"
     Public BackBlackModulo As Color
-    Public ForeBlackModulo As Color = Color.White
+    Public ForeBlackModulo As Color = Color.Black
 
     '============================= PARAMETROS =================================================
     Public GlbRutaAccesoReportes As String = ""
