@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft SQL Server, for tests and local runs: what the stand-in knows of the
 ' database's objects. Tables keep their declared T-SQL column types in the side table
-' __tsql_columns; procedures, functions, views and table types keep their T-SQL text in __tsql_modules.
+' __tsql_columns; procedures, functions, views, synonyms and table types keep their T-SQL text in __tsql_modules.
 Imports Microsoft.Data.Sqlite
 
 Public Class ColumnInfo
@@ -29,7 +29,7 @@ End Class
 
 Public Class ModuleInfo
     Public Name As String
-    Public Kind As String   ' P procedure, FN function, TT table type, V view
+    Public Kind As String   ' P procedure, FN function, TT table type, V view, SN synonym
     Public Text As String
     Public Parsed As Object
 End Class
@@ -128,6 +128,12 @@ Public Module Catalog
             Modules.TryGetValue(name, m)
             Return m
         End SyncLock
+    End Function
+
+    ''' <summary>The object a synonym (kind SN, its text the target's kept name) stands for; other names as they are.</summary>
+    Public Function Resolve(name As String) As String
+        Dim m = GetModule(name)
+        Return If(m IsNot Nothing AndAlso m.Kind = "SN", m.Text, name)
     End Function
 
     Public Sub SaveModule(s As SqlSession, name As String, kind As String, text As String)

@@ -775,6 +775,9 @@ Public Class SqlSession
                 Dim name = SqlRenderer.TableName(s.ProcedureReference.Name)
                 If TypeOf st Is CreateProcedureStatement AndAlso Catalog.GetModule(name) IsNot Nothing Then Throw New TsqlError(2714, "There is already an object named '" & name & "' in the database.")
                 Catalog.SaveModule(Me, name, "P", TextOf(st))
+            Case TypeOf st Is CreateSynonymStatement
+                Dim s = CType(st, CreateSynonymStatement)
+                Catalog.SaveModule(Me, SqlRenderer.TableName(s.Name), "SN", SqlRenderer.TableName(s.ForName))
             Case TypeOf st Is FunctionStatementBody
                 Dim s = CType(st, FunctionStatementBody)
                 Catalog.SaveModule(Me, SqlRenderer.TableName(s.Name), "FN", TextOf(st))

@@ -165,7 +165,7 @@ Public Class SqlRenderer
     Public Shared Function TableName(n As SchemaObjectName) As String
         Dim b = n.BaseIdentifier.Value
         If b.StartsWith("#") Then Return b
-        Return Catalog.ObjectName(n.SchemaIdentifier?.Value, b)
+        Return Catalog.Resolve(Catalog.ObjectName(n.SchemaIdentifier?.Value, b))
     End Function
 
     Public Shared Function TableSql(n As SchemaObjectName) As String
@@ -260,7 +260,7 @@ Public Class SqlRenderer
                 Sb.Append(If(cte, Q(name), TableSql(t.SchemaObject)))
                 If t.Alias IsNot Nothing Then
                     Sb.Append(" AS " & Q(t.Alias.Value))
-                ElseIf name.Contains("."c) Then
+                ElseIf Not name.Equals(t.SchemaObject.BaseIdentifier.Value, StringComparison.OrdinalIgnoreCase) Then
                     Sb.Append(" AS " & Q(t.SchemaObject.BaseIdentifier.Value))
                 End If
                 Sb.Append(" ")
