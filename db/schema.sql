@@ -415,3 +415,187 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+
+-- prestamos
+-- =============================================================================================
+--  Prestamos de nomina, periodos vacacionales y descuentos programados
+--  (ErpNominas_Abc_Prestamos_Empleados, ErpNominas_Pagos_Prestamos, ErpNominas_Abc_Pagos_Vacaciones,
+--  ErpNominas_Pagos_Infonavit_Fonacot, ErpNominas_Percepciones, ErpNominas_Deducciones,
+--  ErpNominas_Cambiar_Fecha_Prestamo)
+-- =============================================================================================
+
+-- borrowed: Nom_Empleados (owner empleados)
+ALTER TABLE Nom_Empleados ADD id_empresa NVARCHAR(25) NULL
+ALTER TABLE Nom_Empleados ADD id_sucursal NVARCHAR(20) NULL
+ALTER TABLE Nom_Empleados ADD cve_depto NVARCHAR(50) NULL
+ALTER TABLE Nom_Empleados ADD id_puesto INT NULL
+ALTER TABLE Nom_Empleados ADD tipo NVARCHAR(50) NULL
+ALTER TABLE Nom_Empleados ADD estatus NVARCHAR(20) NULL
+ALTER TABLE Nom_Empleados ADD fechaingreso DATETIME NULL
+ALTER TABLE Nom_Empleados ADD SalarioDiarioInt MONEY NULL
+ALTER TABLE Nom_Empleados ADD SueldoReal MONEY NULL
+GO
+-- borrowed: Gob_Empresas (solicitud de prestamo)
+ALTER TABLE Gob_Empresas ADD Direccion NVARCHAR(250) NOT NULL DEFAULT ''
+GO
+-- borrowed: NomEmpleados (owner empleados): nombre anterior de Nom_Empleados
+CREATE SYNONYM NomEmpleados FOR dbo.Nom_Empleados
+GO
+-- borrowed: Nom_Rel_Emp_Emp (owner empleados)
+CREATE TABLE Nom_Rel_Emp_Emp (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empleado     INT            NOT NULL,
+    id_empresa      NVARCHAR(25)   NOT NULL,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+-- borrowed: Nom_Departamentos (owner empleados)
+CREATE TABLE Nom_Departamentos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(25)   NOT NULL DEFAULT '',
+    cve_depto       NVARCHAR(50)   NOT NULL,
+    descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    frecuencia_pago NVARCHAR(20)   NOT NULL DEFAULT 'SEMANAL',
+    estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
+)
+GO
+CREATE SYNONYM nominas_departamentos FOR dbo.Nom_Departamentos
+GO
+-- borrowed: Nom_Puestos (owner empleados)
+CREATE TABLE Nom_Puestos (
+    id_puesto       INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(25)   NOT NULL DEFAULT '',
+    descripcion     NVARCHAR(200)  NOT NULL DEFAULT ''
+)
+GO
+-- borrowed: usuarios_grids_vistas (owner empleados)
+CREATE TABLE usuarios_grids_vistas (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    formulario          NVARCHAR(100)  NOT NULL,
+    grid                NVARCHAR(100)  NOT NULL DEFAULT '',
+    columna             NVARCHAR(100)  NOT NULL,
+    valor               NVARCHAR(10)   NOT NULL DEFAULT 'SI',
+    orden               INT            NOT NULL DEFAULT 0,
+    id_usuario          NVARCHAR(100)  NOT NULL DEFAULT '',
+    glb_usuario_hosting INT            NOT NULL DEFAULT 0
+)
+GO
+-- borrowed: Nom_Conceptos (owner nomina)
+CREATE TABLE Nom_Conceptos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(25)   NOT NULL DEFAULT '',
+    concepto        NVARCHAR(100)  NOT NULL,
+    tipo            NVARCHAR(20)   NOT NULL DEFAULT '',
+    estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
+)
+GO
+-- borrowed: Nom_Movimientos (owner nomina): asistencias; hora 'Vaca' = dia de vacaciones tomado
+CREATE TABLE Nom_Movimientos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(25)   NOT NULL DEFAULT '',
+    empleado        INT            NULL,
+    fecha           DATETIME       NULL,
+    hora            NVARCHAR(10)   NOT NULL DEFAULT '',
+    movimiento      INT            NOT NULL DEFAULT 0
+)
+GO
+-- borrowed: Nom_Percepciones (owner nomina)
+CREATE TABLE Nom_Percepciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa           NVARCHAR(25)   NOT NULL DEFAULT '',
+    concepto             NVARCHAR(100)  NOT NULL DEFAULT '',
+    id_empleado          INT            NOT NULL,
+    movimiento           INT            NOT NULL DEFAULT 0,
+    fecha                DATETIME       NULL,
+    percepcion           MONEY          NOT NULL DEFAULT 0,
+    dias_pago            INT            NOT NULL DEFAULT 0,
+    salario_diario       MONEY          NOT NULL DEFAULT 0,
+    observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+CREATE SYNONYM nominas_percepciones FOR dbo.Nom_Percepciones
+GO
+-- borrowed: Nom_Deducciones (owner nomina); Erp_Nominas.Inserta_nominas_deducciones
+CREATE TABLE Nom_Deducciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa           NVARCHAR(25)   NOT NULL DEFAULT '',
+    concepto             NVARCHAR(100)  NOT NULL DEFAULT '',
+    id_empleado          INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    deduccion            MONEY          NOT NULL DEFAULT 0,
+    movimiento           INT            NOT NULL DEFAULT 0,
+    observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+CREATE SYNONYM nominas_deducciones FOR dbo.Nom_Deducciones
+GO
+
+-- Prestamos de nomina: CAPTURA -> AUTORIZADO -> PROGRAMADO (descuentos en Nom_Deducciones con
+-- concepto 'DESCUENTOS PRESTAMOS' y movimiento = prestamo); CANCELADO.
+CREATE TABLE Nom_Prestamos (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    prestamo             INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    dias                 INT            NOT NULL DEFAULT 7,
+    sueldo_diario        MONEY          NOT NULL DEFAULT 0,
+    sueldo               MONEY          NOT NULL DEFAULT 0,
+    adeudo_anterior      MONEY          NOT NULL DEFAULT 0,
+    descuento_actual     MONEY          NOT NULL DEFAULT 0,
+    periodo_normal       MONEY          NOT NULL DEFAULT 0,
+    periodo_solicitado   MONEY          NOT NULL DEFAULT 0,
+    tipo_prestamo        NVARCHAR(20)   NOT NULL DEFAULT 'SEMANAL',
+    importe              MONEY          NOT NULL DEFAULT 0,
+    descuento            MONEY          NOT NULL DEFAULT 0,
+    periodos             INT            NOT NULL DEFAULT 0,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'CAPTURA',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+CREATE SYNONYM nominas_prestamos FOR dbo.Nom_Prestamos
+GO
+
+-- Periodos vacacionales por aniversario (años de antiguedad, dias que da la ley).
+CREATE TABLE Nom_Pagos_Vacaciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    movimiento           INT            NOT NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    fecha_inicial        DATETIME       NULL,
+    fecha_final          DATETIME       NULL,
+    años                 INT            NOT NULL DEFAULT 0,
+    dias                 INT            NOT NULL DEFAULT 0,
+    observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Movimientos de nomina programados: las percepciones y las deducciones en una sola lista
+-- (importe; fechafin = fecha). DameImportePrestamoProg suma aqui los descuentos de un prestamo.
+CREATE VIEW Nom_Movimientos_Nomina AS
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           percepcion AS importe, dias_pago, salario_diario
+      FROM Nom_Percepciones
+    UNION ALL
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           deduccion AS importe, 0 AS dias_pago, 0 AS salario_diario
+      FROM Nom_Deducciones
+GO
+CREATE SYNONYM nominas_movimientos_nomina FOR dbo.Nom_Movimientos_Nomina
+GO

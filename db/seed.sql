@@ -152,3 +152,30 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 GO
+
+-- prestamos
+-- Salario minimo diario para la capacidad de pago de los prestamos (Agregar lo lee de
+-- NetParametros, Modificar de net_parametros por empresa).
+INSERT INTO NetParametros (Parametro, Valor, Descripcion)
+VALUES ('SALARIO_MINIMO', '278.80', N'SALARIO MINIMO DIARIO')
+GO
+INSERT INTO net_parametros (parametro, valor, descripcion, id_empresa)
+VALUES ('SALARIO_MINIMO', '278.80', N'SALARIO MINIMO DIARIO', '01')
+GO
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Abc_Prestamos_Empleados', N'Préstamos de nómina', 'OPERACIONES', 'WIN', 7)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Abc_Prestamos_Empleados'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Pagos_Infonavit_Fonacot', N'Programar pagos Infonavit / Fonacot', 'OPERACIONES', 'WIN', 8)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Pagos_Infonavit_Fonacot'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Percepciones', N'Consultar percepciones', 'REPORTES', 'WIN', 8)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Percepciones'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Deducciones', N'Consultar deducciones', 'REPORTES', 'WIN', 9)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Deducciones'
+GO

@@ -214,6 +214,12 @@ Module Conexiones
         Return CDec(Importe)
     End Function
 
+    '// Texto numerico de una caja de captura con Decimales decimales y sin separador de miles;
+    '// un texto que no es numero da 0 (EsNumero("1500", 2) = "1500.00")
+    Public Function EsNumero(ByVal Texto As String, ByVal Decimales As Integer) As String
+        Return FormatNumber(Valor(Texto), Decimales, TriState.True, TriState.False, TriState.False)
+    End Function
+
     '// Nombre corto del mes (1 = "Ene" ... 12 = "Dic"), sufijo de las columnas mensuales
     Public Function pubMesCorto(ByVal Mes As Integer) As String
         Dim Meses() As String = {"Ene", "Feb", "Mar", "Abr", "May", "Jun", "Jul", "Ago", "Sep", "Oct", "Nov", "Dic"}

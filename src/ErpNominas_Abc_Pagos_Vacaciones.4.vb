@@ -113,8 +113,8 @@ error_click:
         End If
     End Sub
     Private Sub CmdConsultar_Click(sender As Object, e As EventArgs) Handles CmdConsultar.Click
-        ' Consulting needs more than one grid row before it proceeds.
-        If Grid.Rows.Count <= 1 Then
+        ' Consulting needs a grid row before it proceeds (this grid has no trailing blank row).
+        If Grid.Rows.Count < 1 Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", vbInformation, "Celda Invalida")
             Exit Sub
         End If

@@ -136,7 +136,8 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
         TmpSql = TmpSql & " np.estatus,        "
         TmpSql = TmpSql & " np.glb_nombre_equipo_pc,   "
         TmpSql = TmpSql & " np.fum,            "
-        TmpSql = TmpSql & " np.id_usuario      "
+        TmpSql = TmpSql & " np.id_usuario,     "
+        TmpSql = TmpSql & " ge.Empresa As nombre_empresa, ge.Rfc As rfc_empresa, ge.Direccion As direccion_empresa "
         TmpSql = TmpSql & " From   Nom_Empleados ne    "
         ' Only employees with an active relation (Estatus=1) to the current company are joined, so
         ' loans of employees without one are not listed.
@@ -144,6 +145,7 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
         TmpSql = TmpSql & " and  r.id_empresa = '" & Trim(Glb_Id_Empresa) & "' and r.Estatus=1"
         TmpSql = TmpSql & " Inner Join Nom_Departamentos nd on ne.cve_depto = nd.cve_depto   "
         TmpSql = TmpSql & " Inner Join Nom_Prestamos np on ne.id_empleado   = np.id_empleado and np.id_empresa=r.id_empresa "
+        TmpSql = TmpSql & " Inner Join Gob_Empresas ge on ge.Id_Empresa = np.id_empresa "
         TmpSql = TmpSql & " Where      "
         TmpSql = TmpSql & "  np.id_empresa = '" & Trim(Glb_Id_Empresa) & "'"
         ' Both date bounds are inclusive and are sent as yyyy/MM/dd text built from the two

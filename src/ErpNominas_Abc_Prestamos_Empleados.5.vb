@@ -260,6 +260,7 @@ FinGeneraSolicitudPrestamo:
             ' The viewer opens only when the loan produced report rows.
             If GeneraSolicitudPrestamo() Then
                 Dim Forma1 = New Erp_Visor_Reportes
+                glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
                 glb_nombre_reporte_crystal = "Prestamo.rpt"
                 Forma1.Text = "Reporte de prestamos de nomina"
                 ' The report file is looked up under the reports path, in a folder named after the

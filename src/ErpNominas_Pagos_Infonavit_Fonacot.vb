@@ -33,7 +33,7 @@ L0:
         Sql = Sql & " nmn.movimiento     "
         Sql = Sql & " From   nominas_movimientos_nomina nmn,         "
         Sql = Sql & "        NomEmpleados ne                    "
-        Sql = Sql & " Where  nmn.empleado    = ne.empleado           "
+        Sql = Sql & " Where  nmn.id_empleado = ne.id_empleado        "
         Sql = Sql & " And    nmn.id_empresa = ne.id_empresa "
         Sql = Sql & " And    nmn.id_empresa = @id_empresa   "
         ' Lists a single movement number, the one held in TxtMovto.
@@ -199,21 +199,23 @@ L0:
         ' Grid dates are shown as dd/MM/yyyy. Taking characters 7-10, 4-5 and 1-2 rebuilds them as
         ' yyyy/MM/dd for CDate.
         Dim VarFecha As String = Mid(VarClave, 7, 4) & "/" & Mid(VarClave, 4, 2) & "/" & Mid(VarClave, 1, 2)
-        Dim FechaNueva As String = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(2).Value.ToString()
+        Dim FechaNueva As String = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(1).Value.ToString()
         Dim FechaN As String = Mid(FechaNueva, 7, 4) & "/" & Mid(FechaNueva, 4, 2) & "/" & Mid(FechaNueva, 1, 2)
-        Dim VarImporte As String = CDbl(Grid.Rows(Grid.CurrentCell.RowIndex).Cells(6).Value.ToString)
+        Dim VarImporte As String = CDbl(Grid.Rows(Grid.CurrentCell.RowIndex).Cells(5).Value.ToString)
         Dim VarNombre As String = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(3).Value.ToString
+        Dim VarMovto As String = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(6).Value.ToString
+        Dim VarEmpleado As String = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(2).Value.ToString
 
         If MsgBox("Deseas cambiar la fecha para la deduccion del prestamo", 4 + 32, "Cambiar la fecha del descuento") = MsgBoxResult.Yes Then
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtPrestamo.Text = Trim(TxtMovto.Text)
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtCodEmpleado.Text = Trim(VarNombre)
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtNombreEmpleado.Text = Trim(TxtNombreEmpleado.Text)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtPrestamo.Text = Trim(VarMovto)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtCodEmpleado.Text = Trim(VarEmpleado)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtNombreEmpleado.Text = Trim(VarNombre)
             ErpNominas_Cambiar_Fecha_Prestamo.TxtDescuento.Text = FormatNumber(VarImporte, 0)
             ErpNominas_Cambiar_Fecha_Prestamo.DpFecha.Value = Format(CDate(VarFecha), "dd/MM/yyyy")
             '========== valores nuevos
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtPrestamoNew.Text = Trim(TxtMovto.Text)
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtCodEmpleadoNew.Text = Trim(VarNombre)
-            ErpNominas_Cambiar_Fecha_Prestamo.TxtNombreEmpleadoNew.Text = Trim(TxtNombreEmpleado.Text)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtPrestamoNew.Text = Trim(VarMovto)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtCodEmpleadoNew.Text = Trim(VarEmpleado)
+            ErpNominas_Cambiar_Fecha_Prestamo.TxtNombreEmpleadoNew.Text = Trim(VarNombre)
             ErpNominas_Cambiar_Fecha_Prestamo.TxtDescuentoNew.Text = FormatNumber(VarImporte, 0)
             ErpNominas_Cambiar_Fecha_Prestamo.DpFechaNueva.Value = Format(CDate(FechaN), "dd/MM/yyyy")
 

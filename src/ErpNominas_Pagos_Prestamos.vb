@@ -65,10 +65,10 @@ L0:
         Sql = Sql & " ne.nombre,         "
         Sql = Sql & " ne.fechaingreso,  "
         Sql = Sql & " ne.cve_depto,   "
-        Sql = Sql & " ne.SueldReal,         "
+        Sql = Sql & " ne.SueldoReal,         "
         Sql = Sql & " ne.tipo,           "
         Sql = Sql & " ne.estatus As estatus_empleado,  "
-        Sql = Sql & " nd.nombre,         "
+        Sql = Sql & " nd.descripcion,         "
         Sql = Sql & " np.adeudo_anterior,"
         Sql = Sql & " np.descuento_actual,   "
         Sql = Sql & " np.periodo_normal, "
@@ -89,7 +89,7 @@ L0:
         Sql = Sql & " Where ne.id_empleado      = np.id_empleado           "
         Sql = Sql & " And   ne.cve_depto  = nd.cve_depto "
         Sql = Sql & " And   np.id_empresa = ne.id_empresa "
-        Sql = Sql & " And   np.id_empresa= nd.d_empresa "
+        Sql = Sql & " And   np.id_empresa= nd.id_empresa "
         Sql = Sql & " And   np.prestamo = @prestamo"
         Sql = Sql & " And   np.id_empresa = @id_empresa"
 
@@ -222,8 +222,10 @@ L0:
             ' Inserts one deduction per period. Every period except the last uses TxtDescuento,
             ' and the last uses the adjusted amount. With zero periods nothing is inserted, but
             ' the status update below still runs.
-            While glb_contador <= TxtPeriodos.Value
-                If glb_contador <> TxtPeriodos.Value Then
+            ' TxtPeriodos is filled in Load, before the form is shown; Mono's NumericUpDown keeps
+            ' Value at 0 for Text set then, so the count is read from the text.
+            While glb_contador <= Valor(TxtPeriodos.Text)
+                If glb_contador <> Valor(TxtPeriodos.Text) Then
                     Call Inserta_nominas_deducciones("DESCUENTOS PRESTAMOS", Trim(TxtCodEmpleado.Text), Format(VarFecha, "yyyy/MM/dd"),
                                                     CDbl(Valor(TxtDescuento.Text)),
                                                     Trim(TxtPrestamo.Text),
