@@ -140,12 +140,16 @@ Public Class PrestamosTests
             Assert.Equal("CAPTURA", p(4))
             Assert.Equal(Math.Round((4800D / 7D - 278.8D) * 0.3D * 7D * 10D, 2), Math.Round(CDec(p(6)), 2))
 
+            f.CboEstatusConsulta.Text = "AUTORIZADO"
+            Assert.Equal(1, Consulta(f, "ANA PRESTAMO").Rows.Count)
+            f.CboEstatusConsulta.Text = "CAPTURA"
             Dim g = Consulta(f, "ANA PRESTAMO")
             Assert.Equal(2, g.Rows.Count)
             Assert.Equal({"AUTORIZAR", CStr(p(0)), "CAPTURA"}, {g.Rows(0).Cells("ColAutorizar").Value, g.Rows(0).Cells("ColMovimiento").Value, g.Rows(0).Cells("ColEstatus").Value})
 
             g.CurrentCell = g.Rows(0).Cells("ColNombre")
             Clic(f, "CmdModificar")
+            Assert.Equal("278.80", f.TxtSalarioMinimo.Text)
             f.TxtImportePrestamo.Value = 2000D
             Salir(f.TxtImportePrestamo)
             Clic(f, "CmdAceptar")
