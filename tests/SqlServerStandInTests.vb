@@ -141,6 +141,16 @@ Public Class SqlServerStandInTests
     End Sub
 
     <Fact>
+    Public Sub NocountDelProcedimientoTerminaConEl()
+        Using c = Esquema.Conectar(), cmd As New SqlCommand("EXEC dbo.SP_Totaliza @Total = NULL, @msg = NULL", c)
+            cmd.ExecuteNonQuery()
+            Using upd As New SqlCommand("UPDATE Nom_Empleados SET Nombre = Nombre", c)
+                Assert.Equal(2, upd.ExecuteNonQuery())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TransaccionDeshecha()
         Using c = Esquema.Conectar()
             Dim t = c.BeginTransaction()
