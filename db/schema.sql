@@ -415,3 +415,616 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+
+-- prorrateo
+-- =============================================================================================
+--  Prorrateo de nomina entre sucursales (frmProrrateoConfig, frmProrrateoNomina, Erp_Prorrateo)
+-- =============================================================================================
+
+-- borrowed: Gob_Sucursales (litros y ventas del mes de cada sucursal: NOM_SP_ProrrateoProponerEsquema)
+ALTER TABLE Gob_Sucursales ADD Litros DECIMAL(18,2) NOT NULL DEFAULT 0
+GO
+ALTER TABLE Gob_Sucursales ADD Ventas DECIMAL(18,2) NOT NULL DEFAULT 0
+GO
+
+-- borrowed: Nom_Empleados (owner empleados): la sucursal del empleado (CmdAgregarEmpleado)
+ALTER TABLE Nom_Empleados ADD Id_Sucursal NVARCHAR(10) NULL
+GO
+
+-- borrowed: cuentasctb (owner pedidos): el plan contable contra el que se valida la cuenta
+CREATE TABLE cuentasctb (
+    id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(10)   NOT NULL,
+    id_cuentactb    NVARCHAR(50)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Esquemas de reparto: una fila por version de una clave; la vigente tiene Estatus 'VIGENTE',
+-- las anteriores 'HISTORICO'. Fuente LITROS, VENTAS o MANUAL.
+CREATE TABLE Nom_ProrrateoEsquema (
+    Id_Esquema      INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Clave           NVARCHAR(50)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT '',
+    Version         INT            NOT NULL DEFAULT 1,
+    Fuente          NVARCHAR(20)   NOT NULL DEFAULT 'MANUAL',
+    MesReferencia   DATETIME       NULL,
+    VigenteDesde    DATETIME       NOT NULL DEFAULT GETDATE(),
+    VigenteHasta    DATETIME       NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'VIGENTE',
+    Motivo          NVARCHAR(500)  NOT NULL DEFAULT '',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Lo que toca a cada sucursal en una version de un esquema (suma 100).
+CREATE TABLE Nom_ProrrateoEsquemaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Esquema      INT            NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Porcentaje      DECIMAL(9,4)   NOT NULL DEFAULT 0,
+    ValorReferencia DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- El detalle que manda frmProrrateoConfig al publicar (Erp_Prorrateo.NuevaTablaEsquemaDet).
+CREATE TYPE dbo.TT_ProrrateoEsquemaDet AS TABLE (
+    Id_Sucursal     NVARCHAR(10)   NULL,
+    Porcentaje      DECIMAL(9,4)   NULL,
+    ValorReferencia DECIMAL(18,2)  NULL
+)
+GO
+
+-- Empleados prorrateados: PctBase se queda en su sucursal, el resto se reparte con el esquema Clave.
+CREATE TABLE Nom_ProrrateoEmpleado (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Empleado     INT            NOT NULL,
+    Clave           NVARCHAR(50)   NOT NULL,
+    PctBase         DECIMAL(9,4)   NOT NULL DEFAULT 0,
+    Id_SucursalBase NVARCHAR(10)   NOT NULL DEFAULT '',
+    Activo          BIT            NOT NULL DEFAULT 1,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Bitacora de cambios: Tipo ESQUEMA (Referencia = clave), EMPLEADO (numero) o CORRIDA (folio).
+CREATE TABLE Nom_ProrrateoHistorial (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Tipo            NVARCHAR(20)   NOT NULL,
+    Referencia      NVARCHAR(50)   NOT NULL DEFAULT '',
+    ValorAnterior   NVARCHAR(200)  NULL,
+    ValorNuevo      NVARCHAR(200)  NULL,
+    Motivo          NVARCHAR(500)  NOT NULL DEFAULT '',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    Fecha           DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Cuentas de gasto que entran al prorrateo, sin el numero del empleado (6103.15): la cuenta del
+-- empleado es CuentaBase.Id_Empleado.
+CREATE TABLE Nom_ProrrateoCuenta (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    CuentaBase      NVARCHAR(50)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Activo          BIT            NOT NULL DEFAULT 1,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Corridas de un mes (Periodo yyyyMM): PREVIEW (calculada), GENERADA (con poliza) o CANCELADA.
+CREATE TABLE Nom_ProrrateoCorrida (
+    Id_Corrida      INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Periodo         NVARCHAR(6)    NOT NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'PREVIEW',
+    Poliza          NVARCHAR(25)   NULL,
+    Renglones       INT            NOT NULL DEFAULT 0,
+    Importe         DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    FechaCap        DATETIME       NOT NULL DEFAULT GETDATE(),
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FechaPoliza     DATETIME       NULL,
+    MotivoCancela   NVARCHAR(500)  NULL,
+    FechaCancela    DATETIME       NULL,
+    UsuarioCancela  NVARCHAR(100)  NULL
+)
+GO
+
+-- Renglones de una corrida: por empleado, cuenta y sucursal, el saldo del mes, lo que le toca
+-- (Objetivo) y el movimiento que lo lleva ahi (Debe o Haber).
+CREATE TABLE Nom_ProrrateoCorridaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Corrida      INT            NOT NULL,
+    Renglon         INT            NOT NULL,
+    Id_Empleado     INT            NOT NULL,
+    NombreEmpleado  NVARCHAR(200)  NULL,
+    Cuenta          NVARCHAR(60)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Clave           NVARCHAR(50)   NULL,
+    SaldoActual     DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Objetivo        DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Debe            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Haber           DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Polizas contables que lee y escribe el prorrateo: la de nomina del mes (el gasto de cada
+-- empleado en su sucursal) y las de reclasificacion (serie D) que deja cada corrida en CAPTURA
+-- para que Contabilidad las revise. El saldo de una cuenta en una sucursal es la suma de
+-- Debe - Haber de las polizas del mes que no estan CANCELADA.
+CREATE TABLE Nom_ProrrateoPoliza (
+    Id_Poliza       INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Serie           NVARCHAR(5)    NOT NULL,
+    Numero          INT            NOT NULL,
+    Poliza          NVARCHAR(25)   NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'CAPTURA',
+    Id_Corrida      INT            NULL,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FechaCap        DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+CREATE TABLE Nom_ProrrateoPolizaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Poliza       INT            NOT NULL,
+    Renglon         INT            NOT NULL,
+    Cuenta          NVARCHAR(60)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    Debe            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Haber           DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Propuesta de reparto con los litros o las ventas de las sucursales (Gob_Sucursales.Litros,
+-- Ventas: las cifras del mes que tiene cargado cada sucursal; @Mes solo se nombra en el mensaje).
+-- Las sucursales activas de tipo 1 de la empresa, o de todas si @TodasLasEmpresas = 1; el
+-- redondeo a cuatro decimales que falte o sobre para 100 lo toma la de mayor valor.
+-- Columnas: Id_Sucursal, Porcentaje, ValorReferencia.
+CREATE PROCEDURE NOM_SP_ProrrateoProponerEsquema
+    @Id_Empresa       NVARCHAR(10),
+    @Mes              DATETIME,
+    @Fuente           NVARCHAR(20),
+    @TodasLasEmpresas INT,
+    @iError           INT OUTPUT,
+    @msg              NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Total DECIMAL(18,2)
+    DECLARE @Dif DECIMAL(9,4)
+    DECLARE @Sucursales INT
+
+    CREATE TABLE #Propuesta (Id_Sucursal NVARCHAR(10), ValorReferencia DECIMAL(18,2), Porcentaje DECIMAL(9,4))
+
+    INSERT INTO #Propuesta (Id_Sucursal, ValorReferencia, Porcentaje)
+    SELECT Id_Sucursal, SUM(CASE WHEN UPPER(@Fuente) = 'VENTAS' THEN Ventas ELSE Litros END), 0
+      FROM Gob_Sucursales
+     WHERE cve_Tipo = 1 AND UPPER(RTRIM(Estatus)) = 'ACTIVO'
+       AND (@TodasLasEmpresas = 1 OR Id_Empresa = @Id_Empresa)
+     GROUP BY Id_Sucursal
+
+    DELETE FROM #Propuesta WHERE ValorReferencia <= 0
+    SELECT @Total = ISNULL(SUM(ValorReferencia), 0), @Sucursales = COUNT(*) FROM #Propuesta
+
+    IF @Total <= 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Ninguna sucursal tiene ' + LOWER(@Fuente) + ' para proponer el reparto'
+        SELECT Id_Sucursal, Porcentaje, ValorReferencia FROM #Propuesta
+        RETURN
+    END
+
+    UPDATE #Propuesta SET Porcentaje = ROUND(ValorReferencia * 100 / @Total, 4)
+    SELECT @Dif = 100 - ROUND(SUM(Porcentaje), 4) FROM #Propuesta
+    UPDATE #Propuesta SET Porcentaje = Porcentaje + @Dif
+     WHERE Id_Sucursal = (SELECT TOP 1 Id_Sucursal FROM #Propuesta ORDER BY ValorReferencia DESC, Id_Sucursal)
+
+    SET @msg = 'Reparto con ' + LOWER(@Fuente) + ' de ' + CONVERT(NVARCHAR(7), @Mes, 120) + ': '
+             + CAST(@Sucursales AS NVARCHAR(10)) + ' sucursales, total ' + CAST(@Total AS NVARCHAR(30))
+
+    SELECT Id_Sucursal, Porcentaje, ValorReferencia
+      FROM #Propuesta
+     ORDER BY Porcentaje DESC, Id_Sucursal
+END
+GO
+
+-- Publica una version nueva de un esquema: el detalle tiene que sumar 100 (a cuatro decimales)
+-- y ningun porcentaje puede ser negativo. La version vigente de la clave pasa a HISTORICO; se
+-- anota en Nom_ProrrateoHistorial.
+CREATE PROCEDURE NOM_SP_ProrrateoPublicarEsquema
+    @Id_Empresa    NVARCHAR(10),
+    @Clave         NVARCHAR(50),
+    @Nombre        NVARCHAR(200),
+    @Fuente        NVARCHAR(20),
+    @MesReferencia DATETIME,
+    @Motivo        NVARCHAR(500),
+    @Id_Usuario    NVARCHAR(100),
+    @Detalle       dbo.TT_ProrrateoEsquemaDet READONLY,
+    @Id_Esquema    INT OUTPUT,
+    @iError        INT OUTPUT,
+    @msg           NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Id_Esquema = 0
+
+    DECLARE @Suma DECIMAL(18,4)
+    DECLARE @Renglones INT
+    DECLARE @Version INT
+
+    SELECT @Suma = ROUND(ISNULL(SUM(Porcentaje), 0), 4), @Renglones = COUNT(*) FROM @Detalle
+
+    IF LEN(ISNULL(@Clave, '')) = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Falta la clave del esquema'
+        RETURN
+    END
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El esquema ' + @Clave + ' no tiene sucursales'
+        RETURN
+    END
+    IF EXISTS (SELECT 1 FROM @Detalle WHERE Porcentaje IS NULL OR Porcentaje < 0)
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El esquema ' + @Clave + ' tiene porcentajes negativos o vacios'
+        RETURN
+    END
+    IF @Suma <> 100
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El reparto del esquema ' + @Clave + ' suma ' + CAST(@Suma AS NVARCHAR(20)) + ', tiene que sumar 100'
+        RETURN
+    END
+
+    SELECT @Version = ISNULL(MAX(Version), 0) + 1
+      FROM Nom_ProrrateoEsquema
+     WHERE Id_Empresa = @Id_Empresa AND Clave = @Clave
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        UPDATE Nom_ProrrateoEsquema
+           SET Estatus = 'HISTORICO', VigenteHasta = GETDATE()
+         WHERE Id_Empresa = @Id_Empresa AND Clave = @Clave AND Estatus = 'VIGENTE'
+
+        INSERT INTO Nom_ProrrateoEsquema (Id_Empresa, Clave, Nombre, Version, Fuente, MesReferencia,
+                                          VigenteDesde, Estatus, Motivo, Id_Usuario, FUM)
+        VALUES (@Id_Empresa, @Clave, ISNULL(@Nombre, @Clave), @Version, ISNULL(@Fuente, 'MANUAL'), @MesReferencia,
+                GETDATE(), 'VIGENTE', ISNULL(@Motivo, ''), @Id_Usuario, GETDATE())
+        SET @Id_Esquema = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoEsquemaDet (Id_Esquema, Id_Sucursal, Porcentaje, ValorReferencia)
+        SELECT @Id_Esquema, Id_Sucursal, Porcentaje, ISNULL(ValorReferencia, 0)
+          FROM @Detalle
+         WHERE Porcentaje > 0
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'ESQUEMA', @Clave,
+                CASE WHEN @Version > 1 THEN 'version ' + CAST(@Version - 1 AS NVARCHAR(10)) END,
+                'version ' + CAST(@Version AS NVARCHAR(10)), ISNULL(@Motivo, ''), @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'Se publico la version ' + CAST(@Version AS NVARCHAR(10)) + ' del esquema ' + @Clave
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Id_Esquema = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Calcula la corrida del mes (@Periodo yyyyMM) en PREVIEW. Por cada empleado prorrateado activo
+-- con esquema vigente y cada cuenta activa (cuenta del empleado = CuentaBase.Id_Empleado): el
+-- saldo del mes por sucursal (polizas no canceladas) suma el gasto; PctBase de el se queda en su
+-- sucursal y el resto se reparte con el esquema sin su sucursal, en proporcion. Cada renglon
+-- lleva al Debe lo que le falta a la sucursal y al Haber lo que le sobra; la sucursal del
+-- empleado absorbe el redondeo, asi que la corrida cuadra.
+CREATE PROCEDURE NOM_SP_ProrrateoCalculaMes
+    @Id_Empresa NVARCHAR(10),
+    @Periodo    NVARCHAR(6),
+    @Id_Usuario NVARCHAR(100),
+    @Id_Corrida INT OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Id_Corrida = 0
+
+    IF LEN(ISNULL(@Periodo, '')) <> 6 OR ISNUMERIC(@Periodo) = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El periodo ' + ISNULL(@Periodo, '') + ' no es valido (aaaamm)'
+        RETURN
+    END
+
+    DECLARE @Inicio DATETIME
+    DECLARE @Fin DATETIME
+    DECLARE @Renglones INT
+    DECLARE @Importe DECIMAL(18,2)
+    SET @Inicio = CONVERT(DATETIME, @Periodo + '01', 112)
+    SET @Fin = DATEADD(MONTH, 1, @Inicio)
+
+    CREATE TABLE #Base (Id_Empleado INT, Nombre NVARCHAR(200), Clave NVARCHAR(50), Id_Esquema INT,
+                        PctBase DECIMAL(9,4), SucBase NVARCHAR(10), Cuenta NVARCHAR(60),
+                        Total DECIMAL(18,2), Resto DECIMAL(9,4))
+    CREATE TABLE #Saldo (Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10), Saldo DECIMAL(18,2))
+    CREATE TABLE #Obj (Id_Empleado INT, Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10), Objetivo DECIMAL(18,2))
+    CREATE TABLE #Det (Id_Empleado INT, Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10),
+                       SaldoActual DECIMAL(18,2), Objetivo DECIMAL(18,2))
+
+    INSERT INTO #Base (Id_Empleado, Nombre, Clave, Id_Esquema, PctBase, SucBase, Cuenta, Total, Resto)
+    SELECT pe.Id_Empleado, ISNULL(ne.Nombre, ''), pe.Clave, q.Id_Esquema, pe.PctBase, pe.Id_SucursalBase,
+           c.CuentaBase + '.' + CAST(pe.Id_Empleado AS NVARCHAR(10)), 0, 0
+      FROM Nom_ProrrateoEmpleado pe
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     INNER JOIN Nom_ProrrateoCuenta c
+             ON c.Id_Empresa = pe.Id_Empresa AND c.Activo = 1
+      LEFT JOIN Nom_Empleados ne ON ne.Id_Empleado = pe.Id_Empleado
+     WHERE pe.Id_Empresa = @Id_Empresa AND pe.Activo = 1
+
+    INSERT INTO #Saldo (Cuenta, Id_Sucursal, Saldo)
+    SELECT d.Cuenta, d.Id_Sucursal, SUM(d.Debe - d.Haber)
+      FROM Nom_ProrrateoPoliza p
+     INNER JOIN Nom_ProrrateoPolizaDet d ON d.Id_Poliza = p.Id_Poliza
+     WHERE p.Id_Empresa = @Id_Empresa AND p.Estatus <> 'CANCELADA'
+       AND p.Fecha >= @Inicio AND p.Fecha < @Fin
+       AND d.Cuenta IN (SELECT Cuenta FROM #Base)
+     GROUP BY d.Cuenta, d.Id_Sucursal
+
+    UPDATE #Base
+       SET Total = ISNULL((SELECT SUM(s.Saldo) FROM #Saldo s WHERE s.Cuenta = #Base.Cuenta), 0),
+           Resto = ISNULL((SELECT SUM(d.Porcentaje) FROM Nom_ProrrateoEsquemaDet d
+                            WHERE d.Id_Esquema = #Base.Id_Esquema AND d.Id_Sucursal <> #Base.SucBase), 0)
+
+    -- Lo que toca a las otras sucursales del esquema
+    INSERT INTO #Obj (Id_Empleado, Cuenta, Id_Sucursal, Objetivo)
+    SELECT b.Id_Empleado, b.Cuenta, d.Id_Sucursal,
+           ROUND(b.Total * (100 - b.PctBase) / 100 * d.Porcentaje / b.Resto, 2)
+      FROM #Base b
+     INNER JOIN Nom_ProrrateoEsquemaDet d ON d.Id_Esquema = b.Id_Esquema AND d.Id_Sucursal <> b.SucBase
+     WHERE b.Total <> 0 AND b.Resto > 0 AND b.PctBase < 100
+
+    -- Y a su sucursal, lo demas
+    INSERT INTO #Obj (Id_Empleado, Cuenta, Id_Sucursal, Objetivo)
+    SELECT b.Id_Empleado, b.Cuenta, b.SucBase,
+           b.Total - ISNULL((SELECT SUM(o.Objetivo) FROM #Obj o WHERE o.Cuenta = b.Cuenta), 0)
+      FROM #Base b
+     WHERE b.Total <> 0
+
+    INSERT INTO #Det (Id_Empleado, Cuenta, Id_Sucursal, SaldoActual, Objetivo)
+    SELECT o.Id_Empleado, o.Cuenta, o.Id_Sucursal, ISNULL(s.Saldo, 0), o.Objetivo
+      FROM #Obj o
+      LEFT JOIN #Saldo s ON s.Cuenta = o.Cuenta AND s.Id_Sucursal = o.Id_Sucursal
+
+    INSERT INTO #Det (Id_Empleado, Cuenta, Id_Sucursal, SaldoActual, Objetivo)
+    SELECT b.Id_Empleado, s.Cuenta, s.Id_Sucursal, s.Saldo, 0
+      FROM #Saldo s
+     INNER JOIN #Base b ON b.Cuenta = s.Cuenta
+     WHERE NOT EXISTS (SELECT 1 FROM #Obj o WHERE o.Cuenta = s.Cuenta AND o.Id_Sucursal = s.Id_Sucursal)
+
+    DELETE FROM #Det WHERE SaldoActual = 0 AND Objetivo = 0
+
+    SELECT @Renglones = COUNT(*) FROM #Det
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No hay gasto de nomina que prorratear en el periodo ' + @Periodo
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        INSERT INTO Nom_ProrrateoCorrida (Id_Empresa, Periodo, Estatus, Renglones, Importe, FechaCap, Id_Usuario)
+        VALUES (@Id_Empresa, @Periodo, 'PREVIEW', 0, 0, GETDATE(), @Id_Usuario)
+        SET @Id_Corrida = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoCorridaDet (Id_Corrida, Renglon, Id_Empleado, NombreEmpleado, Cuenta, Id_Sucursal,
+                                             Clave, SaldoActual, Objetivo, Debe, Haber)
+        SELECT @Id_Corrida,
+               ROW_NUMBER() OVER (ORDER BY b.Nombre, d.Cuenta, d.Id_Sucursal),
+               d.Id_Empleado, b.Nombre, d.Cuenta, d.Id_Sucursal, b.Clave, d.SaldoActual, d.Objetivo,
+               CASE WHEN d.Objetivo > d.SaldoActual THEN d.Objetivo - d.SaldoActual ELSE 0 END,
+               CASE WHEN d.SaldoActual > d.Objetivo THEN d.SaldoActual - d.Objetivo ELSE 0 END
+          FROM #Det d
+         INNER JOIN #Base b ON b.Cuenta = d.Cuenta
+
+        SELECT @Importe = ISNULL(SUM(Debe), 0) FROM Nom_ProrrateoCorridaDet WHERE Id_Corrida = @Id_Corrida
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Renglones = @Renglones, Importe = @Importe
+         WHERE Id_Corrida = @Id_Corrida
+
+        COMMIT
+        SET @msg = 'Corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' calculada: ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones'
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Id_Corrida = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Genera la poliza de una corrida en PREVIEW que cuadra: folio de la serie (serie + consecutivo
+-- de seis digitos por empresa), fechada el ultimo dia del periodo, en CAPTURA, un renglon por
+-- cada movimiento de la corrida. La corrida queda GENERADA con el folio.
+CREATE PROCEDURE NOM_SP_ProrrateoGeneraPoliza
+    @Id_Corrida INT,
+    @Serie      NVARCHAR(5),
+    @Id_Usuario NVARCHAR(100),
+    @Poliza     NVARCHAR(25) OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Poliza = ''
+
+    DECLARE @Id_Empresa NVARCHAR(10)
+    DECLARE @Periodo NVARCHAR(6)
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Debe DECIMAL(18,2)
+    DECLARE @Haber DECIMAL(18,2)
+    DECLARE @Renglones INT
+    DECLARE @Numero INT
+    DECLARE @Id_Poliza INT
+
+    SELECT @Id_Empresa = Id_Empresa, @Periodo = Periodo, @Estatus = Estatus
+      FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @Id_Corrida
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la corrida ' + CAST(@Id_Corrida AS NVARCHAR(10))
+        RETURN
+    END
+    IF @Estatus <> 'PREVIEW'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' esta ' + @Estatus + ': solo una corrida en PREVIEW genera poliza'
+        RETURN
+    END
+
+    SELECT @Debe = ISNULL(SUM(Debe), 0), @Haber = ISNULL(SUM(Haber), 0)
+      FROM Nom_ProrrateoCorridaDet WHERE Id_Corrida = @Id_Corrida
+    SELECT @Renglones = COUNT(*) FROM Nom_ProrrateoCorridaDet
+     WHERE Id_Corrida = @Id_Corrida AND (Debe <> 0 OR Haber <> 0)
+    IF @Debe <> @Haber
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida no cuadra: Debe ' + CAST(@Debe AS NVARCHAR(30)) + ', Haber ' + CAST(@Haber AS NVARCHAR(30))
+        RETURN
+    END
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida no tiene movimientos que reclasificar'
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        SELECT @Numero = ISNULL(MAX(Numero), 0) + 1
+          FROM Nom_ProrrateoPoliza WHERE Id_Empresa = @Id_Empresa AND Serie = @Serie
+        SET @Poliza = @Serie + RIGHT('000000' + CAST(@Numero AS NVARCHAR(10)), 6)
+
+        INSERT INTO Nom_ProrrateoPoliza (Id_Empresa, Serie, Numero, Poliza, Fecha, Concepto, Estatus, Id_Corrida, Id_Usuario, FechaCap)
+        VALUES (@Id_Empresa, @Serie, @Numero, @Poliza,
+                DATEADD(DAY, -1, DATEADD(MONTH, 1, CONVERT(DATETIME, @Periodo + '01', 112))),
+                'Reclasificacion de nomina por sucursal ' + @Periodo, 'CAPTURA', @Id_Corrida, @Id_Usuario, GETDATE())
+        SET @Id_Poliza = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoPolizaDet (Id_Poliza, Renglon, Cuenta, Id_Sucursal, Concepto, Debe, Haber)
+        SELECT @Id_Poliza, ROW_NUMBER() OVER (ORDER BY Renglon), Cuenta, Id_Sucursal, ISNULL(NombreEmpleado, ''), Debe, Haber
+          FROM Nom_ProrrateoCorridaDet
+         WHERE Id_Corrida = @Id_Corrida AND (Debe <> 0 OR Haber <> 0)
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Estatus = 'GENERADA', Poliza = @Poliza, FechaPoliza = GETDATE()
+         WHERE Id_Corrida = @Id_Corrida
+
+        COMMIT
+        SET @msg = 'Se genero la poliza ' + @Poliza + ' con ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones por ' + CAST(@Debe AS NVARCHAR(30))
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Poliza = ''
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Cancela una corrida en PREVIEW o GENERADA; la poliza de una GENERADA se cancela con ella si
+-- sigue en CAPTURA (si Contabilidad ya la actualizo, no se cancela nada).
+CREATE PROCEDURE NOM_SP_ProrrateoCancelaCorrida
+    @Id_Corrida INT,
+    @Motivo     NVARCHAR(500),
+    @Id_Usuario NVARCHAR(100),
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Id_Empresa NVARCHAR(10)
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Poliza NVARCHAR(25)
+
+    SELECT @Id_Empresa = Id_Empresa, @Estatus = Estatus, @Poliza = ISNULL(Poliza, '')
+      FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @Id_Corrida
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la corrida ' + CAST(@Id_Corrida AS NVARCHAR(10))
+        RETURN
+    END
+    IF @Estatus = 'CANCELADA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' ya estaba cancelada'
+        RETURN
+    END
+    IF @Estatus = 'GENERADA' AND EXISTS (SELECT 1 FROM Nom_ProrrateoPoliza
+                                          WHERE Id_Corrida = @Id_Corrida AND Estatus NOT IN ('CAPTURA', 'CANCELADA'))
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La poliza ' + @Poliza + ' ya la actualizo Contabilidad: no se puede cancelar la corrida'
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        UPDATE Nom_ProrrateoPoliza SET Estatus = 'CANCELADA'
+         WHERE Id_Corrida = @Id_Corrida AND Estatus = 'CAPTURA'
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Estatus = 'CANCELADA', MotivoCancela = @Motivo, FechaCancela = GETDATE(), UsuarioCancela = @Id_Usuario
+         WHERE Id_Corrida = @Id_Corrida
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'CORRIDA', CAST(@Id_Corrida AS NVARCHAR(10)), @Estatus, 'CANCELADA', ISNULL(@Motivo, ''), @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' quedo cancelada'
+                 + CASE WHEN LEN(@Poliza) > 0 THEN ', con su poliza ' + @Poliza ELSE '' END
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO

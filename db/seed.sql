@@ -152,3 +152,75 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 GO
+
+
+-- prorrateo
+-- =============================================================================================
+--  Prorrateo de nomina: dos sucursales con litros y ventas, el plan contable de nomina, el
+--  esquema GENERAL (60/40), dos empleados prorrateados y la poliza de nomina del mes pasado
+--  (el gasto de cada uno en su sucursal), que es lo que reparte la corrida del mes.
+-- =============================================================================================
+UPDATE Gob_Sucursales SET Litros = 75000, Ventas = 1800000 WHERE Id_Empresa = '01' AND Id_Sucursal = '01'
+IF NOT EXISTS (SELECT 1 FROM Gob_Sucursales WHERE Id_Empresa = '01' AND Id_Sucursal = '02')
+    INSERT INTO Gob_Sucursales (Id_Empresa, Id_Sucursal, Sucursal, Tipo, cve_Tipo, Estatus)
+    VALUES ('01', '02', 'SUCURSAL NORTE', 'Sucursal', 1, 'ACTIVO')
+UPDATE Gob_Sucursales SET Litros = 25000, Ventas = 1200000 WHERE Id_Empresa = '01' AND Id_Sucursal = '02'
+GO
+
+INSERT INTO cuentasctb (id_empresa, id_cuentactb, Nombre) VALUES ('01', '2105.01', 'NOMINA POR PAGAR')
+INSERT INTO cuentasctb (id_empresa, id_cuentactb, Nombre) VALUES ('01', '6103.15', 'SUELDOS Y SALARIOS')
+INSERT INTO cuentasctb (id_empresa, id_cuentactb, Nombre) VALUES ('01', '6103.16', 'TIEMPO EXTRA')
+INSERT INTO cuentasctb (id_empresa, id_cuentactb, Nombre) VALUES ('01', '6103.17', 'PREMIOS DE PUNTUALIDAD')
+INSERT INTO Nom_ProrrateoCuenta (Id_Empresa, CuentaBase, Descripcion, Activo, Id_Usuario)
+VALUES ('01', '6103.15', 'SUELDOS Y SALARIOS', 1, 'admin')
+GO
+
+DECLARE @Id_Esquema INT
+INSERT INTO Nom_ProrrateoEsquema (Id_Empresa, Clave, Nombre, Version, Fuente, VigenteDesde, Estatus, Motivo, Id_Usuario)
+VALUES ('01', 'GENERAL', 'GENERAL', 1, 'MANUAL', GETDATE(), 'VIGENTE', 'Esquema inicial', 'admin')
+SET @Id_Esquema = SCOPE_IDENTITY()
+INSERT INTO Nom_ProrrateoEsquemaDet (Id_Esquema, Id_Sucursal, Porcentaje, ValorReferencia) VALUES (@Id_Esquema, '01', 60, 0)
+INSERT INTO Nom_ProrrateoEsquemaDet (Id_Esquema, Id_Sucursal, Porcentaje, ValorReferencia) VALUES (@Id_Esquema, '02', 40, 0)
+GO
+
+-- Los empleados: ALVAREZ (01) y BENITEZ (02) se prorratean; CASTRO (01) todavia no
+DECLARE @Emp1 INT
+DECLARE @Emp2 INT
+DECLARE @Id_Poliza INT
+DECLARE @Fecha DATETIME
+INSERT INTO Nom_Empleados (Nombre, Id_Sucursal) VALUES ('ALVAREZ RUIZ ANA', '01')
+SET @Emp1 = SCOPE_IDENTITY()
+INSERT INTO Nom_Empleados (Nombre, Id_Sucursal) VALUES ('BENITEZ SOLIS LUIS', '02')
+SET @Emp2 = SCOPE_IDENTITY()
+INSERT INTO Nom_Empleados (Nombre, Id_Sucursal) VALUES ('CASTRO PEÑA JUAN', '01')
+
+INSERT INTO Nom_ProrrateoEmpleado (Id_Empresa, Id_Empleado, Clave, PctBase, Id_SucursalBase, Activo, Id_Usuario)
+VALUES ('01', @Emp1, 'GENERAL', 60, '01', 1, 'admin')
+INSERT INTO Nom_ProrrateoEmpleado (Id_Empresa, Id_Empleado, Clave, PctBase, Id_SucursalBase, Activo, Id_Usuario)
+VALUES ('01', @Emp2, 'GENERAL', 50, '02', 1, 'admin')
+
+-- La nomina del mes pasado: el dia 15, serie N
+SET @Fecha = DATEADD(DAY, 14, DATEADD(MONTH, -1, DATEADD(DAY, 1 - DAY(GETDATE()), CAST(CONVERT(NVARCHAR(10), GETDATE(), 112) AS DATETIME))))
+INSERT INTO Nom_ProrrateoPoliza (Id_Empresa, Serie, Numero, Poliza, Fecha, Concepto, Estatus, Id_Usuario)
+VALUES ('01', 'N', 1, 'N000001', @Fecha, 'Nomina del mes', 'ACTUALIZADA', 'admin')
+SET @Id_Poliza = SCOPE_IDENTITY()
+INSERT INTO Nom_ProrrateoPolizaDet (Id_Poliza, Renglon, Cuenta, Id_Sucursal, Concepto, Debe, Haber)
+VALUES (@Id_Poliza, 1, '6103.15.' + CAST(@Emp1 AS NVARCHAR(10)), '01', 'ALVAREZ RUIZ ANA', 10000, 0)
+INSERT INTO Nom_ProrrateoPolizaDet (Id_Poliza, Renglon, Cuenta, Id_Sucursal, Concepto, Debe, Haber)
+VALUES (@Id_Poliza, 2, '6103.15.' + CAST(@Emp2 AS NVARCHAR(10)), '02', 'BENITEZ SOLIS LUIS', 8000, 0)
+INSERT INTO Nom_ProrrateoPolizaDet (Id_Poliza, Renglon, Cuenta, Id_Sucursal, Concepto, Debe, Haber)
+VALUES (@Id_Poliza, 3, '2105.01', '01', 'Nomina por pagar', 0, 18000)
+GO
+
+-- Menu del prorrateo
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmProrrateoConfig', N'Prorrateo de nómina', 'GENERAL', 'WIN', 20)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmProrrateoConfig'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmProrrateoNomina', N'Reclasificación de nómina por sucursal', 'OPERACIONES', 'WIN', 20)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmProrrateoNomina'
+GO

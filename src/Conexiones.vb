@@ -221,9 +221,9 @@ Module Conexiones
         Return Meses(Mes - 1)
     End Function
 
-    '// Nombre del mes (1 = "Enero" ... 12 = "Diciembre"), el texto de los combos de meses
+    '// Nombre del mes en mayusculas (1 = "ENERO" ... 12 = "DICIEMBRE"), el texto de los combos de meses (NumeroMes lo lee)
     Public Function NombreMes(ByVal Mes As Integer) As String
-        Dim Meses() As String = {"Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre"}
+        Dim Meses() As String = {"ENERO", "FEBRERO", "MARZO", "ABRIL", "MAYO", "JUNIO", "JULIO", "AGOSTO", "SEPTIEMBRE", "OCTUBRE", "NOVIEMBRE", "DICIEMBRE"}
         If Mes < 1 Or Mes > 12 Then Return ""
         Return Meses(Mes - 1)
     End Function
