@@ -1028,3 +1028,282 @@ BEGIN
     END CATCH
 END
 GO
+
+-- borrowed: Nom_NominasMicrosip (owner nomina): las nominas de Microsip que NOM_SP_Imp_Nomina_Microsip
+-- guarda (un renglon por empleado y concepto, como las manda frmSincronizaMicrosip)
+CREATE TABLE Nom_NominasMicrosip (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    NOMINA_ID       INT            NOT NULL,
+    FECHA_PAGO      DATETIME       NOT NULL,
+    TIPO_NOM        NVARCHAR(5)    NOT NULL DEFAULT 'N',
+    DIAS_PERIODO    INT            NOT NULL DEFAULT 0,
+    EMPLEADO_ID     INT            NOT NULL,
+    NATURALEZA      NVARCHAR(5)    NOT NULL DEFAULT 'P',
+    IMPORTE         DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- borrowed: Pedidos (owner pedidos): la orden de RH y la nomina de Microsip cargada en ella
+-- (Nomina_Id, que deja NOM_SP_CargaDetallePedidosMicrosipRH)
+CREATE TABLE Pedidos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'Captura',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    Nomina_Id       INT            NULL
+)
+GO
+
+-- borrowed: PedidoServicios (owner pedidos): los renglones de la orden (Sublibro = numero de empleado)
+CREATE TABLE PedidoServicios (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Renglon         INT            NOT NULL,
+    Concepto        NVARCHAR(200)  NULL,
+    ctactb_concepto NVARCHAR(60)   NULL,
+    Id_Sucursal     NVARCHAR(10)   NULL,
+    Depto           NVARCHAR(50)   NULL,
+    Costo           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    CostoNeto       DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Impuestos       DECIMAL(18,2)  NULL,
+    Retenciones     DECIMAL(18,2)  NULL,
+    Sublibro        NVARCHAR(20)   NULL,
+    ctactb_Sublibro NVARCHAR(60)   NULL,
+    Nombre_Sublibro NVARCHAR(200)  NULL,
+    Aplica_Imp      NVARCHAR(2)    NULL,
+    Aplica_Ret      NVARCHAR(2)    NULL
+)
+GO
+
+-- Nominas de Microsip de la empresa (de los ultimos @MesesAtras meses; 0 = todas), con la orden
+-- de RH en que ya se cargo cada una (YaCargada 1, la orden no cancelada); @SoloPendientes = 1 deja
+-- solo las que no se han cargado. TIPO_NOM N = Quincenal, E = Extraordinaria, otro = Especial.
+CREATE PROCEDURE NOM_SP_ListaNominasMicrosip
+    @Id_Empresa     NVARCHAR(10),
+    @SoloPendientes INT,
+    @MesesAtras     INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    CREATE TABLE #Nominas (Nomina_Id INT, Fecha_Pago DATETIME, Dias INT, Tipo NVARCHAR(5), Empleados INT,
+                           Percepciones DECIMAL(18,2), Deducciones DECIMAL(18,2))
+
+    INSERT INTO #Nominas (Nomina_Id, Fecha_Pago, Dias, Tipo, Empleados, Percepciones, Deducciones)
+    SELECT NOMINA_ID, MAX(FECHA_PAGO), MAX(DIAS_PERIODO), MAX(TIPO_NOM), COUNT(DISTINCT EMPLEADO_ID),
+           SUM(CASE WHEN NATURALEZA = 'P' THEN IMPORTE ELSE 0 END),
+           SUM(CASE WHEN NATURALEZA = 'D' THEN IMPORTE ELSE 0 END)
+      FROM Nom_NominasMicrosip
+     WHERE Id_Empresa = @Id_Empresa
+       AND (ISNULL(@MesesAtras, 0) <= 0 OR FECHA_PAGO >= DATEADD(MONTH, -@MesesAtras, GETDATE()))
+     GROUP BY NOMINA_ID
+
+    SELECT CASE WHEN P.Pedido IS NULL THEN 'Disponible' ELSE 'Cargada' END AS Estado,
+           N.Fecha_Pago,
+           'Del ' + CONVERT(NVARCHAR(10), DATEADD(DAY, 1 - N.Dias, N.Fecha_Pago), 103)
+               + ' al ' + CONVERT(NVARCHAR(10), N.Fecha_Pago, 103) AS PeriodoTexto,
+           CASE N.Tipo WHEN 'N' THEN 'Quincenal' WHEN 'E' THEN 'Extraordinaria' ELSE 'Especial' END AS TipoDescripcion,
+           N.Empleados, N.Percepciones, N.Deducciones, N.Percepciones - N.Deducciones AS Neto,
+           ISNULL(P.Pedido, '') AS OC, ISNULL(P.Estatus, '') AS EstatusOC, ISNULL(P.Id_Usuario, '') AS UsuarioOC,
+           CASE WHEN P.Pedido IS NULL THEN 0 ELSE 1 END AS YaCargada,
+           N.Nomina_Id
+      FROM #Nominas N
+      LEFT JOIN Pedidos P
+             ON P.Id_Empresa = @Id_Empresa AND P.Nomina_Id = N.Nomina_Id AND UPPER(P.Estatus) NOT LIKE 'CANCELAD%'
+     WHERE (@SoloPendientes = 0 OR P.Pedido IS NULL)
+     ORDER BY N.Fecha_Pago DESC, N.Nomina_Id DESC
+END
+GO
+
+-- Antes de cargar la nomina @Nomina_Id en la orden @Pedido: @iError 1 si no se puede (la orden
+-- no existe o no esta en Captura, la nomina no existe o ya esta en otra orden no cancelada);
+-- 2 si otra nomina del mismo dia de pago y tipo ya esta cargada (posible duplicado); 0 si no.
+CREATE PROCEDURE NOM_SP_ProrrateoValidaNominaOC
+    @Id_Empresa NVARCHAR(10),
+    @Nomina_Id  INT,
+    @Pedido     NVARCHAR(20),
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Otra NVARCHAR(20)
+    DECLARE @Fecha DATETIME
+    DECLARE @Tipo NVARCHAR(5)
+
+    SELECT @Estatus = Estatus FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la orden ' + ISNULL(@Pedido, '')
+        RETURN
+    END
+    IF UPPER(@Estatus) <> 'CAPTURA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La orden ' + @Pedido + ' esta en ' + @Estatus + ': solo se carga una nomina en una orden en Captura'
+        RETURN
+    END
+
+    SELECT @Fecha = MAX(FECHA_PAGO), @Tipo = MAX(TIPO_NOM)
+      FROM Nom_NominasMicrosip WHERE Id_Empresa = @Id_Empresa AND NOMINA_ID = @Nomina_Id
+    IF @Fecha IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la nomina ' + CAST(@Nomina_Id AS NVARCHAR(10)) + ' de Microsip'
+        RETURN
+    END
+
+    SELECT TOP 1 @Otra = Pedido FROM Pedidos
+     WHERE Id_Empresa = @Id_Empresa AND Nomina_Id = @Nomina_Id AND Pedido <> @Pedido
+       AND UPPER(Estatus) NOT LIKE 'CANCELAD%'
+    IF @Otra IS NOT NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La nomina ' + CAST(@Nomina_Id AS NVARCHAR(10)) + ' ya esta cargada en la orden ' + @Otra
+        RETURN
+    END
+
+    SELECT TOP 1 @Otra = P.Pedido
+      FROM Pedidos P
+     WHERE P.Id_Empresa = @Id_Empresa AND P.Nomina_Id <> @Nomina_Id AND UPPER(P.Estatus) NOT LIKE 'CANCELAD%'
+       AND EXISTS (SELECT 1 FROM Nom_NominasMicrosip M
+                    WHERE M.Id_Empresa = @Id_Empresa AND M.NOMINA_ID = P.Nomina_Id
+                      AND M.FECHA_PAGO = @Fecha AND M.TIPO_NOM = @Tipo)
+    IF @Otra IS NOT NULL
+    BEGIN
+        SET @iError = 2
+        SET @msg = 'La orden ' + @Otra + ' ya tiene una nomina del mismo tipo pagada el ' + CONVERT(NVARCHAR(10), @Fecha, 103)
+    END
+END
+GO
+
+-- Reparte entre sucursales los renglones de la orden @Pedido (en Captura) que son de un empleado
+-- prorrateado activo con esquema vigente (Sublibro = numero de empleado): PctBase se queda en su
+-- sucursal y el resto se reparte con el esquema sin su sucursal, en proporcion. Cada importe se
+-- reparte a centavos y su sucursal absorbe el redondeo, asi que el total de la orden no cambia.
+-- Los renglones se vuelven a numerar; @Renglones = renglones de la orden al terminar.
+CREATE PROCEDURE NOM_SP_ProrrateoOC
+    @Id_Empresa NVARCHAR(10),
+    @Pedido     NVARCHAR(20),
+    @Id_Usuario NVARCHAR(100),
+    @Renglones  INT OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Renglones = 0
+
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Repartidos INT
+
+    SELECT @Estatus = Estatus FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    IF @Estatus IS NULL OR UPPER(@Estatus) <> 'CAPTURA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La orden ' + ISNULL(@Pedido, '') + ' no existe o no esta en Captura'
+        RETURN
+    END
+
+    -- Los renglones que se reparten y la parte de cada sucursal
+    CREATE TABLE #Reparto (Renglon INT, Id_Sucursal NVARCHAR(10), EsBase INT, Pct DECIMAL(18,8))
+    INSERT INTO #Reparto (Renglon, Id_Sucursal, EsBase, Pct)
+    SELECT ps.Renglon, d.Id_Sucursal, 0,
+           (100 - pe.PctBase) * d.Porcentaje
+             / (SELECT SUM(d2.Porcentaje) FROM Nom_ProrrateoEsquemaDet d2
+                 WHERE d2.Id_Esquema = q.Id_Esquema AND d2.Id_Sucursal <> pe.Id_SucursalBase)
+      FROM PedidoServicios ps
+     INNER JOIN Nom_ProrrateoEmpleado pe
+             ON pe.Id_Empresa = ps.Id_Empresa AND CAST(pe.Id_Empleado AS NVARCHAR(20)) = LTRIM(RTRIM(ps.Sublibro)) AND pe.Activo = 1
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     INNER JOIN Nom_ProrrateoEsquemaDet d ON d.Id_Esquema = q.Id_Esquema AND d.Id_Sucursal <> pe.Id_SucursalBase
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido AND pe.PctBase < 100
+
+    INSERT INTO #Reparto (Renglon, Id_Sucursal, EsBase, Pct)
+    SELECT ps.Renglon, pe.Id_SucursalBase, 1, 0
+      FROM PedidoServicios ps
+     INNER JOIN Nom_ProrrateoEmpleado pe
+             ON pe.Id_Empresa = ps.Id_Empresa AND CAST(pe.Id_Empleado AS NVARCHAR(20)) = LTRIM(RTRIM(ps.Sublibro)) AND pe.Activo = 1
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    SELECT @Repartidos = COUNT(*) FROM #Reparto WHERE EsBase = 1
+    IF @Repartidos = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Ningun renglon de la orden ' + @Pedido + ' es de un empleado prorrateado'
+        RETURN
+    END
+
+    CREATE TABLE #Nuevo (Orden INT, Sub INT, Concepto NVARCHAR(200), ctactb_concepto NVARCHAR(60), Id_Sucursal NVARCHAR(10),
+                         Depto NVARCHAR(50), Costo DECIMAL(18,2), CostoNeto DECIMAL(18,2), Impuestos DECIMAL(18,2),
+                         Retenciones DECIMAL(18,2), Sublibro NVARCHAR(20), ctactb_Sublibro NVARCHAR(60),
+                         Nombre_Sublibro NVARCHAR(200), Aplica_Imp NVARCHAR(2), Aplica_Ret NVARCHAR(2))
+
+    -- Las partes de las otras sucursales, a centavos
+    INSERT INTO #Nuevo
+    SELECT ps.Renglon, 1, ps.Concepto, ps.ctactb_concepto, r.Id_Sucursal, ps.Depto,
+           ROUND(ps.Costo * r.Pct / 100, 2), ROUND(ps.CostoNeto * r.Pct / 100, 2),
+           ROUND(ISNULL(ps.Impuestos, 0) * r.Pct / 100, 2), ROUND(ISNULL(ps.Retenciones, 0) * r.Pct / 100, 2),
+           ps.Sublibro, ps.ctactb_Sublibro, ps.Nombre_Sublibro, ps.Aplica_Imp, ps.Aplica_Ret
+      FROM PedidoServicios ps
+     INNER JOIN #Reparto r ON r.Renglon = ps.Renglon AND r.EsBase = 0
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    -- Su sucursal se queda con lo demas; los renglones que no se reparten quedan como estan
+    INSERT INTO #Nuevo
+    SELECT ps.Renglon, 0, ps.Concepto, ps.ctactb_concepto, ISNULL(r.Id_Sucursal, ps.Id_Sucursal), ps.Depto,
+           ps.Costo - ISNULL((SELECT SUM(n.Costo) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ps.CostoNeto - ISNULL((SELECT SUM(n.CostoNeto) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ISNULL(ps.Impuestos, 0) - ISNULL((SELECT SUM(n.Impuestos) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ISNULL(ps.Retenciones, 0) - ISNULL((SELECT SUM(n.Retenciones) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ps.Sublibro, ps.ctactb_Sublibro, ps.Nombre_Sublibro, ps.Aplica_Imp, ps.Aplica_Ret
+      FROM PedidoServicios ps
+      LEFT JOIN #Reparto r ON r.Renglon = ps.Renglon AND r.EsBase = 1
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    DELETE FROM #Nuevo WHERE Sub = 0 AND Costo = 0 AND CostoNeto = 0 AND Orden IN (SELECT Renglon FROM #Reparto)
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        DELETE FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+
+        INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto,
+                                     Costo, CostoNeto, Impuestos, Retenciones, Sublibro, ctactb_Sublibro,
+                                     Nombre_Sublibro, Aplica_Imp, Aplica_Ret)
+        SELECT @Id_Empresa, @Pedido, ROW_NUMBER() OVER (ORDER BY Orden, Sub, Id_Sucursal),
+               Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, Impuestos, Retenciones,
+               Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret
+          FROM #Nuevo
+
+        SELECT @Renglones = COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'ORDEN', @Pedido, NULL, CAST(@Renglones AS NVARCHAR(10)) + ' renglones',
+                'Prorrateo de la orden entre sucursales', @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'Se repartieron ' + CAST(@Repartidos AS NVARCHAR(10)) + ' renglones entre las sucursales; la orden '
+                 + @Pedido + ' queda con ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones y el mismo total'
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Renglones = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO

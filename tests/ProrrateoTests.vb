@@ -300,6 +300,40 @@ Public Class ProrrateoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaOrdenDeNominaSeReparteEntreSucursalesSinCambiarSuTotal()
+        Dim ana = IdEmpleado("ALVAREZ RUIZ ANA")
+        Dim juan = IdEmpleado("CASTRO PEÑA JUAN")
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Pedido, Estatus, Id_Usuario) VALUES ('01', 'RH-PRO-1', 'Captura', 'admin'); " &
+                            "INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, Id_Sucursal, Costo, CostoNeto, Impuestos, Retenciones, Sublibro) VALUES " &
+                            "('01', 'RH-PRO-1', 1, 'SUELDO', '01', 1000.01, 1000.01, 0, 0, @p0), ('01', 'RH-PRO-1', 2, 'SUELDO', '01', 500, 500, 0, 0, @p1)",
+                            CStr(ana), CStr(juan) & "X")
+        Using c = New Contestador().MsgBox("Orden prorrateada", DialogResult.OK)
+            Dim renglones As Integer
+            Assert.True(Erp_Prorrateo.NOM_SP_ProrrateoOC("RH-PRO-1", renglones))
+            Assert.Equal(3, renglones)
+            Assert.Contains("queda con 3 renglones y el mismo total", c.Mensajes.Single())
+            ' ANA deja 60% en 01 y el resto va a 02 (unica otra sucursal de GENERAL); el otro renglon no se toca
+            Assert.Equal({"1 01 600.01", "2 02 400.00", "3 01 500.00"},
+                         Lista("SELECT CAST(Renglon AS NVARCHAR(5)) + ' ' + Id_Sucursal + ' ' + CAST(Costo AS NVARCHAR(20)) FROM PedidoServicios WHERE Pedido = 'RH-PRO-1' ORDER BY Renglon"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaNominaDeMicrosipYaCargadaEnOtraOrdenNoSeCargaDeNuevo()
+        LoginTests.Ejecutar("INSERT INTO Nom_NominasMicrosip (Id_Empresa, NOMINA_ID, FECHA_PAGO, TIPO_NOM, DIAS_PERIODO, EMPLEADO_ID, NATURALEZA, IMPORTE) VALUES " &
+                            "('01', 901, GETDATE(), 'N', 15, 1, 'P', 5000), ('01', 901, GETDATE(), 'N', 15, 1, 'D', 800), ('01', 901, GETDATE(), 'N', 15, 2, 'P', 4000); " &
+                            "INSERT INTO Pedidos (Id_Empresa, Pedido, Estatus, Id_Usuario, Nomina_Id) VALUES ('01', 'RH-MS-1', 'Captura', 'admin', 901), ('01', 'RH-MS-2', 'Captura', 'admin', NULL)")
+        Dim lista = Erp_Prorrateo.NOM_SP_ListaNominasMicrosip(False, 6).Select("Nomina_Id = 901").Single()
+        Assert.Equal({"Cargada", "Quincenal", "2", "8200.00", "RH-MS-1", "1"},
+                     {CStr(lista("Estado")), CStr(lista("TipoDescripcion")), CStr(lista("Empleados")), CDec(lista("Neto")).ToString("0.00", Globalization.CultureInfo.InvariantCulture), CStr(lista("OC")), CStr(lista("YaCargada"))})
+        Assert.Empty(Erp_Prorrateo.NOM_SP_ListaNominasMicrosip(True, 6).Select("Nomina_Id = 901"))
+        Dim mensaje As String = ""
+        Assert.Equal(1, Erp_Prorrateo.NOM_SP_ProrrateoValidaNominaOC(901, "RH-MS-2", mensaje))
+        Assert.Equal("La nomina 901 ya esta cargada en la orden RH-MS-1", mensaje)
+        Assert.Equal(0, Erp_Prorrateo.NOM_SP_ProrrateoValidaNominaOC(901, "RH-MS-1", mensaje))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
