@@ -415,3 +415,399 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+
+-- nomina
+-- =============================================================================================
+--  Nomina: movimientos de asistencia, percepciones, deducciones, conceptos, limites por
+--  departamento, respaldos de la lista de rayas y nominas importadas de Microsip
+-- =============================================================================================
+
+-- borrowed: Nom_Empleados (owner empleados): las columnas que leen las listas de rayas
+ALTER TABLE Nom_Empleados ADD Id_Empresa NVARCHAR(10) NULL
+ALTER TABLE Nom_Empleados ADD Id_Sucursal NVARCHAR(10) NULL
+ALTER TABLE Nom_Empleados ADD Rfc NVARCHAR(25) NULL
+ALTER TABLE Nom_Empleados ADD Id_Puesto INT NULL
+ALTER TABLE Nom_Empleados ADD Cve_Depto NVARCHAR(50) NULL
+ALTER TABLE Nom_Empleados ADD Cve_DeptoGasto NVARCHAR(50) NULL
+ALTER TABLE Nom_Empleados ADD Tipo NVARCHAR(50) NULL
+ALTER TABLE Nom_Empleados ADD Estatus NVARCHAR(20) NULL
+ALTER TABLE Nom_Empleados ADD EstatusOpe NVARCHAR(20) NULL
+ALTER TABLE Nom_Empleados ADD Tipo_Pago NVARCHAR(25) NULL
+ALTER TABLE Nom_Empleados ADD Banco NVARCHAR(30) NULL
+ALTER TABLE Nom_Empleados ADD Tarjeta NVARCHAR(30) NULL
+ALTER TABLE Nom_Empleados ADD Cuenta NVARCHAR(30) NULL
+ALTER TABLE Nom_Empleados ADD Clabe NVARCHAR(30) NULL
+ALTER TABLE Nom_Empleados ADD SueldoReal MONEY NULL
+ALTER TABLE Nom_Empleados ADD SueldoNominal MONEY NULL
+ALTER TABLE Nom_Empleados ADD FechaIngreso DATETIME NULL
+GO
+
+-- borrowed: usuarios_grids_vistas (owner empleados): columnas visibles de cada grid por usuario
+CREATE TABLE usuarios_grids_vistas (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Formulario          NVARCHAR(100)  NOT NULL,
+    Columna             NVARCHAR(100)  NOT NULL,
+    Descripcion         NVARCHAR(200)  NOT NULL DEFAULT '',
+    Grid                NVARCHAR(100)  NOT NULL DEFAULT '',
+    Valor               NVARCHAR(10)   NOT NULL DEFAULT '1',
+    Id_Usuario          NVARCHAR(100)  NOT NULL,
+    Orden               INT            NOT NULL DEFAULT 0,
+    glb_usuario_hosting NVARCHAR(50)   NOT NULL DEFAULT ''
+)
+GO
+
+-- borrowed: Nom_Rel_Emp_Emp (owner empleados): empleado activo (Estatus 1) en una empresa
+CREATE TABLE Nom_Rel_Emp_Emp (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- borrowed: Nom_Departamentos (owner empleados): limite_* = limites por departamento que
+-- leen los dialogos de asistencias, percepciones y deducciones
+CREATE TABLE Nom_Departamentos (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Cve_Depto           NVARCHAR(50)   NOT NULL,
+    Descripcion         NVARCHAR(200)  NOT NULL DEFAULT '',
+    Nombre              NVARCHAR(200)  NOT NULL DEFAULT '',
+    Departamento        NVARCHAR(50)   NOT NULL DEFAULT '',
+    Id_Empresa          NVARCHAR(10)   NOT NULL DEFAULT '',
+    Frecuencia_Pago     NVARCHAR(20)   NOT NULL DEFAULT 'SEMANAL',
+    Estatus             NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO',
+    Limite_Empleados    INT            NOT NULL DEFAULT 0,
+    Limite_Percepciones MONEY          NOT NULL DEFAULT 0,
+    Limite_Deducciones  MONEY          NOT NULL DEFAULT 0,
+    glb_usuario_hosting NVARCHAR(50)   NOT NULL DEFAULT ''
+)
+GO
+
+-- borrowed: Nom_Puestos (owner empleados)
+CREATE TABLE Nom_Puestos (
+    Id_Puesto       INT IDENTITY(1,1) PRIMARY KEY,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Cve_Depto       NVARCHAR(50)   NOT NULL DEFAULT '',
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
+)
+GO
+
+-- borrowed: Nom_DeptoGastos (owner empleados)
+CREATE TABLE Nom_DeptoGastos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Cve_Depto       NVARCHAR(50)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT ''
+)
+GO
+
+-- borrowed: Nom_Pagos_Vacaciones (owner prestamos): periodos vacacionales del empleado
+CREATE TABLE Nom_Pagos_Vacaciones (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Movimiento      NVARCHAR(10)   NOT NULL,
+    Fecha_Inicial   DATETIME       NULL,
+    Fecha_Final     DATETIME       NULL,
+    Años            INT            NOT NULL DEFAULT 0,
+    Dias            INT            NOT NULL DEFAULT 0,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
+)
+GO
+
+-- borrowed: Nom_Movimientos_Nomina (owner prestamos): conceptos pagados por periodo (Concepto
+-- empieza con P = percepcion, D = deduccion)
+CREATE TABLE Nom_Movimientos_Nomina (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Concepto        NVARCHAR(100)  NOT NULL DEFAULT '',
+    Movimiento      NVARCHAR(10)   NOT NULL DEFAULT '',
+    Dias_Pago       INT            NOT NULL DEFAULT 0,
+    Importe         MONEY          NOT NULL DEFAULT 0,
+    Fecha           DATETIME       NULL,
+    FechaFin        DATETIME       NULL
+)
+GO
+
+-- Movimientos de asistencia por dia: Hora = tipo (Asist, Falta, Vaca, Anti, Fest, Domi);
+-- Movimiento = periodo vacacional (Vaca). Los dias trabajados son las fechas distintas.
+CREATE TABLE Nom_Movimientos (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado          INT            NOT NULL,
+    Empleado             NVARCHAR(20)   NULL,
+    Fecha                DATETIME       NOT NULL,
+    Fecha_y_Hora         DATETIME       NULL,
+    Hora                 NVARCHAR(10)   NOT NULL DEFAULT '',
+    Movimiento           NVARCHAR(10)   NOT NULL DEFAULT '',
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    Id_Empresa           NVARCHAR(10)   NOT NULL,
+    Fum                  DATETIME       NULL,
+    Id_Usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Percepciones del empleado por fecha (Concepto de Nom_Conceptos tipo PERCEPCION; PTU y
+-- AGUINALDO alimentan sus listas)
+CREATE TABLE Nom_Percepciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado          INT            NOT NULL,
+    Concepto             NVARCHAR(100)  NOT NULL,
+    Fecha                DATETIME       NOT NULL,
+    Percepcion           MONEY          NOT NULL DEFAULT 0,
+    Dias_Pago            INT            NOT NULL DEFAULT 0,
+    Salario_Diario       MONEY          NOT NULL DEFAULT 0,
+    Movimiento           NVARCHAR(10)   NOT NULL DEFAULT '',
+    Observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    Fecha_Alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    Id_Empresa           NVARCHAR(10)   NOT NULL,
+    Fum                  DATETIME       NULL,
+    Id_Usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Deducciones del empleado por fecha ('DESCUENTO POR PENSION' va aparte en la lista)
+CREATE TABLE Nom_Deducciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado          INT            NOT NULL,
+    Concepto             NVARCHAR(100)  NOT NULL,
+    Fecha                DATETIME       NOT NULL,
+    Deduccion            MONEY          NOT NULL DEFAULT 0,
+    Dias_Pago            INT            NOT NULL DEFAULT 0,
+    Movimiento           NVARCHAR(10)   NOT NULL DEFAULT '',
+    Observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    Fecha_Alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    Id_Empresa           NVARCHAR(10)   NOT NULL,
+    Fum                  DATETIME       NULL,
+    Id_Usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Conceptos de los combos de percepciones y deducciones (Tipo PERCEPCION o DEDUCCION)
+CREATE TABLE Nom_Conceptos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Concepto        NVARCHAR(100)  NOT NULL,
+    Tipo            NVARCHAR(20)   NOT NULL,
+    Orden           INT            NOT NULL DEFAULT 0,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
+)
+GO
+
+-- Aumentos temporales a los limites de un departamento (se suman a los de Nom_Departamentos
+-- entre Fecha_Inicial y Fecha_Final)
+CREATE TABLE Nom_Limites_Departamentos (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Cve_Depto           NVARCHAR(50)   NOT NULL,
+    Id_Empresa          NVARCHAR(10)   NOT NULL,
+    Fecha_Inicial       DATETIME       NOT NULL,
+    Fecha_Final         DATETIME       NOT NULL,
+    Limite_Empleados    INT            NOT NULL DEFAULT 0,
+    Limite_Percepciones MONEY          NOT NULL DEFAULT 0,
+    Limite_Deducciones  MONEY          NOT NULL DEFAULT 0
+)
+GO
+
+-- Horas extra por empleado y fecha (lista de rayas detallada)
+CREATE TABLE nominas_horas_extra (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Horas           DECIMAL(10,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Respaldo de la lista de rayas detallada (ErpLista_Nominas_Rayas_Detallados.GeneraRespaldoRayas)
+CREATE TABLE nominas_respaldos_rayas (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Descripcion         NVARCHAR(250)  NOT NULL DEFAULT '',
+    FechaIni            NVARCHAR(20)   NULL,
+    FechaFin            NVARCHAR(20)   NULL,
+    Tipo                NVARCHAR(50)   NOT NULL DEFAULT '',
+    Cve_Depto           NVARCHAR(50)   NOT NULL DEFAULT '',
+    Cve_DeptoGasto      NVARCHAR(50)   NOT NULL DEFAULT '',
+    Nombre_Departamento NVARCHAR(200)  NOT NULL DEFAULT '',
+    Id_Empleado         INT            NOT NULL,
+    Nombre              NVARCHAR(200)  NOT NULL DEFAULT '',
+    Id_Puesto           INT            NULL,
+    DiasT               INT            NOT NULL DEFAULT 0,
+    SueldoReal          MONEY          NOT NULL DEFAULT 0,
+    Sueldo              MONEY          NOT NULL DEFAULT 0,
+    HorasExtra          DECIMAL(10,2)  NOT NULL DEFAULT 0,
+    PagoHoras           MONEY          NOT NULL DEFAULT 0,
+    Percepciones        MONEY          NOT NULL DEFAULT 0,
+    Deducciones         MONEY          NOT NULL DEFAULT 0,
+    TotalaPagar         MONEY          NOT NULL DEFAULT 0,
+    Fum                 DATETIME       NULL,
+    Id_Usuario          NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Los nombres de la nomina anterior (nominas_*, NomEmpleados) sobre las mismas tablas
+CREATE VIEW NomEmpleados AS
+SELECT ne.Id_Empleado, CAST(ne.Id_Empleado AS NVARCHAR(20)) AS Empleado, ne.Nombre, ne.Id_Empresa,
+       ne.Id_Sucursal, ne.Cve_Depto, ne.Cve_DeptoGasto, ne.Id_Puesto, ne.Tipo, ne.Estatus,
+       ne.Tarjeta, ne.SueldoReal, ne.SueldoNominal
+  FROM Nom_Empleados ne
+GO
+CREATE VIEW nominas_movimientos AS
+SELECT nm.Id_Empleado, CAST(nm.Id_Empleado AS NVARCHAR(20)) AS Empleado, nm.Fecha, nm.Hora,
+       nm.Movimiento, nm.Id_Empresa
+  FROM Nom_Movimientos nm
+GO
+CREATE VIEW nominas_movimientos_nomina AS
+SELECT Id_Empleado, Concepto, Movimiento, Dias_Pago, Importe, Fecha, FechaFin
+  FROM Nom_Movimientos_Nomina
+GO
+CREATE VIEW nominas_departamentos AS
+SELECT Cve_Depto, Nombre, Descripcion, Frecuencia_Pago, Estatus
+  FROM Nom_Departamentos
+GO
+-- El puesto y el departamento de gastos de cada empleado
+CREATE VIEW nominas_puestos AS
+SELECT ne.Id_Empleado, ne.Id_Empresa, np.Id_Puesto, np.Descripcion
+  FROM Nom_Puestos np INNER JOIN Nom_Empleados ne ON ne.Id_Puesto = np.Id_Puesto
+GO
+CREATE VIEW nominas_DeptoGastos AS
+SELECT ne.Id_Empleado, ne.Id_Empresa, ng.Cve_Depto AS Cve_DeptoGasto, ng.Descripcion
+  FROM Nom_DeptoGastos ng INNER JOIN Nom_Empleados ne ON ne.Cve_DeptoGasto = ng.Cve_Depto
+GO
+
+-- Nominas de Microsip (frmSincronizaMicrosip): un renglon por nomina, empleado y concepto,
+-- con las columnas de su consulta en el mismo orden
+CREATE TABLE Nom_Nominas_Microsip (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa           NVARCHAR(10)   NOT NULL,
+    Nomina_Id            INT            NOT NULL,
+    Fecha_Pago           DATETIME       NOT NULL,
+    Pago_Nomina_Id       INT            NOT NULL,
+    Tipo_Nom             NVARCHAR(1)    NOT NULL DEFAULT 'N',
+    Dias_Periodo         INT            NOT NULL DEFAULT 0,
+    Empleado_Id          INT            NOT NULL,
+    Numero               INT            NOT NULL,
+    NSS                  NVARCHAR(20)   NULL,
+    Apellido_Paterno     NVARCHAR(50)   NULL,
+    Apellido_Materno     NVARCHAR(50)   NULL,
+    Nombres              NVARCHAR(100)  NULL,
+    Concepto_No_Id       INT            NOT NULL,
+    Nombre               NVARCHAR(50)   NULL,
+    Naturaleza           NVARCHAR(1)    NULL,
+    Tipo                 NVARCHAR(1)    NULL,
+    Clave                NVARCHAR(10)   NULL,
+    Tipo_Sat             NVARCHAR(10)   NULL,
+    Forma_Pago           NVARCHAR(1)    NULL,
+    Cuota                DECIMAL(15,2)  NOT NULL DEFAULT 0,
+    Unidades             DECIMAL(15,2)  NOT NULL DEFAULT 0,
+    Importe              DECIMAL(15,2)  NOT NULL DEFAULT 0,
+    Importe_Gravable     DECIMAL(15,2)  NOT NULL DEFAULT 0,
+    Importe_Exento       DECIMAL(15,2)  NOT NULL DEFAULT 0,
+    Tipo_Otros_Pagos_Sat NVARCHAR(10)   NULL,
+    Fum                  DATETIME       NULL,
+    Id_Usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Renglones que manda NOM_SP_Imp_Nomina_Microsip (en el orden de la consulta a Microsip)
+CREATE TYPE dbo.TipoNominaMicrosip AS TABLE (
+    Id_Empresa           NVARCHAR(10)   NULL,
+    Nomina_Id            INT            NULL,
+    Fecha_Pago           DATETIME       NULL,
+    Pago_Nomina_Id       INT            NULL,
+    Tipo_Nom             NVARCHAR(1)    NULL,
+    Dias_Periodo         INT            NULL,
+    Empleado_Id          INT            NULL,
+    Numero               INT            NULL,
+    NSS                  NVARCHAR(20)   NULL,
+    Apellido_Paterno     NVARCHAR(50)   NULL,
+    Apellido_Materno     NVARCHAR(50)   NULL,
+    Nombres              NVARCHAR(100)  NULL,
+    Concepto_No_Id       INT            NULL,
+    Nombre               NVARCHAR(50)   NULL,
+    Naturaleza           NVARCHAR(1)    NULL,
+    Tipo                 NVARCHAR(1)    NULL,
+    Clave                NVARCHAR(10)   NULL,
+    Tipo_Sat             NVARCHAR(10)   NULL,
+    Forma_Pago           NVARCHAR(1)    NULL,
+    Cuota                DECIMAL(15,2)  NULL,
+    Unidades             DECIMAL(15,2)  NULL,
+    Importe              DECIMAL(15,2)  NULL,
+    Importe_Gravable     DECIMAL(15,2)  NULL,
+    Importe_Exento       DECIMAL(15,2)  NULL,
+    Tipo_Otros_Pagos_Sat NVARCHAR(10)   NULL
+)
+GO
+
+-- Guarda las nominas leidas de Microsip: las nominas que llegan reemplazan a las guardadas
+-- con el mismo Nomina_Id en la empresa, todo en una transaccion.
+CREATE PROCEDURE NOM_SP_Imp_Nomina_Microsip
+    @Nomina     dbo.TipoNominaMicrosip READONLY,
+    @Id_Usuario NVARCHAR(100),
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    BEGIN TRY
+        BEGIN TRAN
+        DELETE FROM Nom_Nominas_Microsip
+         WHERE EXISTS (SELECT 1 FROM @Nomina N
+                        WHERE N.Id_Empresa = Nom_Nominas_Microsip.Id_Empresa
+                          AND N.Nomina_Id = Nom_Nominas_Microsip.Nomina_Id)
+        INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom,
+               Dias_Periodo, Empleado_Id, Numero, NSS, Apellido_Paterno, Apellido_Materno, Nombres,
+               Concepto_No_Id, Nombre, Naturaleza, Tipo, Clave, Tipo_Sat, Forma_Pago, Cuota, Unidades,
+               Importe, Importe_Gravable, Importe_Exento, Tipo_Otros_Pagos_Sat, Fum, Id_Usuario)
+        SELECT Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, ISNULL(Tipo_Nom, 'N'),
+               ISNULL(Dias_Periodo, 0), Empleado_Id, Numero, NSS, Apellido_Paterno, Apellido_Materno, Nombres,
+               Concepto_No_Id, Nombre, Naturaleza, Tipo, Clave, Tipo_Sat, Forma_Pago, ISNULL(Cuota, 0),
+               ISNULL(Unidades, 0), ISNULL(Importe, 0), ISNULL(Importe_Gravable, 0), ISNULL(Importe_Exento, 0),
+               Tipo_Otros_Pagos_Sat, GETDATE(), @Id_Usuario
+          FROM @Nomina
+        COMMIT TRAN
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK TRAN
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Nominas de Microsip pagadas entre dos fechas: una fila por nomina con sus empleados y el
+-- neto (percepciones menos deducciones, Naturaleza P/D)
+CREATE PROCEDURE NOM_SP_Pagos_Nomina_Microsip
+    @Id_Empresa NVARCHAR(10),
+    @FechaIni   NVARCHAR(10),
+    @FechaFin   NVARCHAR(10)
+AS
+BEGIN
+    SET NOCOUNT ON
+    SELECT M.Fecha_Pago AS FECHA_PAGO, M.Nomina_Id AS NOMINA_ID, M.Tipo_Nom, M.Dias_Periodo AS DIAS_PERIODO,
+           COUNT(DISTINCT M.Empleado_Id) AS NEmpleados,
+           SUM(CASE WHEN M.Naturaleza = 'D' THEN -M.Importe ELSE M.Importe END) AS IMPORTE
+      FROM Nom_Nominas_Microsip M
+     WHERE M.Id_Empresa = @Id_Empresa
+       AND M.Fecha_Pago >= @FechaIni
+       AND M.Fecha_Pago <= @FechaFin
+     GROUP BY M.Fecha_Pago, M.Nomina_Id, M.Tipo_Nom, M.Dias_Periodo
+     ORDER BY M.Fecha_Pago, M.Nomina_Id
+END
+GO
+
+-- Detalle de una nomina de Microsip: un renglon por empleado y concepto
+CREATE PROCEDURE NOM_SP_Pagos_Nomina_Microsip_det
+    @Id_Empresa NVARCHAR(10),
+    @Nomina_Id  INT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SELECT M.Numero, M.NSS,
+           LTRIM(RTRIM(ISNULL(M.Apellido_Paterno, '') + ' ' + ISNULL(M.Apellido_Materno, '') + ' ' + ISNULL(M.Nombres, ''))) AS Nombre,
+           M.Clave, M.Nombre AS Concepto, M.Unidades AS Dias, M.Importe
+      FROM Nom_Nominas_Microsip M
+     WHERE M.Id_Empresa = @Id_Empresa
+       AND M.Nomina_Id = @Nomina_Id
+     ORDER BY M.Numero, M.Concepto_No_Id
+END
+GO

@@ -152,3 +152,47 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 GO
+
+
+-- nomina
+-- =============================================================================================
+--  Nomina: conceptos de percepciones y deducciones, la sucursal del grupo y el menu
+-- =============================================================================================
+INSERT INTO Nom_Conceptos (Concepto, Tipo, Orden, Estatus) VALUES
+    ('GRATIFICACION', 'PERCEPCION', 1, 'ACTIVO'),
+    ('BONO', 'PERCEPCION', 2, 'ACTIVO'),
+    ('VACACIONES', 'PERCEPCION', 3, 'ACTIVO'),
+    ('PRIMA VACACIONAL', 'PERCEPCION', 4, 'ACTIVO'),
+    ('AGUINALDO', 'PERCEPCION', 5, 'ACTIVO'),
+    ('PTU', 'PERCEPCION', 6, 'ACTIVO'),
+    ('PRESTAMO', 'DEDUCCION', 1, 'ACTIVO'),
+    ('INFONAVIT', 'DEDUCCION', 2, 'ACTIVO'),
+    ('FONACOT', 'DEDUCCION', 3, 'ACTIVO'),
+    ('DESCUENTO POR PENSION', 'DEDUCCION', 4, 'ACTIVO')
+GO
+
+-- Las sucursales que ve el grupo (pubRellenarCboSucursales con Glb_TipoSucursales_RH)
+INSERT INTO Gob_GruposDet (Grupo, Tipo, Elemento)
+VALUES ('ADMINISTRADORES', 'SUCURSAL', '01')
+GO
+
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Abc_Nomina', N'Nóminas de Microsip', 'OPERACIONES', 'WIN', 20)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Abc_Nomina'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Lista_Rayas', N'Lista de rayas', 'OPERACIONES', 'WIN', 21)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Lista_Rayas'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Lista_Rayas_Aguinaldos', N'Lista de aguinaldos', 'OPERACIONES', 'WIN', 22)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Lista_Rayas_Aguinaldos'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Lista_PTU', N'Lista de PTU', 'OPERACIONES', 'WIN', 23)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Lista_PTU'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpLista_Nominas_Rayas_Detallados', N'Lista de rayas detallada', 'REPORTES', 'WIN', 20)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpLista_Nominas_Rayas_Detallados'
+GO

@@ -346,4 +346,95 @@ Module Conexiones
         End Try
     End Function
 
+    '=============================================================================================
+    '//  Combo de sucursales y nominas de Microsip                                             ====
+    '=============================================================================================
+    '// Llena el combo con las claves de sucursal (Gob_Sucursales.Id_Sucursal) activas. Todos: True
+    '// pone "TODOS" primero, False no; un texto es la empresa (si no, Glb_Id_Empresa). Filtro
+    '// (Glb_TipoSucursales_RH): {grupo, True = solo las sucursales del grupo (Gob_GruposDet Tipo
+    '// 'SUCURSAL'), "'Tipo1','Tipo2'" = solo esos tipos}; vacio o Nothing = sin filtro
+    Public Sub pubRellenarCboSucursales(Combo As ComboBox, Todos As Object, Optional Filtro As Object = Nothing)
+        Try
+            Dim Empresa As String = Trim(NetVariables.Glb_Id_Empresa)
+            If TypeOf Todos Is String Then Empresa = Trim(Todos)
+            Dim Cmd As New SqlCommand("", Glb_cnnServer())
+            Dim Sql As String = "Select s.Id_Sucursal From Gob_Sucursales s Where s.Id_Empresa = @Id_Empresa And s.Estatus = 'ACTIVO'"
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Empresa)
+            Dim Datos() As Object = {}
+            If Filtro IsNot Nothing AndAlso IsArray(Filtro) Then Datos = CType(Filtro, Array).Cast(Of Object).ToArray()
+            If Datos.Length >= 2 AndAlso CBool(Datos(1)) Then
+                Sql &= " And s.Id_Sucursal In (Select g.Elemento From Gob_GruposDet g Where g.Grupo = @Grupo And g.Tipo = 'SUCURSAL')"
+                Cmd.Parameters.AddWithValue("@Grupo", Trim(Datos(0)))
+            End If
+            If Datos.Length >= 3 AndAlso Trim(Datos(2)) <> "" Then
+                Dim Tipos() As String = Split(Replace(CStr(Datos(2)), "'", ""), ",")
+                For i As Integer = 0 To Tipos.Length - 1
+                    Sql &= IIf(i = 0, " And s.Tipo In (", ", ") & "@Tipo" & i
+                    Cmd.Parameters.AddWithValue("@Tipo" & i, Trim(Tipos(i)))
+                Next
+                Sql &= ")"
+            End If
+            Cmd.CommandText = Sql & " Order By s.Id_Sucursal"
+            Combo.Items.Clear()
+            If TypeOf Todos Is Boolean AndAlso CBool(Todos) Then Combo.Items.Add("TODOS")
+            Using Rs As SqlDataReader = Cmd.ExecuteReader()
+                While Rs.Read()
+                    Combo.Items.Add(Trim(Rs("Id_Sucursal")))
+                End While
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubRellenarCboSucursales )")
+        End Try
+    End Sub
+
+    '// Nominas de Microsip pagadas entre dos fechas ('yyyy/MM/dd'), una fila por nomina
+    Public Function NOM_SP_Pagos_Nomina_Microsip(FechaIni As String, FechaFin As String) As DataSet
+        Dim Cmd As New SqlCommand("NOM_SP_Pagos_Nomina_Microsip", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@FechaIni", FechaIni)
+        Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
+        Dim Ds As New DataSet
+        Using Da As New SqlDataAdapter(Cmd)
+            Da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// Detalle de una nomina de Microsip: un renglon por empleado y concepto
+    Public Function NOM_SP_Pagos_Nomina_Microsip_det(Nomina_Id As Integer) As DataSet
+        Dim Cmd As New SqlCommand("NOM_SP_Pagos_Nomina_Microsip_det", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Nomina_Id", Nomina_Id)
+        Dim Ds As New DataSet
+        Using Da As New SqlDataAdapter(Cmd)
+            Da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// Guarda los renglones leidos de Microsip (frmSincronizaMicrosip, columnas en el orden de su
+    '// consulta) en Nom_Nominas_Microsip, reemplazando las nominas que ya estaban
+    Public Function NOM_SP_Imp_Nomina_Microsip(dtNomina As DataTable) As Boolean
+        Try
+            Dim Cmd As New SqlCommand("NOM_SP_Imp_Nomina_Microsip", Glb_cnnServer())
+            Cmd.CommandType = CommandType.StoredProcedure
+            Cmd.Parameters.Add("@Nomina", SqlDbType.Structured).Value = dtNomina
+            Cmd.Parameters.Item("@Nomina").TypeName = "dbo.TipoNominaMicrosip"
+            Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(NetVariables.Glb_Id_Usuario))
+            Cmd.Parameters.Add("@iError", SqlDbType.Int).Direction = ParameterDirection.Output
+            Cmd.Parameters.Add("@msg", SqlDbType.NVarChar, 250).Direction = ParameterDirection.Output
+            Cmd.ExecuteNonQuery()
+            If Valor(Cmd.Parameters("@iError").Value) <> 0 Then
+                MsgBox(Cmd.Parameters("@msg").Value.ToString, MsgBoxStyle.Exclamation, "NOM_SP_Imp_Nomina_Microsip")
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( NOM_SP_Imp_Nomina_Microsip )")
+            Return False
+        End Try
+    End Function
+
 End Module

@@ -928,7 +928,7 @@ L0:     Me.Cursor = Cursors.Default
             End If
         End If
     End Sub
-    Private Sub DpFechaIniConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaIniConsulta.Click
+    Private Sub DpFechaIniConsulta_KeyDown(sender As Object, e As KeyEventArgs)
 
         If e.KeyCode = Keys.PageDown Then
             DpFechaIniConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1), "dd/MM/yyyy")
@@ -939,7 +939,7 @@ L0:     Me.Cursor = Cursors.Default
 
 
     End Sub
-    Private Sub DpFechaFinConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaFinConsulta.Click
+    Private Sub DpFechaFinConsulta_KeyDown(sender As Object, e As KeyEventArgs)
 
         If e.KeyCode = Keys.PageDown Then
             DpFechaFinConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1), "dd/MM/yyyy")

@@ -68,10 +68,12 @@ Partial Public Class ErpNominas_Lista_Rayas
         Dim Neto As Double
         Dim DT As Integer
 
-        Sql = EstableceSQL()
+        Dim Parametros As New List(Of SqlParameter)
+        Sql = EstableceSql(Parametros)
 
         GeneraListaRayas = False
         cmd = New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddRange(Parametros.ToArray())
         Registros = cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
 
@@ -155,10 +157,12 @@ errores:
         Dim Neto As Double
         Dim DT As Integer
 
-        Sql = EstableceSQL()
+        Dim Parametros As New List(Of SqlParameter)
+        Sql = EstableceSql(Parametros)
 
         GeneraListaBancos = False
         cmd = New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddRange(Parametros.ToArray())
         Registros = cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
 
@@ -257,10 +261,12 @@ errores:
         Dim Neto As Double
         Dim DT As Integer
 
-        Sql = EstableceSQL()
+        Dim Parametros As New List(Of SqlParameter)
+        Sql = EstableceSql(Parametros)
 
         GeneraListaBancosDet = False
         cmd = New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddRange(Parametros.ToArray())
         Registros = cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
 
@@ -362,11 +368,13 @@ errores:
         Dim BancoAhorro As String
         Dim TotalPago As Double
 
-        Sql = EstableceSQL()
+        Dim Parametros As New List(Of SqlParameter)
+        Sql = EstableceSql(Parametros)
 
         GeneraLAYOUTNOMINABANCOMER = False
 
         cmd = New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddRange(Parametros.ToArray())
         Registros = cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
 

@@ -17,10 +17,12 @@ Partial Public Class ErpNominas_Lista_Rayas
         ' Any runtime error in this function, such as a null column that cannot convert, jumps to
         ' the handler, which restores the cursor, reports the error and returns False.
         On Error GoTo Error_Renamed
-        Dim Texto As String = EstableceSql()
+        Dim Parametros As New List(Of SqlParameter)
+        Dim Texto As String = EstableceSql(Parametros)
         GeneraLAYOUTNOMINASCOTIABANK = False
 
         Dim Cmd As New SqlCommand(Texto, Glb_cnnServer())
+        Cmd.Parameters.AddRange(Parametros.ToArray())
         Dim Dr As SqlDataReader
         Dr = Cmd.ExecuteReader()
 
@@ -171,9 +173,11 @@ Error_Renamed:
 
         On Error GoTo Error_Renamed
 
-        Dim Texto As String = EstableceSql()
+        Dim Parametros As New List(Of SqlParameter)
+        Dim Texto As String = EstableceSql(Parametros)
         GeneraListaRECIBOSNOMINA = False
         Dim Cmd As New SqlCommand(Texto, Glb_cnnServer())
+        Cmd.Parameters.AddRange(Parametros.ToArray())
         Dim Dr As SqlDataReader
         Dr = Cmd.ExecuteReader()
 
@@ -218,9 +222,11 @@ Error_Renamed:
     Private Function GeneraListaRECIBOSNOMINATOTAL() As Boolean
 
         On Error GoTo Error_Renamed
-        Dim Texto As String = EstableceSql()
+        Dim Parametros As New List(Of SqlParameter)
+        Dim Texto As String = EstableceSql(Parametros)
         GeneraListaRECIBOSNOMINATOTAL = False
         Dim Cmd As New SqlCommand(Texto, Glb_cnnServer())
+        Cmd.Parameters.AddRange(Parametros.ToArray())
         Dim Dr As SqlDataReader
         Dr = Cmd.ExecuteReader()
 
@@ -270,10 +276,12 @@ Error_Renamed:
         On Error GoTo Error_Renamed
         Dim Texto As String
 
-        Texto = EstableceSql()
+        Dim Parametros As New List(Of SqlParameter)
+        Texto = EstableceSql(Parametros)
         GeneraListaMicrosip = False
 
         Dim CmdTemp As New SqlCommand(Texto, Glb_cnnServer())
+        CmdTemp.Parameters.AddRange(Parametros.ToArray())
         Dim DrTemp As SqlDataReader
         DrTemp = CmdTemp.ExecuteReader()
         Me.Cursor = Cursors.WaitCursor
@@ -328,7 +336,7 @@ Error_Renamed:
     End Function
 
 
-    Private Sub BtnReporteResumenNomina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReporteResumenNomina.Click
+    Private Sub BtnReporteResumenNomina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim Periodo As String
         Dim PeriodoReporte As String

@@ -135,7 +135,7 @@ Partial Public Class ErpNominas_Lista_Rayas
             End If
         End If
     End Sub
-    Private Sub DpFechaIniConsulta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DpFechaIniConsulta.Click
+    Private Sub DpFechaIniConsulta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = System.Windows.Forms.Keys.Next Then
             DpFechaIniConsulta.Value = Format(Erp_Nominas.Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1), "dd/MM/yyyy")
         End If
@@ -144,7 +144,7 @@ Partial Public Class ErpNominas_Lista_Rayas
             DpFechaIniConsulta.Value = Format(Erp_Nominas.Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, -1), "dd/MM/yyyy")
         End If
     End Sub
-    Private Sub DpFechaFinConsulta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DpFechaFinConsulta.Click
+    Private Sub DpFechaFinConsulta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = System.Windows.Forms.Keys.Next Then
             DpFechaFinConsulta.Value = Format(Erp_Nominas.Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1), "dd/MM/yyyy")
         End If
