@@ -12,13 +12,12 @@ Public Class ErpNominas_Abc_Nomina
     Private Sub FormateaGrid()
         On Error GoTo Err_FormateaGrid
 
-        ' Columns are looked up by Name regardless of case, so "Col_Importe" finds Col_IMPORTE.
-        ' Renaming a column in the designer breaks this lookup.
-        Grid.Columns("Col_Importe").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        ' Columns are looked up by Name. Renaming a column in the designer breaks this lookup.
+        Grid.Columns("Col_IMPORTE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         Grid.Columns("Col_NEmpleados").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-        Grid.Columns("Col_Dias_Periodo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        Grid.Columns("Col_DIAS_PERIODO").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         Grid.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
 

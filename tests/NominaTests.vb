@@ -107,6 +107,78 @@ Public Class NominaTests
         End Using
     End Sub
 
+    ''' <summary>Arranca el sustituto de Microsip (PostgreSQL con el DSN Firebird) una vez.</summary>
+    Private Shared Sub Microsip()
+        If MicrosipListo Then Return
+        Dim psi As New ProcessStartInfo("bash", """" & Path.Combine(SqlServerFixture.Raiz(), "stubs", "Microsip", "microsip.sh") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using p = Process.Start(psi)
+            Dim salida = p.StandardOutput.ReadToEnd() & p.StandardError.ReadToEnd()
+            p.WaitForExit()
+            Assert.True(p.ExitCode = 0, salida)
+        End Using
+        MicrosipListo = True
+    End Sub
+
+    ''' <summary>Sincronizar desde la pantalla de nominas: el dialogo toma año y mes y se acepta.</summary>
+    Private Shared Sub Sincronizar(mes As String, c As Contestador)
+        Microsip()
+        Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+        c.Al("frmSincronizaMicrosip", Sub(d)
+                                          Contestador.Control(Of TextBox)(d, "txtEjercicio").Text = "2026"
+                                          Contestador.Control(Of ComboBox)(d, "cboMes").Text = mes
+                                          Contestador.Control(Of Button)(d, "cmdConsultar").PerformClick()
+                                      End Sub)
+        Contestador.Control(Of Button)(f, "CmdActualizar").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SincronizarUnMesDeMicrosipGuardaLasNominasAplicadas()
+        Using c = New Contestador().MsgBox("sincronizada", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Sincronizar("NOVIEMBRE", c)
+            Assert.Equal({"La información ha sido sincronizada satisfactoriamente "}, c.Mensajes.Select(Function(m) m.Split("|"c)(1).Trim() & " "))
+        End Using
+        ' Las nominas 1 y 2 (aplicadas) con sus 10 renglones; la 3 no esta aplicada
+        Assert.Equal(10, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Id_Empresa = '01' AND Nomina_Id IN (1, 2)")))
+        Assert.Equal(0, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Nomina_Id = 3")))
+        Assert.Equal("PEREZ|JUAN|SUELDO|2100.00", CStr(Escalar("SELECT Apellido_Paterno + '|' + Nombres + '|' + Nombre + '|' + CONVERT(NVARCHAR(20), Importe) FROM Nom_Nominas_Microsip WHERE Pago_Nomina_Id = 11 AND Concepto_No_Id = 1")))
+    End Sub
+
+    <Fact>
+    Public Sub UnMesSinNominasEnMicrosipLoAvisaYNoGuardaNada()
+        Dim antes = CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip"))
+        Using c = New Contestador().MsgBox("No se encontro", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Sincronizar("ENERO", c)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("No se encontro informacion para sincronizar", c.Mensajes(0))
+        End Using
+        Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip")))
+    End Sub
+
+    <Fact>
+    Public Sub LasNominasDeMicrosipDeUnRangoYElDetalleDeUna()
+        For Each r In {({"901", "101", "1", "N", "300", "7"}), ({"902", "102", "2", "N", "250", "7"}), ({"902", "102", "3", "D", "50", "0"})}
+            LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom, Dias_Periodo, Empleado_Id, Numero, NSS, Apellido_Paterno, Apellido_Materno, Nombres, Concepto_No_Id, Nombre, Naturaleza, Clave, Unidades, Importe) " &
+                                "VALUES ('01', 90, '2025-03-07', @p0, 'N', 7, @p1, @p2, 'NSS' + @p2, 'AP' + @p2, 'AM', 'NOM' + @p2, @p2, 'CONCEPTO' + @p2, @p3, 'C' + @p2, @p5, @p4)", r(0), r(1), r(2), r(3), r(4), r(5))
+        Next
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+            f.DpFechaIniConsulta.Value = New Date(2025, 3, 1)
+            f.DpFechaFinConsulta.Value = New Date(2025, 3, 31)
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            Assert.Equal(1, f.Grid.Rows.Count)
+            Assert.Equal({"90", "N", "7", "2"}, Celdas(f.Grid, 0, "Col_NOMINA_ID", "Col_Tipo_Nom", "Col_DIAS_PERIODO", "Col_NEmpleados"))
+            Assert.Equal(500D, CDec(f.Grid.Rows(0).Cells("Col_IMPORTE").Value))
+            ClicCelda(f, f.Grid, "Col_NOMINA_ID", 0)
+            Assert.Empty(c.Mensajes)
+            Assert.Equal("90", f.TxtNomina.Text)
+            Assert.Equal("NORMAL", f.txtTipoNomina.Text)
+            Assert.Equal(3, f.GridDet.Rows.Count)
+            Assert.Equal({"2", "AP2 AM NOM2", "CONCEPTO2", "250"}, {CStr(f.GridDet.Rows(1).Cells("Col_Numero").Value), CStr(f.GridDet.Rows(1).Cells("Col_Nombre").Value),
+                                                              CStr(f.GridDet.Rows(1).Cells("Col_Concepto").Value), CStr(CInt(f.GridDet.Rows(1).Cells("Col_ImporteDet").Value))})
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
