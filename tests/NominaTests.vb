@@ -1,0 +1,188 @@
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports misaNix
+
+''' <summary>
+''' Nomina (issue 11): nominas de Microsip, lista de rayas con sus dialogos, reportes y layouts
+''' bancarios, lista detallada y su respaldo, aguinaldos y PTU, abiertos desde el menu.
+''' </summary>
+<Collection("Programa")>
+Public Class NominaTests
+    Implements IDisposable
+
+    Private ReadOnly Cultura As CultureInfo = Thread.CurrentThread.CurrentCulture
+    Private Shared MicrosipListo As Boolean
+
+    Public Sub New(servidor As ServidorPrograma)
+        servidor.Conectar()
+        ' El programa corre en equipos de Mexico: fechas dia/mes/año
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
+        LoginTests.Ejecutar("IF NOT EXISTS (SELECT 1 FROM Nom_Departamentos WHERE Cve_Depto = 'N1') " &
+                            "INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion, Nombre, Departamento, Id_Empresa, Frecuencia_Pago, Estatus, Limite_Percepciones) " &
+                            "VALUES ('N1', 'NOMINA', 'NOMINA', 'N1', '01', 'SEMANAL', 'ACTIVO', 1000)")
+    End Sub
+
+    Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
+        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Un empleado activo del departamento N1 en la empresa 01; regresa su clave.</summary>
+    Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "4152313300001111", Optional banco As String = "BANCOMER") As Integer
+        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Id_Empresa, Id_Sucursal, Rfc, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
+                            "VALUES (@p0, '01', '01', 'XAXX010101000', 'N1', '', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, @p3, '012180001234567891', @p1, @p1, '2020-01-01')",
+                            nombre, sueldo, banco, tarjeta)
+        Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
+        LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
+        Return id
+    End Function
+
+    Private Shared Sub Movimiento(tabla As String, id As Integer, fecha As String, concepto As String, importe As Decimal)
+        Dim columna = If(tabla = "Nom_Percepciones", "Percepcion", "Deduccion")
+        LoginTests.Ejecutar("INSERT INTO " & tabla & " (Id_Empleado, Concepto, Fecha, " & columna & ", Id_Empresa) VALUES (@p0, @p1, @p2, @p3, '01')", id, concepto, fecha, importe)
+    End Sub
+
+    Private Shared Sub Asistencia(id As Integer, ParamArray fechas() As String)
+        For Each f In fechas
+            LoginTests.Ejecutar("INSERT INTO Nom_Movimientos (Id_Empleado, Fecha, Fecha_y_Hora, Hora, Id_Empresa) VALUES (@p0, @p1, @p1, 'Asist', '01')", id, f)
+        Next
+    End Sub
+
+    ''' <summary>Entra como admin y abre la pantalla desde su renglon del menu.</summary>
+    Private Shared Function Abrir(Of T As Form)(grupo As String) As T
+        Dim login = misaNix.My.MyProject.Forms.frmLogin
+        login.Show()
+        login.txtUsuario.Text = "admin"
+        login.txtPassword.Text = "admin"
+        Contestador.Control(Of Button)(login, "cmdAceptar").PerformClick()
+        Dim mdi = misaNix.My.MyProject.Forms.MdiPrincipal
+        Contestador.Control(Of Button)(mdi, "btn" & grupo).PerformClick()
+        Dim panel = Contestador.Control(Of Panel)(mdi, "panel" & grupo & "SubMenu")
+        CType(panel.Controls(GetType(T).Name), Button).PerformClick()
+        Return CType(Contestador.Control(Of TabControl)(mdi, "TabControlX").SelectedTab.Tag, T)
+    End Function
+
+    ''' <summary>Un clic en el contenido de una celda, como lo da el grid.</summary>
+    Private Shared Sub ClicCelda(f As Form, grid As DataGridView, columna As String, renglon As Integer, Optional evento As String = "OnCellContentClick")
+        grid.CurrentCell = grid.Rows(renglon).Cells(columna)
+        GetType(DataGridView).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).
+            Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(columna).Index, renglon)})
+    End Sub
+
+    Private Shared Function Celdas(grid As DataGridView, renglon As Integer, ParamArray columnas() As String) As String()
+        Return columnas.Select(Function(c) CStr(grid.Rows(renglon).Cells(c).Value)).ToArray()
+    End Function
+
+    Private Shared Function ListaDeRayas(nombre As String) As ErpNominas_Lista_Rayas
+        Dim f = Abrir(Of ErpNominas_Lista_Rayas)("Operaciones")
+        f.DpFechaIniConsulta.Value = New Date(2026, 11, 2)
+        f.DpFechaFinConsulta.Value = New Date(2026, 11, 8)
+        f.TxtFiltroEmpleado.Text = nombre
+        Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LaListaDeRayasSumaDiasPercepcionesYDeduccionesDelPeriodo()
+        Dim id = Empleado("RAYA LISTA", 200)
+        Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-10")
+        Movimiento("Nom_Percepciones", id, "2026-11-04", "GRATIFICACION", 100)
+        Movimiento("Nom_Percepciones", id, "2026-11-05", "BONO", 50)
+        Movimiento("Nom_Deducciones", id, "2026-11-04", "PRESTAMO", 150)
+        Movimiento("Nom_Deducciones", id, "2026-11-06", "DESCUENTO POR PENSION", 50)
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = ListaDeRayas("RAYA LISTA")
+            Assert.Empty(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+            Assert.Equal({CStr(id), "RAYA LISTA", "2", "400.00", "150.00", "150.00", "350.00"},
+                         Celdas(f.Grid, 0, "ColEmpleado", "ColNombre", "ColDiasTrab", "ColSueldo", "ColPercepciones", "ColDeducciones", "ColTotal"))
+            Assert.Equal("TOTALES:", f.Grid.Rows(1).Cells("ColSubdepartamento").Value)
+        End Using
+    End Sub
+
+    ''' <summary>Arranca el sustituto de Microsip (PostgreSQL con el DSN Firebird) una vez.</summary>
+    Private Shared Sub Microsip()
+        If MicrosipListo Then Return
+        Dim psi As New ProcessStartInfo("bash", """" & Path.Combine(SqlServerFixture.Raiz(), "stubs", "Microsip", "microsip.sh") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using p = Process.Start(psi)
+            Dim salida = p.StandardOutput.ReadToEnd() & p.StandardError.ReadToEnd()
+            p.WaitForExit()
+            Assert.True(p.ExitCode = 0, salida)
+        End Using
+        MicrosipListo = True
+    End Sub
+
+    ''' <summary>Sincronizar desde la pantalla de nominas: el dialogo toma año y mes y se acepta.</summary>
+    Private Shared Sub Sincronizar(mes As String, c As Contestador)
+        Microsip()
+        Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+        c.Al("frmSincronizaMicrosip", Sub(d)
+                                          Contestador.Control(Of TextBox)(d, "txtEjercicio").Text = "2026"
+                                          Contestador.Control(Of ComboBox)(d, "cboMes").Text = mes
+                                          Contestador.Control(Of Button)(d, "cmdConsultar").PerformClick()
+                                      End Sub)
+        Contestador.Control(Of Button)(f, "CmdActualizar").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SincronizarUnMesDeMicrosipGuardaLasNominasAplicadas()
+        Using c = New Contestador().MsgBox("sincronizada", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Sincronizar("NOVIEMBRE", c)
+            Assert.Equal({"La información ha sido sincronizada satisfactoriamente "}, c.Mensajes.Select(Function(m) m.Split("|"c)(1).Trim() & " "))
+        End Using
+        ' Las nominas 1 y 2 (aplicadas) con sus 10 renglones; la 3 no esta aplicada
+        Assert.Equal(10, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Id_Empresa = '01' AND Nomina_Id IN (1, 2)")))
+        Assert.Equal(0, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Nomina_Id = 3")))
+        Assert.Equal("PEREZ|JUAN|SUELDO|2100.00", CStr(Escalar("SELECT Apellido_Paterno + '|' + Nombres + '|' + Nombre + '|' + CONVERT(NVARCHAR(20), Importe) FROM Nom_Nominas_Microsip WHERE Pago_Nomina_Id = 11 AND Concepto_No_Id = 1")))
+    End Sub
+
+    <Fact>
+    Public Sub UnMesSinNominasEnMicrosipLoAvisaYNoGuardaNada()
+        Dim antes = CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip"))
+        Using c = New Contestador().MsgBox("No se encontro", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Sincronizar("ENERO", c)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("No se encontro informacion para sincronizar", c.Mensajes(0))
+        End Using
+        Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip")))
+    End Sub
+
+    <Fact>
+    Public Sub LasNominasDeMicrosipDeUnRangoYElDetalleDeUna()
+        For Each r In {({"901", "101", "1", "N", "300", "7"}), ({"902", "102", "2", "N", "250", "7"}), ({"902", "102", "3", "D", "50", "0"})}
+            LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom, Dias_Periodo, Empleado_Id, Numero, NSS, Apellido_Paterno, Apellido_Materno, Nombres, Concepto_No_Id, Nombre, Naturaleza, Clave, Unidades, Importe) " &
+                                "VALUES ('01', 90, '2025-03-07', @p0, 'N', 7, @p1, @p2, 'NSS' + @p2, 'AP' + @p2, 'AM', 'NOM' + @p2, @p2, 'CONCEPTO' + @p2, @p3, 'C' + @p2, @p5, @p4)", r(0), r(1), r(2), r(3), r(4), r(5))
+        Next
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+            f.DpFechaIniConsulta.Value = New Date(2025, 3, 1)
+            f.DpFechaFinConsulta.Value = New Date(2025, 3, 31)
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            Assert.Equal(1, f.Grid.Rows.Count)
+            Assert.Equal({"90", "N", "7", "2"}, Celdas(f.Grid, 0, "Col_NOMINA_ID", "Col_Tipo_Nom", "Col_DIAS_PERIODO", "Col_NEmpleados"))
+            Assert.Equal(500D, CDec(f.Grid.Rows(0).Cells("Col_IMPORTE").Value))
+            ClicCelda(f, f.Grid, "Col_NOMINA_ID", 0)
+            Assert.Empty(c.Mensajes)
+            Assert.Equal("90", f.TxtNomina.Text)
+            Assert.Equal("NORMAL", f.txtTipoNomina.Text)
+            Assert.Equal(3, f.GridDet.Rows.Count)
+            Assert.Equal({"2", "AP2 AM NOM2", "CONCEPTO2", "250"}, {CStr(f.GridDet.Rows(1).Cells("Col_Numero").Value), CStr(f.GridDet.Rows(1).Cells("Col_Nombre").Value),
+                                                              CStr(f.GridDet.Rows(1).Cells("Col_Concepto").Value), CStr(CInt(f.GridDet.Rows(1).Cells("Col_ImporteDet").Value))})
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Thread.CurrentThread.CurrentCulture = Cultura
+    End Sub
+End Class
