@@ -415,3 +415,385 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+
+-- =============================================================================================
+-- comisiones
+-- =============================================================================================
+-- Regiones, zonas y vendedores (agentes/asesores) de las listas de frmComisiones_KpiDash,
+-- frmComisiones_VentasAgente y FrmCapacitacionesAsesores; ventas y cobranza por tipo de cuenta;
+-- objetivos y actividades del mes que dan los KPIs; capacitaciones de los asesores.
+CREATE SCHEMA com
+GO
+
+-- Valores seleccionados de una lista (columna "valor" de VOficina.CrearDtTempString)
+CREATE TYPE com.TipoValores AS TABLE (
+    valor           NVARCHAR(100)  NULL
+)
+GO
+
+-- Capacitaciones marcadas de un asesor (FrmCapacitacionesAsesores.EstructuraCapacitaciones):
+-- Completado 1 = tomada, 2 = pendiente
+CREATE TYPE com.TipoAsignaciones AS TABLE (
+    Id_Asesor       INT            NULL,
+    Id_Capacitacion INT            NULL,
+    Completado      INT            NULL
+)
+GO
+
+-- Conexiones.RellenarListaRegiones ("01 NORTE")
+CREATE TABLE com.Regiones (
+    Id_Region       INT            NOT NULL PRIMARY KEY,
+    Region          NVARCHAR(100)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Conexiones.RellenarListaZonas ("01 CENTRO")
+CREATE TABLE com.Zonas (
+    Id_Zona         INT            NOT NULL PRIMARY KEY,
+    Id_Region       INT            NOT NULL,
+    Zona            NVARCHAR(100)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Agentes de ventas: empleado (Nom_Empleados), zona, clasificacion (posicion) y sueldo fijo
+CREATE TABLE com.Vendedores (
+    Id_Empleado     INT            NOT NULL PRIMARY KEY,
+    Id_Zona         INT            NOT NULL,
+    Clasificacion   NVARCHAR(50)   NOT NULL DEFAULT '',
+    SueldoReal      DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Porcentaje de comision sobre lo cobrado por tipo de cuenta (PROPIA, CAPTADA, ASIGNADA)
+CREATE TABLE com.TiposCuenta (
+    TipoCuenta      NVARCHAR(20)   NOT NULL PRIMARY KEY,
+    PorcComision    DECIMAL(9,4)   NOT NULL DEFAULT 0
+)
+GO
+
+-- Facturas de los agentes: la venta cuenta en el mes de FechaFactura, la cobranza en el de FechaPago
+CREATE TABLE com.Ventas (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa          NVARCHAR(10)   NOT NULL DEFAULT '',
+    Id_Sucursal         NVARCHAR(10)   NOT NULL DEFAULT '',
+    Id_Empleado         INT            NOT NULL,
+    IdCliente           NVARCHAR(20)   NOT NULL DEFAULT '',
+    Cliente             NVARCHAR(200)  NOT NULL DEFAULT '',
+    TipoCuenta          NVARCHAR(20)   NOT NULL DEFAULT 'PROPIA',
+    Factura             NVARCHAR(20)   NOT NULL DEFAULT '',
+    FechaFactura        DATETIME       NOT NULL,
+    VolumenLts          DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Importe             DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Pago                NVARCHAR(20)   NULL,
+    FechaPago           DATETIME       NULL,
+    ImporteCobrado      DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    VolumenLtsCobrado   DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Indicadores del estado de comision y su peso (los pesos suman 100): 1 agenda (horas),
+-- 2 censos, 3 litros cotizados, 5 precios, 6 dias de pago, 7 control de informacion,
+-- 8 capacitaciones (la Opcion de frmDetalleKPI)
+CREATE TABLE com.Kpis (
+    Id_Kpi          INT            NOT NULL PRIMARY KEY,
+    Kpi             NVARCHAR(50)   NOT NULL DEFAULT '',
+    Peso            DECIMAL(9,2)   NOT NULL DEFAULT 0
+)
+GO
+
+-- Objetivos del mes por agente
+CREATE TABLE com.Objetivos (
+    Id_Empleado     INT            NOT NULL,
+    Ejercicio       INT            NOT NULL,
+    Mes             INT            NOT NULL,
+    Horas           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Censos          DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    LitrosCotizados DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Precios         DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Dias            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Informacion     DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Capacitacion    DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    PRIMARY KEY (Id_Empleado, Ejercicio, Mes)
+)
+GO
+
+-- Actividades de los agentes que dan el real de los KPIs 1, 2, 3, 5 y 7 (Cantidad: horas de
+-- agenda, censos levantados, litros cotizados, precio por litro, registros de informacion)
+CREATE TABLE com.Actividades (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Id_Kpi          INT            NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Cliente         NVARCHAR(200)  NOT NULL DEFAULT '',
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Cantidad        DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Catalogo de capacitaciones (FrmListadoCapac)
+CREATE TABLE com.Capacitaciones (
+    Id              INT            NOT NULL PRIMARY KEY,
+    Capacitacion    NVARCHAR(100)  NOT NULL DEFAULT '',
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Capacitaciones de un asesor en un mes: Completado 1 = tomada, 0 = pendiente
+CREATE TABLE com.Capacitaciones_Asesores (
+    Id_Asesor       INT            NOT NULL,
+    Id_Capacitacion INT            NOT NULL,
+    Ejercicio       INT            NOT NULL,
+    Mes             INT            NOT NULL,
+    Completado      INT            NOT NULL DEFAULT 0,
+    Fum             DATETIME       NOT NULL DEFAULT GETDATE(),
+    PRIMARY KEY (Id_Asesor, Id_Capacitacion, Ejercicio, Mes)
+)
+GO
+
+-- Ventas, cobranza y retribucion del mes por agente de @Empleados, en total y por tipo de
+-- cuenta (frmComisiones_VentasAgente.dgGral, frmComisiones_KpiDash.DatagridData)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Gral
+    @Empleados  com.TipoValores READONLY,
+    @Ejercicio  INT,
+    @Mes        INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    SELECT V.Id_Empleado,
+           E.Nombre,
+           V.Clasificacion AS Posicion,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS ImporteVtaTotal,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS VolumenVtaTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobTotal,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenCobTotal,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaPropia_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaPropia_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaPropia_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaPropia_VolumenCob,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaCaptada_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaCaptada_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaCaptada_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaCaptada_VolumenCob,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaAsignada_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaAsignada_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaAsignada_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaAsignada_VolumenCob,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaPropia,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaAsignada,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ComisionTotal
+      FROM com.Vendedores V
+     INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+     WHERE V.Id_Empleado IN (SELECT CAST(P.valor AS INT) FROM @Empleados P)
+     ORDER BY E.Nombre
+END
+GO
+
+-- KPIs del mes por agente de @Empleados: objetivo, real y "Porcentaje" de cada indicador (peso
+-- del indicador por su cumplimiento, tope 1; en dias de pago cumple quien paga en menos dias),
+-- cobranza por tipo de cuenta, comision y sueldo (frmComisiones_KpiDash, frmComision_modalDash)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis
+    @Empleados  com.TipoValores READONLY,
+    @Ejercicio  INT,
+    @Mes        INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    CREATE TABLE #Kpi (
+        Id_Empleado INT, Nombre NVARCHAR(200), Clasificacion NVARCHAR(50), Zona NVARCHAR(100), SueldoReal DECIMAL(18,2),
+        HorasObj DECIMAL(18,2), Horas DECIMAL(18,2), CensosObj DECIMAL(18,2), Censos DECIMAL(18,2),
+        InfoObj DECIMAL(18,2), Info DECIMAL(18,2), LitrosObj DECIMAL(18,2), Litros DECIMAL(18,2),
+        DiasObj DECIMAL(18,2), Dias DECIMAL(18,2), PreciosObj DECIMAL(18,2), Precios DECIMAL(18,2),
+        CapObj DECIMAL(18,2), Cap DECIMAL(18,2)
+    )
+
+    INSERT INTO #Kpi (Id_Empleado, Nombre, Clasificacion, Zona, SueldoReal, HorasObj, Horas, CensosObj, Censos, InfoObj, Info,
+                      LitrosObj, Litros, DiasObj, Dias, PreciosObj, Precios, CapObj, Cap)
+    SELECT V.Id_Empleado, E.Nombre, V.Clasificacion, Z.Zona, V.SueldoReal,
+           ISNULL(O.Horas, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 1 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Censos, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 2 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Informacion, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 7 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.LitrosCotizados, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 3 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Dias, 0),
+           (SELECT ISNULL(AVG(CAST(DATEDIFF(DAY, T.FechaFactura, T.FechaPago) AS DECIMAL(18,2))), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes),
+           ISNULL(O.Precios, 0),
+           (SELECT ISNULL(AVG(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 5 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Capacitacion, 0),
+           (SELECT COUNT(*) FROM com.Capacitaciones_Asesores C WHERE C.Id_Asesor = V.Id_Empleado AND C.Ejercicio = @Ejercicio AND C.Mes = @Mes AND C.Completado = 1)
+      FROM com.Vendedores V
+     INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+      LEFT JOIN com.Zonas Z ON Z.Id_Zona = V.Id_Zona
+      LEFT JOIN com.Objetivos O ON O.Id_Empleado = V.Id_Empleado AND O.Ejercicio = @Ejercicio AND O.Mes = @Mes
+     WHERE V.Id_Empleado IN (SELECT CAST(P.valor AS INT) FROM @Empleados P)
+
+    DECLARE @P1 DECIMAL(9,2), @P2 DECIMAL(9,2), @P3 DECIMAL(9,2), @P5 DECIMAL(9,2), @P6 DECIMAL(9,2), @P7 DECIMAL(9,2), @P8 DECIMAL(9,2)
+    SELECT @P1 = ISNULL(SUM(CASE WHEN Id_Kpi = 1 THEN Peso ELSE 0 END), 0),
+           @P2 = ISNULL(SUM(CASE WHEN Id_Kpi = 2 THEN Peso ELSE 0 END), 0),
+           @P3 = ISNULL(SUM(CASE WHEN Id_Kpi = 3 THEN Peso ELSE 0 END), 0),
+           @P5 = ISNULL(SUM(CASE WHEN Id_Kpi = 5 THEN Peso ELSE 0 END), 0),
+           @P6 = ISNULL(SUM(CASE WHEN Id_Kpi = 6 THEN Peso ELSE 0 END), 0),
+           @P7 = ISNULL(SUM(CASE WHEN Id_Kpi = 7 THEN Peso ELSE 0 END), 0),
+           @P8 = ISNULL(SUM(CASE WHEN Id_Kpi = 8 THEN Peso ELSE 0 END), 0)
+      FROM com.Kpis
+
+    SELECT K.Id_Empleado, K.Nombre, K.Clasificacion, K.Zona,
+           K.HorasObj AS [Horas Objetivo], K.Horas AS [Horas Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P1 * CASE WHEN K.HorasObj <= 0 THEN 0 WHEN K.Horas >= K.HorasObj THEN 1 ELSE K.Horas * 1.0 / K.HorasObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Calendario],
+           K.CensosObj AS [Censos Objetivo], K.Censos AS [Censos Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P2 * CASE WHEN K.CensosObj <= 0 THEN 0 WHEN K.Censos >= K.CensosObj THEN 1 ELSE K.Censos * 1.0 / K.CensosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Censos],
+           K.InfoObj AS [Cumplimiento Informacion Objetivo], K.Info AS [Cumplimiento Informacion Real],
+           CONVERT(NVARCHAR(20), CAST(@P7 * CASE WHEN K.InfoObj <= 0 THEN 0 WHEN K.Info >= K.InfoObj THEN 1 ELSE K.Info * 1.0 / K.InfoObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Control info.],
+           K.LitrosObj AS [LitrosCotizados Objetivo], K.Litros AS [LitrosCotizados Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P3 * CASE WHEN K.LitrosObj <= 0 THEN 0 WHEN K.Litros >= K.LitrosObj THEN 1 ELSE K.Litros * 1.0 / K.LitrosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje LitrosCotizados],
+           K.DiasObj AS [Dias Objetivo], K.Dias AS [Dias Pago Promedio],
+           CONVERT(NVARCHAR(20), CAST(@P6 * CASE WHEN K.DiasObj <= 0 OR K.Dias <= 0 THEN 0 WHEN K.Dias <= K.DiasObj THEN 1 ELSE K.DiasObj * 1.0 / K.Dias END AS DECIMAL(9,2))) + '%' AS [Porcentaje Dias Pago],
+           K.PreciosObj AS [Precios Objetivo], K.Precios AS [Precios Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P5 * CASE WHEN K.PreciosObj <= 0 THEN 0 WHEN K.Precios >= K.PreciosObj THEN 1 ELSE K.Precios * 1.0 / K.PreciosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Precios],
+           K.CapObj AS [Cumplimiento Capacitacion Objetivo], K.Cap AS [Cumplimiento Capacitacion Real],
+           CONVERT(NVARCHAR(20), CAST(@P8 * CASE WHEN K.CapObj <= 0 THEN 0 WHEN K.Cap >= K.CapObj THEN 1 ELSE K.Cap * 1.0 / K.CapObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Capacitaciones],
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobTotal,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaAsignada,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaPropia,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaAsignada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaPropia,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ComisionTotal,
+           K.SueldoReal
+      FROM #Kpi K
+     ORDER BY K.Nombre
+
+    DROP TABLE #Kpi
+END
+GO
+
+-- Facturas del mes de un agente con su pago (detalle de frmComisiones_VentasAgente.dgDetalle)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Det
+    @Id_Empleado INT,
+    @Ejercicio   INT,
+    @Mes         INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    SELECT T.Id_Empresa AS Empresa, T.Id_Sucursal AS Sucursal, T.FechaPago AS FehcaPago, T.Pago,
+           T.FechaFactura, T.Factura, T.IdCliente, T.Cliente AS NombreDet, T.TipoCuenta,
+           T.VolumenLts AS VolumenLtsVenta, T.Importe AS ImporteVenta, T.ImporteCobrado
+      FROM com.Ventas T
+     WHERE T.Id_Empleado = @Id_Empleado
+       AND ((YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes)
+         OR (YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes))
+     ORDER BY T.FechaFactura, T.Factura
+END
+GO
+
+-- Registros del mes de un agente detras de un KPI (frmDetalleKPI): @Opcion 6 las facturas
+-- pagadas en el mes con sus dias de pago, 8 las capacitaciones del mes, otro las actividades
+CREATE PROCEDURE COM_SPR_Comisiones_DetalleKpi
+    @Id_Empleado INT,
+    @Ejercicio   INT,
+    @Mes         INT,
+    @Opcion      INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    IF @Opcion = 6
+    BEGIN
+        SELECT T.Factura, T.Cliente, T.FechaFactura, T.FechaPago, DATEDIFF(DAY, T.FechaFactura, T.FechaPago) AS Dias, T.ImporteCobrado
+          FROM com.Ventas T
+         WHERE T.Id_Empleado = @Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes
+         ORDER BY T.FechaPago
+        RETURN
+    END
+
+    IF @Opcion = 8
+    BEGIN
+        SELECT C.Capacitacion, CASE WHEN A.Completado = 1 THEN 'TOMADA' ELSE 'PENDIENTE' END AS Estado, A.Fum AS Fecha
+          FROM com.Capacitaciones_Asesores A
+         INNER JOIN com.Capacitaciones C ON C.Id = A.Id_Capacitacion
+         WHERE A.Id_Asesor = @Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes
+         ORDER BY C.Capacitacion
+        RETURN
+    END
+
+    SELECT A.Fecha, A.Cliente, A.Descripcion, A.Cantidad
+      FROM com.Actividades A
+     WHERE A.Id_Empleado = @Id_Empleado AND A.Id_Kpi = @Opcion AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes
+     ORDER BY A.Fecha
+END
+GO
+
+-- Capacitaciones de los asesores (FrmCapacitacionesAsesores):
+--   @Opc 1: asesores de las zonas de @Zonas con sus capacitaciones del mes (columna 0 = empleado)
+--   @Opc 2: el catalogo con lo tomado y pendiente de @IdEmpleado en el mes (Id, Capacitacion, Tomada, Pendiente)
+--   @Opc 3: guarda las capacitaciones marcadas de @IdEmpleado en el mes (@Asignaciones: Completado
+--           1 = tomada, 2 = pendiente); las que no vienen quedan sin asignar
+CREATE PROCEDURE com.ABC_ListadoCapacitaciones_Vendedores
+    @Opc          INT,
+    @IdEmpleado   INT,
+    @Zonas        com.TipoValores READONLY,
+    @Asignaciones com.TipoAsignaciones READONLY,
+    @Ejercicio    INT,
+    @Mes          INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    IF @Opc = 1
+    BEGIN
+        SELECT V.Id_Empleado, E.Nombre AS Asesor, Z.Zona,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes) AS Asignadas,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes AND A.Completado = 1) AS Tomadas,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes AND A.Completado = 0) AS Pendientes
+          FROM com.Vendedores V
+         INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+         INNER JOIN com.Zonas Z ON Z.Id_Zona = V.Id_Zona
+         WHERE V.Estatus = 1
+           AND V.Id_Zona IN (SELECT CAST(P.valor AS INT) FROM @Zonas P)
+         ORDER BY E.Nombre
+        RETURN
+    END
+
+    IF @Opc = 2
+    BEGIN
+        SELECT C.Id, C.Capacitacion,
+               CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END AS Tomada,
+               CASE WHEN A.Completado = 0 THEN 1 ELSE 0 END AS Pendiente
+          FROM com.Capacitaciones C
+          LEFT JOIN com.Capacitaciones_Asesores A ON A.Id_Capacitacion = C.Id AND A.Id_Asesor = @IdEmpleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes
+         WHERE C.Estatus = 1
+         ORDER BY C.Id
+        RETURN
+    END
+
+    IF @Opc = 3
+    BEGIN
+        DELETE FROM com.Capacitaciones_Asesores
+         WHERE Id_Asesor = @IdEmpleado AND Ejercicio = @Ejercicio AND Mes = @Mes
+
+        INSERT INTO com.Capacitaciones_Asesores (Id_Asesor, Id_Capacitacion, Ejercicio, Mes, Completado, Fum)
+        SELECT @IdEmpleado, A.Id_Capacitacion, @Ejercicio, @Mes, CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END, GETDATE()
+          FROM @Asignaciones A
+         WHERE A.Id_Asesor = @IdEmpleado AND A.Completado IN (1, 2)
+
+        SELECT COUNT(*) AS Capacitaciones
+          FROM com.Capacitaciones_Asesores
+         WHERE Id_Asesor = @IdEmpleado AND Ejercicio = @Ejercicio AND Mes = @Mes
+    END
+END
+GO

@@ -346,4 +346,100 @@ Module Conexiones
         End Try
     End Function
 
+    '=============================================================================================
+    '//  Comisiones: regiones, zonas y vendedores de las listas, ventas y KPIs por agente      ====
+    '=============================================================================================
+    '// Tabla de valores (columna "valor") como parametro de tabla com.TipoValores
+    Private Function ParametroValores(Cmd As SqlCommand, Nombre As String, dtValores As DataTable) As SqlParameter
+        Dim Par As SqlParameter = Cmd.Parameters.Add(Nombre, SqlDbType.Structured)
+        Par.TypeName = "com.TipoValores"
+        Par.Value = dtValores
+        Return Par
+    End Function
+
+    '// Renglones "clave descripcion" de una consulta en la lista (clave con Digitos ceros a la izquierda)
+    Private Sub RellenarLista(Lista As ListBox, Cmd As SqlCommand, Digitos As Integer)
+        Lista.Items.Clear()
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            While Rs.Read
+                Lista.Items.Add(Format(CInt(Rs(0)), New String("0"c, Digitos)) & " " & Trim(Rs(1) & ""))
+            End While
+        End Using
+        Cmd.Dispose()
+    End Sub
+
+    '// Regiones activas ("01 NORTE"); Seleccion: sin uso por quien llama (Nothing)
+    Public Sub RellenarListaRegiones(Lista As ListBox, Seleccion As Object)
+        RellenarLista(Lista, New SqlCommand("Select Id_Region, Region From com.Regiones Where Estatus = 1 Order By Id_Region", Glb_cnnServer()), 2)
+    End Sub
+
+    '// Zonas activas de las regiones de dtRegiones ("01 CENTRO"); Seleccion: sin uso por quien llama (Nothing)
+    Public Sub RellenarListaZonas(Lista As ListBox, dtRegiones As DataTable, Seleccion As Object)
+        Dim Cmd As New SqlCommand("Select Z.Id_Zona, Z.Zona From com.Zonas Z Where Z.Estatus = 1 And Z.Id_Region In (Select CAST(R.valor AS INT) From @Regiones R) Order By Z.Id_Zona", Glb_cnnServer())
+        ParametroValores(Cmd, "@Regiones", dtRegiones)
+        RellenarLista(Lista, Cmd, 2)
+    End Sub
+
+    '// Vendedores activos de las zonas de las regiones de dtRegiones ("0001 NOMBRE")
+    Public Sub RellenarListaVendedoresxRegion(Lista As ListBox, dtRegiones As DataTable)
+        Dim Cmd As New SqlCommand("Select V.Id_Empleado, E.Nombre From com.Vendedores V Inner Join Nom_Empleados E On E.Id_Empleado = V.Id_Empleado " &
+                                  "Inner Join com.Zonas Z On Z.Id_Zona = V.Id_Zona Where V.Estatus = 1 And Z.Id_Region In (Select CAST(R.valor AS INT) From @Regiones R) Order By E.Nombre", Glb_cnnServer())
+        ParametroValores(Cmd, "@Regiones", dtRegiones)
+        RellenarLista(Lista, Cmd, 4)
+    End Sub
+
+    '// KPIs del mes por agente: objetivo, real y porcentaje de cada indicador, cobranza por tipo de cuenta, comision y sueldo
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis(dtEmpleados As DataTable, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        ParametroValores(Cmd, "@Empleados", dtEmpleados)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Ventas, cobranza y retribucion del mes por agente, en total y por tipo de cuenta (propia, captada, asignada)
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Gral(dtEmpleados As DataTable, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Gral", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        ParametroValores(Cmd, "@Empleados", dtEmpleados)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Facturas y pagos del mes de un agente (detalle de frmComisiones_VentasAgente)
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Det(Id_Empleado As Integer, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Det", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Registros del mes de un agente detras de un KPI (Opcion: 1 agenda ... 8 capacitaciones)
+    Public Function COM_SPR_Comisiones_DetalleKpi(Id_Empleado As Integer?, Ejercicio As Integer?, Mes As Integer?, Opcion As Integer) As DataTable
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_DetalleKpi", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Cmd.Parameters.AddWithValue("@Opcion", Opcion)
+        Dim dt As New DataTable("dtDetalleKpi")
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            dt.Load(Rs)
+        End Using
+        Return dt
+    End Function
+
+    '// Catalogo de capacitaciones de los asesores
+    Public Function COM_ListadoCapacitaciones() As DataTable
+        Dim dt As New DataTable("dtCapacitaciones")
+        Using da As New SqlDataAdapter("Select Id, Capacitacion, Descripcion, Estatus From com.Capacitaciones Order By Id", Glb_cnnServer())
+            da.Fill(dt)
+        End Using
+        Return dt
+    End Function
+
 End Module

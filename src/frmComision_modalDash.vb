@@ -637,9 +637,9 @@ Public Class frmComision_modalDash
                             Using bmpLogo As Bitmap = My.Resources.zalberix ' Carga el recurso "zalberix" como Bitmap
 
                                 ' Creamos un MemoryStream para el logo
-                                Using msLogo As New IO.MemoryStream()
+                                Using msLogo As New MemoryStream()
                                     bmpLogo.Save(msLogo, Imaging.ImageFormat.Png)
-                                    msLogo.Seek(0, IO.SeekOrigin.Begin)
+                                    msLogo.Seek(0, SeekOrigin.Begin)
 
                                     Using xLogo As XImage = XImage.FromStream(msLogo)
                                         ' Calculamos la escala para un ALTO DESEADO.
