@@ -1317,7 +1317,6 @@ GO
 
 -- borrowed: Nom_Empleados (owner empleados): las columnas que leen las listas de rayas
 ALTER TABLE Nom_Empleados ADD Id_Empresa NVARCHAR(10) NULL
-ALTER TABLE Nom_Empleados ADD Id_Sucursal NVARCHAR(10) NULL
 ALTER TABLE Nom_Empleados ADD Rfc NVARCHAR(25) NULL
 ALTER TABLE Nom_Empleados ADD Id_Puesto INT NULL
 ALTER TABLE Nom_Empleados ADD Cve_Depto NVARCHAR(50) NULL

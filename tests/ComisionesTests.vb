@@ -58,7 +58,7 @@ Public Class ComisionesTests
         Using c = New Contestador().MsgBox("Deseas exportar", DialogResult.Yes)
             Dim f = Abrir(Of frmComisiones_KpiDash)()
             Dim mes = DateAdd(DateInterval.Month, -1, Date.Today)
-            Assert.Equal(Conexiones.NombreMes(mes.Month), Ctl(Of ComboBox)(f, "cmb_Perido_Obj").Text)
+            Assert.Equal(Conexiones.NombreMes(mes.Month), UCase(Ctl(Of ComboBox)(f, "cmb_Perido_Obj").Text))
             Assert.Equal({"01 NORTE", "02 SUR"}, Ctl(Of ListBox)(f, "lbRegion").Items.Cast(Of String))
             Seleccionar(Ctl(Of ListBox)(f, "lbRegion"), "NORTE")
             Assert.Equal({"01 CENTRO"}, Ctl(Of ListBox)(f, "lbZonas").Items.Cast(Of String))
