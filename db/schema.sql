@@ -415,3 +415,260 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+-- sat
+-- =============================================================================================
+--  Catalogos del SAT: nomina (Erp_Busqueda_Cat_Nomina_Sat), CFDI 3.3 (Erp_Catalogos_Sat_Cfdi_3_3)
+--  y claves de productos y servicios (Erp_Busqueda_CatProdServ_General). Las fechas de fin de
+--  vigencia vacias van como 1900-01-01, como las deja SQL Server con ''.
+-- =============================================================================================
+CREATE TABLE c_banco (
+    c_banco                  NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    nombre_o_razon_social    NVARCHAR(250) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_estado (
+    c_estado          NVARCHAR(3)   NOT NULL,
+    c_pais            NVARCHAR(3)   NOT NULL,
+    nombre_del_estado NVARCHAR(100) NOT NULL DEFAULT '',
+    PRIMARY KEY (c_estado, c_pais)
+)
+GO
+CREATE TABLE c_codigopostal (
+    c_codigopostal NVARCHAR(5) NOT NULL PRIMARY KEY,
+    c_estado       NVARCHAR(3) NOT NULL DEFAULT '',
+    c_municipio    NVARCHAR(3) NOT NULL DEFAULT '',
+    c_localidad    NVARCHAR(2) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_periodicidadpago (
+    c_periodicidadpago       NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipopercepcion (
+    c_tipopercepcion         NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipodeduccion (
+    c_tipodeduccion          NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tiponomina (
+    c_tiponomina NVARCHAR(1)   NOT NULL PRIMARY KEY,
+    descripcion  NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_origenrecurso (
+    c_origenrecurso NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion     NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tiporegimen (
+    c_tiporegimen            NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipohoras (
+    c_tipohoras NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_regimenfiscal (
+    c_regimenfiscal          NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fisica                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    moral                    NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipojornada (
+    c_tipojornada NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion   NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tipootropago (
+    c_tipootropago           NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(250) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_riesgopuesto (
+    c_riesgopuesto           NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipoincapacidad (
+    c_tipoincapacidad NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion       NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tipocontrato (
+    c_tipocontrato NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion    NVARCHAR(200) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_aduana (
+    c_aduana                 NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_claveunidad (
+    c_claveunidad            NVARCHAR(3)    NOT NULL PRIMARY KEY,
+    nombre                   NVARCHAR(150)  NOT NULL DEFAULT '',
+    descripcion              NVARCHAR(1000) NOT NULL DEFAULT '',
+    nota                     NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME       NOT NULL,
+    fecha_fin_de_vigencia    DATETIME       NOT NULL DEFAULT '19000101',
+    simbolo                  NVARCHAR(20)   NOT NULL DEFAULT '',
+    basico                   NVARCHAR(2)    NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_formapago (
+    c_formapago                             NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion                             NVARCHAR(100) NOT NULL DEFAULT '',
+    bancarizado                             NVARCHAR(10)  NOT NULL DEFAULT '',
+    numerodeoperacion                       NVARCHAR(10)  NOT NULL DEFAULT '',
+    rfcdelemisordelacuentaordenante         NVARCHAR(10)  NOT NULL DEFAULT '',
+    cuentaordenante                         NVARCHAR(10)  NOT NULL DEFAULT '',
+    patronparacuentaordenante               NVARCHAR(100) NOT NULL DEFAULT '',
+    rfcdelemisorcuentadebeneficiario        NVARCHAR(10)  NOT NULL DEFAULT '',
+    cuentadebeneficiario                    NVARCHAR(10)  NOT NULL DEFAULT '',
+    patronparacuentabeneficiaria            NVARCHAR(100) NOT NULL DEFAULT '',
+    tipocadenapago                          NVARCHAR(10)  NOT NULL DEFAULT '',
+    nombredelbancoemisordelacuentaordenante NVARCHAR(100) NOT NULL DEFAULT '',
+    basico                                  NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia                DATETIME      NOT NULL,
+    fecha_fin_de_vigencia                   DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_impuesto (
+    c_impuesto               NVARCHAR(3)  NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(50) NOT NULL DEFAULT '',
+    retencion                NVARCHAR(2)  NOT NULL DEFAULT '',
+    traslado                 NVARCHAR(2)  NOT NULL DEFAULT '',
+    localofederal            NVARCHAR(10) NOT NULL DEFAULT '',
+    entidadenlaqueaplica     NVARCHAR(50) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME     NOT NULL,
+    fecha_fin_de_vigencia    DATETIME     NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_metodopago (
+    c_metodopago             NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_moneda (
+    c_moneda                 NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    decimales                INT           NOT NULL DEFAULT 0,
+    porcentajeVariacion      NVARCHAR(10)  NOT NULL DEFAULT '',
+    basico                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_numpedimentoaduana (
+    c_numpedimentoaduana     NVARCHAR(2) NOT NULL,
+    patente                  NVARCHAR(4) NOT NULL,
+    ejercicio                INT         NOT NULL,
+    cantidad                 NVARCHAR(6) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME    NOT NULL,
+    fecha_fin_de_vigencia    DATETIME    NOT NULL DEFAULT '19000101',
+    PRIMARY KEY (c_numpedimentoaduana, patente, ejercicio)
+)
+GO
+CREATE TABLE c_pais (
+    c_pais                                     NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion                                NVARCHAR(100) NOT NULL DEFAULT '',
+    formatodecodigopostal                      NVARCHAR(100) NOT NULL DEFAULT '',
+    formatoderegistrodeidentidadtributaria     NVARCHAR(100) NOT NULL DEFAULT '',
+    validaciondelregistrodeidentidadtributaria NVARCHAR(200) NOT NULL DEFAULT '',
+    agrupaciones                               NVARCHAR(100) NOT NULL DEFAULT '',
+    basico                                     NVARCHAR(2)   NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_patenteaduanal (
+    c_patenteaduanal         NVARCHAR(4) NOT NULL PRIMARY KEY,
+    fecha_inicio_de_vigencia DATETIME    NOT NULL,
+    fecha_fin_de_vigencia    DATETIME    NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tasaocuota (
+    rangoofijo               NVARCHAR(10)  NOT NULL,
+    valorminimo              DECIMAL(9,6)  NOT NULL DEFAULT 0,
+    valormaximo              DECIMAL(9,6)  NOT NULL DEFAULT 0,
+    impuesto                 NVARCHAR(10)  NOT NULL,
+    factor                   NVARCHAR(10)  NOT NULL DEFAULT '',
+    traslado                 NVARCHAR(2)   NOT NULL DEFAULT '',
+    retencion                NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipodecomprobante (
+    c_tipodecomprobante      NVARCHAR(1)  NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(50) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME     NOT NULL,
+    fecha_fin_de_vigencia    DATETIME     NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipofactor (
+    c_tipofactor NVARCHAR(10) NOT NULL PRIMARY KEY
+)
+GO
+CREATE TABLE c_tiporelacion (
+    c_tiporelacion           NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_usocfdi (
+    c_usocfdi                NVARCHAR(4)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fisica                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    moral                    NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+-- Claves de productos y servicios: nivel 3 (clase, clave que termina en 00) y nivel 4 (clave);
+-- la descripcion empieza con la clave, de ahi arma el arbol la busqueda.
+CREATE TABLE c_claveprodserv (
+    c_claveprodserv    NVARCHAR(8)    NOT NULL PRIMARY KEY,
+    tipo               NVARCHAR(20)   NOT NULL DEFAULT '',
+    nivel              NVARCHAR(1)    NOT NULL DEFAULT '',
+    descripcion        NVARCHAR(300)  NOT NULL DEFAULT '',
+    c_unidad           NVARCHAR(100)  NOT NULL DEFAULT '',
+    palabras_similares NVARCHAR(1000) NOT NULL DEFAULT ''
+)
+GO
+-- Segmentos (nivel 1, descripcion con 2 digitos al frente) y familias (nivel 2, con 4)
+CREATE TABLE c_clases_prod_serv (
+    id          INT IDENTITY(1,1) PRIMARY KEY,
+    nivel       NVARCHAR(1)   NOT NULL DEFAULT '',
+    descripcion NVARCHAR(300) NOT NULL DEFAULT ''
+)
+GO

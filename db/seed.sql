@@ -152,3 +152,145 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 GO
+
+-- sat
+-- =============================================================================================
+--  Catalogos del SAT (unas filas de cada uno)
+-- =============================================================================================
+INSERT INTO c_banco (c_banco, descripcion, nombre_o_razon_social, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('002', 'BANAMEX', N'Banco Nacional de México, S.A., Institución de Banca Múltiple, Grupo Financiero Banamex', '20170101', '19000101'),
+('012', 'BBVA BANCOMER', N'BBVA Bancomer, S.A., Institución de Banca Múltiple, Grupo Financiero BBVA Bancomer', '20170101', '19000101'),
+('014', 'SANTANDER', N'Banco Santander (México), S.A., Institución de Banca Múltiple, Grupo Financiero Santander', '20170101', '19000101'),
+('072', 'BANORTE', N'Banco Mercantil del Norte, S.A., Institución de Banca Múltiple, Grupo Financiero Banorte', '20170101', '19000101')
+GO
+INSERT INTO c_estado (c_estado, c_pais, nombre_del_estado) VALUES
+('AGU', 'MEX', 'Aguascalientes'), ('JAL', 'MEX', 'Jalisco'), ('NLE', 'MEX', N'Nuevo León'), ('SIN', 'MEX', 'Sinaloa')
+GO
+INSERT INTO c_codigopostal (c_codigopostal, c_estado, c_municipio, c_localidad) VALUES
+('20000', 'AGU', '001', '01'), ('44100', 'JAL', '039', '01'), ('64000', 'NLE', '039', '01'), ('80000', 'SIN', '006', '01')
+GO
+INSERT INTO c_periodicidadpago (c_periodicidadpago, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('02', 'Semanal', '20170101', '19000101'), ('03', 'Catorcenal', '20170101', '19000101'),
+('04', 'Quincenal', '20170101', '19000101'), ('05', 'Mensual', '20170101', '19000101')
+GO
+INSERT INTO c_tipopercepcion (c_tipopercepcion, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('001', 'Sueldos, Salarios  Rayas y Jornales', '20170101', '19000101'), ('002', N'Gratificación Anual (Aguinaldo)', '20170101', '19000101'),
+('003', N'Participación de los Trabajadores en las Utilidades PTU', '20170101', '19000101'), ('019', 'Horas extra', '20170101', '19000101')
+GO
+INSERT INTO c_tipodeduccion (c_tipodeduccion, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('001', 'Seguridad social', '20170101', '19000101'), ('002', 'ISR', '20170101', '19000101'),
+('010', N'Pago por crédito de vivienda', '20170101', '19000101'), ('011', N'Pago de abonos INFONACOT', '20170101', '19000101')
+GO
+INSERT INTO c_tiponomina (c_tiponomina, descripcion) VALUES
+('O', N'Nómina ordinaria'), ('E', N'Nómina extraordinaria')
+GO
+INSERT INTO c_origenrecurso (c_origenrecurso, descripcion) VALUES
+('IP', 'Ingresos propios.'), ('IF', 'Ingreso federales.'), ('IM', 'Ingresos mixtos.')
+GO
+INSERT INTO c_tiporegimen (c_tiporegimen, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('02', 'Sueldos', '20170101', '19000101'), ('03', 'Jubilados', '20170101', '19000101'),
+('09', 'Asimilados Honorarios', '20170101', '19000101')
+GO
+INSERT INTO c_tipohoras (c_tipohoras, descripcion) VALUES
+('01', 'Dobles'), ('02', 'Triples'), ('03', 'Simples')
+GO
+INSERT INTO c_regimenfiscal (c_regimenfiscal, descripcion, fisica, moral, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('601', 'General de Ley Personas Morales', 'No', N'Sí', '20161112', '19000101'),
+('605', 'Sueldos y Salarios e Ingresos Asimilados a Salarios', N'Sí', 'No', '20161112', '19000101'),
+('612', 'Personas Físicas con Actividades Empresariales y Profesionales', N'Sí', 'No', '20161112', '19000101')
+GO
+INSERT INTO c_tipojornada (c_tipojornada, descripcion) VALUES
+('01', 'Diurna'), ('02', 'Nocturna'), ('03', 'Mixta')
+GO
+INSERT INTO c_tipootropago (c_tipootropago, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('001', N'Reintegro de ISR pagado en exceso (siempre que no haya sido enterado al SAT).', '20170101', '19000101'),
+('002', N'Subsidio para el empleo (efectivamente entregado al trabajador).', '20170101', '19000101'),
+('004', N'Aplicación de saldo a favor por compensación anual.', '20170101', '19000101')
+GO
+INSERT INTO c_riesgopuesto (c_riesgopuesto, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('1', 'Clase I', '20170101', '19000101'), ('2', 'Clase II', '20170101', '19000101'), ('3', 'Clase III', '20170101', '19000101')
+GO
+INSERT INTO c_tipoincapacidad (c_tipoincapacidad, descripcion) VALUES
+('01', 'Riesgo de trabajo.'), ('02', N'Enfermedad en general.'), ('03', 'Maternidad.')
+GO
+INSERT INTO c_tipocontrato (c_tipocontrato, descripcion) VALUES
+('01', 'Contrato de trabajo por tiempo indeterminado'), ('02', 'Contrato de trabajo para obra determinada'),
+('03', 'Contrato de trabajo por tiempo determinado')
+GO
+INSERT INTO c_aduana (c_aduana, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('01', 'ACAPULCO, ACAPULCO DE JUAREZ, GUERRERO.', '20170101', '19000101'),
+('07', 'CIUDAD JUAREZ, CIUDAD JUAREZ, CHIHUAHUA.', '20170101', '19000101'),
+('24', 'NUEVO LAREDO, NUEVO LAREDO, TAMAULIPAS.', '20170101', '19000101')
+GO
+INSERT INTO c_claveunidad (c_claveunidad, nombre, descripcion, nota, fecha_inicio_de_vigencia, fecha_fin_de_vigencia, simbolo, basico) VALUES
+('H87', 'Pieza', N'Número de piezas.', '', '20170101', '19000101', '', 'SI'),
+('KGM', 'Kilogramo', 'Una unidad de masa igual a mil gramos.', '', '20170101', '19000101', 'kg', 'SI'),
+('E48', 'Unidad de servicio', 'Unidad de servicio.', '', '20170101', '19000101', '', 'SI')
+GO
+INSERT INTO c_formapago (c_formapago, descripcion, bancarizado, numerodeoperacion, rfcdelemisordelacuentaordenante, cuentaordenante,
+                         patronparacuentaordenante, rfcdelemisorcuentadebeneficiario, cuentadebeneficiario, patronparacuentabeneficiaria,
+                         tipocadenapago, nombredelbancoemisordelacuentaordenante, basico, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('01', 'Efectivo', 'No', 'Opcional', 'No', 'No', 'No', 'No', 'No', 'No', 'No', 'No', 'SI', '20170101', '19000101'),
+('03', N'Transferencia electrónica de fondos', N'Sí', 'Opcional', 'Opcional', 'Opcional', '[0-9]{10}|[0-9]{16}|[0-9]{18}', 'Opcional', 'Opcional', '[0-9]{10}|[0-9]{18}', 'Opcional', 'No', 'SI', '20170101', '19000101'),
+('99', 'Por definir', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'Opcional', 'SI', '20170101', '19000101')
+GO
+INSERT INTO c_impuesto (c_impuesto, descripcion, retencion, traslado, localofederal, entidadenlaqueaplica, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('001', 'ISR', N'Sí', 'No', 'Federal', '', '20170101', '19000101'),
+('002', 'IVA', N'Sí', N'Sí', 'Federal', '', '20170101', '19000101'),
+('003', 'IEPS', N'Sí', N'Sí', 'Federal', '', '20170101', '19000101')
+GO
+INSERT INTO c_metodopago (c_metodopago, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('PUE', N'Pago en una sola exhibición', '20170101', '19000101'),
+('PPD', 'Pago en parcialidades o diferido', '20170101', '19000101')
+GO
+INSERT INTO c_moneda (c_moneda, descripcion, decimales, porcentajeVariacion, basico, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('MXN', 'Peso Mexicano', 2, '500%', 'SI', '20170101', '19000101'),
+('USD', 'Dolar americano', 2, '500%', 'SI', '20170101', '19000101'),
+('EUR', 'Euro', 2, '500%', 'NO', '20170101', '19000101')
+GO
+INSERT INTO c_numpedimentoaduana (c_numpedimentoaduana, patente, ejercicio, cantidad, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('01', '0017', 2017, '999999', '20170101', '19000101'),
+('07', '3420', 2017, '999999', '20170101', '19000101')
+GO
+INSERT INTO c_pais (c_pais, descripcion, formatodecodigopostal, formatoderegistrodeidentidadtributaria, validaciondelregistrodeidentidadtributaria, agrupaciones, basico) VALUES
+('MEX', N'México', '[0-9]{5}', '[A-Z&Ñ]{3,4}[0-9]{2}[0-1][0-9][0-3][0-9][A-Z0-9]?[A-Z0-9]?[0-9A-Z]?', 'Lista del SAT', 'TLCAN', 'SI'),
+('USA', 'Estados Unidos (los)', '[0-9]{5}(-[0-9]{4})?', '[0-9]{9}', '', 'TLCAN', 'SI'),
+('CAN', N'Canadá', '[A-Z][0-9][A-Z] [0-9][A-Z][0-9]', '[0-9]{9}', '', 'TLCAN', 'NO')
+GO
+INSERT INTO c_patenteaduanal (c_patenteaduanal, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('0017', '20170101', '19000101'), ('3420', '20170101', '19000101')
+GO
+INSERT INTO c_tasaocuota (rangoofijo, valorminimo, valormaximo, impuesto, factor, traslado, retencion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('Fijo', 0, 0.160000, 'IVA', 'Tasa', N'Sí', 'No', '20170101', '19000101'),
+('Rango', 0, 0.160000, 'IVA', 'Tasa', 'No', N'Sí', '20170101', '19000101'),
+('Rango', 0, 0.350000, 'ISR', 'Tasa', 'No', N'Sí', '20170101', '19000101')
+GO
+INSERT INTO c_tipodecomprobante (c_tipodecomprobante, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('I', 'Ingreso', '20170101', '19000101'), ('E', 'Egreso', '20170101', '19000101'),
+('N', N'Nómina', '20170101', '19000101'), ('P', 'Pago', '20170101', '19000101')
+GO
+INSERT INTO c_tipofactor (c_tipofactor) VALUES ('Tasa'), ('Cuota'), ('Exento')
+GO
+INSERT INTO c_tiporelacion (c_tiporelacion, descripcion, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('01', N'Nota de crédito de los documentos relacionados', '20170101', '19000101'),
+('04', N'Sustitución de los CFDI previos', '20170101', '19000101')
+GO
+INSERT INTO c_usocfdi (c_usocfdi, descripcion, fisica, moral, fecha_inicio_de_vigencia, fecha_fin_de_vigencia) VALUES
+('G01', N'Adquisición de mercancias', N'Sí', N'Sí', '20170101', '19000101'),
+('G03', 'Gastos en general', N'Sí', N'Sí', '20170101', '19000101'),
+('P01', 'Por definir', N'Sí', N'Sí', '20170101', '19000101')
+GO
+INSERT INTO c_clases_prod_serv (nivel, descripcion) VALUES
+('1', '43 Difusión de tecnologías de información y telecomunicaciones'),
+('2', '4321 Equipo informático y accesorios'),
+('1', '44 Equipos de oficina, accesorios y suministros'),
+('2', '4412 Suministros de oficina')
+GO
+INSERT INTO c_claveprodserv (c_claveprodserv, tipo, nivel, descripcion, c_unidad, palabras_similares) VALUES
+('43211500', 'Producto', '3', N'43211500 Computadores', '', ''),
+('43211503', 'Producto', '4', N'43211503 Computadores notebook', 'H87', N'Laptop, computadora portátil'),
+('43211507', 'Producto', '4', N'43211507 Computadores de escritorio', 'H87', N'PC, computadora de escritorio'),
+('44121700', 'Producto', '3', N'44121700 Instrumentos de escritura', '', ''),
+('44121706', 'Producto', '4', N'44121706 Lápices de madera', 'H87', N'Lápiz'),
+('44121701', 'Producto', '4', N'44121701 Bolígrafos', 'H87', N'Pluma')
+GO

@@ -37,7 +37,7 @@ Partial Public Class Erp_Busqueda_Cat_Nomina_Sat
         With Gridc_periodicidadpago
             .Columns("Colc_periodicidadpago").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Columns("ColFechaInicioDeVigenciac_periodicidadpago").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-            .Columns("ColFechaFinDeVigenciac_periodicidadpago").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("ColFechaFinDeVigenciac_periodicidadPago").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         End With
         With Gridc_tipopercepcion

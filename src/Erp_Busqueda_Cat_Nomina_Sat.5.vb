@@ -473,8 +473,8 @@ Error_Renamed:
             ' case (none selected, or more than 16 tabs) exports nothing.
             Select Case SsTab.SelectedIndex + 1
                 Case 1 : Conexiones.Exporta_a_Excel(Gridc_banco)
-                Case 2 : Conexiones.Exporta_a_Excel(Gridc_estado)
-                Case 3 : Conexiones.Exporta_a_Excel(Gridc_CodigoPostal)
+                Case 2 : Conexiones.Exporta_a_Excel(Gridc_CodigoPostal)
+                Case 3 : Conexiones.Exporta_a_Excel(Gridc_estado)
                 Case 4 : Conexiones.Exporta_a_Excel(Gridc_periodicidadpago)
                 Case 5 : Conexiones.Exporta_a_Excel(Gridc_tipopercepcion)
                 Case 6 : Conexiones.Exporta_a_Excel(Gridc_tipodeduccion)

@@ -5,7 +5,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
     Inherits System.Windows.Forms.Form
 
-    Private Sub Erp_Catalogos_Sat_Cfdi_3_3_Load(sender As Object, e As EventArgs)
+    Private Sub Erp_Catalogos_Sat_Cfdi_3_3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any error from double buffering or grid formatting jumps to Falla_Inicio, skipping the
         ' remaining steps, so the error is reported here instead of propagating out of Load.
         On Error GoTo Falla_Inicio

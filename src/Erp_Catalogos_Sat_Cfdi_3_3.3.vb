@@ -202,7 +202,7 @@ Err_Renamed:
     ''' <summary>
     ''' Keeps the tab control filling the form above the bottom panel whenever the form is resized.
     ''' </summary>
-    Private Sub Erp_Catalogos_Sat_Cfdi_3_3_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub Erp_Catalogos_Sat_Cfdi_3_3_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Any error while setting the height is ignored, so the tab control keeps its previous
         ' height.
         On Error Resume Next

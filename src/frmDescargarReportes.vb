@@ -141,7 +141,8 @@ L0:
 
 
         Call IniciarHilo()
-        Dim Credencial = New NetworkCredential("descargas@reportes.example", "<FTP_PASSWORD>")
+        Dim Credencial = New NetworkCredential(If(System.Configuration.ConfigurationManager.AppSettings("DescargaFtp_Usuario"), "descargas@reportes.example"),
+                                               If(System.Configuration.ConfigurationManager.AppSettings("DescargaFtp_Password"), "<FTP_PASSWORD>"))
 
         ' The download runs on the UI thread; only the loading indicator runs on thLoading.
         DownloadFtpDirectory(sCarpeta, Credencial, txtDestino.Text)
@@ -176,6 +177,7 @@ L0:
     End Function
 
     Private Sub frmDescargarReportes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        txtUrl.Text = If(System.Configuration.ConfigurationManager.AppSettings("DescargaFtp_Url"), txtUrl.Text)
         ' Load reads lblopcion, so it must be set to "SAT" before the form loads to get the SAT
         ' destination.
         If lblopcion.Text = "SAT" Then

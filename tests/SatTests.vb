@@ -1,0 +1,167 @@
+Imports System.Configuration
+Imports System.IO
+Imports System.Threading
+Imports misaNix
+Imports XlApp = Microsoft.Office.Interop.Excel.Application
+
+''' <summary>
+''' Catalogos del SAT (nomina, CFDI 3.3, claves de productos y servicios) y la descarga de los
+''' formatos de reportes por FTP (frmDescargarReportes, desde el boton de MdiPrincipal).
+''' </summary>
+<Collection("Programa")>
+Public Class SatTests
+    Implements IDisposable
+
+    Private ReadOnly Cultura As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New(servidor As ServidorPrograma)
+        servidor.Conectar()
+    End Sub
+
+    Private Shared ReadOnly Property Formas As misaNix.My.MyProject.MyForms
+        Get
+            Return misaNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private Shared Function Entrar() As MdiPrincipal
+        Dim login = Formas.frmLogin
+        login.Show()
+        login.txtUsuario.Text = "admin"
+        login.txtPassword.Text = "admin"
+        Contestador.Control(Of Button)(login, "cmdAceptar").PerformClick()
+        Return Formas.MdiPrincipal
+    End Function
+
+    ''' <summary>Entra y abre la pantalla desde su renglon del menu GENERAL.</summary>
+    Private Shared Function Abrir(Of T As Form)() As T
+        Dim mdi = Entrar()
+        Contestador.Control(Of Button)(mdi, "btnGeneral").PerformClick()
+        CType(Contestador.Control(Of Panel)(mdi, "panelGeneralSubMenu").Controls(GetType(T).Name), Button).PerformClick()
+        Return Contestador.Control(Of TabControl)(mdi, "TabControlX").SelectedTab.Controls.OfType(Of T).Single()
+    End Function
+
+    Private Shared Function Consulta(sql As String) As List(Of Object())
+        Dim filas As New List(Of Object())
+        Using cmd As New SqlClient.SqlCommand(sql, Conexiones.Glb_cnnServer()), r = cmd.ExecuteReader()
+            While r.Read()
+                Dim v(r.FieldCount - 1) As Object
+                r.GetValues(v)
+                filas.Add(v)
+            End While
+        End Using
+        Return filas
+    End Function
+
+    Private Shared Function Descendientes(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Descendientes(h)))
+    End Function
+
+    ''' <summary>
+    ''' Cada pestaña: refresca, compara la primera columna del grid con la tabla del mismo nombre y
+    ''' exporta a Excel la que se muestra.
+    ''' </summary>
+    Private Sub RecorrerCatalogos(forma As Form, pestañas As TabControl)
+        Using c = New Contestador().MsgBox("codigos postales", DialogResult.Yes).MsgBox("Excel", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            For i = 0 To pestañas.TabCount - 1
+                pestañas.SelectedIndex = i
+                Dim tabla = pestañas.TabPages(i).Text.ToLowerInvariant()
+                Dim grid = Descendientes(pestañas.TabPages(i)).OfType(Of DataGridView).Single()
+                Contestador.Control(Of Button)(forma, "cmdRefrescar").PerformClick()
+                Dim esperado = Consulta("SELECT * FROM " & tabla).Select(Function(f) Trim(CStr(f(0)))).OrderBy(Function(s) s).ToList()
+                Dim enGrid = grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
+                Assert.True(esperado.Count > 1, tabla)
+                Assert.Equal(esperado, enGrid.OrderBy(Function(s) s))
+                Assert.EndsWith("(" & esperado.Count & ")", forma.Text)
+
+                Dim antes = XlApp.LastSavedPath
+                Contestador.Control(Of Button)(forma, "BtnExportarAExcel").PerformClick()
+                Assert.NotEqual(antes, XlApp.LastSavedPath)
+                Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, grid.Name)
+                ' Excel toma "002" como el numero 2, igual que al pegar en el Excel de verdad
+                Assert.Equal(enGrid.Select(Function(v) v.TrimStart("0"c)), hoja.Skip(1).Select(Function(r) r(0)))
+            Next
+            Assert.Single(c.Mensajes.Where(Function(m) m.Contains("codigos postales")))
+            Assert.Equal(pestañas.TabCount + 1, c.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CadaCatalogoSatDeNominaSeConsultaYSeExportaAExcel()
+        Dim f = Abrir(Of Erp_Busqueda_Cat_Nomina_Sat)()
+        RecorrerCatalogos(f, f.SsTab)
+    End Sub
+
+    <Fact>
+    Public Sub CadaCatalogoSatCfdi33SeConsultaYSeExportaAExcel()
+        Dim f = Abrir(Of Erp_Catalogos_Sat_Cfdi_3_3)()
+        RecorrerCatalogos(f, f.SsTab)
+    End Sub
+
+    <Fact>
+    Public Sub LasPalabrasSeparadasPorComaArmanElArbolYLaClaveElegidaSeCopia()
+        Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
+        Using c = New Contestador().MsgBox("", DialogResult.OK)
+            f.TxtFiltroBusquedaGeneral.Text = "notebook, pluma"
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            Assert.Empty(c.Mensajes)
+        End Using
+        Dim arbol = f.TreeViewClaves
+        Assert.Equal({"43211500 Computadores", "44121700 Instrumentos de escritura"},
+                     arbol.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text.Split("/"c)(0).Trim()))
+        Dim hoja = arbol.Nodes(0).Nodes.Cast(Of TreeNode).Single()
+        Assert.Equal("43211503 Computadores notebook / UM: H87 / PS: Laptop, computadora portátil", hoja.Text)
+        Assert.Equal("44121701 Bolígrafos", arbol.Nodes(1).Nodes.Cast(Of TreeNode).Single().Text.Split("/"c)(0).Trim())
+
+        arbol.SelectedNode = hoja
+        Assert.Equal("43211503", glb_c_claveprodserv_articulo)
+        Assert.Equal("43211503", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub ElBotonDeReportesDescargaLosFormatosDelFtpConSusSubcarpetas()
+        Dim url = New Uri(ConfigurationManager.AppSettings("DescargaFtp_Url"))
+        Dim origen = Path.Combine(SqlServerFixture.Raiz(), "tests", "ftp")
+        Dim destino = Path.Combine(Path.GetTempPath(), "misaNix_reportes_" & Guid.NewGuid().ToString("N"))
+        Dim ftp = Process.Start(New ProcessStartInfo("/usr/bin/python3",
+            $"-m pyftpdlib -i 127.0.0.1 -p {url.Port} -d ""{origen}"" -u {ConfigurationManager.AppSettings("DescargaFtp_Usuario")} -P {ConfigurationManager.AppSettings("DescargaFtp_Password")}") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Try
+            ftp.BeginOutputReadLine()
+            ftp.BeginErrorReadLine()
+            Assert.True(SqlServerFixture.PuertoAbierto(ftp, url.Port, 30), "pyftpdlib no abrio el puerto " & url.Port)
+            LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '1' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+            Dim mdi = Entrar()
+            Dim boton = Contestador.Control(Of Button)(mdi, "BtnSincReportes")
+            Assert.True(boton.Visible)
+            Using c = New Contestador().MsgBox("Descargar Archivos", DialogResult.Yes).MsgBox("Error", DialogResult.OK).
+                Al("frmDescargarReportes", Sub(d)
+                                               Contestador.Control(Of TextBox)(d, "txtDestino").Text = destino
+                                               Contestador.Control(Of Button)(d, "cmdAceptar").PerformClick()
+                                           End Sub)
+                boton.PerformClick()
+                Assert.Single(c.Mensajes)
+            End Using
+            Dim carpeta = Path.Combine(origen, "REPORTES", "T01", "misaNix")
+            Dim archivos = Function(raiz As String) Directory.GetFiles(raiz, "*", SearchOption.AllDirectories).
+                Select(Function(a) a.Substring(raiz.Length)).OrderBy(Function(a) a).ToList()
+            Assert.Equal(3, archivos(carpeta).Count)
+            Assert.Equal(archivos(carpeta), archivos(destino))
+            For Each a In archivos(carpeta)
+                Assert.Equal(File.ReadAllBytes(carpeta & a), File.ReadAllBytes(destino & a))
+            Next
+        Finally
+            LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '0' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+            If Not ftp.HasExited Then ftp.Kill()
+            ftp.WaitForExit(5000)
+            If Directory.Exists(destino) Then Directory.Delete(destino, True)
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Thread.CurrentThread.CurrentCulture = Cultura
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+End Class

@@ -1,0 +1,1 @@
+cadena original: archivo de prueba
