@@ -206,11 +206,17 @@ L0:
     End Sub
 
     Private Sub MostrarBoxLoading()
-        Application.Run(New frmIntroSistema())
+        Dim Caja As New frmIntroSistema()
+        Try
+            Application.Run(Caja)
+        Finally
+            ' TerminarHilo aborta este hilo: la caja se cierra aqui, en el hilo que la creo
+            Caja.Dispose()
+        End Try
     End Sub
 
     Public Sub TerminarHilo()
-        If thLoading.ThreadState = System.Threading.ThreadState.Running Then thLoading.Abort()
+        If thLoading.IsAlive Then thLoading.Abort()
     End Sub
 
 End Class

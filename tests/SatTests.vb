@@ -142,6 +142,15 @@ Public Class SatTests
                 boton.PerformClick()
                 Assert.Single(c.Mensajes)
             End Using
+            ' La caja de espera de su hilo se cierra al abortarlo
+            Dim limite = Date.Now.AddSeconds(5)
+            While Application.OpenForms.Count > 1 AndAlso Date.Now < limite
+                Application.DoEvents()
+                Thread.Sleep(50)
+            End While
+            Assert.Equal({"MdiPrincipal"}, Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType().Name))
+            ' ShowDialog la deja oculta con su dueño; se libera aqui y no en el finalizador
+            Formas.frmDescargarReportes.Dispose()
             Dim carpeta = Path.Combine(origen, "REPORTES", "T01", "misaNix")
             Dim archivos = Function(raiz As String) Directory.GetFiles(raiz, "*", SearchOption.AllDirectories).
                 Select(Function(a) a.Substring(raiz.Length)).OrderBy(Function(a) a).ToList()
