@@ -119,6 +119,44 @@ Public Class SatTests
     End Sub
 
     <Fact>
+    Public Sub UnFiltroDeMenosDeTresLetrasSoloRecomiendaPalabrasMasLargas()
+        Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
+        Using c = New Contestador().MsgBox("Te recomendamos", DialogResult.OK)
+            f.TxtFiltroBusquedaGeneral.Text = " pc "
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Empty(f.TreeViewClaves.Nodes)
+    End Sub
+
+    <Fact>
+    Public Sub SinServidorFtpLaDescargaAvisaElErrorYLaVentanaQuedaAbierta()
+        Dim destino = Path.Combine(Path.GetTempPath(), "misaNix_reportes_" & Guid.NewGuid().ToString("N"))
+        LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '1' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+        Try
+            Dim mdi = Entrar()
+            Dim abierta As Boolean
+            Using c = New Contestador().MsgBox("Descargar Archivos", DialogResult.Yes).MsgBox("Error Conexion", DialogResult.OK).
+                Al("frmDescargarReportes", Sub(d)
+                                               Contestador.Control(Of TextBox)(d, "txtDestino").Text = destino
+                                               Contestador.Control(Of Button)(d, "cmdAceptar").PerformClick()
+                                               abierta = d.Visible
+                                               Contestador.Control(Of Button)(d, "cmdCancelar").PerformClick()
+                                           End Sub)
+                Contestador.Control(Of Button)(mdi, "BtnSincReportes").PerformClick()
+                Assert.Equal(2, c.Mensajes.Count)
+                Assert.StartsWith("Error Conexion", c.Mensajes(1))
+            End Using
+            Assert.True(abierta)
+            Assert.Empty(Directory.GetFiles(destino, "*", SearchOption.AllDirectories))
+            Formas.frmDescargarReportes.Dispose()
+        Finally
+            LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '0' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+            If Directory.Exists(destino) Then Directory.Delete(destino, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ElBotonDeReportesDescargaLosFormatosDelFtpConSusSubcarpetas()
         Dim url = New Uri(ConfigurationManager.AppSettings("DescargaFtp_Url"))
         Dim origen = Path.Combine(SqlServerFixture.Raiz(), "tests", "ftp")
