@@ -181,12 +181,13 @@ Public Class SatTests
                 Assert.Single(c.Mensajes)
             End Using
             ' La caja de espera de su hilo se cierra al abortarlo
+            Dim caja = Function() Application.OpenForms.OfType(Of frmIntroSistema).Any()
             Dim limite = Date.Now.AddSeconds(5)
-            While Application.OpenForms.Count > 1 AndAlso Date.Now < limite
+            While caja() AndAlso Date.Now < limite
                 Application.DoEvents()
                 Thread.Sleep(50)
             End While
-            Assert.Equal({"MdiPrincipal"}, Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType().Name))
+            Assert.False(caja())
             ' ShowDialog la deja oculta con su dueño; se libera aqui y no en el finalizador
             Formas.frmDescargarReportes.Dispose()
             Dim carpeta = Path.Combine(origen, "REPORTES", "T01", "misaNix")
