@@ -151,6 +151,17 @@ Public Class SqlServerStandInTests
     End Sub
 
     <Fact>
+    Public Sub DecimalEnteroDivideConDecimalesYEnteroEntreEnteroNo()
+        Using c = Esquema.Conectar(), cmd As New SqlCommand("CREATE TABLE #d (x DECIMAL(18,2), n INT) INSERT INTO #d VALUES (10, 7) SELECT x / 20, n / 2 FROM #d", c)
+            Using r = cmd.ExecuteReader()
+                Assert.True(r.Read())
+                Assert.Equal(0.5D, Convert.ToDecimal(r(0)))
+                Assert.Equal(3, Convert.ToInt32(r(1)))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TransaccionDeshecha()
         Using c = Esquema.Conectar()
             Dim t = c.BeginTransaction()

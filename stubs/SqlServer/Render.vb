@@ -46,7 +46,7 @@ Public Class SqlRenderer
     Private Shared Function IsSpecial(f As TSqlFragment) As Boolean
         If TypeOf f Is BinaryExpression Then
             Dim t = CType(f, BinaryExpression).BinaryExpressionType
-            Return t = BinaryExpressionType.Add OrElse t = BinaryExpressionType.Subtract
+            Return t = BinaryExpressionType.Add OrElse t = BinaryExpressionType.Subtract OrElse t = BinaryExpressionType.Divide
         End If
         If TypeOf f Is ColumnReferenceExpression Then Return CType(f, ColumnReferenceExpression).ColumnType = ColumnType.Regular OrElse CType(f, ColumnReferenceExpression).ColumnType = ColumnType.Wildcard
         Return TypeOf f Is BooleanComparisonExpression OrElse TypeOf f Is FunctionCall OrElse TypeOf f Is LeftFunctionCall OrElse
@@ -195,6 +195,13 @@ Public Class SqlRenderer
         Select Case True
             Case TypeOf f Is BinaryExpression
                 Dim b = CType(f, BinaryExpression)
+                If b.BinaryExpressionType = BinaryExpressionType.Divide Then
+                    ' SQLite keeps a whole DECIMAL as an integer: only int / int divides as integers in T-SQL
+                    Dim exacto = {InferType(b.FirstExpression), InferType(b.SecondExpression)}.Any(Function(t) t IsNot Nothing AndAlso (t.Kind = TKind.Decimal OrElse t.Kind = TKind.Money OrElse t.Kind = TKind.Float))
+                    Sb.Append("((" & If(exacto, "1.0 * ", "") & "(")
+                    Emit(b.FirstExpression) : Sb.Append(")) / (") : Emit(b.SecondExpression) : Sb.Append("))")
+                    Return
+                End If
                 Sb.Append(If(b.BinaryExpressionType = BinaryExpressionType.Add, "t_add(", "t_sub("))
                 Emit(b.FirstExpression) : Sb.Append(", ") : Emit(b.SecondExpression) : Sb.Append(")")
             Case TypeOf f Is BooleanComparisonExpression
