@@ -575,6 +575,8 @@ Public Class frmComision_modalDash
     ''' </summary>
     Private Sub GenerarPdfRetribucion()
         Try
+            ' Fuentes de respaldo donde no esta Arial (Linux)
+            ResolvedorFuentesPdf.Registrar()
             ' Quitar el foco del control activo para evitar el recuadro de selección
             Me.ActiveControl = Nothing
             ' Creamos un Bitmap del tamaño de la ventana

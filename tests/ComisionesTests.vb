@@ -88,6 +88,82 @@ Public Class ComisionesTests
         End Using
     End Sub
 
+    ''' <summary>Lanza un evento protegido de un control (OnClick, OnCellDoubleClick ...) como lo haria el usuario.</summary>
+    Private Shared Sub Lanzar(control As Control, evento As String, args As EventArgs)
+        control.GetType().GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>Todos los controles de una forma, hijos despues de su padre.</summary>
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
+    ''' <summary>Contesta el dialogo de guardar de Mono: escribe la ruta y pulsa Guardar.</summary>
+    Private Shared Sub Guardar(dialogo As Form, ruta As String)
+        Todos(dialogo).OfType(Of ComboBox).First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+        Todos(dialogo).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ElEstadoDeComisionDeUnAgenteMuestraSuDetalleLoExportaYGeneraElPdfFirmado()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "edo-comision-" & Guid.NewGuid().ToString("N") & ".pdf")
+        Dim agente = "", retribucion = "", boost = "", detalle As DataTable = Nothing, antes = XlApp.LastSavedPath
+        Dim errorExportar As Exception = Nothing
+        Using c As New Contestador()
+            c.Al("frmDetalleKPI", Sub(d)
+                                      detalle = CType(Ctl(Of DataGridView)(d, "dgDetalle").DataSource, DataTable)
+                                      d.Close()
+                                  End Sub)
+            c.MsgBox("generar el estado de cuenta", DialogResult.Yes).MsgBox("Error al generar el PDF", DialogResult.OK)
+            c.Al("Guardar captura como PDF", Sub(d) Guardar(d, pdf)).MsgBox("generado correctamente", DialogResult.OK)
+            c.Al("frmComision_modalDash", Sub(m)
+                                              agente = Ctl(Of TextBox)(m, "txtAgente").Text
+                                              retribucion = Ctl(Of TextBox)(m, "TxtRetribucionTot").Text
+                                              boost = Ctl(Of Label)(m, "lbl_boost").Text
+                                              Lanzar(Ctl(Of Label)(m, "Label13"), "OnClick", EventArgs.Empty)
+                                              ' El libro se escribe (Visible = True); luego ExportarDataTableAExcel suelta los objetos con
+                                              ' Marshal.ReleaseComObject, que en Mono solo acepta objetos COM y no los del sustituto de Excel
+                                              errorExportar = Record.Exception(Sub() Ctl(Of Button)(m, "BtnExporta_a_Excel").PerformClick())
+                                              Ctl(Of Button)(m, "btn_Congelar").PerformClick()
+                                              m.Close()
+                                          End Sub)
+            Dim f = Abrir(Of frmComisiones_KpiDash)()
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Dim grid = Ctl(Of DataGridView)(f, "dgGral")
+            Assert.Equal({"ANA LOPEZ RUIZ", "LUIS PEREZ SOTO"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+            Lanzar(grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
+            Assert.Equal("ANA LOPEZ RUIZ", agente)
+            Assert.Equal("$ 14,720.00", retribucion)
+            Assert.Equal("x1.6", boost)
+            ' Censos del mes (KPI 2): una actividad de 10
+            Assert.Equal(1, detalle.Rows.Count)
+            Assert.Equal(10D, CDec(detalle.Rows(0)("Cantidad")))
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Assert.Equal("o", Assert.IsType(Of ArgumentException)(errorExportar).ParamName)
+            Assert.Contains("ANA LOPEZ RUIZ", ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)(1))
+            Assert.True(File.Exists(pdf))
+            Dim texto = TextoDelPdf(pdf)
+            Assert.Contains("se comunica a: ANA LOPEZ RUIZ el resultado", texto)
+            Assert.Contains("alcance a su meta del 78%.", texto)
+            File.Delete(pdf)
+        End Using
+    End Sub
+
+    ''' <summary>El texto que escriben las paginas del PDF (cadenas de sus flujos de contenido, sin filtros).</summary>
+    Private Shared Function TextoDelPdf(ruta As String) As String
+        Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+        Dim sb As New System.Text.StringBuilder()
+        For Each p As PdfSharp.Pdf.PdfPage In doc.Pages
+            For Each el In p.Contents.Elements
+                Dim r = TryCast(el, PdfSharp.Pdf.Advanced.PdfReference)
+                Dim d = If(r IsNot Nothing, TryCast(r.Value, PdfSharp.Pdf.PdfDictionary), TryCast(el, PdfSharp.Pdf.PdfDictionary))
+                If d?.Stream IsNot Nothing Then sb.Append(System.Text.Encoding.GetEncoding(1252).GetString(d.Stream.UnfilteredValue))
+            Next
+        Next
+        ' Cada palabra va en su propio "(texto) Tj"
+        Return String.Join(" ", System.Text.RegularExpressions.Regex.Matches(sb.ToString(), "\((.*?)\) Tj").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
