@@ -369,4 +369,152 @@ err_:
         Return hayRegistro
     End Function
 
+    Private Sub ChkRegiones_CheckedChanged(sender As Object, e As EventArgs) Handles ChkRegiones.CheckedChanged
+        If aminlb = False Then
+            If ChkRegiones.Checked = True Then
+                seleccionarTodo(lbRegion)
+            Else
+                lbRegion.ClearSelected()
+            End If
+            ChkZonas.Checked = False
+        End If
+    End Sub
+
+    Private Sub ChkZonas_CheckedChanged(sender As Object, e As EventArgs) Handles ChkZonas.CheckedChanged
+        If aminlb = False Then
+            If ChkZonas.Checked = True Then
+                seleccionarTodo(lbZonas)
+            Else
+                lbZonas.ClearSelected()
+            End If
+        End If
+    End Sub
+
+    Private Sub chkEmpleados_CheckedChanged(sender As Object, e As EventArgs) Handles chkEmpleados.CheckedChanged
+        If aminlb = False Then
+            If chkEmpleados.Checked = True Then
+                seleccionarTodo(lbEmpleados)
+            Else
+                lbEmpleados.ClearSelected()
+            End If
+        End If
+    End Sub
+
+    Private Sub lbZonas_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbZonas.SelectedIndexChanged
+        aminlb = True
+        ChkZonas.Checked = False
+        If lbZonas.Items.Count = lbZonas.SelectedItems.Count Then
+            ChkZonas.Checked = True
+        End If
+        dtVtsZonas.Rows.Clear()
+        dtVtsSucursales.Rows.Clear()
+        ValoresSelecciones(dtVtsZonas, lbZonas, 0, 2)
+        aminlb = False
+    End Sub
+
+    '// Ventas, cobranza y retribucion del mes de los vendedores elegidos, con sus totales por tipo de cuenta
+    Private Sub cmdRefrescar_Click(sender As Object, e As EventArgs) Handles cmdRefrescar.Click
+        If dtVtsEmpleados.Rows.Count <= 0 Then
+            MsgBox("Debes especificar al menos una Empleados", MsgBoxStyle.Information, "Atencion!!")
+            Exit Sub
+        End If
+        If cmb_Ejercicio_Obj.Text.Length <= 0 Then cmb_Ejercicio_Obj.Text = Date.Now.Year
+        If cmb_Perido_Obj.Text.Length <= 0 Then cmb_Perido_Obj.Text = Date.Now.Month
+        Dim anio As Integer = cmb_Ejercicio_Obj.Text
+        Dim mes As Integer = NumMes(UCase(cmb_Perido_Obj.Text))
+        cmdRefrescar.Enabled = False
+        miBackWorker.IniciarModal(2)
+
+        Dim dtVentas As New DataTable
+        dtVentas.Load(COM_SPR_Comisiones_VtasPorAgente_Gral(dtVtsEmpleados, anio, mes))
+        ' Solo las columnas del diseñador, llenas por su DataPropertyName
+        dgGral.AutoGenerateColumns = False
+        dgGral.DataSource = dtVentas
+
+        Dim Total = Function(col As String) Valor(dtVentas.Compute("Sum(" & col & ")", ""))
+        txtVolumenTotal.Text = Total("VolumenVtaTotal").ToString("N2")
+        txtImporteTotal.Text = Total("ImporteVtaTotal").ToString("N2")
+        txtVolumenCobTotal.Text = Total("VolumenCobTotal").ToString("N2")
+        txtTotalCobrado.Text = Total("ImporteCobTotal").ToString("N2")
+        txtRetribucionTotal.Text = Total("RetribucionTotal").ToString("N2")
+        txtVolumenVtaCtaPropia.Text = Total("CtaPropia_VolumenVta").ToString("N2")
+        txtImporteCtaPropia.Text = Total("CtaPropia_ImporteVta").ToString("N2")
+        txtVolumenCobCtaPropia.Text = Total("CtaPropia_VolumenCob").ToString("N2")
+        txtCobradoCtaPropia.Text = Total("CtaPropia_ImporteCob").ToString("N2")
+        txtRetribucionCtaPropia.Text = Total("RetribucionCtaPropia").ToString("N2")
+        txtVolumenVtaCtaCaptada.Text = Total("CtaCaptada_VolumenVta").ToString("N2")
+        txtImporteCtaCaptada.Text = Total("CtaCaptada_ImporteVta").ToString("N2")
+        txtVolumenCobCtaCaptada.Text = Total("CtaCaptada_VolumenCob").ToString("N2")
+        txtCobradoCtaCaptada.Text = Total("CtaCaptada_ImporteCob").ToString("N2")
+        txtRetribucionCtaCaptada.Text = Total("RetribucionCtaCaptada").ToString("N2")
+        txtVolumenVtaCtaAsignada.Text = Total("CtaAsignada_VolumenVta").ToString("N2")
+        txtImporteCtaAsignada.Text = Total("CtaAsignada_ImporteVta").ToString("N2")
+        txtVolumenCobCtaAsignada.Text = Total("CtaAsignada_VolumenCob").ToString("N2")
+        txtCobradoCtaAsignada.Text = Total("CtaAsignada_ImporteCob").ToString("N2")
+        txtRetribucionCtaAsignada.Text = Total("RetribucionCtaAsignada").ToString("N2")
+
+        ' Distribucion de la retribucion por tipo de cuenta
+        Dim retribucion As Decimal = Total("RetribucionTotal")
+        PorcComCP.Text = If(retribucion = 0, 0, Total("RetribucionCtaPropia") * 100 / retribucion).ToString("N0") & " %"
+        PorcComCC.Text = If(retribucion = 0, 0, Total("RetribucionCtaCaptada") * 100 / retribucion).ToString("N0") & " %"
+        PorcComCA.Text = If(retribucion = 0, 0, Total("RetribucionCtaAsignada") * 100 / retribucion).ToString("N0") & " %"
+
+        Me.Text = My.Application.Info.ProductName & " (" & dtVentas.Rows.Count & ") Registros Encontrados "
+        miBackWorker.CancelarModal()
+        cmdRefrescar.Enabled = True
+    End Sub
+
+    '// Detalle de facturas y pagos del vendedor del renglon
+    Private Sub dgGral_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgGral.CellContentDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        Dim fila As DataGridViewRow = dgGral.Rows(e.RowIndex)
+        Dim anio As Integer = cmb_Ejercicio_Obj.Text
+        Dim mes As Integer = NumMes(UCase(cmb_Perido_Obj.Text))
+
+        Dim dtDetalle As New DataTable
+        dtDetalle.Load(COM_SPR_Comisiones_VtasPorAgente_Det(fila.Cells("Id_Empleado").Value, anio, mes))
+        dgDetalle.AutoGenerateColumns = False
+        dgDetalle.DataSource = dtDetalle
+
+        txtVendedor.Text = fila.Cells("Nombre").Value
+        txtDetVolumenVta.Text = Valor(fila.Cells("VolumenVtaTotal").Value).ToString("N2")
+        txtDetImporteVta.Text = Valor(fila.Cells("ImporteVtaTotal").Value).ToString("N2")
+        txtDetVolumenCob.Text = Valor(fila.Cells("VolumenCobTotal").Value).ToString("N2")
+        txtDetImporteCob.Text = Valor(fila.Cells("ImporteCobTotal").Value).ToString("N2")
+        txtDetRetribucion.Text = Valor(fila.Cells("RetribucionTotal").Value).ToString("N2")
+        txtDetVolumenVtaCP.Text = Valor(fila.Cells("CtaPropia_VolumenVta").Value).ToString("N2")
+        txtDetImporteVtaCP.Text = Valor(fila.Cells("CtaPropia_ImporteVta").Value).ToString("N2")
+        txtDetVolumenCobCP.Text = Valor(fila.Cells("CtaPropia_VolumenCob").Value).ToString("N2")
+        txtDetImporteCobCP.Text = Valor(fila.Cells("CtaPropia_ImporteCob").Value).ToString("N2")
+        txtDetRetribucionCP.Text = Valor(fila.Cells("RetribucionCtaPropia").Value).ToString("N2")
+        txtDetVolumenVtaCC.Text = Valor(fila.Cells("CtaCaptada_VolumenVta").Value).ToString("N2")
+        txtDetImporteVtaCC.Text = Valor(fila.Cells("CtaCaptada_ImporteVta").Value).ToString("N2")
+        txtDetVolumenCobCC.Text = Valor(fila.Cells("CtaCaptada_VolumenCob").Value).ToString("N2")
+        txtDetImporteCobCC.Text = Valor(fila.Cells("CtaCaptada_ImporteCob").Value).ToString("N2")
+        txtDetRetribucionCC.Text = Valor(fila.Cells("RetribucionCtaCaptada").Value).ToString("N2")
+        txtDetVolumenVtaCA.Text = Valor(fila.Cells("CtaAsignada_VolumenVta").Value).ToString("N2")
+        txtDetImporteVtaCA.Text = Valor(fila.Cells("CtaAsignada_ImporteVta").Value).ToString("N2")
+        txtDetVolumenCobCA.Text = Valor(fila.Cells("CtaAsignada_VolumenCob").Value).ToString("N2")
+        txtDetImporteCobCA.Text = Valor(fila.Cells("CtaAsignada_ImporteCob").Value).ToString("N2")
+        txtDetRetribucionCA.Text = Valor(fila.Cells("RetribucionCtaAsignada").Value).ToString("N2")
+        CambioTab(2)
+    End Sub
+
+    Private Sub CmdRegresar_Click(sender As Object, e As EventArgs) Handles CmdRegresar.Click
+        CambioTab(1)
+    End Sub
+
+    Private Sub Btn_ExportaDet_Excel_Click(sender As Object, e As EventArgs) Handles Btn_ExportaDet_Excel.Click
+        If Me.dgDetalle.Rows.Count > 0 Then
+            If MsgBox("Deseas exportar la informacion mostrada en el Grid a Microsoft Excel", vbQuestion + vbYesNo, "Exportar a Excel") = vbYes Then
+                On Error GoTo err_
+                miBackWorker.IniciarModal(2)
+                Exporta_a_Excel(dgDetalle)
+                miBackWorker.CancelarModal()
+            End If
+err_:
+            miBackWorker.CancelarModal()
+        End If
+    End Sub
+
 End Class

@@ -149,6 +149,42 @@ Public Class ComisionesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaRetribucionPorVentasFiltraPorRegionMuestraElDetalleDelAgenteLoExportaYRegresa()
+        Using c = New Contestador().MsgBox("Deseas exportar", DialogResult.Yes)
+            Dim f = Abrir(Of frmComisiones_VentasAgente)()
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Dim grid = Ctl(Of DataGridView)(f, "dgGral")
+            Assert.Equal({"ANA LOPEZ RUIZ", "LUIS PEREZ SOTO"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Nombre").Value)))
+            ' Cobrado: ANA 100,000 propia, 50,000 captada y 20,000 asignada; LUIS 40,000 propia (3%, 2% y 1%)
+            Assert.Equal("210,000.00", Ctl(Of TextBox)(f, "txtTotalCobrado").Text)
+            Assert.Equal("5,400.00", Ctl(Of TextBox)(f, "txtRetribucionTotal").Text)
+            Assert.Equal("78 %", Ctl(Of Label)(f, "PorcComCP").Text)
+
+            Seleccionar(Ctl(Of ListBox)(f, "lbRegion"), "SUR")
+            Seleccionar(Ctl(Of ListBox)(f, "lbEmpleados"), "LUIS")
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Equal(1, grid.Rows.Count)
+            Assert.Equal("1,200.00", Ctl(Of TextBox)(f, "txtRetribucionTotal").Text)
+
+            Lanzar(grid, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(1, 0))
+            Assert.Equal(1, Ctl(Of TabControl)(f, "SSTab").SelectedIndex)
+            Assert.Equal("LUIS PEREZ SOTO", Ctl(Of TextBox)(f, "txtVendedor").Text)
+            Dim detalle = Ctl(Of DataGridView)(f, "dgDetalle")
+            Assert.Equal({"A-104", "A-105"}, detalle.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Factura").Value)))
+            Assert.Equal("10,000.00", Ctl(Of TextBox)(f, "txtDetImporteVtaCC").Text)
+
+            Dim antes = XlApp.LastSavedPath
+            Ctl(Of Button)(f, "Btn_ExportaDet_Excel").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("A-105") AndAlso r.Contains("PANADERIA LA COSTA"))
+
+            Ctl(Of Button)(f, "CmdRegresar").PerformClick()
+            Assert.Equal(0, Ctl(Of TabControl)(f, "SSTab").SelectedIndex)
+        End Using
+    End Sub
+
     ''' <summary>El texto que escriben las paginas del PDF (cadenas de sus flujos de contenido, sin filtros).</summary>
     Private Shared Function TextoDelPdf(ruta As String) As String
         Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
