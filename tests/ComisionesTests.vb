@@ -185,6 +185,45 @@ Public Class ComisionesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LasCapacitacionesDeUnAsesorSeMarcanTomadasOPendientesYSeVenEnElListadoYElCatalogo()
+        Dim catalogo As DataTable = Nothing
+        Using c = New Contestador().MsgBox("Capacitaciones actualizadas", DialogResult.OK)
+            c.Al("FrmListadoCapac", Sub(d)
+                                        catalogo = CType(Ctl(Of DataGridView)(d, "dgvCapacitaciones").DataSource, DataTable)
+                                        d.Close()
+                                    End Sub)
+            Dim f = Abrir(Of FrmCapacitacionesAsesores)()
+            Dim asesores = Ctl(Of DataGridView)(f, "dgv_asesores")
+            Assert.Equal({"ANA LOPEZ RUIZ", "LUIS PEREZ SOTO"}, asesores.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Asesor").Value)))
+            asesores.CurrentCell = asesores.Rows(1).Cells(1)
+            Lanzar(asesores, "OnCellClick", New DataGridViewCellEventArgs(1, 1))
+            Dim caps = Ctl(Of DataGridView)(f, "dgvCapacitaciones")
+            Assert.Equal(3, caps.Rows.Count)
+            Assert.All(caps.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal({0, 0}, {CInt(r.Cells("Tomada").Value), CInt(r.Cells("Pendiente").Value)}))
+            caps.Rows(0).Cells("Tomada").Value = 1
+            caps.Rows(2).Cells("Pendiente").Value = 1
+            Ctl(Of Button)(f, "btnAplicar").PerformClick()
+            Assert.Single(c.Mensajes)
+
+            Dim id = Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'LUIS PEREZ SOTO'")
+            Dim mes = DateAdd(DateInterval.Month, -1, Date.Today)
+            Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 1 AND Completado = 1", id, mes.Year, mes.Month)))
+            Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 3 AND Completado = 0", id, mes.Year, mes.Month)))
+            Assert.Equal(2, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0", id)))
+            ' La lista del asesor se vuelve a leer con lo guardado
+            Assert.Equal({1, 0}, {CInt(caps.Rows(0).Cells("Tomada").Value), CInt(caps.Rows(0).Cells("Pendiente").Value)})
+            Assert.Equal({0, 1}, {CInt(caps.Rows(2).Cells("Tomada").Value), CInt(caps.Rows(2).Cells("Pendiente").Value)})
+
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Dim luis = asesores.Rows(1)
+            Assert.Equal({2, 1, 1}, {CInt(luis.Cells("Asignadas").Value), CInt(luis.Cells("Tomadas").Value), CInt(luis.Cells("Pendientes").Value)})
+
+            Ctl(Of Button)(f, "btnCapacitaciones").PerformClick()
+            Assert.Equal({"MANEJO SEGURO DE GAS LP", "ATENCION AL CLIENTE", "TECNICAS DE VENTA"}, catalogo.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Capacitacion"))))
+        End Using
+    End Sub
+
     ''' <summary>El texto que escriben las paginas del PDF (cadenas de sus flujos de contenido, sin filtros).</summary>
     Private Shared Function TextoDelPdf(ruta As String) As String
         Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
