@@ -224,6 +224,29 @@ Public Class ComisionesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElEmpleadoQueEntraVeSuPropioEstadoDeComisionYCambiaDeMes()
+        LoginTests.Ejecutar("INSERT INTO Gob_Usuarios (Usuario, Contraseña, Nombre, Correo, TipoPerfil, Id_Perfil, Id_Grupo, Estatus, Empleado, Id_Empresa_Default, Id_Sucursal_Default, fum_pass, chk_Log) " &
+                            "SELECT 'ana', 'clave1', 'ANA', '', TipoPerfil, Id_Perfil, Id_Grupo, 1, (SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'ANA LOPEZ RUIZ'), " &
+                            "Id_Empresa_Default, Id_Sucursal_Default, GETDATE(), 0 FROM Gob_Usuarios WHERE Usuario = 'admin'")
+        Using c As New Contestador()
+            Dim f = Abrir(Of frmComision_modalDash)("ana", "clave1")
+            Assert.Equal("ANA LOPEZ RUIZ", Ctl(Of TextBox)(f, "txtAgente").Text)
+            Assert.Equal("$ 14,720.00", Ctl(Of TextBox)(f, "TxtRetribucionTot").Text)
+            Assert.Equal("78%", Ctl(Of TextBox)(f, "txtTotalCumplimiento").Text)
+            ' Su propia consulta: sin estado de cuenta ni exportacion, con el mes a elegir
+            Assert.False(Ctl(Of Button)(f, "btn_Congelar").Visible)
+            Assert.False(Ctl(Of Button)(f, "BtnExporta_a_Excel").Visible)
+            Dim periodo = Ctl(Of ComboBox)(f, "cmb_Perido_Obj")
+            Assert.True(periodo.Visible)
+            ' Un mes sin objetivos, ventas ni actividades: KPIs en cero, sin boost, solo el sueldo fijo
+            periodo.SelectedIndex = (periodo.SelectedIndex + 6) Mod 12
+            Assert.Equal("0.00%", Ctl(Of TextBox)(f, "TxtCenCumpl").Text)
+            Assert.Equal("x1", Ctl(Of Label)(f, "lbl_boost").Text)
+            Assert.Equal("$ 8,000.00", Ctl(Of TextBox)(f, "TxtRetribucionTot").Text)
+        End Using
+    End Sub
+
     ''' <summary>El texto que escriben las paginas del PDF (cadenas de sus flujos de contenido, sin filtros).</summary>
     Private Shared Function TextoDelPdf(ruta As String) As String
         Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
