@@ -247,6 +247,33 @@ Public Class ComisionesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SinAgentesElegidosElTableroAvisaYNoConsulta()
+        Using c = New Contestador().MsgBox("al menos una Empleados", DialogResult.OK)
+            Dim f = Abrir(Of frmComisiones_KpiDash)()
+            Ctl(Of CheckBox)(f, "chkEmpleados").Checked = False
+            Assert.Empty(Ctl(Of ListBox)(f, "lbEmpleados").SelectedItems)
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.Equal(0, Ctl(Of DataGridView)(f, "dgGral").Rows.Count)
+            Assert.True(Ctl(Of Button)(f, "cmdRefrescar").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SinZonasNoHayAsesoresYAplicarAvisaSinGuardar()
+        Using c = New Contestador().MsgBox("No hay un registro seleccionado", DialogResult.OK)
+            Dim f = Abrir(Of FrmCapacitacionesAsesores)()
+            Dim antes = CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores"))
+            Ctl(Of CheckBox)(f, "ChkZonas").Checked = False
+            Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Equal(0, Ctl(Of DataGridView)(f, "dgv_asesores").Rows.Count)
+            Ctl(Of Button)(f, "btnAplicar").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores")))
+        End Using
+    End Sub
+
     ''' <summary>El texto que escriben las paginas del PDF (cadenas de sus flujos de contenido, sin filtros).</summary>
     Private Shared Function TextoDelPdf(ruta As String) As String
         Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
