@@ -426,6 +426,10 @@ GO
 CREATE SCHEMA com
 GO
 
+-- borrowed: Nom_Empleados (owner empleados)
+-- Se leen Id_Empleado y Nombre, que ya estan (sin ALTER); seed.sql agrega los dos agentes.
+-- Gob_Usuarios.Empleado da el empleado del usuario (su propio estado de comision).
+
 -- Valores seleccionados de una lista (columna "valor" de VOficina.CrearDtTempString)
 CREATE TYPE com.TipoValores AS TABLE (
     valor           NVARCHAR(100)  NULL
