@@ -33,6 +33,8 @@ Public Class ResolvedorFuentesPdf
             Dim Base = DeFamilia.OrderBy(Function(f) Nombre(f).Length).First()
             Return New FontResolverInfo(Base, bold, italic)
         Next
+        ' Sin ninguna de esas familias, la primera TrueType instalada
+        If Archivos.Count > 0 Then Return New FontResolverInfo(Archivos.OrderBy(Function(f) f).First(), bold, italic)
         Return Nothing
     End Function
 
