@@ -227,9 +227,9 @@ Module Conexiones
         Return Meses(Mes - 1)
     End Function
 
-    '// Nombre del mes (1 = "Enero" ... 12 = "Diciembre"), el texto de los combos de meses
+    '// Nombre del mes en mayusculas (1 = "ENERO" ... 12 = "DICIEMBRE"), el texto de los combos de meses (NumeroMes lo lee)
     Public Function NombreMes(ByVal Mes As Integer) As String
-        Dim Meses() As String = {"Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre"}
+        Dim Meses() As String = {"ENERO", "FEBRERO", "MARZO", "ABRIL", "MAYO", "JUNIO", "JULIO", "AGOSTO", "SEPTIEMBRE", "OCTUBRE", "NOVIEMBRE", "DICIEMBRE"}
         If Mes < 1 Or Mes > 12 Then Return ""
         Return Meses(Mes - 1)
     End Function
@@ -350,6 +350,193 @@ Module Conexiones
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( InsertaColumna )")
             Return False
         End Try
+    End Function
+
+    '=============================================================================================
+    '//  Combo de sucursales y nominas de Microsip                                             ====
+    '=============================================================================================
+    '// Llena el combo con las claves de sucursal (Gob_Sucursales.Id_Sucursal) activas. Todos: True
+    '// pone "TODOS" primero, False no; un texto es la empresa (si no, Glb_Id_Empresa). Filtro
+    '// (Glb_TipoSucursales_RH): {grupo, True = solo las sucursales del grupo (Gob_GruposDet Tipo
+    '// 'SUCURSAL'), "'Tipo1','Tipo2'" = solo esos tipos}; vacio o Nothing = sin filtro
+    Public Sub pubRellenarCboSucursales(Combo As ComboBox, Todos As Object, Optional Filtro As Object = Nothing)
+        Try
+            Dim Empresa As String = Trim(NetVariables.Glb_Id_Empresa)
+            If TypeOf Todos Is String Then Empresa = Trim(Todos)
+            Dim Cmd As New SqlCommand("", Glb_cnnServer())
+            Dim Sql As String = "Select s.Id_Sucursal From Gob_Sucursales s Where s.Id_Empresa = @Id_Empresa And s.Estatus = 'ACTIVO'"
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Empresa)
+            Dim Datos() As Object = {}
+            If Filtro IsNot Nothing AndAlso IsArray(Filtro) Then Datos = CType(Filtro, Array).Cast(Of Object).ToArray()
+            If Datos.Length >= 2 AndAlso CBool(Datos(1)) Then
+                Sql &= " And s.Id_Sucursal In (Select g.Elemento From Gob_GruposDet g Where g.Grupo = @Grupo And g.Tipo = 'SUCURSAL')"
+                Cmd.Parameters.AddWithValue("@Grupo", Trim(Datos(0)))
+            End If
+            If Datos.Length >= 3 AndAlso Trim(Datos(2)) <> "" Then
+                Dim Tipos() As String = Split(Replace(CStr(Datos(2)), "'", ""), ",")
+                For i As Integer = 0 To Tipos.Length - 1
+                    Sql &= IIf(i = 0, " And s.Tipo In (", ", ") & "@Tipo" & i
+                    Cmd.Parameters.AddWithValue("@Tipo" & i, Trim(Tipos(i)))
+                Next
+                Sql &= ")"
+            End If
+            Cmd.CommandText = Sql & " Order By s.Id_Sucursal"
+            Combo.Items.Clear()
+            If TypeOf Todos Is Boolean AndAlso CBool(Todos) Then Combo.Items.Add("TODOS")
+            Using Rs As SqlDataReader = Cmd.ExecuteReader()
+                While Rs.Read()
+                    Combo.Items.Add(Trim(Rs("Id_Sucursal")))
+                End While
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubRellenarCboSucursales )")
+        End Try
+    End Sub
+
+    '// Nominas de Microsip pagadas entre dos fechas ('yyyy/MM/dd'), una fila por nomina
+    Public Function NOM_SP_Pagos_Nomina_Microsip(FechaIni As String, FechaFin As String) As DataSet
+        Dim Cmd As New SqlCommand("NOM_SP_Pagos_Nomina_Microsip", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@FechaIni", FechaIni)
+        Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
+        Dim Ds As New DataSet
+        Using Da As New SqlDataAdapter(Cmd)
+            Da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// Detalle de una nomina de Microsip: un renglon por empleado y concepto
+    Public Function NOM_SP_Pagos_Nomina_Microsip_det(Nomina_Id As Integer) As DataSet
+        Dim Cmd As New SqlCommand("NOM_SP_Pagos_Nomina_Microsip_det", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Nomina_Id", Nomina_Id)
+        Dim Ds As New DataSet
+        Using Da As New SqlDataAdapter(Cmd)
+            Da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// Guarda los renglones leidos de Microsip (frmSincronizaMicrosip, columnas en el orden de su
+    '// consulta) en Nom_Nominas_Microsip, reemplazando las nominas que ya estaban
+    Public Function NOM_SP_Imp_Nomina_Microsip(dtNomina As DataTable) As Boolean
+        Try
+            Dim Cmd As New SqlCommand("NOM_SP_Imp_Nomina_Microsip", Glb_cnnServer())
+            Cmd.CommandType = CommandType.StoredProcedure
+            Cmd.Parameters.Add("@Nomina", SqlDbType.Structured).Value = dtNomina
+            Cmd.Parameters.Item("@Nomina").TypeName = "dbo.TipoNominaMicrosip"
+            Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(NetVariables.Glb_Id_Usuario))
+            Cmd.Parameters.Add("@iError", SqlDbType.Int).Direction = ParameterDirection.Output
+            Cmd.Parameters.Add("@msg", SqlDbType.NVarChar, 250).Direction = ParameterDirection.Output
+            Cmd.ExecuteNonQuery()
+            If Valor(Cmd.Parameters("@iError").Value) <> 0 Then
+                MsgBox(Cmd.Parameters("@msg").Value.ToString, MsgBoxStyle.Exclamation, "NOM_SP_Imp_Nomina_Microsip")
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( NOM_SP_Imp_Nomina_Microsip )")
+            Return False
+        End Try
+    End Function
+
+    '=============================================================================================
+    '//  Comisiones: regiones, zonas y vendedores de las listas, ventas y KPIs por agente      ====
+    '=============================================================================================
+    '// Tabla de valores (columna "valor") como parametro de tabla com.TipoValores
+    Private Function ParametroValores(Cmd As SqlCommand, Nombre As String, dtValores As DataTable) As SqlParameter
+        Dim Par As SqlParameter = Cmd.Parameters.Add(Nombre, SqlDbType.Structured)
+        Par.TypeName = "com.TipoValores"
+        Par.Value = dtValores
+        Return Par
+    End Function
+
+    '// Renglones "clave descripcion" de una consulta en la lista (clave con Digitos ceros a la izquierda)
+    Private Sub RellenarLista(Lista As ListBox, Cmd As SqlCommand, Digitos As Integer)
+        Lista.Items.Clear()
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            While Rs.Read
+                Lista.Items.Add(Format(CInt(Rs(0)), New String("0"c, Digitos)) & " " & Trim(Rs(1) & ""))
+            End While
+        End Using
+        Cmd.Dispose()
+    End Sub
+
+    '// Regiones activas ("01 NORTE"); Seleccion: sin uso por quien llama (Nothing)
+    Public Sub RellenarListaRegiones(Lista As ListBox, Seleccion As Object)
+        RellenarLista(Lista, New SqlCommand("Select Id_Region, Region From com.Regiones Where Estatus = 1 Order By Id_Region", Glb_cnnServer()), 2)
+    End Sub
+
+    '// Zonas activas de las regiones de dtRegiones ("01 CENTRO"); Seleccion: sin uso por quien llama (Nothing)
+    Public Sub RellenarListaZonas(Lista As ListBox, dtRegiones As DataTable, Seleccion As Object)
+        Dim Cmd As New SqlCommand("Select Z.Id_Zona, Z.Zona From com.Zonas Z Where Z.Estatus = 1 And Z.Id_Region In (Select CAST(R.valor AS INT) From @Regiones R) Order By Z.Id_Zona", Glb_cnnServer())
+        ParametroValores(Cmd, "@Regiones", dtRegiones)
+        RellenarLista(Lista, Cmd, 2)
+    End Sub
+
+    '// Vendedores activos de las zonas de las regiones de dtRegiones ("0001 NOMBRE")
+    Public Sub RellenarListaVendedoresxRegion(Lista As ListBox, dtRegiones As DataTable)
+        Dim Cmd As New SqlCommand("Select V.Id_Empleado, E.Nombre From com.Vendedores V Inner Join Nom_Empleados E On E.Id_Empleado = V.Id_Empleado " &
+                                  "Inner Join com.Zonas Z On Z.Id_Zona = V.Id_Zona Where V.Estatus = 1 And Z.Id_Region In (Select CAST(R.valor AS INT) From @Regiones R) Order By E.Nombre", Glb_cnnServer())
+        ParametroValores(Cmd, "@Regiones", dtRegiones)
+        RellenarLista(Lista, Cmd, 4)
+    End Sub
+
+    '// KPIs del mes por agente: objetivo, real y porcentaje de cada indicador, cobranza por tipo de cuenta, comision y sueldo
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis(dtEmpleados As DataTable, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        ParametroValores(Cmd, "@Empleados", dtEmpleados)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Ventas, cobranza y retribucion del mes por agente, en total y por tipo de cuenta (propia, captada, asignada)
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Gral(dtEmpleados As DataTable, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Gral", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        ParametroValores(Cmd, "@Empleados", dtEmpleados)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Facturas y pagos del mes de un agente (detalle de frmComisiones_VentasAgente)
+    Public Function COM_SPR_Comisiones_VtasPorAgente_Det(Id_Empleado As Integer, Ejercicio As Integer, Mes As Integer) As SqlDataReader
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_VtasPorAgente_Det", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Return Cmd.ExecuteReader
+    End Function
+
+    '// Registros del mes de un agente detras de un KPI (Opcion: 1 agenda ... 8 capacitaciones)
+    Public Function COM_SPR_Comisiones_DetalleKpi(Id_Empleado As Integer?, Ejercicio As Integer?, Mes As Integer?, Opcion As Integer) As DataTable
+        Dim Cmd As New SqlCommand("COM_SPR_Comisiones_DetalleKpi", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Cmd.Parameters.AddWithValue("@Ejercicio", Ejercicio)
+        Cmd.Parameters.AddWithValue("@Mes", Mes)
+        Cmd.Parameters.AddWithValue("@Opcion", Opcion)
+        Dim dt As New DataTable("dtDetalleKpi")
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            dt.Load(Rs)
+        End Using
+        Return dt
+    End Function
+
+    '// Catalogo de capacitaciones de los asesores
+    Public Function COM_ListadoCapacitaciones() As DataTable
+        Dim dt As New DataTable("dtCapacitaciones")
+        Using da As New SqlDataAdapter("Select Id, Capacitacion, Descripcion, Estatus From com.Capacitaciones Order By Id", Glb_cnnServer())
+            da.Fill(dt)
+        End Using
+        Return dt
     End Function
 
 End Module

@@ -456,7 +456,7 @@ Public Class SqlSession
 
     Private Function RunModule(name As String, defs As IList(Of ProcedureParameter), stmts As IList(Of TSqlStatement), args As List(Of ProcArg), positionalAfterNamed As Boolean) As (Object, Dictionary(Of String, (TType, Object)))
         Dim fr As New Frame With {.InProc = True, .ProcName = name}
-        Dim savedNoCount = NoCount
+        Dim savedNoCount = NoCount ' a module's SET NOCOUNT ends with it, as in SQL Server
         Frames.Push(fr)
         Try
             For i = 0 To defs.Count - 1
@@ -498,7 +498,7 @@ Public Class SqlSession
             Throw
         Finally
             DropFrame()
-            NoCount = savedNoCount   ' SET options set in a procedure revert when it returns
+            NoCount = savedNoCount
         End Try
     End Function
 
