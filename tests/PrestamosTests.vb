@@ -196,6 +196,25 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub UnPrestamoProgramadoNoSeImprimeAutorizaRegresaModificaNiElimina()
+        Dim id = NuevoEmpleado("LIA PROGRAMADA", 700D, Date.Today.AddYears(-3))
+        Dim prestamo = NuevoPrestamo(id, "PROGRAMADO", 1000D, 5, 200D)
+        Using c = New Contestador().MsgBox("PROGRAMADO", DialogResult.OK).MsgBox("CAPTURA", DialogResult.OK).MsgBox("Deseas", DialogResult.Yes)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "LIA PROGRAMADA")
+            Assert.Equal("", g.Rows(0).Cells("ColAutorizar").Value)
+            For Each nombre In {"BtnReporte", "CmdDesactualizar", "CmdModificar", "CmdEliminar"}
+                g.CurrentCell = g.Rows(0).Cells("ColNombre")
+                Clic(f, nombre)
+            Next
+            DobleClic(g, "ColAutorizar", 0)
+            Assert.Equal(5, c.Mensajes.Count)
+            Assert.Empty(Application.OpenForms.OfType(Of Erp_Visor_Reportes))
+        End Using
+        Assert.Equal("PROGRAMADO", Valores("SELECT estatus FROM Nom_Prestamos WHERE prestamo = @p0", prestamo).Single()(0))
+    End Sub
+
+    <Fact>
     Public Sub UnPrestamoAutorizadoSeProgramaEnDescuentosSemanalesYUnoSeCambiaDeFecha()
         Dim id = NuevoEmpleado("EVA PROGRAMA", 900D, Date.Today.AddYears(-4))
         Dim prestamo = NuevoPrestamo(id, "AUTORIZADO", 1000D, 3, 333.34D)
