@@ -1392,33 +1392,6 @@ CREATE TABLE Nom_DeptoGastos (
 )
 GO
 
--- borrowed: Nom_Pagos_Vacaciones (owner prestamos): periodos vacacionales del empleado
-CREATE TABLE Nom_Pagos_Vacaciones (
-    Id              INT IDENTITY(1,1) PRIMARY KEY,
-    Id_Empleado     INT            NOT NULL,
-    Movimiento      NVARCHAR(10)   NOT NULL,
-    Fecha_Inicial   DATETIME       NULL,
-    Fecha_Final     DATETIME       NULL,
-    Años            INT            NOT NULL DEFAULT 0,
-    Dias            INT            NOT NULL DEFAULT 0,
-    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
-)
-GO
-
--- borrowed: Nom_Movimientos_Nomina (owner prestamos): conceptos pagados por periodo (Concepto
--- empieza con P = percepcion, D = deduccion)
-CREATE TABLE Nom_Movimientos_Nomina (
-    Id              INT IDENTITY(1,1) PRIMARY KEY,
-    Id_Empleado     INT            NOT NULL,
-    Concepto        NVARCHAR(100)  NOT NULL DEFAULT '',
-    Movimiento      NVARCHAR(10)   NOT NULL DEFAULT '',
-    Dias_Pago       INT            NOT NULL DEFAULT 0,
-    Importe         MONEY          NOT NULL DEFAULT 0,
-    Fecha           DATETIME       NULL,
-    FechaFin        DATETIME       NULL
-)
-GO
-
 -- Movimientos de asistencia por dia: Hora = tipo (Asist, Falta, Vaca, Anti, Fest, Domi);
 -- Movimiento = periodo vacacional (Vaca). Los dias trabajados son las fechas distintas.
 CREATE TABLE Nom_Movimientos (
@@ -1537,7 +1510,7 @@ GO
 CREATE VIEW NomEmpleados AS
 SELECT ne.Id_Empleado, CAST(ne.Id_Empleado AS NVARCHAR(20)) AS Empleado, ne.Nombre, ne.Id_Empresa,
        ne.Id_Sucursal, ne.Cve_Depto, ne.Cve_DeptoGasto, ne.Id_Puesto, ne.Tipo, ne.Estatus,
-       ne.Tarjeta, ne.SueldoReal, ne.SueldoNominal
+       ne.Tarjeta, ne.SueldoReal, ne.SueldoNominal, ne.FechaIngreso
   FROM Nom_Empleados ne
 GO
 CREATE VIEW nominas_movimientos AS
@@ -1545,12 +1518,8 @@ SELECT nm.Id_Empleado, CAST(nm.Id_Empleado AS NVARCHAR(20)) AS Empleado, nm.Fech
        nm.Movimiento, nm.Id_Empresa
   FROM Nom_Movimientos nm
 GO
-CREATE VIEW nominas_movimientos_nomina AS
-SELECT Id_Empleado, Concepto, Movimiento, Dias_Pago, Importe, Fecha, FechaFin
-  FROM Nom_Movimientos_Nomina
-GO
 CREATE VIEW nominas_departamentos AS
-SELECT Cve_Depto, Nombre, Descripcion, Frecuencia_Pago, Estatus
+SELECT Cve_Depto, Nombre, Descripcion, Frecuencia_Pago, Estatus, Id_Empresa
   FROM Nom_Departamentos
 GO
 -- El puesto y el departamento de gastos de cada empleado
@@ -2344,4 +2313,90 @@ CREATE TABLE c_clases_prod_serv (
     nivel       NVARCHAR(1)   NOT NULL DEFAULT '',
     descripcion NVARCHAR(300) NOT NULL DEFAULT ''
 )
+GO
+
+
+-- prestamos
+-- =============================================================================================
+--  Prestamos de nomina, periodos vacacionales y descuentos programados
+--  (ErpNominas_Abc_Prestamos_Empleados, ErpNominas_Pagos_Prestamos, ErpNominas_Abc_Pagos_Vacaciones,
+--  ErpNominas_Pagos_Infonavit_Fonacot, ErpNominas_Percepciones, ErpNominas_Deducciones,
+--  ErpNominas_Cambiar_Fecha_Prestamo)
+-- =============================================================================================
+
+-- borrowed: Nom_Empleados (owner empleados)
+ALTER TABLE Nom_Empleados ADD SalarioDiarioInt MONEY NULL
+GO
+-- borrowed: Gob_Empresas (solicitud de prestamo)
+ALTER TABLE Gob_Empresas ADD Direccion NVARCHAR(250) NOT NULL DEFAULT ''
+GO
+-- borrowed: Nom_Puestos (owner empleados), Nom_Conceptos (owner nomina): por empresa
+ALTER TABLE Nom_Puestos ADD Id_Empresa NVARCHAR(10) NOT NULL DEFAULT ''
+ALTER TABLE Nom_Conceptos ADD Id_Empresa NVARCHAR(10) NOT NULL DEFAULT ''
+GO
+CREATE SYNONYM nominas_percepciones FOR dbo.Nom_Percepciones
+GO
+CREATE SYNONYM nominas_deducciones FOR dbo.Nom_Deducciones
+GO
+
+-- Prestamos de nomina: CAPTURA -> AUTORIZADO -> PROGRAMADO (descuentos en Nom_Deducciones con
+-- concepto 'DESCUENTOS PRESTAMOS' y movimiento = prestamo); CANCELADO.
+CREATE TABLE Nom_Prestamos (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    prestamo             INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    dias                 INT            NOT NULL DEFAULT 7,
+    sueldo_diario        MONEY          NOT NULL DEFAULT 0,
+    sueldo               MONEY          NOT NULL DEFAULT 0,
+    adeudo_anterior      MONEY          NOT NULL DEFAULT 0,
+    descuento_actual     MONEY          NOT NULL DEFAULT 0,
+    periodo_normal       MONEY          NOT NULL DEFAULT 0,
+    periodo_solicitado   MONEY          NOT NULL DEFAULT 0,
+    tipo_prestamo        NVARCHAR(20)   NOT NULL DEFAULT 'SEMANAL',
+    importe              MONEY          NOT NULL DEFAULT 0,
+    descuento            MONEY          NOT NULL DEFAULT 0,
+    periodos             INT            NOT NULL DEFAULT 0,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'CAPTURA',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+CREATE SYNONYM nominas_prestamos FOR dbo.Nom_Prestamos
+GO
+
+-- Periodos vacacionales por aniversario (años de antiguedad, dias que da la ley).
+CREATE TABLE Nom_Pagos_Vacaciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    movimiento           INT            NOT NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    fecha_inicial        DATETIME       NULL,
+    fecha_final          DATETIME       NULL,
+    años                 INT            NOT NULL DEFAULT 0,
+    dias                 INT            NOT NULL DEFAULT 0,
+    observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Movimientos de nomina programados: las percepciones y las deducciones en una sola lista
+-- (importe; fechafin = fecha). DameImportePrestamoProg suma aqui los descuentos de un prestamo.
+CREATE VIEW Nom_Movimientos_Nomina AS
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           percepcion AS importe, dias_pago, salario_diario
+      FROM Nom_Percepciones
+    UNION ALL
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           deduccion AS importe, 0 AS dias_pago, 0 AS salario_diario
+      FROM Nom_Deducciones
+GO
+CREATE SYNONYM nominas_movimientos_nomina FOR dbo.Nom_Movimientos_Nomina
 GO
