@@ -7,4 +7,14 @@ dotnet build tests/misaNix.Tests.vbproj -c Release -v q -nologo
 export MONO_IOMAP=all
 runner="$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
 run=(mono "$runner" tests/bin/Release/net48/misaNix.Tests.dll -parallel none -noshadow "$@")
-if [ -z "${DISPLAY:-}" ]; then xvfb-run -a -s "-screen 0 1600x900x24" "${run[@]}"; else "${run[@]}"; fi
+correr() { if [ -z "${DISPLAY:-}" ]; then xvfb-run -a -s "-screen 0 1600x900x24" "${run[@]}"; else "${run[@]}"; fi; }
+# Mono now and then dies in native code (SIGSEGV) before the runner's summary: then the run goes once more.
+log=$(mktemp)
+set +e
+correr 2>&1 | tee "$log"; rc=${PIPESTATUS[0]}
+if ! grep -q "=== TEST EXECUTION SUMMARY ===" "$log"; then
+  echo "the test run ended without its summary (rc $rc); running it again"
+  correr; rc=$?
+fi
+rm -f "$log"
+exit $rc
