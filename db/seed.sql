@@ -85,6 +85,65 @@ GO
 
 
 -- =============================================================================================
+--  Empleados: dos departamentos de nomina, puestos, departamentos de gasto con sus cuentas,
+--  cuatro empleados (1-3 activos y asignados a la empresa 01, 4 dado de baja y sin asignar),
+--  una segunda sucursal, codigos postales y paises
+-- =============================================================================================
+INSERT INTO Gob_Sucursales (Id_Empresa, Id_Sucursal, Sucursal, Tipo, cve_Tipo, Estatus)
+VALUES ('01', '02', 'NORTE', 'Sucursal', 1, 'ACTIVO')
+GO
+
+INSERT INTO Nom_Departamentos (cve_depto, descripcion, limite_empleados, limite_percepciones, frecuencia_pago, id_usuario)
+VALUES ('01', 'VENTAS', 10, 5000, 'SEMANAL', 'admin')
+INSERT INTO Nom_Departamentos (cve_depto, descripcion, limite_empleados, limite_percepciones, frecuencia_pago, id_usuario)
+VALUES ('02', 'ADMINISTRACION', 5, 3000, 'QUINCENAL', 'admin')
+GO
+
+INSERT INTO Nom_Puestos (descripcion, cve_depto, sueldo_diario, fecha_alta, id_usuario) VALUES ('VENDEDOR', '01', 300, GETDATE(), 'admin')
+INSERT INTO Nom_Puestos (descripcion, cve_depto, sueldo_diario, fecha_alta, id_usuario) VALUES ('GERENTE DE VENTAS', '01', 600, GETDATE(), 'admin')
+INSERT INTO Nom_Puestos (descripcion, cve_depto, sueldo_diario, fecha_alta, id_usuario) VALUES ('AUXILIAR CONTABLE', '02', 350, GETDATE(), 'admin')
+GO
+
+INSERT INTO Nom_DeptoGastos (cve_depto, descripcion, id_usuario) VALUES ('G1', 'GASTOS DE VENTA', 'admin')
+INSERT INTO Nom_DeptoGastos (cve_depto, descripcion, id_usuario) VALUES ('G2', 'GASTOS DE ADMINISTRACION', 'admin')
+GO
+INSERT INTO Nom_DeptoGastosCuentas (Cve_Depto, Cve_Concepto, Concepto, Cuenta, Mayor) VALUES ('G1', 'SUE', 'SUELDOS DE VENTAS', '6100-001', '6100')
+INSERT INTO Nom_DeptoGastosCuentas (Cve_Depto, Cve_Concepto, Concepto, Cuenta, Mayor) VALUES ('G1', 'COM', 'COMISIONES', '6100-002', '6100')
+INSERT INTO Nom_DeptoGastosCuentas (Cve_Depto, Cve_Concepto, Concepto, Cuenta, Mayor) VALUES ('G2', 'SUE', 'SUELDOS DE ADMINISTRACION', '6200-001', '6200')
+GO
+
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+                           FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
+VALUES (1, '01', '1', 'ANA LOPEZ PEREZ', 'ANA', 'LOPEZ', 'PEREZ', 'F', '01', 'G1', 1, 'FIJO',
+        '20200115', '19900310', 320, 300, 300, '01', '12345678901', 'LOPA900310MDFPRN01', 'LOPA900310AB1', 'MEX', 'admin')
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+                           FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
+VALUES (2, '01', '2', 'LUIS GARCIA RUIZ', 'LUIS', 'GARCIA', 'RUIZ', 'M', '01', 'G1', 2, 'EVENTUAL',
+        '20210601', '19850722', 650, 600, 600, '01', '23456789012', 'GARL850722HDFRZS02', 'GARL850722CD2', 'MEX', 'admin')
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+                           FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
+VALUES (3, '01', '3', 'MARIA TORRES DIAZ', 'MARIA', 'TORRES', 'DIAZ', 'F', '02', 'G2', 3, 'FIJO',
+        '20190902', '19921105', 370, 350, 350, '02', '34567890123', 'TODM921105MDFRZR03', 'TODM921105EF3', 'MEX', 'admin')
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+                           FechaIngreso, FechaBaja, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, Estatus, NSS, Curp, Rfc, c_Pais, id_usuario)
+VALUES (4, '01', '4', 'JORGE RAMOS SOTO', 'JORGE', 'RAMOS', 'SOTO', 'M', '02', 'G2', 3, 'EVENTUAL',
+        '20180110', '20230131', '19800101', 300, 300, 300, '01', 'INACTIVO', '45678901234', 'RASJ800101HDFMTR04', 'RASJ800101GH4', 'MEX', 'admin')
+GO
+INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia, Id_Usuario) VALUES ('01', 1, 1, 1, 'admin')
+INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia, Id_Usuario) VALUES ('01', 2, 1, 1, 'admin')
+INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia, Id_Usuario) VALUES ('01', 3, 1, 0, 'admin')
+GO
+
+INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALUES ('MEX', '06700', 'ROMA NORTE', 'CUAUHTEMOC', 'CIUDAD DE MEXICO')
+INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALUES ('MEX', '44100', 'GUADALAJARA CENTRO', 'GUADALAJARA', 'JALISCO')
+INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALUES ('MEX', '64000', 'MONTERREY CENTRO', 'MONTERREY', 'NUEVO LEON')
+GO
+INSERT INTO Gral_Catalogos (Catalogo, Clave, Descripcion, Orden) VALUES ('PAIS', 'MEX', N'MÉXICO', 1)
+INSERT INTO Gral_Catalogos (Catalogo, Clave, Descripcion, Orden) VALUES ('PAIS', 'USA', 'ESTADOS UNIDOS', 2)
+GO
+
+
+-- =============================================================================================
 -- Menu: one row per top-level screen (Grupo GENERAL/OPERACIONES/COMISIONES/REPORTES)
 --
 -- Por pantalla: una fila en Formas (Forma = clase del formulario, Descripcion = texto del
@@ -101,6 +160,11 @@ SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
 
 -- ---------------------------------------------------------------------------------- GENERAL
 
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Abc_Departamentos', N'Departamentos de nómina', 'GENERAL', 'WIN', 1)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Abc_Departamentos'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Abc_Empleados', N'Empleados', 'GENERAL', 'WIN', 2)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Abc_Empleados'
 
 INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Abc_Puestos', N'Puestos de nómina', 'GENERAL', 'WIN', 3)
 INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Abc_Puestos'

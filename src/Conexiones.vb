@@ -346,4 +346,195 @@ Module Conexiones
         End Try
     End Function
 
+    '=============================================================================================
+    '//  Combos de catalogos: sucursales, departamentos de nomina y de gasto, catalogos generales ==
+    '=============================================================================================
+    '// Llena un combo desde un Select de dos columnas (clave, descripcion): la clave es el
+    '// SelectedValue y la descripcion el texto; Todos agrega al principio la clave "TODOS"
+    Private Sub LlenaComboClaveDescripcion(Combo As ComboBox, Sql As String, Todos As Boolean, ParamArray Parametros() As SqlParameter)
+        Dim dt As New DataTable
+        Using Cmd As New SqlCommand(Sql, Glb_cnnServer())
+            Cmd.Parameters.AddRange(Parametros)
+            Using da As New SqlDataAdapter(Cmd)
+                da.Fill(dt)
+            End Using
+        End Using
+        If Todos Then
+            Dim Fila As DataRow = dt.NewRow()
+            Fila(0) = "TODOS" : Fila(1) = "TODOS"
+            dt.Rows.InsertAt(Fila, 0)
+        End If
+        Combo.DataSource = dt
+        Combo.DisplayMember = dt.Columns(1).ColumnName
+        Combo.ValueMember = dt.Columns(0).ColumnName
+    End Sub
+
+    '// Sucursales activas de la empresa, por clave (Id_Sucursal). Segundo argumento: True/False
+    '// (agregar "TODOS", empresa actual) o la clave de la empresa (con "TODOS"). Tercero: el arreglo
+    '// {grupo, bandera, "'Tipo1','Tipo2'"} de Glb_TipoSucursales_RH (solo esos tipos) o nada
+    Public Sub pubRellenarCboSucursales(Combo As ComboBox, Todos As Object, Optional Tipos As Object = Nothing)
+        Try
+            Dim Empresa As String = If(TypeOf Todos Is String, CStr(Todos), NetVariables.Glb_Id_Empresa)
+            Dim Sql As String = "Select Id_Sucursal From Gob_Sucursales Where Id_Empresa = @Id_Empresa And Estatus = 'ACTIVO'"
+            Dim Lista() As Object = TryCast(Tipos, Object())
+            If Lista IsNot Nothing AndAlso Lista.Length >= 3 AndAlso Trim(Lista(2) & "") <> "" Then
+                Sql &= " And Tipo In (" & Lista(2) & ")"
+            End If
+            Combo.DataSource = Nothing
+            Combo.Items.Clear()
+            If TypeOf Todos Is String OrElse CBool(Todos) Then Combo.Items.Add("TODOS")
+            Using Cmd As New SqlCommand(Sql & " Order By Id_Sucursal", Glb_cnnServer())
+                Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Empresa))
+                Using Rs As SqlDataReader = Cmd.ExecuteReader()
+                    While Rs.Read()
+                        Combo.Items.Add(Trim(Rs(0) & ""))
+                    End While
+                End Using
+            End Using
+            If Combo.Items.Count > 0 Then Combo.SelectedIndex = 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubRellenarCboSucursales )")
+        End Try
+    End Sub
+
+    '// Departamentos de nomina activos (valor cve_depto, texto descripcion)
+    Public Sub CargaDeptosNomina(Combo As ComboBox, Todos As Boolean, Optional Periodicidad As String = "TODOS")
+        Try
+            Dim Sql As String = "Select cve_depto, descripcion From Nom_Departamentos Where estatus = 'ACTIVO'"
+            If Trim(Periodicidad) <> "" And Trim(Periodicidad) <> "TODOS" And Trim(Periodicidad) <> "TODAS" Then Sql &= " And frecuencia_pago = @frecuencia_pago"
+            LlenaComboClaveDescripcion(Combo, Sql & " Order By cve_depto", Todos, New SqlParameter("@frecuencia_pago", Trim(Periodicidad)))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( CargaDeptosNomina )")
+        End Try
+    End Sub
+
+    '// Departamentos de gasto activos (valor cve_depto, texto descripcion)
+    Public Sub CargaDeptosGastos(Combo As ComboBox, Todos As Boolean)
+        Try
+            LlenaComboClaveDescripcion(Combo, "Select cve_depto, descripcion From Nom_DeptoGastos Where estatus = 'ACTIVO' Order By cve_depto", Todos)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( CargaDeptosGastos )")
+        End Try
+    End Sub
+
+    '// Un catalogo general (Gral_Catalogos: PAIS, ...) por su clave: los combos guardan y buscan la clave
+    Public Sub pubRellenarCboCatalogos(Combo As ComboBox, Catalogo As String, Optional Todos As Boolean = False)
+        Try
+            LlenaComboClaveDescripcion(Combo, "Select Clave, Clave As Texto From Gral_Catalogos Where Catalogo = @Catalogo And Estatus = 'ACTIVO' Order By Orden, Descripcion",
+                                       Todos, New SqlParameter("@Catalogo", Trim(Catalogo)))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubRellenarCboCatalogos )")
+        End Try
+    End Sub
+
+    '=============================================================================================
+    '//  Procedimientos de empleados                                                           ====
+    '=============================================================================================
+    '// Un comando de procedimiento sobre la conexion compartida
+    Private Function ComandoSP(Nombre As String) As SqlCommand
+        Dim Cmd As New SqlCommand(Nombre, Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Return Cmd
+    End Function
+
+    '// Corre un procedimiento con @iError y @msg de salida: regresa {iError, msg}
+    Private Function EjecutaSPConError(Cmd As SqlCommand) As String()
+        Cmd.Parameters.Add("@iError", SqlDbType.Int).Direction = ParameterDirection.Output
+        Cmd.Parameters.Add("@msg", SqlDbType.NVarChar, 250).Direction = ParameterDirection.Output
+        Try
+            Cmd.ExecuteNonQuery()
+            Return {CStr(Cmd.Parameters("@iError").Value), CStr(Cmd.Parameters("@msg").Value & "")}
+        Catch ex As Exception
+            Return {"1", ex.Message}
+        Finally
+            Cmd.Dispose()
+        End Try
+    End Function
+
+    '// Lista de empleados de la empresa actual con sus filtros; los departamentos van en una tabla
+    '// (columna valor) y Puesto 0 es "todos"
+    Public Function NOM_SP_Empleados(Id_Sucursal As String, Nombre As String, Tipo As String, Estatus As String, dtDeptos As DataTable,
+                                     NivelAdmin As String, Puesto As Integer, Cbono As Integer) As SqlDataReader
+        Dim Cmd = ComandoSP("NOM_SP_Empleados")
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Id_Sucursal", Trim(Id_Sucursal))
+        Cmd.Parameters.AddWithValue("@Nombre", Trim(Nombre))
+        Cmd.Parameters.AddWithValue("@Tipo", Trim(Tipo))
+        Cmd.Parameters.AddWithValue("@Estatus", Trim(Estatus))
+        Dim Deptos = Cmd.Parameters.Add("@Deptos", SqlDbType.Structured)
+        Deptos.Value = dtDeptos
+        Deptos.TypeName = "dbo.TT_Valores"
+        Cmd.Parameters.AddWithValue("@NivelAdmin", Trim(NivelAdmin))
+        Cmd.Parameters.AddWithValue("@Id_Puesto", Puesto)
+        Cmd.Parameters.AddWithValue("@Cbono", Cbono)
+        Return Cmd.ExecuteReader()
+    End Function
+
+    '// Asigna (1) o desasigna (2) el empleado a la empresa actual: {iError, msg}
+    Public Function NOM_SP_Asigna_Emp_Emp(Entradas() As String) As String()
+        Dim Cmd = ComandoSP("NOM_SP_Asigna_Emp_Emp")
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Id_Empleado", CInt(Entradas(0)))
+        Cmd.Parameters.AddWithValue("@iOpcion", CInt(Entradas(1)))
+        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(NetVariables.Glb_Usuario))
+        Return EjecutaSPConError(Cmd)
+    End Function
+
+    '// Asistencia obligatoria (1) u opcional (0) para el empleado en la empresa actual: {iError, msg}
+    Public Function NOM_SP_Especifica_Asistencia_Emp(Entradas() As String) As String()
+        Dim Cmd = ComandoSP("NOM_SP_Especifica_Asistencia_Emp")
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Id_Empleado", CInt(Entradas(0)))
+        Cmd.Parameters.AddWithValue("@ChecaAsistencia", CInt(Entradas(1)))
+        Cmd.Parameters.AddWithValue("@Id_Usuario", Trim(NetVariables.Glb_Usuario))
+        Return EjecutaSPConError(Cmd)
+    End Function
+
+    '// Llena las colonias del codigo postal y regresa {estado, ciudad}
+    Public Function GRAL_SP_Cbo_CPostal_Info(CboColonia As ComboBox, Pais As String, CPostal As String) As String()
+        Dim Respuesta() As String = {"", ""}
+        Try
+            Dim Cmd = ComandoSP("GRAL_SP_Cbo_CPostal_Info")
+            Cmd.Parameters.AddWithValue("@c_Pais", Trim(Pais))
+            Cmd.Parameters.AddWithValue("@cPostal", Trim(CPostal))
+            CboColonia.Items.Clear()
+            Using Rs As SqlDataReader = Cmd.ExecuteReader()
+                While Rs.Read()
+                    CboColonia.Items.Add(Trim(Rs("Colonia") & ""))
+                    Respuesta = {Trim(Rs("Estado") & ""), Trim(Rs("Ciudad") & "")}
+                End While
+            End Using
+            If CboColonia.Items.Count > 0 Then CboColonia.SelectedIndex = 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( GRAL_SP_Cbo_CPostal_Info )")
+        End Try
+        Return Respuesta
+    End Function
+
+    '// Cuentas de gasto del departamento de gasto del empleado, con la marca de las que tiene
+    Public Function Nom_SP_CargaCuentasGtosEmpleado(Id_Empleado As Long) As SqlDataReader
+        Dim Cmd = ComandoSP("Nom_SP_CargaCuentasGtosEmpleado")
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Return Cmd.ExecuteReader()
+    End Function
+
+    '// Relaciona (Activo) o quita una cuenta de gasto al empleado; False si el procedimiento fallo
+    Public Function NOM_SP_RegistraCuentaEmpleado(Usuario As String, Id_Empleado As Long, Nombre As String, Cve_Depto As String, Concepto As String,
+                                                  Cuenta As String, Activo As Boolean, Cve_Concepto As String, Mayor As String, CtaPadre As String) As Boolean
+        Dim Cmd = ComandoSP("NOM_SP_RegistraCuentaEmpleado")
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(Usuario))
+        Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+        Cmd.Parameters.AddWithValue("@Nombre", Trim(Nombre))
+        Cmd.Parameters.AddWithValue("@Cve_Depto", Trim(Cve_Depto))
+        Cmd.Parameters.AddWithValue("@Concepto", Trim(Concepto))
+        Cmd.Parameters.AddWithValue("@Cuenta", Trim(Cuenta))
+        Cmd.Parameters.AddWithValue("@Activo", Activo)
+        Cmd.Parameters.AddWithValue("@Cve_Concepto", Trim(Cve_Concepto))
+        Cmd.Parameters.AddWithValue("@Mayor", Trim(Mayor))
+        Cmd.Parameters.AddWithValue("@CtaPadre", Trim(CtaPadre))
+        Dim r = EjecutaSPConError(Cmd)
+        If Val(r(0)) <> 0 Then MsgBox(r(1), MsgBoxStyle.Critical, "Error ( NOM_SP_RegistraCuentaEmpleado )")
+        Return Val(r(0)) = 0
+    End Function
+
 End Module

@@ -392,7 +392,7 @@ L0:     : TraerDatos_Nom_Departamentos = False
         Sql = Sql & " Nom_Departamentos "
         Sql = Sql & " ("
         Sql = Sql & " cve_depto,        "
-        Sql = Sql & " nombre,               "
+        Sql = Sql & " descripcion,          "
         Sql = Sql & " observaciones,        "
         Sql = Sql & " limite_empleados,     "
         Sql = Sql & " anticipos,            "
@@ -672,7 +672,7 @@ L0:     : DepartamentoSePuedeEliminar = False
 
                 If Inserta_Nom_Departamentos() = 1 Then
                     'AGREGAR EL REGISTRO AL GRID
-                    Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "")
+                    Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "")
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColClave").Value = Trim(NumDepartamento.Text)
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColNombre").Value = Trim(TxtNombre.Text)
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColLimiteEmpleados").Value = Trim(TxtLimiteEmpleados.Text)

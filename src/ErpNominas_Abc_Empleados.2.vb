@@ -38,7 +38,7 @@ hayerror:
         MsgBox(Err.Description, vbCritical, "Error al dar formato al grid")
     End Sub
 
-    Private Sub Erp_Nominas_Abc_Empleados_Load(sender As Object, e As EventArgs)
+    Private Sub Erp_Nominas_Abc_Empleados_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The comparison trims and upper-cases the profile, so spacing and letter case do not
         ' matter.
         If UCase(Trim(NetVariables.Glb_TipoPerfil)) = "INCLUYENTE" Then
@@ -86,7 +86,7 @@ hayerror:
         MsgBox(Err.Description, vbCritical, "Error al cargar los valores iniciales")
     End Sub
 
-    Private Sub ErpNominas_Abc_Empleados_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub ErpNominas_Abc_Empleados_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Any resize error is ignored, so resizing never shows a message box.
         On Error Resume Next
 

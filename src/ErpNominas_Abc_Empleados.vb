@@ -55,8 +55,8 @@ Partial Public Class ErpNominas_Abc_Empleados
     ''' must handle Nothing.
     ''' </summary>
     Private EstatusEmp As String
-    Private DtrptListaAsistencias As Erp_Data_Set_Nominas.rptListaAsistenciaDataTable
-    Private DtrptEmpleados As Erp_Data_Set_Nominas.rptEmpleadosDataTable
+    Private DtrptListaAsistencias As New Erp_Data_Set_Nominas.rptListaAsistenciaDataTable
+    Private DtrptEmpleados As New Erp_Data_Set_Nominas.rptEmpleadosDataTable
     Private RowTemp As DataRow
     Private sEmpresa As String
 

@@ -104,7 +104,7 @@ HayError:
         Grid.Height = SSTab.Height - Panel_consultas.Height - 40
     End Sub
     'Revisado 27 de dic 2022
-    Private Sub CmdModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdModificar.Click
         If Grid.Rows.Count < 1 Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
@@ -125,7 +125,7 @@ HayError:
         End If
     End Sub
     'Revisado 27 de dic 2022
-    Private Sub CmdConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdConsultar.Click
         ' RellenaGrid always appends one blank yellow row, so a count of 1 means no data rows.
         If Grid.Rows.Count <= 1 Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Celda Invalida")
@@ -144,7 +144,7 @@ HayError:
         End If
     End Sub
     'Revisado 27 de dic 2022
-    Private Sub CmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdEliminar.Click
         If (Me.Grid.Rows.Count < 1) Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
@@ -173,14 +173,15 @@ HayError:
         Sql += " fecha, fecha_alta, "
         Sql += " causa_de_la_baja,  "
         Sql += " comentarios,       "
-        Sql += " fum, id_usuario    "
-        Sql += " From Nom_Conceptos  "
-        Sql += " Where cve_con <> 'XXXXXX' "
+        Sql += " fum, id_usuario,   "
+        Sql += " Coalesce((Select ne.nombre From Nom_Empleados ne Where ne.id_empleado = cve_empleado), '') As nombre_empleado "
+        Sql += " From NomEmpleados_incidencias  "
+        Sql += " Where incidencia_id <> 0 "
         If Len(Trim(TxtFiltro.Text)) >= 0 Then
-            Sql += " And (cve_con Like @Filtro "
-            Sql += " Or cve_con Like @Filtro) "
+            Sql += " And (tipo_incidencia Like @Filtro "
+            Sql += " Or cve_empleado Like @Filtro) "
         End If
-        Sql += " Order By cve_con  "
+        Sql += " Order By incidencia_id  "
         EstableceSql = Sql
     End Function
 
@@ -206,11 +207,13 @@ HayError:
             While DtsCondigos.Read()
                 ' Values fill the grid columns in order starting at ColIncidencia; columns past
                 ' the last value stay empty.
-                Grid.Rows.Add(Trim(DtsCondigos("cve_con")),
-                              Trim(DtsCondigos("descripcion")),
-                              Trim(DtsCondigos("tipo")),
-                              Trim(DtsCondigos("orden")),
-                              Trim(DtsCondigos("estatus")),
+                Grid.Rows.Add(Trim(DtsCondigos("incidencia_id")),
+                              Trim(DtsCondigos("tipo_incidencia")),
+                              Trim(DtsCondigos("cve_empleado")),
+                              Trim(DtsCondigos("nombre_empleado")),
+                              Format(DtsCondigos("fecha"), "dd/MM/yyyy"),
+                              Format(DtsCondigos("fecha_alta"), "dd/MM/yyyy"),
+                              Trim(DtsCondigos("comentarios")),
                               Format(DtsCondigos("fum"), "dd/MM/yyyy HH:mm"),
                               Trim(DtsCondigos("id_usuario")))
 
@@ -222,7 +225,7 @@ HayError:
         Me.Text = " ( " & glb_contador & " Incidencias de empleados encontradss)"
         Cursor = Cursors.Default
         ' Marker row at the end; the row-count check in CmdConsultar_Click depends on it.
-        Grid.Rows.Add("", "", "", "", "", "", "")
+        Grid.Rows.Add("", "", "", "", "", "", "", "", "")
         Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Yellow
         Exit Sub
 
@@ -253,9 +256,9 @@ Hay_Error:
         Sql += " comentarios,   "
         Sql += " fum ,          "
         Sql += " id_usuario     "
-        Sql += " From nomincidencias "
+        Sql += " From NomEmpleados_incidencias "
         Sql += " Where incidencia_id = @IncidenciaId  "
-        Sql += " Order By cve_con      "
+        Sql += " Order By incidencia      "
         Dim Cmm As New SqlCommand(Sql, Glb_cnnServer)
         Cmm.Parameters.AddWithValue("@IncidenciaId", Trim(VarIncidenciaId))
         Dim Dts As SqlDataReader
@@ -268,8 +271,9 @@ Hay_Error:
         End If
         ' Only the first row returned is used.
         Dts.Read()
-        cmbTipoIncidencia.Text = Trim(Dts("cve_con"))
-        TxtComentarios.Text = Trim(Dts("descripcion"))
+        cmbTipoIncidencia.Text = Trim(Dts("tipo_incidencia"))
+        TxtComentarios.Text = Trim(Dts("comentarios"))
+        TxtClaveEmpleado.Text = Trim(Dts("cve_empleado"))
         TxtFum.Text = Format(Dts("fum"), "dd/MM/yyyy HH:mm:ss")
         TxtId_Usuario.Text = Trim(Dts("id_usuario"))
         Dts.Close()
@@ -386,7 +390,7 @@ Hayerror:
         MsgBox(Err.Description, vbCritical, "Error ( EliminaIncidencias )")
     End Function
     'Revisado 27 de dic 2022
-    Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
         'Revisado 25 de Agosto 2023
         If AccionIncidencias = 1 AndAlso Len(Trim(cmbTipoIncidencia.Text)) < 1 Then
             MsgBox("El tipo de incidencia de nomina es obligatorio, verifica clave", vbCritical, "Falta elegir el tipo de incidencia")
@@ -435,7 +439,7 @@ Hayerror:
         Me.Text = My.Application.Info.ProductName
     End Sub
     'Revisado 27 de dic 2022
-    Private Sub CmdCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCancela.Click
         ' Modes 1, 2 and 4 show a message before returning; view mode returns silently. Any other
         ' value only resets the title.
         Select Case AccionIncidencias
@@ -452,6 +456,14 @@ Hayerror:
                 Call DesActivaOpciones()
         End Select
         Me.Text = My.Application.Info.ProductName
+    End Sub
+    '// Elegir el empleado de la incidencia en Erp_Sel_Empleado
+    Private Sub CmdBuscaEmpleado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBuscaEmpleado.Click
+        Erp_Sel_Empleado.ShowDialog()
+        If Trim(glb_empleado) <> "" Then
+            TxtClaveEmpleado.Text = Trim(glb_empleado)
+            TxtNombreEmpleado.Text = Trim(glb_nomEmpleadoSelmodal)
+        End If
     End Sub
     'Revisado 26 de Agosto 2023
     Private Sub BtnExportarAExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExportarAExcel.Click

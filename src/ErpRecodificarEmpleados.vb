@@ -242,7 +242,7 @@ L0:
             Stp = Stp & " Update nominas_pagos_vacaciones                            "
             Stp = Stp & " Set    id_empleado   = @NuevaClave     "
             Stp = Stp & " Where  id_empleado = @Clave            "
-            Stp = Stp & " And    id_emprea = @Empresa"
+            Stp = Stp & " And    id_empresa = @Empresa"
             Com = New SqlClient.SqlCommand(Stp, Glb_cnnServer, Trans_Sql)
             Com.Parameters.AddWithValue("@NuevaClave", Trim(TxtNuevaClave.Text))
             Com.Parameters.AddWithValue("@Clave", Trim(TxtClave.Text))

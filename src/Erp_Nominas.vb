@@ -257,7 +257,7 @@ Err_EliminaAntiAsistEmpleado:
 Err_Rellenar_lista_nominas_departamentos:
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al cargar los departamentos de la nomina")
     End Sub
-    Public Sub CargaPuestosNomina(ByVal Combo As ComboBox, ByVal Cve_Depto As String, ByVal Todos As Boolean)
+    Public Sub CargaPuestosNomina(ByVal Combo As ComboBox, Optional ByVal Cve_Depto As String = "", Optional ByVal Todos As Boolean = False)
         On Error GoTo Err_CargaPuestosNomina
         Dim Sql As String
         Dim cmd As SqlCommand

@@ -174,7 +174,7 @@ L0:
         Call RellenaGrid()
     End Sub
 
-    Private Sub Grid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub Grid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentClick
 
         If Grid.Rows.Count >= 1 Then
             NetVariables.Glb_Id_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Colid_Empresa").Value.ToString)
@@ -199,15 +199,15 @@ L0:
         Me.Close()
     End Sub
 
-    Private Sub Grid_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub Grid_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
         CmdAceptar_Click(sender, e)
     End Sub
 
-    Private Sub Grid_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub Grid_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellEnter
         Grid_CellContentClick(sender, e)
     End Sub
 
-    Private Sub Grid_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub Grid_KeyDown(sender As Object, e As KeyEventArgs) Handles Grid.KeyDown
 
         If e.KeyCode = 13 And Grid.Focused = True Then
             CmdAceptar_Click(sender, e)

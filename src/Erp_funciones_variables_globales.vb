@@ -358,7 +358,7 @@ ErrorFunctionCll:
     '===================
     '// Existe Valor Tabla
     '===================
-    Public Function ExisteValorTabla(Tabla As String, SqlWhere As String, TransaSql As SqlTransaction) As Integer
+    Public Function ExisteValorTabla(Tabla As String, SqlWhere As String, Optional TransaSql As SqlTransaction = Nothing) As Integer
 
         On Error GoTo ErrorFunctionCll
 
@@ -940,7 +940,7 @@ ErrorFunctionCll:
                               VarEvento As String, VarTipo As String,
                               VarSistema As String, VarEquipo As String,
                               VarModulo As String, VarGlb_usuario_hosting As String,
-                              TransaSql As SqlTransaction)
+                              Optional TransaSql As SqlTransaction = Nothing)
 
         On Error GoTo ErrorSystem
 

@@ -38,7 +38,7 @@ Public Class LoginTests
                  usuario, estatus, diasContraseña)
     End Sub
 
-    Private Shared Function Entrar(usuario As String, contraseña As String, c As Contestador) As frmLogin
+    Friend Shared Function Entrar(usuario As String, contraseña As String, c As Contestador) As frmLogin
         Dim login = Formas.frmLogin
         login.Show()
         login.txtUsuario.Text = usuario

@@ -457,6 +457,8 @@ Public Class SqlSession
     Private Function RunModule(name As String, defs As IList(Of ProcedureParameter), stmts As IList(Of TSqlStatement), args As List(Of ProcArg), positionalAfterNamed As Boolean) As (Object, Dictionary(Of String, (TType, Object)))
         Dim fr As New Frame With {.InProc = True, .ProcName = name}
         Frames.Push(fr)
+        ' SET NOCOUNT inside a procedure lasts until the procedure returns, as in SQL Server
+        Dim noCountBefore = NoCount
         Try
             For i = 0 To defs.Count - 1
                 Dim d = defs(i)
@@ -496,6 +498,7 @@ Public Class SqlSession
             If ex.Proc = "" Then ex.Proc = name
             Throw
         Finally
+            NoCount = noCountBefore
             DropFrame()
         End Try
     End Function
@@ -778,6 +781,12 @@ Public Class SqlSession
             Case TypeOf st Is FunctionStatementBody
                 Dim s = CType(st, FunctionStatementBody)
                 Catalog.SaveModule(Me, SqlRenderer.TableName(s.Name), "FN", TextOf(st))
+            Case TypeOf st Is CreateSynonymStatement
+                ' late-bound as in SQL Server: the target is looked up when the name is used
+                Dim s = CType(st, CreateSynonymStatement)
+                Dim name = SqlRenderer.TableName(s.Name)
+                If Catalog.GetModule(name) IsNot Nothing OrElse FindTable(name) IsNot Nothing Then Throw New TsqlError(2714, "There is already an object named '" & name & "' in the database.")
+                Catalog.SaveModule(Me, name, "SN", SqlRenderer.TableName(s.ForName))
             Case TypeOf st Is CreateIndexStatement
                 Dim s = CType(st, CreateIndexStatement)
                 Dim t = SqlRenderer.TableName(s.OnName)

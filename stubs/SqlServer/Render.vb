@@ -165,7 +165,10 @@ Public Class SqlRenderer
     Public Shared Function TableName(n As SchemaObjectName) As String
         Dim b = n.BaseIdentifier.Value
         If b.StartsWith("#") Then Return b
-        Return Catalog.ObjectName(n.SchemaIdentifier?.Value, b)
+        Dim name = Catalog.ObjectName(n.SchemaIdentifier?.Value, b)
+        ' a synonym stands for its target wherever the name is used
+        Dim m = Catalog.GetModule(name)
+        Return If(m IsNot Nothing AndAlso m.Kind = "SN", m.Text, name)
     End Function
 
     Public Shared Function TableSql(n As SchemaObjectName) As String
@@ -260,7 +263,7 @@ Public Class SqlRenderer
                 Sb.Append(If(cte, Q(name), TableSql(t.SchemaObject)))
                 If t.Alias IsNot Nothing Then
                     Sb.Append(" AS " & Q(t.Alias.Value))
-                ElseIf name.Contains("."c) Then
+                ElseIf name.Contains("."c) OrElse Not cte AndAlso Not name.Equals(t.SchemaObject.BaseIdentifier.Value, StringComparison.OrdinalIgnoreCase) Then
                     Sb.Append(" AS " & Q(t.SchemaObject.BaseIdentifier.Value))
                 End If
                 Sb.Append(" ")
