@@ -138,6 +138,12 @@ INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALU
 INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALUES ('MEX', '44100', 'GUADALAJARA CENTRO', 'GUADALAJARA', 'JALISCO')
 INSERT INTO Gral_CodigosPostales (c_Pais, cPostal, Colonia, Ciudad, Estado) VALUES ('MEX', '64000', 'MONTERREY CENTRO', 'MONTERREY', 'NUEVO LEON')
 GO
+-- Fotos de empleados: la cuenta de desarrollo de Azurite (la llave publica que documenta Azurite);
+-- App.config (AzureBlobEndpoint) apunta a Azurite en 127.0.0.1:10000
+INSERT INTO azure.Conexiones (NameAccount, StorageAccount, AccessKey)
+VALUES ('archivosjoker', 'devstoreaccount1', 'Eby8vdM02xNOcqFlqUwJPLlmEtlCDXJ1OUzFT50uSRZ6IFsuFq2UVErCz4I6tq/K1SZFPTOtr/KBHBeksoGMGw==')
+GO
+
 INSERT INTO Gral_Catalogos (Catalogo, Clave, Descripcion, Orden) VALUES ('PAIS', 'MEX', N'MÉXICO', 1)
 INSERT INTO Gral_Catalogos (Catalogo, Clave, Descripcion, Orden) VALUES ('PAIS', 'USA', 'ESTADOS UNIDOS', 2)
 GO

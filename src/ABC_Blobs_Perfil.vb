@@ -77,6 +77,8 @@ Public Class ABC_Blobs_Perfil
         Dim blobUriList = New List(Of Uri)()
         Dim blobServiceClient = _blobServiceClient
         Dim containerClient = blobServiceClient.GetBlobContainerClient("profile")
+        ' A new storage account has no "profile" container until the first photo is uploaded.
+        Await containerClient.CreateIfNotExistsAsync()
 
         Using memoryStream As New MemoryStream(imageBytes)
             ' With carpeta "profile" and tipo "IMAGE", a name like IMAGE_12_x is what the download

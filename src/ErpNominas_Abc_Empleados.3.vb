@@ -308,7 +308,7 @@ L0:
             CboDepartamento.SelectedValue = Trim(Sdr.Item("cve_Depto"))
             CmbDeptoGasto.SelectedValue = Trim(Sdr.Item("cve_DeptoGasto"))
             CboTipo.Text = Trim(Sdr.Item("tipo"))
-            CboPuesto.SelectedValue = Trim(Sdr.Item("id_puesto"))
+            CboPuesto.SelectedValue = Sdr.Item("id_puesto")
             ' NumericUpDown.Value throws if the amount is outside the control's Minimum and
             ' Maximum. That error also goes to L5.
             NumSalDiarioInt.Value = Sdr.Item("SalarioDiarioInt")

@@ -16,6 +16,8 @@ Public Class EmpleadosTests
 
     ''' <summary>Entra como admin y abre la pantalla desde su boton del menu.</summary>
     Friend Shared Function Abrir(Of T As Form)(grupo As String, c As Contestador) As T
+        ' como el programa al arrancar (My.MyApplication.OnCreateMainForm)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
         LoginTests.Entrar("admin", "admin", c)
         Dim mdi = misaNix.My.MyProject.Forms.MdiPrincipal
         Contestador.Control(Of Button)(mdi, "btn" & grupo).PerformClick()
@@ -167,7 +169,254 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    ' ------------------------------------------------------------------ empleados (T3)
+
+    ''' <summary>Un empleado de prueba del departamento 01, asignado o no a la empresa 01.</summary>
+    Private Shared Function NuevoEmpleado(nombre As String, Optional asignado As Boolean = True, Optional checa As Integer = 1) As String
+        Dim id = CInt(Dato("SELECT MAX(Id_Empleado) + 1 FROM Nom_Empleados"))
+        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo, FechaIngreso, Id_Sucursal, NSS, Curp, Rfc, c_Pais) " &
+                            "VALUES (@p0, '01', @p1, @p1, 'PRUEBA', 'PRUEBA', 'M', '01', 'G1', 1, 'FIJO', '20220301', '01', 'NSS' + CAST(@p0 AS NVARCHAR(5)), 'CURP00000000000000', 'RFC', 'MEX')", id, nombre)
+        If asignado Then LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia) VALUES ('01', @p0, 1, @p1)", id, checa)
+        Return id.ToString()
+    End Function
+
+    ''' <summary>La pantalla de empleados con la lista de todos (asignados o no, cualquier estatus).</summary>
+    Private Shared Function Empleados(c As Contestador) As ErpNominas_Abc_Empleados
+        Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
+        Contestador.Control(Of CheckBox)(f, "chkTodos").Checked = True
+        Contestador.Control(Of ComboBox)(f, "CboEstatusConsulta").SelectedIndex = 0
+        Boton(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    ''' <summary>Un clic en el contenido de una celda del grid (CellContentClick).</summary>
+    Private Shared Sub ClicCelda(g As DataGridView, columna As String, fila As Integer)
+        g.CurrentCell = g.Rows(fila).Cells(columna)
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(g, {New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, fila)})
+    End Sub
+
+    Private Shared Sub ClicEmpleado(f As ErpNominas_Abc_Empleados, columna As String, id As String)
+        Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+        Elegir(g, "ColEmpleado", id)
+        ClicCelda(g, columna, g.CurrentCell.RowIndex)
+    End Sub
+
+    <Fact>
+    Public Sub EmpleadosSeListanPorEmpresaYConFiltros()
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Boton(f, "CmdRefrescar").PerformClick()
+            Assert.Contains("1", Celdas(g, "ColEmpleado"))
+            Assert.DoesNotContain("4", Celdas(g, "ColEmpleado"))
+            Contestador.Control(Of TextBox)(f, "TxtNombreConsulta").Text = "LOPEZ"
+            Boton(f, "CmdRefrescar").PerformClick()
+            Assert.Equal({"1"}, Celdas(g, "ColEmpleado"))
+            Assert.Equal({"ANA LOPEZ PEREZ|VENTAS|VENDEDOR|GASTOS DE VENTA"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ColNombre").Value & "|" & r.Cells("ColNombreDepartamento").Value & "|" & r.Cells("ColPuesto").Value & "|" & r.Cells("ColDepartamento").Value))
+            Contestador.Control(Of TextBox)(f, "TxtNombreConsulta").Text = "RAMOS"
+            Contestador.Control(Of CheckBox)(f, "chkTodos").Checked = True
+            Contestador.Control(Of ComboBox)(f, "CboEstatusConsulta").SelectedIndex = 0
+            Boton(f, "CmdRefrescar").PerformClick()
+            Assert.Equal({"4"}, Celdas(g, "ColEmpleado"))
+            Assert.Equal(Color.LightPink, g.Rows(0).DefaultCellStyle.BackColor)
+            Assert.Equal("(1) EMPLEADOS", f.Text)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>Llena la captura de un empleado nuevo.</summary>
+    Private Shared Sub Capturar(f As ErpNominas_Abc_Empleados, nombre As String, nss As String)
+        Boton(f, "CmdAgregar").PerformClick()
+        Contestador.Control(Of TextBox)(f, "txtNombre").Text = nombre
+        Contestador.Control(Of TextBox)(f, "txtAPP").Text = "SALAS"
+        Contestador.Control(Of TextBox)(f, "txtAPM").Text = "VEGA"
+        Contestador.Control(Of ComboBox)(f, "CboDepartamento").SelectedValue = "02"
+        Contestador.Control(Of ComboBox)(f, "CmbDeptoGasto").SelectedValue = "G2"
+        Contestador.Control(Of ComboBox)(f, "CboPuesto").SelectedValue = 3
+        Contestador.Control(Of ComboBox)(f, "CmbSucursal").Text = "02"
+        Contestador.Control(Of TextBox)(f, "TxtRFC").Text = "SAVP900101AA1"
+        Contestador.Control(Of TextBox)(f, "TxtCurp").Text = "SAVP900101HDFLGD09"
+        Contestador.Control(Of TextBox)(f, "TxtIMSS").Text = nss
+        Contestador.Control(Of NumericUpDown)(f, "NumSalDiarioReal").Value = 410
+    End Sub
+
+    <Fact>
+    Public Sub UnEmpleadoNuevoSeRegistraAsignadoALaEmpresaYUnNssRepetidoSeRechaza()
+        Using c = New Contestador().MsgBox("Deseas registrar", DialogResult.Yes).MsgBox("Alta de Empleado", DialogResult.OK).MsgBox("NSS", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
+            Capturar(f, "PEDRO", "77700011122")
+            Boton(f, "CmdAceptar").PerformClick()
+            Dim id = CInt(Dato("SELECT Id_Empleado FROM Nom_Empleados WHERE NSS = '77700011122'"))
+            Assert.Equal("PEDRO SALAS VEGA|02|G2|3|02|EVENTUAL|410|ACTIVO|admin", Dato("SELECT Nombre + '|' + Cve_Depto + '|' + Cve_DeptoGasto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) + '|' + Id_Sucursal + '|' + Tipo + '|' + CAST(CAST(SueldoReal AS INT) AS NVARCHAR(10)) + '|' + Estatus + '|' + id_usuario FROM Nom_Empleados WHERE Id_Empleado = @p0", id))
+            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = @p0 AND Id_Empresa = '01' AND Estatus = 1", id))
+            Assert.Contains(id.ToString(), Celdas(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado"))
+            Capturar(f, "OTRO", "77700011122")
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Equal(3, c.Mensajes.Count)
+            Assert.Contains("NSS de Empleado Ingresado ya se Encuentra Registrado", c.Mensajes(2))
+            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Empleados WHERE NSS = '77700011122'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnEmpleadoSeModificaDesdeLaLista()
+        Dim e501 = NuevoEmpleado("ROSA")
+        Using c = New Contestador().MsgBox("Modificar El Empleado", DialogResult.Yes).MsgBox("Modificar Empleado", DialogResult.OK)
+            Dim f = Empleados(c)
+            Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado", e501)
+            Boton(f, "CmdModificar").PerformClick()
+            Assert.Equal("ROSA", Contestador.Control(Of TextBox)(f, "txtNombre").Text)
+            Assert.Equal("VENDEDOR", Contestador.Control(Of ComboBox)(f, "CboPuesto").Text)
+            Contestador.Control(Of TextBox)(f, "TxtTelCelular").Text = "5512345678"
+            Contestador.Control(Of TextBox)(f, "txtAPM").Text = "LUNA"
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal("ROSA PRUEBA LUNA|5512345678|01|1", Dato("SELECT Nombre + '|' + tel_celular + '|' + Cve_Depto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e501))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnEmpleadoSeConsultaConLosControlesBloqueados()
+        Using c As New Contestador()
+            Dim f = Empleados(c)
+            Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado", "2")
+            Boton(f, "CmdConsultar").PerformClick()
+            Assert.Equal("CONSULTAR EMPLEADO : 2", f.Text)
+            Assert.Equal({"LUIS", "GARCIA", "23456789012", "GERENTE DE VENTAS", "EVENTUAL"},
+                         {Contestador.Control(Of TextBox)(f, "txtNombre").Text, Contestador.Control(Of TextBox)(f, "txtAPP").Text,
+                          Contestador.Control(Of TextBox)(f, "TxtIMSS").Text, Contestador.Control(Of ComboBox)(f, "CboPuesto").Text, Contestador.Control(Of ComboBox)(f, "CboTipo").Text})
+            Assert.False(Contestador.Control(Of TextBox)(f, "txtNombre").Enabled)
+            Boton(f, "CmdCancela").PerformClick()
+            Assert.Same(Contestador.Control(Of TabPage)(f, "TabConsulta"), Contestador.Control(Of TabControl)(f, "SSTab").SelectedTab)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaBajaAdministrativaYLaOperativaQuedanEnElEmpleadoYSusEventos()
+        Dim e502 = NuevoEmpleado("BETO")
+        Dim e503 = NuevoEmpleado("CARLA")
+        Using c = New Contestador().MsgBox("administrativamente", DialogResult.Yes).MsgBox("operativamente", DialogResult.Yes).MsgBox("Baja de Empleado", DialogResult.OK)
+            Dim f = Empleados(c)
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Elegir(g, "ColEmpleado", e502)
+            Boton(f, "CmdEliminar").PerformClick()
+            Elegir(g, "ColEmpleado", e503)
+            Contestador.Control(Of Button)(f, "Button1").PerformClick()
+            Assert.Equal(4, c.Mensajes.Count)
+            Assert.Equal("INACTIVO|ACTIVO|1", Dato("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e502 & " AND V.Evento = 'Baja Empleado Administrativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e502))
+            Assert.Equal("ACTIVO|INACTIVO|1", Dato("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e503 & " AND V.Evento = 'Baja Empleado Operativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e503))
+            Elegir(g, "ColEmpleado", e503)
+            Assert.Equal(Color.DarkOrange, g.CurrentRow.DefaultCellStyle.BackColor)
+            Assert.NotEqual("", g.CurrentRow.Cells("FumOperativo").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnEmpleadoSeAsignaALaEmpresaDesdeLaLista()
+        Dim e504 = NuevoEmpleado("DORA", asignado:=False)
+        Using c = New Contestador().MsgBox("Asignar el Empleado", DialogResult.OK)
+            Dim f = Empleados(c)
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Elegir(g, "ColEmpleado", e504)
+            Assert.Equal(Color.LightGray, g.CurrentRow.DefaultCellStyle.BackColor)
+            ClicEmpleado(f, "ColAsignado", e504)
+            Assert.Single(c.Mensajes)
+            Assert.Equal(1, Dato("SELECT Estatus FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e504 & " AND Id_Empresa = '01'"))
+            Elegir(g, "ColEmpleado", e504)
+            Assert.Equal(Color.White, g.CurrentRow.DefaultCellStyle.BackColor)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaAsistenciaDeUnEmpleadoSeVuelveObligatoria()
+        Dim e505 = NuevoEmpleado("ELSA", checa:=0)
+        Using c = New Contestador().MsgBox("asistencia será obligatoria", DialogResult.OK)
+            ClicEmpleado(Empleados(c), "ColAsistencia", e505)
+            Assert.Single(c.Mensajes)
+            Assert.Equal(True, Dato("SELECT ChecaAsistencia FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e505))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaCuentaDeGastoSeRelacionaAlEmpleado()
+        Dim e506 = NuevoEmpleado("FIDEL")
+        Dim cuentas As List(Of String) = Nothing
+        Using c = New Contestador().Al("ErpNominas_Carga_Cuentas", Sub(d)
+                                                                     Dim gv = Contestador.Control(Of DataGridView)(d, "gvCuentasEmpleado")
+                                                                     cuentas = Celdas(gv, "ClmIdEmpleado")
+                                                                     ClicCelda(gv, "ClmAsignada", 1)
+                                                                     d.Close()
+                                                                 End Sub)
+            Dim f = Empleados(c)
+            ClicEmpleado(f, "totalConceptos", e506)
+            Assert.Equal({"6100-001", "6100-002"}, cuentas)
+            Assert.Equal("COMISIONES|G1|True", Dato("SELECT Concepto + '|' + Cve_Depto + '|' + CASE WHEN Activo = 1 THEN 'True' ELSE 'False' END FROM Nom_CuentasEmpleado WHERE Id_Empleado = " & e506 & " AND Cuenta = '6100-002'"))
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Elegir(g, "ColEmpleado", e506)
+            Assert.Equal("1", g.CurrentRow.Cells("totalConceptos").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElCostoDelEmpleadoSeProrrateaEnLasSucursalesElegidas()
+        Dim e507 = NuevoEmpleado("GABY")
+        Using c = New Contestador().MsgBox("guardada correctamente", DialogResult.OK).
+                                 Al("frmSucursalesProrrateo", Sub(d)
+                                                                  Dim gs = Contestador.Control(Of DataGridView)(d, "Grid")
+                                                                  Assert.Equal({"MATRIZ", "NORTE"}, Celdas(gs, "Sucursal"))
+                                                                  gs.Rows(1).Cells("Seleccion").Value = True
+                                                                  Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
+                                                              End Sub)
+            Dim f = Empleados(c)
+            ClicEmpleado(f, "Total_Sucursales", e507)
+            Assert.Single(c.Mensajes)
+            Assert.Equal("01-02", Dato("SELECT Id_Empresa + '-' + Id_Sucursal FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = " & e507))
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Elegir(g, "ColEmpleado", e507)
+            Assert.Equal("1", g.CurrentRow.Cells("Total_Sucursales").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElCodigoPostalLlenaEstadoCiudadYColonias()
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
+            Boton(f, "CmdAgregar").PerformClick()
+            Dim cp = Contestador.Control(Of TextBox)(f, "TxtCodigoPostal")
+            cp.Focus()
+            cp.Text = "44100"
+            Contestador.Control(Of TextBox)(f, "TxtCorreoElectronico").Focus()
+            Application.DoEvents()
+            Assert.Equal("JALISCO", Contestador.Control(Of ComboBox)(f, "CmbEstado").Text)
+            Assert.Equal("GUADALAJARA", Contestador.Control(Of ComboBox)(f, "CmbCiudad").Text)
+            Assert.Equal("GUADALAJARA CENTRO", Contestador.Control(Of ComboBox)(f, "cmbColonia").Text)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosReportesDeEmpleadosSeVenEnElVisor()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes)
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
+            Contestador.Control(Of TextBox)(f, "TxtNombreConsulta").Text = "GARCIA"
+            For Each par In {("BtnReporte", "rptEmpleados.rpt"), ("BtnReporteAsistencias", "rptListaAsistencia.rpt"), ("BtnReporteAguinaldos", "rptEmpleadosAguinaldos.rpt")}
+                Boton(f, par.Item1).PerformClick()
+                Dim v = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
+                Application.DoEvents()
+                Assert.EndsWith(par.Item2, glb_objeto_reporte.FileName)
+                Assert.Equal({"LUIS GARCIA RUIZ"}, Celdas(v.Visor.Grid, "Nombre"))
+                v.Close()
+            Next
+            Assert.Equal(3, c.Mensajes.Count)
+        End Using
+    End Sub
+
+    Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Cultura
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next

@@ -20,6 +20,8 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
         Protected Overrides Sub OnCreateMainForm()
+            ' Las pantallas escriben y leen fechas como dd/MM/yyyy (configuracion regional de Mexico)
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("es-MX")
             Me.MainForm = Global.misaNix.frmLogin
         End Sub
     End Class
