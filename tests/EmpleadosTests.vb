@@ -413,6 +413,79 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    ' ------------------------------------------------------------------ recodificacion (T17)
+
+    <Fact>
+    Public Sub UnEmpleadoSeRecodificaEnTodasSusTablasYUnaClaveOcupadaSeRechaza()
+        ' Las tablas del esquema anterior que la recodificacion cambia (de otras pantallas)
+        For Each t In {"nominas_movimientos", "nominas_percepciones", "nominas_deducciones", "nominas_horas_extra", "nominas_prestamos", "nominas_pagos_vacaciones", "nominas_checadores_empleados"}
+            LoginTests.Ejecutar("IF OBJECT_ID('" & t & "') IS NULL CREATE TABLE " & t & " (id_empleado INT, id_empresa NVARCHAR(10))")
+        Next
+        Dim e = NuevoEmpleado("HUGO")
+        LoginTests.Ejecutar("INSERT INTO nominas_movimientos (id_empleado, id_empresa) VALUES (@p0, '01')", CInt(e))
+        Using c = New Contestador().MsgBox("ya pertenece", DialogResult.OK).MsgBox("se recodifico", DialogResult.OK)
+            Dim f = Abrir(Of ErpRecodificarEmpleados)("General", c)
+            Boton(f, "cmdRefrescar").PerformClick()
+            Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColClave", e)
+            Boton(f, "CmdRecodificar").PerformClick()
+            For Each clave In {"2", "8801"}
+                Contestador.Control(Of TextBox)(f, "TxtNuevaClave").Text = clave
+                Boton(f, "CmdAceptar").PerformClick()
+            Next
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal("HUGO", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 8801"))
+            Assert.Equal(0, Dato("SELECT COUNT(*) FROM Nom_Empleados WHERE Id_Empleado = @p0", CInt(e)))
+            Assert.Equal(1, Dato("SELECT COUNT(*) FROM nominas_movimientos WHERE id_empleado = 8801"))
+            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = 8801 AND Estatus = 1"))
+            Assert.Equal("LUIS GARCIA RUIZ", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 2"))
+        End Using
+    End Sub
+
+    ' ------------------------------------------------------------------ incidencias (T4)
+
+    <Fact>
+    Public Sub UnaIncidenciaSeModificaYSeElimina()
+        LoginTests.Ejecutar("INSERT INTO NomEmpleados_incidencias (tipo_incidencia, empleado, fecha, fecha_alta, comentarios) VALUES ('OTRA INCIDENCIA', '2', GETDATE(), GETDATE(), 'PRIMERA')")
+        Dim id = Dato("SELECT MAX(incidencia) FROM NomEmpleados_incidencias").ToString()
+        Using c = New Contestador().MsgBox("se modifico", DialogResult.OK).MsgBox("Deseas eliminar", DialogResult.Yes)
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados_Incidencias)("Operaciones", c)
+            Boton(f, "CmdRefrescar").PerformClick()
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Elegir(g, "ColIncidencia", id)
+            Boton(f, "CmdModificar").PerformClick()
+            f.TxtComentarios.Text = "CORREGIDA"
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Equal("CORREGIDA", Dato("SELECT comentarios FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
+            Elegir(g, "ColIncidencia", id)
+            Boton(f, "CmdEliminar").PerformClick()
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal(0, Dato("SELECT COUNT(*) FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
+            Assert.DoesNotContain(id, Celdas(g, "ColIncidencia"))
+        End Using
+    End Sub
+
+    ' ------------------------------------------------------------------ vistas de columnas (D9)
+
+    <Fact>
+    Public Sub UnaColumnaOcultaEnLaVistaSeGuardaYSeAplica()
+        Using c = New Contestador().MsgBox("se actualizaron correctamente", DialogResult.OK).
+                                 Al("Erp_Grid_Vistas", Sub(d)
+                                                           Dim gv = Contestador.Control(Of DataGridView)(d, "Grid")
+                                                           gv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColNombreColumna").Value) = "COLANTI").Cells("ColVista").Value = False
+                                                           Boton(d, "BtnGuardar").PerformClick()
+                                                       End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Departamentos)("General", c)
+            Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+            Assert.True(g.Columns("ColAnti").Visible)
+            Boton(f, "BtnChecarVistaColumnas").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.False(g.Columns("ColAnti").Visible)
+            Assert.True(g.Columns("ColNombre").Visible)
+            Assert.Equal("NO", Dato("SELECT valor FROM usuarios_grids_vistas WHERE formulario = 'ErpNominas_Abc_Departamentos' AND columna = 'ColAnti'"))
+        End Using
+    End Sub
+
     Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     Public Sub Dispose() Implements IDisposable.Dispose
