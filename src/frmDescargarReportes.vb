@@ -6,6 +6,7 @@ Public Class frmDescargarReportes
     Dim thLoading As New Thread(AddressOf MostrarBoxLoading)
     Dim iOpcThreadLoading As Integer = 0
     Dim iOK As Integer
+    Dim Caja As frmIntroSistema
     Public Sub DownloadFtpDirectory(url As String, credentials As NetworkCredential, localPath As String)
         ' Crear el objeto de la petición FTP.
 
@@ -201,22 +202,26 @@ L0:
         End If
         ' A started Thread cannot be restarted, so a new one is created for each download.
         thLoading = New System.Threading.Thread(AddressOf MostrarBoxLoading)
+        Caja = Nothing
         If iOpcThreadLoading = 1 Then thLoading.Abort()
         thLoading.Start()
     End Sub
 
     Private Sub MostrarBoxLoading()
-        Dim Caja As New frmIntroSistema()
-        Try
-            Application.Run(Caja)
-        Finally
-            ' TerminarHilo aborta este hilo: la caja se cierra aqui, en el hilo que la creo
-            Caja.Dispose()
-        End Try
+        Caja = New frmIntroSistema()
+        Application.Run(Caja)
+        Caja.Dispose()
     End Sub
 
     Public Sub TerminarHilo()
-        If thLoading.IsAlive Then thLoading.Abort()
+        ' The box is closed on the thread that owns it (as MdiPrincipal.TerminarHilo does), which ends
+        ' that thread's loop; the thread is not aborted inside its message loop.
+        Dim Espera As Date = Date.Now.AddSeconds(5)
+        While thLoading.IsAlive AndAlso (Caja Is Nothing OrElse Not Caja.IsHandleCreated) AndAlso Date.Now < Espera
+            Thread.Sleep(50)
+        End While
+        If thLoading.IsAlive AndAlso Caja IsNot Nothing AndAlso Caja.IsHandleCreated Then Caja.Invoke(New Delegado(Sub() Caja.Close()))
+        thLoading.Join(5000)
     End Sub
 
 End Class

@@ -13,6 +13,9 @@ Public Class Contestador
     Private ReadOnly Respuestas As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private ReadOnly Vistas As New HashSet(Of Form)
     Public ReadOnly Mensajes As New List(Of String)
+    ''' <summary>Ventanas modales que ninguna respuesta contesto en 5 s: se cierran y la prueba falla.</summary>
+    Public ReadOnly SinRespuesta As New List(Of String)
+    Private ReadOnly Desde As New Dictionary(Of Form, Date)
 
     Public Sub New()
         Reloj.Start()
@@ -54,11 +57,19 @@ Public Class Contestador
                     Exit For
                 End If
             Next
+            If Vistas.Contains(f) OrElse Not f.Modal Then Continue For
+            If Not Desde.ContainsKey(f) Then Desde(f) = Date.Now
+            If (Date.Now - Desde(f)).TotalSeconds >= 5 Then
+                Vistas.Add(f)
+                SinRespuesta.Add(texto)
+                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Cancel)
+            End If
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Reloj.Stop()
         Reloj.Dispose()
+        If SinRespuesta.Count > 0 Then Throw New Xunit.Sdk.XunitException("Ventanas modales sin respuesta: " & String.Join(" / ", SinRespuesta))
     End Sub
 End Class

@@ -21,8 +21,8 @@ Public Class NominaTests
         ' El programa corre en equipos de Mexico: fechas dia/mes/año
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
         LoginTests.Ejecutar("IF NOT EXISTS (SELECT 1 FROM Nom_Departamentos WHERE Cve_Depto = 'N1') " &
-                            "INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion, Nombre, Departamento, Id_Empresa, Frecuencia_Pago, Estatus, Limite_Percepciones) " &
-                            "VALUES ('N1', 'NOMINA', 'NOMINA', 'N1', '01', 'SEMANAL', 'ACTIVO', 1000)")
+                            "INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion, Id_Empresa, Frecuencia_Pago, Estatus, Limite_Percepciones) " &
+                            "VALUES ('N1', 'NOMINA', '01', 'SEMANAL', 'ACTIVO', 1000)")
     End Sub
 
     Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object

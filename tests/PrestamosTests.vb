@@ -273,7 +273,7 @@ Public Class PrestamosTests
             Dim mov = CInt(Valores("SELECT movimiento FROM Nom_Pagos_Vacaciones WHERE id_empleado = @p0 AND años = 3 AND dias = 10", id).Single()(0))
 
             LoginTests.Ejecutar("INSERT INTO Nom_Percepciones (id_empresa, concepto, id_empleado, movimiento, fecha, percepcion, dias_pago, fum) VALUES ('01', 'VACACIONES', @p0, @p1, GETDATE(), 1200, 2, GETDATE()); " &
-                                "INSERT INTO Nom_Movimientos (id_empresa, id_empleado, empleado, fecha, hora, movimiento) VALUES ('01', @p0, @p0, GETDATE(), 'Vaca', @p1)", id, mov)
+                                "INSERT INTO Nom_Movimientos (id_empresa, id_empleado, fecha, hora, movimiento) VALUES ('01', @p0, GETDATE(), 'Vaca', @p1)", id, mov)
             f.TxtFiltro.Text = "OLGA VACACIONES"
             f.DpFechaIniConsulta.Value = Date.Today.AddDays(-1)
             f.DpFechaFinConsulta.Value = Date.Today.AddDays(1)
