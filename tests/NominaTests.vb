@@ -22,7 +22,9 @@ Public Class NominaTests
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
         LoginTests.Ejecutar("IF NOT EXISTS (SELECT 1 FROM Nom_Departamentos WHERE Cve_Depto = 'N1') " &
                             "INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion, Nombre, Departamento, Id_Empresa, Frecuencia_Pago, Estatus, Limite_Percepciones) " &
-                            "VALUES ('N1', 'NOMINA', 'NOMINA', 'N1', '01', 'SEMANAL', 'ACTIVO', 1000)")
+                            "VALUES ('N1', 'NOMINA', 'NOMINA', 'N1', '01', 'SEMANAL', 'ACTIVO', 1000); " &
+                            "IF NOT EXISTS (SELECT 1 FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA') INSERT INTO Nom_Puestos (Descripcion, Cve_Depto) VALUES ('OPERADOR NOMINA', 'N1'); " &
+                            "IF NOT EXISTS (SELECT 1 FROM Nom_DeptoGastos WHERE Cve_Depto = 'G1') INSERT INTO Nom_DeptoGastos (Cve_Depto, Descripcion) VALUES ('G1', 'GASTOS NOMINA')")
     End Sub
 
     Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
@@ -36,8 +38,8 @@ Public Class NominaTests
 
     ''' <summary>Un empleado activo del departamento N1 en la empresa 01; regresa su clave.</summary>
     Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "4152313300001111", Optional banco As String = "BANCOMER") As Integer
-        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Id_Empresa, Id_Sucursal, Rfc, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
-                            "VALUES (@p0, '01', '01', 'XAXX010101000', 'N1', '', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, @p3, '012180001234567891', @p1, @p1, '2020-01-01')",
+        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Id_Empresa, Id_Sucursal, Rfc, Id_Puesto, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
+                            "SELECT @p0, '01', '01', 'XAXX010101000', Id_Puesto, 'N1', 'G1', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, @p3, '012180001234567891', @p1, @p1, '2020-01-01' FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA'",
                             nombre, sueldo, banco, tarjeta)
         Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
         LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
@@ -177,6 +179,122 @@ Public Class NominaTests
             Assert.Equal({"2", "AP2 AM NOM2", "CONCEPTO2", "250"}, {CStr(f.GridDet.Rows(1).Cells("Col_Numero").Value), CStr(f.GridDet.Rows(1).Cells("Col_Nombre").Value),
                                                               CStr(f.GridDet.Rows(1).Cells("Col_Concepto").Value), CStr(CInt(f.GridDet.Rows(1).Cells("Col_ImporteDet").Value))})
         End Using
+    End Sub
+
+    ''' <summary>Un evento protegido de un control (OnLostFocus, ...), como al salir de el.</summary>
+    Private Shared Sub Disparar(ctrl As Control, evento As String)
+        GetType(Control).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctrl, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Abre un dialogo desde la columna dada de la lista de rayas y le aplica "trabajo".</summary>
+    Private Shared Sub DesdeLaLista(nombre As String, columna As String, dialogo As String, c As Contestador, trabajo As Action(Of Form))
+        Dim f = ListaDeRayas(nombre)
+        Dim fallo As Exception = Nothing
+        c.Al(dialogo, Sub(d)
+                          Try
+                              trabajo(d)
+                          Catch ex As Exception
+                              fallo = ex
+                          End Try
+                          d.Close()
+                      End Sub)
+        ClicCelda(f, f.Grid, columna, 0)
+        If fallo IsNot Nothing Then Throw New Exception("En " & dialogo, fallo)
+    End Sub
+
+    <Fact>
+    Public Sub UnaAsistenciaSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA ASISTENCIA", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0 AND Fecha = '2026-11-05' AND Hora = 'Asist'", id))
+        Asistencia(id, "2026-11-04")
+        Using c = New Contestador().MsgBox("Eliminar movimientos", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA ASISTENCIA", "ColVerAsistencias", "ErpNominas_Agregar_General", c,
+                Sub(d)
+                    Dim g = CType(d, ErpNominas_Agregar_General)
+                    Disparar(g.TxtCodEmpleadoAsistencias, "OnLostFocus")
+                    g.DpFechaAsistencias.Value = New Date(2026, 11, 5)
+                    g.CmbTipoMovtoAsistencias.Text = "Asist"
+                    Disparar(g.CmbTipoMovtoAsistencias, "OnLostFocus")
+                    Contestador.Control(Of Button)(g, "CmdAceptarAsistencias").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Dim grid = Contestador.Control(Of DataGridView)(g, "GridAsistencias")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColFecha").Value) = "05/11/2026").Index
+                    ClicCelda(g, grid, "ColBorrar", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Equal(1, c.Mensajes.Count)
+            Assert.Contains("Deseas eliminar movimientos del dia : (05/11/2026)", c.Mensajes(0))
+        End Using
+        Assert.Equal(0, cuenta())
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub UnaAsistenciaRepetidaEnElMismoDiaSeRechaza()
+        Dim id = Empleado("RAYA REPETIDA", 150)
+        Asistencia(id, "2026-11-05")
+        Using c = New Contestador().MsgBox("existente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA REPETIDA", "ColVerAsistencias", "ErpNominas_Agregar_General", c,
+                Sub(d)
+                    Dim g = CType(d, ErpNominas_Agregar_General)
+                    Disparar(g.TxtCodEmpleadoAsistencias, "OnLostFocus")
+                    g.DpFechaAsistencias.Value = New Date(2026, 11, 5)
+                    g.CmbTipoMovtoAsistencias.Text = "Asist"
+                    Contestador.Control(Of Button)(g, "CmdAceptarAsistencias").PerformClick()
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("no es posible ingresarle otro movimiento con la misma fecha", c.Mensajes(0))
+        End Using
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub UnaPercepcionSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA PERCEPCION", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Percepciones WHERE Id_Empleado = @p0 AND Concepto = 'BONO' AND Percepcion = 300 AND Fecha = '2026-11-06'", id))
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA PERCEPCION", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                    p.DpFechaIniPercepciones.Value = New Date(2026, 11, 6)
+                    p.CmbConcepto.Text = "BONO"
+                    Disparar(p.CmbConcepto, "OnLostFocus")
+                    p.TxtImportePercepciones.Value = 300
+                    Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
+                    Dim grid = Contestador.Control(Of DataGridView)(p, "GridPercepciones")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "BONO" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
+                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("Eliminar movimiento : ( BONO )", c.Mensajes(0))
+        End Using
+        Assert.Equal(0, cuenta())
+    End Sub
+
+    <Fact>
+    Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA DEDUCCION", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
+        Using c = New Contestador().MsgBox("Eliminar la deduccion", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DEDUCCION", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Deducciones)
+                    Disparar(p.TxtCodEmpleadoDeducciones, "OnLostFocus")
+                    p.DpFechaIniDeducciones.Value = New Date(2026, 11, 6)
+                    p.CmbConcepto.Text = "FONACOT"
+                    p.TxtImporteDeducciones.Value = 120
+                    Contestador.Control(Of Button)(p, "CmdAceptarDeducciones").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
+                    Dim grid = Contestador.Control(Of DataGridView)(p, "GridDeducciones")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "FONACOT" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
+                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(0, cuenta())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
