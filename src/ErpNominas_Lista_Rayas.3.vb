@@ -294,7 +294,7 @@ errores:
                 rowTemp("Percepciones") = FormatNumber(Gratificaciones, 2)
                 rowTemp("Deducciones") = FormatNumber(Registros.Item("deducciones"), 2)
                 rowTemp("TotalaPagar") = FormatNumber(Neto, 2)
-                rowTemp("Depto") = Trim(Registros.Item("departamento"))
+                rowTemp("Depto") = Trim(Registros.Item("cve_depto"))
                 rowTemp("DescripcionDepto") = Trim(Registros.Item("nombre_departamento"))
 
                 Dim TieneTarjeta As String

@@ -297,6 +297,35 @@ Public Class NominaTests
         Assert.Equal(0, cuenta())
     End Sub
 
+    ''' <summary>El visor abierto por el ultimo reporte: nombre del .rpt y renglones de sus datos.</summary>
+    Private Shared Function Visor() As CrystalDecisions.Windows.Forms.CrystalReportViewer
+        Dim v = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
+        Application.DoEvents()
+        Return v.Visor
+    End Function
+
+    <Theory>
+    <InlineData("BtnReporteRayas", "rptListaRayas.rpt")>
+    <InlineData("BtnReporteResumenNomina", "rptListaRayasRES.rpt")>
+    <InlineData("BtnReporteBancos", "rptListaBancos.rpt")>
+    <InlineData("BtnReporteBancosDetalle", "rptListaBancosDetallado.rpt")>
+    <InlineData("BtnReporteMicrosip", "rptListaRayasMicrosip.rpt")>
+    <InlineData("BtnReciboNominaGratificaciones", "rptReciboNominaFijos.rpt")>
+    <InlineData("BtnReciboNominaEventuales", "rptReciboNomina.rpt")>
+    Public Sub LosReportesDeLaListaDeRayasSeVenConSusRenglones(boton As String, reporte As String)
+        Dim id = Empleado("RAYA REPORTE", 300)
+        Asistencia(id, "2026-11-02", "2026-11-03")
+        Movimiento("Nom_Percepciones", id, "2026-11-04", "GRATIFICACION", 100)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = ListaDeRayas("RAYA REPORTE")
+            Contestador.Control(Of Button)(f, boton).PerformClick()
+            Assert.Single(c.Mensajes)
+            Dim v = Visor()
+            Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) CStr(x.Value) = "RAYA REPORTE"))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
