@@ -445,7 +445,7 @@ errores:
 
                 If DT > 0 Then
                     Dim Gratificaciones As Double = Registros.Item("gratificaciones")
-                    ErpNominas_Layout_Bancomer.Grid.Rows.Add(Registros.Item("empleado"),
+                    ErpNominas_Layout_Bancomer.Grid.Rows.Add(Registros.Item("id_empleado"),
                                                           Secuencia_Folio, '2 El numero de secuencia ya con el formato definido
                                                           "                ", '3
                                                           "99", '4

@@ -160,7 +160,6 @@ Partial Public Class ErpNominas_Lista_Rayas
         Me.Cursor = Cursors.Default
         Dr.Close()
         Cmd.Dispose()
-        CmdRefrescar.Dispose()
 
         Exit Function
 Error_Renamed:

@@ -37,9 +37,9 @@ Public Class NominaTests
     End Function
 
     ''' <summary>Un empleado activo del departamento N1 en la empresa 01; regresa su clave.</summary>
-    Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "4152313300001111", Optional banco As String = "BANCOMER") As Integer
+    Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "1234567890", Optional banco As String = "BANCOMER") As Integer
         LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Id_Empresa, Id_Sucursal, Rfc, Id_Puesto, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
-                            "SELECT @p0, '01', '01', 'XAXX010101000', Id_Puesto, 'N1', 'G1', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, @p3, '012180001234567891', @p1, @p1, '2020-01-01' FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA'",
+                            "SELECT @p0, '01', '01', 'XAXX010101000', Id_Puesto, 'N1', 'G1', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, '12345678901', '012180001234567891', @p1, @p1, '2020-01-01' FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA'",
                             nombre, sueldo, banco, tarjeta)
         Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
         LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
@@ -324,6 +324,78 @@ Public Class NominaTests
             Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
             Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) CStr(x.Value) = "RAYA REPORTE"))
         End Using
+    End Sub
+
+    Private Shared Function Temporal() As String
+        Return Path.Combine(Path.GetTempPath(), "misaNix-layout-" & Guid.NewGuid().ToString("N") & ".txt")
+    End Function
+
+    <Fact>
+    Public Sub ElLayoutBancomerEscribeUnRenglonDeAnchoFijoPorEmpleado()
+        Dim id = Empleado("RAYA BANCOMER", 250)
+        Asistencia(id, "2026-11-02", "2026-11-03")
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim f = ListaDeRayas("RAYA BANCOMER")
+            f.CboTipoPago.Text = "BANCO"
+            Contestador.Control(Of Button)(f, "BtnGenLayoutBancomer").PerformClick()
+            Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Bancomer
+            Assert.True(layout.Visible)
+            layout.TxtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("generado correctamente", c.Mensajes(1))
+        End Using
+        Dim lineas = File.ReadAllLines(archivo)
+        File.Delete(archivo)
+        ' folio 9 (FormatoNumFolio & contador, completado a 9 con ceros a la derecha), RFC 16, tipo de
+        ' cuenta 2, cuenta 20, importe 15 (centavos), nombre 40, banco 3, plaza 3
+        Assert.Equal({"000001000" & Space(16) & "99" & "1234567890".PadRight(20) & "000000000050000" & "RAYA BANCOMER".PadRight(40) & "001001"}, lineas)
+    End Sub
+
+    Private Shared Function LayoutScotiabank(nombre As String, c As Contestador) As ErpNominas_Layout_Scotiabank
+        Dim id = Empleado(nombre, 200)
+        Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-04")
+        Dim f = ListaDeRayas(nombre)
+        f.CboTipoPago.Text = "BANCO"
+        Contestador.Control(Of Button)(f, "BtnGenLayoutScotiabank").PerformClick()
+        Return misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
+    End Function
+
+    <Fact>
+    Public Sub ElLayoutScotiabankEscribeEncabezadosDetalleYTotales()
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout = LayoutScotiabank("RAYA SCOTIA", c)
+            Assert.Equal("600.00", layout.TxtImportePagos.Text)
+            layout.txtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+        End Using
+        Dim lineas = File.ReadAllLines(archivo)
+        File.Delete(archivo)
+        Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
+        Assert.StartsWith("EEHA1234501", lineas(0))
+        Assert.StartsWith("EEDA0400000000000060000" & Format(Date.Today, "yyyyMMdd") & "01", lineas(2))
+        Assert.Contains("RAYA SCOTIA", lineas(2))
+        Assert.Contains("00000000012345678901", lineas(2))
+        Assert.StartsWith("EETB0000001" & "00000000000060000", lineas(3))
+    End Sub
+
+    <Fact>
+    Public Sub ElLayoutScotiabankSinContratoDeCincoDigitosSeRechaza()
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("5 posiciones", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout = LayoutScotiabank("RAYA SIN CONTRATO", c)
+            layout.TxtNumeroContrato.SelectedIndex = -1
+            layout.txtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("debe ser un valor numerico de 5 posiciones", c.Mensajes(1))
+            Assert.True(layout.Visible)
+            layout.Close()
+        End Using
+        Assert.False(File.Exists(archivo))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
