@@ -491,6 +491,8 @@ L0:
 
         Dim Periodo As String
         Periodo = " Del : " & Format(dpFechaIniConsulta.Value, "dd/MM/yyyy") & " Al " & Format(dpFechaFinConsulta.Value, "dd/MM/yyyy")
+        Fechaini = Format(dpFechaIniConsulta.Value, "yyyy/MM/dd")
+        FechaFin = Format(dpFechaFinConsulta.Value, "yyyy/MM/dd")
         ' Cancelling the input box returns an empty string. That empty string is stored as the
         ' description and does not stop the backup.
         Descripcion = InputBox("Escribe una Breve Descripcion del Respaldo", "Descripcion Respaldo", "RESPALDO TIPO : " & CboTipoConsulta.Text & ", Periodo : " & Trim(Periodo))

@@ -398,6 +398,37 @@ Public Class NominaTests
         Assert.False(File.Exists(archivo))
     End Sub
 
+    <Fact>
+    Public Sub LaListaDeRayasDetalladaYSuRespaldo()
+        Dim id = Empleado("RAYA DETALLADA", 100)
+        Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-04")
+        LoginTests.Ejecutar("INSERT INTO Nom_Movimientos_Nomina (Id_Empleado, Concepto, Importe, Fecha, FechaFin) VALUES (@p0, 'P-BONO', 80, '2026-11-03', '2026-11-03'), (@p0, 'D-PRESTAMO', 30, '2026-11-03', '2026-11-03')", id)
+        Using c = New Contestador().Al("Descripcion Respaldo", Sub(d)
+                                                                 d.Controls.OfType(Of TextBox).Single().Text = "RESPALDO SEMANA 45"
+                                                                 d.DialogResult = DialogResult.OK
+                                                             End Sub).
+                                    MsgBox("Deseas Generar el respaldo", DialogResult.Yes).MsgBox("se genero de forma correcta", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "RAYA DETALLADA"
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Equal({CStr(id), "RAYA DETALLADA", "3", "100.00", "270.00", "80.00", "350.00"},
+                         Celdas(f.Grid, 0, "ColClave", "ColNombre", "ColDiasTrab", "ColSalDia", "ColSueldo", "ColPercepciones", "ColTotal"))
+            Contestador.Control(Of Button)(f, "BtnRespaldar").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("se genero de forma correcta", c.Mensajes(1))
+        End Using
+        Using cmd As New SqlCommand("SELECT Descripcion, FechaIni, FechaFin, DiasT, TotalaPagar, Nombre_Departamento FROM nominas_respaldos_rayas WHERE Id_Empleado = @p0", Conexiones.Glb_cnnServer())
+            cmd.Parameters.AddWithValue("@p0", id)
+            Using r = cmd.ExecuteReader()
+                Assert.True(r.Read())
+                Assert.Equal({"RESPALDO SEMANA 45", "2026/11/02", "2026/11/08", "3", "350", "NOMINA"}, Enumerable.Range(0, 6).Select(Function(i) CStr(If(TypeOf r(i) Is Decimal, CInt(r(i)), r(i)))))
+                Assert.False(r.Read())
+            End Using
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
