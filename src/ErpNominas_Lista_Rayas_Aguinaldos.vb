@@ -427,15 +427,14 @@ catch_:
             ' are no other concepts to combine.
             Dim TotalAPagar As Double = Dtsetbase!aguinaldo
             Dim AguinaldoTotal As Double = Dtsetbase!aguinaldo
-            rowTemp!depto = Trim(Dtsetbase!departamento)
+            rowTemp!depto = Trim(Dtsetbase!cve_depto)
             rowTemp!tipo = Trim(Dtsetbase!tipo)
             rowTemp!encargado = Trim(Dtsetbase!puesto)
-            rowTemp!subdepto = Trim(Dtsetbase!subdepartamento)
             rowTemp!descripciondepto = Trim(Dtsetbase!nombre_departamento)
-            rowTemp!cve_empleado = Trim(Dtsetbase!empleado)
+            rowTemp!cve_empleado = Trim(Dtsetbase!id_empleado)
             rowTemp!nombre = Trim(Dtsetbase!nombre)
             rowTemp!diast = Trim(Dias)
-            rowTemp!cvesdi = Trim(Dtsetbase!cvesdi)
+            rowTemp!cvesdi = Trim(Dtsetbase!SueldoReal)
             rowTemp!sueldo = FormatNumber(AguinaldoTotal, 2)
             rowTemp!horasextra = FormatNumber(Dtsetbase!horasextra, 2)
             rowTemp!pagohoras = FormatNumber(PagoHrExtras, 2)
@@ -477,7 +476,7 @@ catch_:
             Dim banco As String
             While Dtsetbase.Read
                 rowTemp = DtrptListaBancos.NewRow
-                Dias = DiasTrabajados(Trim(Dtsetbase!empleado), Transa)
+                Dias = DiasTrabajados(Trim(Dtsetbase!id_empleado), Transa)
                 TotalPercepciones = Dtsetbase!aguinaldo
                 TotalApagar = Dtsetbase!aguinaldo
                 ' The card flag depends only on whether the trimmed card text is non-empty.
@@ -503,7 +502,7 @@ catch_:
                         banco = "SIN BANCO"
                 End Select
                 rowTemp!banco = Trim(banco)
-                rowTemp!cve_empleado = Trim(Dtsetbase!empleado)
+                rowTemp!cve_empleado = Trim(Dtsetbase!id_empleado)
                 rowTemp!nombre = Trim(Dtsetbase!nombre)
                 rowTemp!tipo = Trim(Dtsetbase!tipo)
                 rowTemp!tarjeta = Trim(Dtsetbase!tarjeta)
@@ -512,7 +511,7 @@ catch_:
                 rowTemp!sueldo = FormatNumber(0, 2)
                 rowTemp!percepciones = FormatNumber(TotalPercepciones, 2)
                 rowTemp!totalapagar = FormatNumber(TotalApagar, 2)
-                rowTemp!depto = Trim(Dtsetbase!departamento)
+                rowTemp!depto = Trim(Dtsetbase!cve_depto)
                 rowTemp!descripciondepto = Trim(Dtsetbase!nombre_departamento)
                 If TotalPercepciones > 0 Then
                     DtrptListaBancos.Rows.Add(rowTemp)
@@ -568,7 +567,7 @@ catch_:
                         Comando.Dispose()
                         Exit Function
                     Else
-                        ErpNominas_Layout_Bancomer.Grid.Rows.Add(Dtsetbase!empleado, cadena_folio, "                ", "99", Trim(TarjetaTemp), FormatNumber(Dtsetbase!aguinaldo, 2), Dtsetbase!nombre, "001", "001")
+                        ErpNominas_Layout_Bancomer.Grid.Rows.Add(Dtsetbase!id_empleado, cadena_folio, "                ", "99", Trim(TarjetaTemp), FormatNumber(Dtsetbase!aguinaldo, 2), Dtsetbase!nombre, "001", "001")
                         glb_contador = glb_contador + 1
                         ImportedeNomina = ImportedeNomina + Dtsetbase!aguinaldo
                     End If
@@ -607,8 +606,8 @@ catch_:
                 ' 0.56, formatted as "0.56"; removing "0." leaves "56", so the amount in words
                 ' reads "... PESOS 56/100". Whole pesos are converted to words separately via Fix.
                 Dim cantidadletra As Double = FormatNumber(liquido - Fix(liquido), 2)
-                rowTemp!cve_Empleado = Trim(Dtsetbase!empleado)
-                rowTemp!depto = Trim(Dtsetbase!departamento)
+                rowTemp!cve_Empleado = Trim(Dtsetbase!id_empleado)
+                rowTemp!depto = Trim(Dtsetbase!cve_depto)
                 rowTemp!nombre = Trim(Dtsetbase!nombre)
                 rowTemp!fecha = Format$(DpFechaFinConsulta.Value, "dd/MM/yyyy")
                 rowTemp!cantidad = FormatNumber(liquido, 2)

@@ -322,7 +322,7 @@ Public Class NominaTests
             Assert.Single(c.Mensajes)
             Dim v = Visor()
             Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
-            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) CStr(x.Value) = "RAYA REPORTE"))
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "RAYA REPORTE"))
         End Using
     End Sub
 
@@ -426,6 +426,44 @@ Public Class NominaTests
                 Assert.Equal({"RESPALDO SEMANA 45", "2026/11/02", "2026/11/08", "3", "350", "NOMINA"}, Enumerable.Range(0, 6).Select(Function(i) CStr(If(TypeOf r(i) Is Decimal, CInt(r(i)), r(i)))))
                 Assert.False(r.Read())
             End Using
+        End Using
+    End Sub
+
+    Private Shared Function Aguinaldos(nombre As String) As ErpNominas_Lista_Rayas_Aguinaldos
+        Dim id = Empleado(nombre, 300)
+        Asistencia(id, "2026-12-01", "2026-12-02")
+        Movimiento("Nom_Percepciones", id, "2026-12-15", "AGUINALDO", 4500)
+        Dim f = Abrir(Of ErpNominas_Lista_Rayas_Aguinaldos)("Operaciones")
+        f.DpFechaIniConsulta.Value = New Date(2026, 12, 1)
+        f.DpFechaFinConsulta.Value = New Date(2026, 12, 31)
+        f.TxtFiltroEmpleado.Text = nombre
+        Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LaListaDeAguinaldosMuestraElAguinaldoDelPeriodo()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Aguinaldos("RAYA AGUINALDO")
+            Assert.Empty(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+            Assert.Equal({"RAYA AGUINALDO", "OPERADOR NOMINA", "1234567890", "4,500.00", "FIJO", "NOMINA"},
+                         Celdas(f.Grid, 0, "ColNombre", "ColEncargado", "ColTarjeta", "ColAguinaldo", "ColTipo", "ColDepto"))
+            Assert.Equal("4,500.00", f.Grid.Rows(1).Cells("ColAguinaldo").Value)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("BtnReciboNomina", "rptReciboNominaFijos.rpt")>
+    <InlineData("BtnResumenNomina", "rptListaRayasRES.rpt")>
+    Public Sub LosReportesDeAguinaldosSeVenConSusRenglones(boton As String, reporte As String)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Aguinaldos("RAYA AGUINALDO REPORTE")
+            Contestador.Control(Of Button)(f, boton).PerformClick()
+            Assert.Single(c.Mensajes)
+            Dim v = Visor()
+            Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "RAYA AGUINALDO REPORTE"))
         End Using
     End Sub
 
