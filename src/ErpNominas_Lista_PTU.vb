@@ -281,7 +281,7 @@ L0:     DiasTrabajados = 0
         Crear_filtro_nominas_departamentos(LstDeptos)
         LblActivos.Text = Colaboradores
         LblListados.Text = Listados
-        Grid.Rows.Add("", "", "", "TOTALES:", "", "", FormatNumber(Percepciones, 2, , , ), FormatNumber(Total_Percepciones, 2, , , ), "", "", "", "", "", "", "")
+        Grid.Rows.Add("", "", "", "TOTALES:", "", FormatNumber(Percepciones, 2, , , ), FormatNumber(Total_Percepciones, 2, , , ), "", "", "", "", "", "", "")
 
         Me.Text = "(" & Trim(glb_contador) & ") LISTA DE RAYAS"
         Me.Cursor = Cursors.Default

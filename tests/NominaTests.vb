@@ -444,10 +444,10 @@ Public Class NominaTests
     <Fact>
     Public Sub LaListaDeAguinaldosMuestraElAguinaldoDelPeriodo()
         Using c = New Contestador().MsgBox("Error", DialogResult.OK)
-            Dim f = Aguinaldos("RAYA AGUINALDO")
+            Dim f = Aguinaldos("AGUINALDO LISTA")
             Assert.Empty(c.Mensajes)
             Assert.Equal(2, f.Grid.Rows.Count)
-            Assert.Equal({"RAYA AGUINALDO", "OPERADOR NOMINA", "1234567890", "4,500.00", "FIJO", "NOMINA"},
+            Assert.Equal({"AGUINALDO LISTA", "OPERADOR NOMINA", "1234567890", "4,500.00", "FIJO", "NOMINA"},
                          Celdas(f.Grid, 0, "ColNombre", "ColEncargado", "ColTarjeta", "ColAguinaldo", "ColTipo", "ColDepto"))
             Assert.Equal("4,500.00", f.Grid.Rows(1).Cells("ColAguinaldo").Value)
         End Using
@@ -465,6 +465,50 @@ Public Class NominaTests
             Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
             Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "RAYA AGUINALDO REPORTE"))
         End Using
+    End Sub
+
+    Private Shared Function ListaPtu(nombre As String) As ErpNominas_Lista_PTU
+        Dim id = Empleado(nombre, 200)
+        Asistencia(id, "2026-05-04")
+        Movimiento("Nom_Percepciones", id, "2026-05-15", "PTU", 1200)
+        Dim f = Abrir(Of ErpNominas_Lista_PTU)("Operaciones")
+        f.DpFechaIniConsulta.Value = New Date(2026, 5, 1)
+        f.DpFechaFinConsulta.Value = New Date(2026, 5, 31)
+        f.TxtFiltroEmpleado.Text = nombre
+        Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LaListaDePtuMuestraElRepartoDelPeriodo()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = ListaPtu("PTU LISTA")
+            Assert.Empty(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+            Assert.Equal({"PTU LISTA", "NOMINA", "GASTOS NOMINA", "OPERADOR NOMINA", "1,200.00", "1,200.00", "BANCO"},
+                         Celdas(f.Grid, 0, "ColNombre", "ColDepto", "ColSubdepartamento", "ColPuesto", "ColPercepciones", "ColTotal", "ColTipoPago"))
+            Assert.Equal("1,200.00", f.Grid.Rows(1).Cells("ColTotal").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElLayoutScotiabankDelPtuPagaElRepartoDeCadaEmpleado()
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim f = ListaPtu("PTU SCOTIA")
+            f.CboTipoPago.Text = "BANCO"
+            Contestador.Control(Of Button)(f, "BtnGenLayoutScotiabank").PerformClick()
+            Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
+            Assert.Equal("1,200.00", layout.TxtImportePagos.Text)
+            layout.txtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+        End Using
+        Dim lineas = File.ReadAllLines(archivo)
+        File.Delete(archivo)
+        Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
+        Assert.StartsWith("EEDA0400000000000120000", lineas(2))
+        Assert.Contains("PTU SCOTIA", lineas(2))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
