@@ -4,6 +4,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 Imports misaNix
+Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
 ''' Nomina (issue 11): nominas de Microsip, lista de rayas con sus dialogos, reportes y layouts
@@ -509,6 +510,41 @@ Public Class NominaTests
         Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
         Assert.StartsWith("EEDA0400000000000120000", lineas(2))
         Assert.Contains("PTU SCOTIA", lineas(2))
+    End Sub
+
+    <Theory>
+    <InlineData("RAYAS")>
+    <InlineData("DETALLADA")>
+    <InlineData("AGUINALDOS")>
+    <InlineData("PTU")>
+    Public Sub CadaListaSeExportaAExcel(lista As String)
+        Dim nombre = "EXPORTA " & lista
+        Using c = New Contestador().MsgBox("Deseas exportar", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f As Form
+            Select Case lista
+                Case "AGUINALDOS"
+                    f = Aguinaldos(nombre)
+                Case "PTU"
+                    f = ListaPtu(nombre)
+                Case Else
+                    Asistencia(Empleado(nombre, 100), "2026-11-02")
+                    If lista = "RAYAS" Then
+                        f = ListaDeRayas(nombre)
+                    Else
+                        Dim d = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+                        d.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+                        d.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+                        d.TxtFiltroEmpleado.Text = nombre
+                        Contestador.Control(Of Button)(d, "cmdRefrescar").PerformClick()
+                        f = d
+                    End If
+            End Select
+            Dim antes = XlApp.LastSavedPath
+            Contestador.Control(Of ToolStripMenuItem)(f, "SubMenuExportarTablaAMicrosoftExcel").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Assert.Contains(ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing), Function(r) r.Contains(nombre))
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
