@@ -127,12 +127,17 @@ Public Class NominaTests
     Private Shared Sub Sincronizar(mes As String, c As Contestador)
         Microsip()
         Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+        Dim dialogo As frmSincronizaMicrosip = Nothing
         c.Al("frmSincronizaMicrosip", Sub(d)
+                                          dialogo = CType(d, frmSincronizaMicrosip)
                                           Contestador.Control(Of TextBox)(d, "txtEjercicio").Text = "2026"
                                           Contestador.Control(Of ComboBox)(d, "cboMes").Text = mes
                                           Contestador.Control(Of Button)(d, "cmdConsultar").PerformClick()
                                       End Sub)
         Contestador.Control(Of Button)(f, "CmdActualizar").PerformClick()
+        ' La conexion ODBC que abre el dialogo se cierra aqui: cerrada por el finalizador, el
+        ' controlador de PostgreSQL puede tumbar a mono
+        If dialogo IsNot Nothing AndAlso dialogo.Conexion IsNot Nothing Then dialogo.Conexion.Dispose()
     End Sub
 
     <Fact>
@@ -333,11 +338,11 @@ Public Class NominaTests
 
     <Fact>
     Public Sub ElLayoutBancomerEscribeUnRenglonDeAnchoFijoPorEmpleado()
-        Dim id = Empleado("RAYA BANCOMER", 250)
-        Asistencia(id, "2026-11-02", "2026-11-03")
+        Dim nombre = "BANCOMER RAYAS"
         Dim archivo = Temporal()
         Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
-            Dim f = ListaDeRayas("RAYA BANCOMER")
+            Asistencia(Empleado(nombre, 250), "2026-11-02", "2026-11-03")
+            Dim f = ListaDeRayas(nombre)
             f.CboTipoPago.Text = "BANCO"
             Contestador.Control(Of Button)(f, "BtnGenLayoutBancomer").PerformClick()
             Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Bancomer
@@ -351,43 +356,57 @@ Public Class NominaTests
         File.Delete(archivo)
         ' folio 9 (FormatoNumFolio & contador, completado a 9 con ceros a la derecha), RFC 16, tipo de
         ' cuenta 2, cuenta 20, importe 15 (centavos), nombre 40, banco 3, plaza 3
-        Assert.Equal({"000001000" & Space(16) & "99" & "1234567890".PadRight(20) & "000000000050000" & "RAYA BANCOMER".PadRight(40) & "001001"}, lineas)
+        Assert.Equal({"000001000" & Space(16) & "99" & "1234567890".PadRight(20) & "000000000050000" & nombre.PadRight(40) & "001001"}, lineas)
     End Sub
 
-    Private Shared Function LayoutScotiabank(nombre As String, c As Contestador) As ErpNominas_Layout_Scotiabank
-        Dim id = Empleado(nombre, 200)
-        Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-04")
-        Dim f = ListaDeRayas(nombre)
-        f.CboTipoPago.Text = "BANCO"
-        Contestador.Control(Of Button)(f, "BtnGenLayoutScotiabank").PerformClick()
+    ''' <summary>El layout Scotiabank que arma la lista dada (RAYAS: 3 dias de 200; AGUINALDOS: 4500; PTU: 1200).</summary>
+    Private Shared Function LayoutScotiabank(lista As String, nombre As String) As ErpNominas_Layout_Scotiabank
+        Select Case lista
+            Case "AGUINALDOS"
+                Contestador.Control(Of Button)(Aguinaldos(nombre), "BtnGenLayoutScotia").PerformClick()
+            Case "PTU"
+                Dim p = ListaPtu(nombre)
+                p.CboTipoPago.Text = "BANCO"
+                Contestador.Control(Of Button)(p, "BtnGenLayoutScotiabank").PerformClick()
+            Case Else
+                Asistencia(Empleado(nombre, 200), "2026-11-02", "2026-11-03", "2026-11-04")
+                Dim r = ListaDeRayas(nombre)
+                r.CboTipoPago.Text = "BANCO"
+                Contestador.Control(Of Button)(r, "BtnGenLayoutScotiabank").PerformClick()
+        End Select
         Return misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
     End Function
 
-    <Fact>
-    Public Sub ElLayoutScotiabankEscribeEncabezadosDetalleYTotales()
+    <Theory>
+    <InlineData("RAYAS", "600.00", "000000000060000")>
+    <InlineData("AGUINALDOS", "4,500.00", "000000000450000")>
+    <InlineData("PTU", "1,200.00", "000000000120000")>
+    Public Sub ElLayoutScotiabankEscribeEncabezadosDetalleYTotales(lista As String, total As String, importe As String)
         Dim archivo = Temporal()
-        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
-            Dim layout = LayoutScotiabank("RAYA SCOTIA", c)
-            Assert.Equal("600.00", layout.TxtImportePagos.Text)
+        Dim nombre = "SCOTIA " & lista
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("seleccionar la opcion de tipo de pago", DialogResult.Yes).
+                                    MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout = LayoutScotiabank(lista, nombre)
+            Assert.Equal(total, layout.TxtImportePagos.Text)
             layout.txtNombreLayout.Text = archivo
             Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
-            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("generado correctamente", c.Mensajes.Last())
         End Using
         Dim lineas = File.ReadAllLines(archivo)
         File.Delete(archivo)
         Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
         Assert.StartsWith("EEHA1234501", lineas(0))
-        Assert.StartsWith("EEDA0400000000000060000" & Format(Date.Today, "yyyyMMdd") & "01", lineas(2))
-        Assert.Contains("RAYA SCOTIA", lineas(2))
+        Assert.StartsWith("EEDA0400" & importe & Format(Date.Today, "yyyyMMdd") & "01", lineas(2))
+        Assert.Contains(nombre, lineas(2))
         Assert.Contains("00000000012345678901", lineas(2))
-        Assert.StartsWith("EETB0000001" & "00000000000060000", lineas(3))
+        Assert.StartsWith("EETB0000001" & "00" & importe, lineas(3))
     End Sub
 
     <Fact>
     Public Sub ElLayoutScotiabankSinContratoDeCincoDigitosSeRechaza()
         Dim archivo = Temporal()
         Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("5 posiciones", DialogResult.OK).MsgBox("Error", DialogResult.OK)
-            Dim layout = LayoutScotiabank("RAYA SIN CONTRATO", c)
+            Dim layout = LayoutScotiabank("RAYAS", "RAYA SIN CONTRATO")
             layout.TxtNumeroContrato.SelectedIndex = -1
             layout.txtNombreLayout.Text = archivo
             Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
@@ -492,26 +511,6 @@ Public Class NominaTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ElLayoutScotiabankDelPtuPagaElRepartoDeCadaEmpleado()
-        Dim archivo = Temporal()
-        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
-            Dim f = ListaPtu("PTU SCOTIA")
-            f.CboTipoPago.Text = "BANCO"
-            Contestador.Control(Of Button)(f, "BtnGenLayoutScotiabank").PerformClick()
-            Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
-            Assert.Equal("1,200.00", layout.TxtImportePagos.Text)
-            layout.txtNombreLayout.Text = archivo
-            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
-            Assert.Equal(2, c.Mensajes.Count)
-        End Using
-        Dim lineas = File.ReadAllLines(archivo)
-        File.Delete(archivo)
-        Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
-        Assert.StartsWith("EEDA0400000000000120000", lineas(2))
-        Assert.Contains("PTU SCOTIA", lineas(2))
-    End Sub
-
     <Theory>
     <InlineData("RAYAS")>
     <InlineData("DETALLADA")>
@@ -551,6 +550,11 @@ Public Class NominaTests
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        ' Los finalizadores (fuentes, imagenes, conexiones) corren aqui, con la interfaz quieta,
+        ' y no a media pintura de la prueba siguiente
+        Application.DoEvents()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Thread.CurrentThread.CurrentCulture = Cultura
     End Sub
 End Class
