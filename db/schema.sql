@@ -417,6 +417,898 @@ END
 GO
 
 
+-- prorrateo
+-- =============================================================================================
+--  Prorrateo de nomina entre sucursales (frmProrrateoConfig, frmProrrateoNomina, Erp_Prorrateo)
+-- =============================================================================================
+
+-- borrowed: Gob_Sucursales (litros y ventas del mes de cada sucursal: NOM_SP_ProrrateoProponerEsquema)
+ALTER TABLE Gob_Sucursales ADD Litros DECIMAL(18,2) NOT NULL DEFAULT 0
+GO
+ALTER TABLE Gob_Sucursales ADD Ventas DECIMAL(18,2) NOT NULL DEFAULT 0
+GO
+
+-- borrowed: Nom_Empleados (owner empleados): la sucursal del empleado (CmdAgregarEmpleado)
+ALTER TABLE Nom_Empleados ADD Id_Sucursal NVARCHAR(10) NULL
+GO
+
+-- borrowed: cuentasctb (owner pedidos): el plan contable contra el que se valida la cuenta
+CREATE TABLE cuentasctb (
+    id              INT IDENTITY(1,1) PRIMARY KEY,
+    id_empresa      NVARCHAR(10)   NOT NULL,
+    id_cuentactb    NVARCHAR(50)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Esquemas de reparto: una fila por version de una clave; la vigente tiene Estatus 'VIGENTE',
+-- las anteriores 'HISTORICO'. Fuente LITROS, VENTAS o MANUAL.
+CREATE TABLE Nom_ProrrateoEsquema (
+    Id_Esquema      INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Clave           NVARCHAR(50)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT '',
+    Version         INT            NOT NULL DEFAULT 1,
+    Fuente          NVARCHAR(20)   NOT NULL DEFAULT 'MANUAL',
+    MesReferencia   DATETIME       NULL,
+    VigenteDesde    DATETIME       NOT NULL DEFAULT GETDATE(),
+    VigenteHasta    DATETIME       NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'VIGENTE',
+    Motivo          NVARCHAR(500)  NOT NULL DEFAULT '',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Lo que toca a cada sucursal en una version de un esquema (suma 100).
+CREATE TABLE Nom_ProrrateoEsquemaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Esquema      INT            NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Porcentaje      DECIMAL(9,4)   NOT NULL DEFAULT 0,
+    ValorReferencia DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- El detalle que manda frmProrrateoConfig al publicar (Erp_Prorrateo.NuevaTablaEsquemaDet).
+CREATE TYPE dbo.TT_ProrrateoEsquemaDet AS TABLE (
+    Id_Sucursal     NVARCHAR(10)   NULL,
+    Porcentaje      DECIMAL(9,4)   NULL,
+    ValorReferencia DECIMAL(18,2)  NULL
+)
+GO
+
+-- Empleados prorrateados: PctBase se queda en su sucursal, el resto se reparte con el esquema Clave.
+CREATE TABLE Nom_ProrrateoEmpleado (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Empleado     INT            NOT NULL,
+    Clave           NVARCHAR(50)   NOT NULL,
+    PctBase         DECIMAL(9,4)   NOT NULL DEFAULT 0,
+    Id_SucursalBase NVARCHAR(10)   NOT NULL DEFAULT '',
+    Activo          BIT            NOT NULL DEFAULT 1,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Bitacora de cambios: Tipo ESQUEMA (Referencia = clave), EMPLEADO (numero) o CORRIDA (folio).
+CREATE TABLE Nom_ProrrateoHistorial (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Tipo            NVARCHAR(20)   NOT NULL,
+    Referencia      NVARCHAR(50)   NOT NULL DEFAULT '',
+    ValorAnterior   NVARCHAR(200)  NULL,
+    ValorNuevo      NVARCHAR(200)  NULL,
+    Motivo          NVARCHAR(500)  NOT NULL DEFAULT '',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    Fecha           DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Cuentas de gasto que entran al prorrateo, sin el numero del empleado (6103.15): la cuenta del
+-- empleado es CuentaBase.Id_Empleado.
+CREATE TABLE Nom_ProrrateoCuenta (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    CuentaBase      NVARCHAR(50)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Activo          BIT            NOT NULL DEFAULT 1,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FUM             DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Corridas de un mes (Periodo yyyyMM): PREVIEW (calculada), GENERADA (con poliza) o CANCELADA.
+CREATE TABLE Nom_ProrrateoCorrida (
+    Id_Corrida      INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Periodo         NVARCHAR(6)    NOT NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'PREVIEW',
+    Poliza          NVARCHAR(25)   NULL,
+    Renglones       INT            NOT NULL DEFAULT 0,
+    Importe         DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    FechaCap        DATETIME       NOT NULL DEFAULT GETDATE(),
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FechaPoliza     DATETIME       NULL,
+    MotivoCancela   NVARCHAR(500)  NULL,
+    FechaCancela    DATETIME       NULL,
+    UsuarioCancela  NVARCHAR(100)  NULL
+)
+GO
+
+-- Renglones de una corrida: por empleado, cuenta y sucursal, el saldo del mes, lo que le toca
+-- (Objetivo) y el movimiento que lo lleva ahi (Debe o Haber).
+CREATE TABLE Nom_ProrrateoCorridaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Corrida      INT            NOT NULL,
+    Renglon         INT            NOT NULL,
+    Id_Empleado     INT            NOT NULL,
+    NombreEmpleado  NVARCHAR(200)  NULL,
+    Cuenta          NVARCHAR(60)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Clave           NVARCHAR(50)   NULL,
+    SaldoActual     DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Objetivo        DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Debe            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Haber           DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Polizas contables que lee y escribe el prorrateo: la de nomina del mes (el gasto de cada
+-- empleado en su sucursal) y las de reclasificacion (serie D) que deja cada corrida en CAPTURA
+-- para que Contabilidad las revise. El saldo de una cuenta en una sucursal es la suma de
+-- Debe - Haber de las polizas del mes que no estan CANCELADA.
+CREATE TABLE Nom_ProrrateoPoliza (
+    Id_Poliza       INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Serie           NVARCHAR(5)    NOT NULL,
+    Numero          INT            NOT NULL,
+    Poliza          NVARCHAR(25)   NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'CAPTURA',
+    Id_Corrida      INT            NULL,
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    FechaCap        DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+CREATE TABLE Nom_ProrrateoPolizaDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Poliza       INT            NOT NULL,
+    Renglon         INT            NOT NULL,
+    Cuenta          NVARCHAR(60)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    Debe            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Haber           DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Propuesta de reparto con los litros o las ventas de las sucursales (Gob_Sucursales.Litros,
+-- Ventas: las cifras del mes que tiene cargado cada sucursal; @Mes solo se nombra en el mensaje).
+-- Las sucursales activas de tipo 1 de la empresa, o de todas si @TodasLasEmpresas = 1; el
+-- redondeo a cuatro decimales que falte o sobre para 100 lo toma la de mayor valor.
+-- Columnas: Id_Sucursal, Porcentaje, ValorReferencia.
+CREATE PROCEDURE NOM_SP_ProrrateoProponerEsquema
+    @Id_Empresa       NVARCHAR(10),
+    @Mes              DATETIME,
+    @Fuente           NVARCHAR(20),
+    @TodasLasEmpresas INT,
+    @iError           INT OUTPUT,
+    @msg              NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Total DECIMAL(18,2)
+    DECLARE @Dif DECIMAL(9,4)
+    DECLARE @Sucursales INT
+
+    CREATE TABLE #Propuesta (Id_Sucursal NVARCHAR(10), ValorReferencia DECIMAL(18,2), Porcentaje DECIMAL(9,4))
+
+    INSERT INTO #Propuesta (Id_Sucursal, ValorReferencia, Porcentaje)
+    SELECT Id_Sucursal, SUM(CASE WHEN UPPER(@Fuente) = 'VENTAS' THEN Ventas ELSE Litros END), 0
+      FROM Gob_Sucursales
+     WHERE cve_Tipo = 1 AND UPPER(RTRIM(Estatus)) = 'ACTIVO'
+       AND (@TodasLasEmpresas = 1 OR Id_Empresa = @Id_Empresa)
+     GROUP BY Id_Sucursal
+
+    DELETE FROM #Propuesta WHERE ValorReferencia <= 0
+    SELECT @Total = ISNULL(SUM(ValorReferencia), 0), @Sucursales = COUNT(*) FROM #Propuesta
+
+    IF @Total <= 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Ninguna sucursal tiene ' + LOWER(@Fuente) + ' para proponer el reparto'
+        SELECT Id_Sucursal, Porcentaje, ValorReferencia FROM #Propuesta
+        RETURN
+    END
+
+    UPDATE #Propuesta SET Porcentaje = ROUND(ValorReferencia * 100 / @Total, 4)
+    SELECT @Dif = 100 - ROUND(SUM(Porcentaje), 4) FROM #Propuesta
+    UPDATE #Propuesta SET Porcentaje = Porcentaje + @Dif
+     WHERE Id_Sucursal = (SELECT TOP 1 Id_Sucursal FROM #Propuesta ORDER BY ValorReferencia DESC, Id_Sucursal)
+
+    SET @msg = 'Reparto con ' + LOWER(@Fuente) + ' de ' + CONVERT(NVARCHAR(7), @Mes, 120) + ': '
+             + CAST(@Sucursales AS NVARCHAR(10)) + ' sucursales, total ' + CAST(@Total AS NVARCHAR(30))
+
+    SELECT Id_Sucursal, Porcentaje, ValorReferencia
+      FROM #Propuesta
+     ORDER BY Porcentaje DESC, Id_Sucursal
+END
+GO
+
+-- Publica una version nueva de un esquema: el detalle tiene que sumar 100 (a cuatro decimales)
+-- y ningun porcentaje puede ser negativo. La version vigente de la clave pasa a HISTORICO; se
+-- anota en Nom_ProrrateoHistorial.
+CREATE PROCEDURE NOM_SP_ProrrateoPublicarEsquema
+    @Id_Empresa    NVARCHAR(10),
+    @Clave         NVARCHAR(50),
+    @Nombre        NVARCHAR(200),
+    @Fuente        NVARCHAR(20),
+    @MesReferencia DATETIME,
+    @Motivo        NVARCHAR(500),
+    @Id_Usuario    NVARCHAR(100),
+    @Detalle       dbo.TT_ProrrateoEsquemaDet READONLY,
+    @Id_Esquema    INT OUTPUT,
+    @iError        INT OUTPUT,
+    @msg           NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Id_Esquema = 0
+
+    DECLARE @Suma DECIMAL(18,4)
+    DECLARE @Renglones INT
+    DECLARE @Version INT
+
+    SELECT @Suma = ROUND(ISNULL(SUM(Porcentaje), 0), 4), @Renglones = COUNT(*) FROM @Detalle
+
+    IF LEN(ISNULL(@Clave, '')) = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Falta la clave del esquema'
+        RETURN
+    END
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El esquema ' + @Clave + ' no tiene sucursales'
+        RETURN
+    END
+    IF EXISTS (SELECT 1 FROM @Detalle WHERE Porcentaje IS NULL OR Porcentaje < 0)
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El esquema ' + @Clave + ' tiene porcentajes negativos o vacios'
+        RETURN
+    END
+    IF @Suma <> 100
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El reparto del esquema ' + @Clave + ' suma ' + CAST(@Suma AS NVARCHAR(20)) + ', tiene que sumar 100'
+        RETURN
+    END
+
+    SELECT @Version = ISNULL(MAX(Version), 0) + 1
+      FROM Nom_ProrrateoEsquema
+     WHERE Id_Empresa = @Id_Empresa AND Clave = @Clave
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        UPDATE Nom_ProrrateoEsquema
+           SET Estatus = 'HISTORICO', VigenteHasta = GETDATE()
+         WHERE Id_Empresa = @Id_Empresa AND Clave = @Clave AND Estatus = 'VIGENTE'
+
+        INSERT INTO Nom_ProrrateoEsquema (Id_Empresa, Clave, Nombre, Version, Fuente, MesReferencia,
+                                          VigenteDesde, Estatus, Motivo, Id_Usuario, FUM)
+        VALUES (@Id_Empresa, @Clave, ISNULL(@Nombre, @Clave), @Version, ISNULL(@Fuente, 'MANUAL'), @MesReferencia,
+                GETDATE(), 'VIGENTE', ISNULL(@Motivo, ''), @Id_Usuario, GETDATE())
+        SET @Id_Esquema = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoEsquemaDet (Id_Esquema, Id_Sucursal, Porcentaje, ValorReferencia)
+        SELECT @Id_Esquema, Id_Sucursal, Porcentaje, ISNULL(ValorReferencia, 0)
+          FROM @Detalle
+         WHERE Porcentaje > 0
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'ESQUEMA', @Clave,
+                CASE WHEN @Version > 1 THEN 'version ' + CAST(@Version - 1 AS NVARCHAR(10)) END,
+                'version ' + CAST(@Version AS NVARCHAR(10)), ISNULL(@Motivo, ''), @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'Se publico la version ' + CAST(@Version AS NVARCHAR(10)) + ' del esquema ' + @Clave
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Id_Esquema = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Calcula la corrida del mes (@Periodo yyyyMM) en PREVIEW. Por cada empleado prorrateado activo
+-- con esquema vigente y cada cuenta activa (cuenta del empleado = CuentaBase.Id_Empleado): el
+-- saldo del mes por sucursal (polizas no canceladas) suma el gasto; PctBase de el se queda en su
+-- sucursal y el resto se reparte con el esquema sin su sucursal, en proporcion. Cada renglon
+-- lleva al Debe lo que le falta a la sucursal y al Haber lo que le sobra; la sucursal del
+-- empleado absorbe el redondeo, asi que la corrida cuadra.
+CREATE PROCEDURE NOM_SP_ProrrateoCalculaMes
+    @Id_Empresa NVARCHAR(10),
+    @Periodo    NVARCHAR(6),
+    @Id_Usuario NVARCHAR(100),
+    @Id_Corrida INT OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Id_Corrida = 0
+
+    IF LEN(ISNULL(@Periodo, '')) <> 6 OR ISNUMERIC(@Periodo) = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El periodo ' + ISNULL(@Periodo, '') + ' no es valido (aaaamm)'
+        RETURN
+    END
+
+    DECLARE @Inicio DATETIME
+    DECLARE @Fin DATETIME
+    DECLARE @Renglones INT
+    DECLARE @Importe DECIMAL(18,2)
+    SET @Inicio = CONVERT(DATETIME, @Periodo + '01', 112)
+    SET @Fin = DATEADD(MONTH, 1, @Inicio)
+
+    CREATE TABLE #Base (Id_Empleado INT, Nombre NVARCHAR(200), Clave NVARCHAR(50), Id_Esquema INT,
+                        PctBase DECIMAL(9,4), SucBase NVARCHAR(10), Cuenta NVARCHAR(60),
+                        Total DECIMAL(18,2), Resto DECIMAL(9,4))
+    CREATE TABLE #Saldo (Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10), Saldo DECIMAL(18,2))
+    CREATE TABLE #Obj (Id_Empleado INT, Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10), Objetivo DECIMAL(18,2))
+    CREATE TABLE #Det (Id_Empleado INT, Cuenta NVARCHAR(60), Id_Sucursal NVARCHAR(10),
+                       SaldoActual DECIMAL(18,2), Objetivo DECIMAL(18,2))
+
+    INSERT INTO #Base (Id_Empleado, Nombre, Clave, Id_Esquema, PctBase, SucBase, Cuenta, Total, Resto)
+    SELECT pe.Id_Empleado, ISNULL(ne.Nombre, ''), pe.Clave, q.Id_Esquema, pe.PctBase, pe.Id_SucursalBase,
+           c.CuentaBase + '.' + CAST(pe.Id_Empleado AS NVARCHAR(10)), 0, 0
+      FROM Nom_ProrrateoEmpleado pe
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     INNER JOIN Nom_ProrrateoCuenta c
+             ON c.Id_Empresa = pe.Id_Empresa AND c.Activo = 1
+      LEFT JOIN Nom_Empleados ne ON ne.Id_Empleado = pe.Id_Empleado
+     WHERE pe.Id_Empresa = @Id_Empresa AND pe.Activo = 1
+
+    INSERT INTO #Saldo (Cuenta, Id_Sucursal, Saldo)
+    SELECT d.Cuenta, d.Id_Sucursal, SUM(d.Debe - d.Haber)
+      FROM Nom_ProrrateoPoliza p
+     INNER JOIN Nom_ProrrateoPolizaDet d ON d.Id_Poliza = p.Id_Poliza
+     WHERE p.Id_Empresa = @Id_Empresa AND p.Estatus <> 'CANCELADA'
+       AND p.Fecha >= @Inicio AND p.Fecha < @Fin
+       AND d.Cuenta IN (SELECT Cuenta FROM #Base)
+     GROUP BY d.Cuenta, d.Id_Sucursal
+
+    UPDATE #Base
+       SET Total = ISNULL((SELECT SUM(s.Saldo) FROM #Saldo s WHERE s.Cuenta = #Base.Cuenta), 0),
+           Resto = ISNULL((SELECT SUM(d.Porcentaje) FROM Nom_ProrrateoEsquemaDet d
+                            WHERE d.Id_Esquema = #Base.Id_Esquema AND d.Id_Sucursal <> #Base.SucBase), 0)
+
+    -- Lo que toca a las otras sucursales del esquema
+    INSERT INTO #Obj (Id_Empleado, Cuenta, Id_Sucursal, Objetivo)
+    SELECT b.Id_Empleado, b.Cuenta, d.Id_Sucursal,
+           ROUND(b.Total * (100 - b.PctBase) / 100 * d.Porcentaje / b.Resto, 2)
+      FROM #Base b
+     INNER JOIN Nom_ProrrateoEsquemaDet d ON d.Id_Esquema = b.Id_Esquema AND d.Id_Sucursal <> b.SucBase
+     WHERE b.Total <> 0 AND b.Resto > 0 AND b.PctBase < 100
+
+    -- Y a su sucursal, lo demas
+    INSERT INTO #Obj (Id_Empleado, Cuenta, Id_Sucursal, Objetivo)
+    SELECT b.Id_Empleado, b.Cuenta, b.SucBase,
+           b.Total - ISNULL((SELECT SUM(o.Objetivo) FROM #Obj o WHERE o.Cuenta = b.Cuenta), 0)
+      FROM #Base b
+     WHERE b.Total <> 0
+
+    INSERT INTO #Det (Id_Empleado, Cuenta, Id_Sucursal, SaldoActual, Objetivo)
+    SELECT o.Id_Empleado, o.Cuenta, o.Id_Sucursal, ISNULL(s.Saldo, 0), o.Objetivo
+      FROM #Obj o
+      LEFT JOIN #Saldo s ON s.Cuenta = o.Cuenta AND s.Id_Sucursal = o.Id_Sucursal
+
+    INSERT INTO #Det (Id_Empleado, Cuenta, Id_Sucursal, SaldoActual, Objetivo)
+    SELECT b.Id_Empleado, s.Cuenta, s.Id_Sucursal, s.Saldo, 0
+      FROM #Saldo s
+     INNER JOIN #Base b ON b.Cuenta = s.Cuenta
+     WHERE NOT EXISTS (SELECT 1 FROM #Obj o WHERE o.Cuenta = s.Cuenta AND o.Id_Sucursal = s.Id_Sucursal)
+
+    DELETE FROM #Det WHERE SaldoActual = 0 AND Objetivo = 0
+
+    SELECT @Renglones = COUNT(*) FROM #Det
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No hay gasto de nomina que prorratear en el periodo ' + @Periodo
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        INSERT INTO Nom_ProrrateoCorrida (Id_Empresa, Periodo, Estatus, Renglones, Importe, FechaCap, Id_Usuario)
+        VALUES (@Id_Empresa, @Periodo, 'PREVIEW', 0, 0, GETDATE(), @Id_Usuario)
+        SET @Id_Corrida = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoCorridaDet (Id_Corrida, Renglon, Id_Empleado, NombreEmpleado, Cuenta, Id_Sucursal,
+                                             Clave, SaldoActual, Objetivo, Debe, Haber)
+        SELECT @Id_Corrida,
+               ROW_NUMBER() OVER (ORDER BY b.Nombre, d.Cuenta, d.Id_Sucursal),
+               d.Id_Empleado, b.Nombre, d.Cuenta, d.Id_Sucursal, b.Clave, d.SaldoActual, d.Objetivo,
+               CASE WHEN d.Objetivo > d.SaldoActual THEN d.Objetivo - d.SaldoActual ELSE 0 END,
+               CASE WHEN d.SaldoActual > d.Objetivo THEN d.SaldoActual - d.Objetivo ELSE 0 END
+          FROM #Det d
+         INNER JOIN #Base b ON b.Cuenta = d.Cuenta
+
+        SELECT @Importe = ISNULL(SUM(Debe), 0) FROM Nom_ProrrateoCorridaDet WHERE Id_Corrida = @Id_Corrida
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Renglones = @Renglones, Importe = @Importe
+         WHERE Id_Corrida = @Id_Corrida
+
+        COMMIT
+        SET @msg = 'Corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' calculada: ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones'
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Id_Corrida = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Genera la poliza de una corrida en PREVIEW que cuadra: folio de la serie (serie + consecutivo
+-- de seis digitos por empresa), fechada el ultimo dia del periodo, en CAPTURA, un renglon por
+-- cada movimiento de la corrida. La corrida queda GENERADA con el folio.
+CREATE PROCEDURE NOM_SP_ProrrateoGeneraPoliza
+    @Id_Corrida INT,
+    @Serie      NVARCHAR(5),
+    @Id_Usuario NVARCHAR(100),
+    @Poliza     NVARCHAR(25) OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Poliza = ''
+
+    DECLARE @Id_Empresa NVARCHAR(10)
+    DECLARE @Periodo NVARCHAR(6)
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Debe DECIMAL(18,2)
+    DECLARE @Haber DECIMAL(18,2)
+    DECLARE @Renglones INT
+    DECLARE @Numero INT
+    DECLARE @Id_Poliza INT
+
+    SELECT @Id_Empresa = Id_Empresa, @Periodo = Periodo, @Estatus = Estatus
+      FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @Id_Corrida
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la corrida ' + CAST(@Id_Corrida AS NVARCHAR(10))
+        RETURN
+    END
+    IF @Estatus <> 'PREVIEW'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' esta ' + @Estatus + ': solo una corrida en PREVIEW genera poliza'
+        RETURN
+    END
+
+    SELECT @Debe = ISNULL(SUM(Debe), 0), @Haber = ISNULL(SUM(Haber), 0)
+      FROM Nom_ProrrateoCorridaDet WHERE Id_Corrida = @Id_Corrida
+    SELECT @Renglones = COUNT(*) FROM Nom_ProrrateoCorridaDet
+     WHERE Id_Corrida = @Id_Corrida AND (Debe <> 0 OR Haber <> 0)
+    IF @Debe <> @Haber
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida no cuadra: Debe ' + CAST(@Debe AS NVARCHAR(30)) + ', Haber ' + CAST(@Haber AS NVARCHAR(30))
+        RETURN
+    END
+    IF @Renglones = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida no tiene movimientos que reclasificar'
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        SELECT @Numero = ISNULL(MAX(Numero), 0) + 1
+          FROM Nom_ProrrateoPoliza WHERE Id_Empresa = @Id_Empresa AND Serie = @Serie
+        SET @Poliza = @Serie + RIGHT('000000' + CAST(@Numero AS NVARCHAR(10)), 6)
+
+        INSERT INTO Nom_ProrrateoPoliza (Id_Empresa, Serie, Numero, Poliza, Fecha, Concepto, Estatus, Id_Corrida, Id_Usuario, FechaCap)
+        VALUES (@Id_Empresa, @Serie, @Numero, @Poliza,
+                DATEADD(DAY, -1, DATEADD(MONTH, 1, CONVERT(DATETIME, @Periodo + '01', 112))),
+                'Reclasificacion de nomina por sucursal ' + @Periodo, 'CAPTURA', @Id_Corrida, @Id_Usuario, GETDATE())
+        SET @Id_Poliza = SCOPE_IDENTITY()
+
+        INSERT INTO Nom_ProrrateoPolizaDet (Id_Poliza, Renglon, Cuenta, Id_Sucursal, Concepto, Debe, Haber)
+        SELECT @Id_Poliza, ROW_NUMBER() OVER (ORDER BY Renglon), Cuenta, Id_Sucursal, ISNULL(NombreEmpleado, ''), Debe, Haber
+          FROM Nom_ProrrateoCorridaDet
+         WHERE Id_Corrida = @Id_Corrida AND (Debe <> 0 OR Haber <> 0)
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Estatus = 'GENERADA', Poliza = @Poliza, FechaPoliza = GETDATE()
+         WHERE Id_Corrida = @Id_Corrida
+
+        COMMIT
+        SET @msg = 'Se genero la poliza ' + @Poliza + ' con ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones por ' + CAST(@Debe AS NVARCHAR(30))
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Poliza = ''
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- Cancela una corrida en PREVIEW o GENERADA; la poliza de una GENERADA se cancela con ella si
+-- sigue en CAPTURA (si Contabilidad ya la actualizo, no se cancela nada).
+CREATE PROCEDURE NOM_SP_ProrrateoCancelaCorrida
+    @Id_Corrida INT,
+    @Motivo     NVARCHAR(500),
+    @Id_Usuario NVARCHAR(100),
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Id_Empresa NVARCHAR(10)
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Poliza NVARCHAR(25)
+
+    SELECT @Id_Empresa = Id_Empresa, @Estatus = Estatus, @Poliza = ISNULL(Poliza, '')
+      FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @Id_Corrida
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la corrida ' + CAST(@Id_Corrida AS NVARCHAR(10))
+        RETURN
+    END
+    IF @Estatus = 'CANCELADA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' ya estaba cancelada'
+        RETURN
+    END
+    IF @Estatus = 'GENERADA' AND EXISTS (SELECT 1 FROM Nom_ProrrateoPoliza
+                                          WHERE Id_Corrida = @Id_Corrida AND Estatus NOT IN ('CAPTURA', 'CANCELADA'))
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La poliza ' + @Poliza + ' ya la actualizo Contabilidad: no se puede cancelar la corrida'
+        RETURN
+    END
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        UPDATE Nom_ProrrateoPoliza SET Estatus = 'CANCELADA'
+         WHERE Id_Corrida = @Id_Corrida AND Estatus = 'CAPTURA'
+
+        UPDATE Nom_ProrrateoCorrida
+           SET Estatus = 'CANCELADA', MotivoCancela = @Motivo, FechaCancela = GETDATE(), UsuarioCancela = @Id_Usuario
+         WHERE Id_Corrida = @Id_Corrida
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'CORRIDA', CAST(@Id_Corrida AS NVARCHAR(10)), @Estatus, 'CANCELADA', ISNULL(@Motivo, ''), @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'La corrida ' + CAST(@Id_Corrida AS NVARCHAR(10)) + ' quedo cancelada'
+                 + CASE WHEN LEN(@Poliza) > 0 THEN ', con su poliza ' + @Poliza ELSE '' END
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+-- borrowed: Nom_NominasMicrosip (owner nomina): las nominas de Microsip que NOM_SP_Imp_Nomina_Microsip
+-- guarda (un renglon por empleado y concepto, como las manda frmSincronizaMicrosip)
+CREATE TABLE Nom_NominasMicrosip (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    NOMINA_ID       INT            NOT NULL,
+    FECHA_PAGO      DATETIME       NOT NULL,
+    TIPO_NOM        NVARCHAR(5)    NOT NULL DEFAULT 'N',
+    DIAS_PERIODO    INT            NOT NULL DEFAULT 0,
+    EMPLEADO_ID     INT            NOT NULL,
+    NATURALEZA      NVARCHAR(5)    NOT NULL DEFAULT 'P',
+    IMPORTE         DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- borrowed: Pedidos (owner pedidos): la orden de RH y la nomina de Microsip cargada en ella
+-- (Nomina_Id, que deja NOM_SP_CargaDetallePedidosMicrosipRH)
+CREATE TABLE Pedidos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'Captura',
+    Id_Usuario      NVARCHAR(100)  NOT NULL DEFAULT '',
+    Nomina_Id       INT            NULL
+)
+GO
+
+-- borrowed: PedidoServicios (owner pedidos): los renglones de la orden (Sublibro = numero de empleado)
+CREATE TABLE PedidoServicios (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Renglon         INT            NOT NULL,
+    Concepto        NVARCHAR(200)  NULL,
+    ctactb_concepto NVARCHAR(60)   NULL,
+    Id_Sucursal     NVARCHAR(10)   NULL,
+    Depto           NVARCHAR(50)   NULL,
+    Costo           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    CostoNeto       DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Impuestos       DECIMAL(18,2)  NULL,
+    Retenciones     DECIMAL(18,2)  NULL,
+    Sublibro        NVARCHAR(20)   NULL,
+    ctactb_Sublibro NVARCHAR(60)   NULL,
+    Nombre_Sublibro NVARCHAR(200)  NULL,
+    Aplica_Imp      NVARCHAR(2)    NULL,
+    Aplica_Ret      NVARCHAR(2)    NULL
+)
+GO
+
+-- Nominas de Microsip de la empresa (de los ultimos @MesesAtras meses; 0 = todas), con la orden
+-- de RH en que ya se cargo cada una (YaCargada 1, la orden no cancelada); @SoloPendientes = 1 deja
+-- solo las que no se han cargado. TIPO_NOM N = Quincenal, E = Extraordinaria, otro = Especial.
+CREATE PROCEDURE NOM_SP_ListaNominasMicrosip
+    @Id_Empresa     NVARCHAR(10),
+    @SoloPendientes INT,
+    @MesesAtras     INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    CREATE TABLE #Nominas (Nomina_Id INT, Fecha_Pago DATETIME, Dias INT, Tipo NVARCHAR(5), Empleados INT,
+                           Percepciones DECIMAL(18,2), Deducciones DECIMAL(18,2))
+
+    INSERT INTO #Nominas (Nomina_Id, Fecha_Pago, Dias, Tipo, Empleados, Percepciones, Deducciones)
+    SELECT NOMINA_ID, MAX(FECHA_PAGO), MAX(DIAS_PERIODO), MAX(TIPO_NOM), COUNT(DISTINCT EMPLEADO_ID),
+           SUM(CASE WHEN NATURALEZA = 'P' THEN IMPORTE ELSE 0 END),
+           SUM(CASE WHEN NATURALEZA = 'D' THEN IMPORTE ELSE 0 END)
+      FROM Nom_NominasMicrosip
+     WHERE Id_Empresa = @Id_Empresa
+       AND (ISNULL(@MesesAtras, 0) <= 0 OR FECHA_PAGO >= DATEADD(MONTH, -@MesesAtras, GETDATE()))
+     GROUP BY NOMINA_ID
+
+    SELECT CASE WHEN P.Pedido IS NULL THEN 'Disponible' ELSE 'Cargada' END AS Estado,
+           N.Fecha_Pago,
+           'Del ' + CONVERT(NVARCHAR(10), DATEADD(DAY, 1 - N.Dias, N.Fecha_Pago), 103)
+               + ' al ' + CONVERT(NVARCHAR(10), N.Fecha_Pago, 103) AS PeriodoTexto,
+           CASE N.Tipo WHEN 'N' THEN 'Quincenal' WHEN 'E' THEN 'Extraordinaria' ELSE 'Especial' END AS TipoDescripcion,
+           N.Empleados, N.Percepciones, N.Deducciones, N.Percepciones - N.Deducciones AS Neto,
+           ISNULL(P.Pedido, '') AS OC, ISNULL(P.Estatus, '') AS EstatusOC, ISNULL(P.Id_Usuario, '') AS UsuarioOC,
+           CASE WHEN P.Pedido IS NULL THEN 0 ELSE 1 END AS YaCargada,
+           N.Nomina_Id
+      FROM #Nominas N
+      LEFT JOIN Pedidos P
+             ON P.Id_Empresa = @Id_Empresa AND P.Nomina_Id = N.Nomina_Id AND UPPER(P.Estatus) NOT LIKE 'CANCELAD%'
+     WHERE (@SoloPendientes = 0 OR P.Pedido IS NULL)
+     ORDER BY N.Fecha_Pago DESC, N.Nomina_Id DESC
+END
+GO
+
+-- Antes de cargar la nomina @Nomina_Id en la orden @Pedido: @iError 1 si no se puede (la orden
+-- no existe o no esta en Captura, la nomina no existe o ya esta en otra orden no cancelada);
+-- 2 si otra nomina del mismo dia de pago y tipo ya esta cargada (posible duplicado); 0 si no.
+CREATE PROCEDURE NOM_SP_ProrrateoValidaNominaOC
+    @Id_Empresa NVARCHAR(10),
+    @Nomina_Id  INT,
+    @Pedido     NVARCHAR(20),
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Otra NVARCHAR(20)
+    DECLARE @Fecha DATETIME
+    DECLARE @Tipo NVARCHAR(5)
+
+    SELECT @Estatus = Estatus FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    IF @Estatus IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la orden ' + ISNULL(@Pedido, '')
+        RETURN
+    END
+    IF UPPER(@Estatus) <> 'CAPTURA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La orden ' + @Pedido + ' esta en ' + @Estatus + ': solo se carga una nomina en una orden en Captura'
+        RETURN
+    END
+
+    SELECT @Fecha = MAX(FECHA_PAGO), @Tipo = MAX(TIPO_NOM)
+      FROM Nom_NominasMicrosip WHERE Id_Empresa = @Id_Empresa AND NOMINA_ID = @Nomina_Id
+    IF @Fecha IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'No existe la nomina ' + CAST(@Nomina_Id AS NVARCHAR(10)) + ' de Microsip'
+        RETURN
+    END
+
+    SELECT TOP 1 @Otra = Pedido FROM Pedidos
+     WHERE Id_Empresa = @Id_Empresa AND Nomina_Id = @Nomina_Id AND Pedido <> @Pedido
+       AND UPPER(Estatus) NOT LIKE 'CANCELAD%'
+    IF @Otra IS NOT NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La nomina ' + CAST(@Nomina_Id AS NVARCHAR(10)) + ' ya esta cargada en la orden ' + @Otra
+        RETURN
+    END
+
+    SELECT TOP 1 @Otra = P.Pedido
+      FROM Pedidos P
+     WHERE P.Id_Empresa = @Id_Empresa AND P.Nomina_Id <> @Nomina_Id AND UPPER(P.Estatus) NOT LIKE 'CANCELAD%'
+       AND EXISTS (SELECT 1 FROM Nom_NominasMicrosip M
+                    WHERE M.Id_Empresa = @Id_Empresa AND M.NOMINA_ID = P.Nomina_Id
+                      AND M.FECHA_PAGO = @Fecha AND M.TIPO_NOM = @Tipo)
+    IF @Otra IS NOT NULL
+    BEGIN
+        SET @iError = 2
+        SET @msg = 'La orden ' + @Otra + ' ya tiene una nomina del mismo tipo pagada el ' + CONVERT(NVARCHAR(10), @Fecha, 103)
+    END
+END
+GO
+
+-- Reparte entre sucursales los renglones de la orden @Pedido (en Captura) que son de un empleado
+-- prorrateado activo con esquema vigente (Sublibro = numero de empleado): PctBase se queda en su
+-- sucursal y el resto se reparte con el esquema sin su sucursal, en proporcion. Cada importe se
+-- reparte a centavos y su sucursal absorbe el redondeo, asi que el total de la orden no cambia.
+-- Los renglones se vuelven a numerar; @Renglones = renglones de la orden al terminar.
+CREATE PROCEDURE NOM_SP_ProrrateoOC
+    @Id_Empresa NVARCHAR(10),
+    @Pedido     NVARCHAR(20),
+    @Id_Usuario NVARCHAR(100),
+    @Renglones  INT OUTPUT,
+    @iError     INT OUTPUT,
+    @msg        NVARCHAR(250) OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON
+    SET @iError = 0
+    SET @msg = ''
+    SET @Renglones = 0
+
+    DECLARE @Estatus NVARCHAR(20)
+    DECLARE @Repartidos INT
+
+    SELECT @Estatus = Estatus FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    IF @Estatus IS NULL OR UPPER(@Estatus) <> 'CAPTURA'
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La orden ' + ISNULL(@Pedido, '') + ' no existe o no esta en Captura'
+        RETURN
+    END
+
+    -- Los renglones que se reparten y la parte de cada sucursal
+    CREATE TABLE #Reparto (Renglon INT, Id_Sucursal NVARCHAR(10), EsBase INT, Pct DECIMAL(18,8))
+    INSERT INTO #Reparto (Renglon, Id_Sucursal, EsBase, Pct)
+    SELECT ps.Renglon, d.Id_Sucursal, 0,
+           (100 - pe.PctBase) * d.Porcentaje
+             / (SELECT SUM(d2.Porcentaje) FROM Nom_ProrrateoEsquemaDet d2
+                 WHERE d2.Id_Esquema = q.Id_Esquema AND d2.Id_Sucursal <> pe.Id_SucursalBase)
+      FROM PedidoServicios ps
+     INNER JOIN Nom_ProrrateoEmpleado pe
+             ON pe.Id_Empresa = ps.Id_Empresa AND CAST(pe.Id_Empleado AS NVARCHAR(20)) = LTRIM(RTRIM(ps.Sublibro)) AND pe.Activo = 1
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     INNER JOIN Nom_ProrrateoEsquemaDet d ON d.Id_Esquema = q.Id_Esquema AND d.Id_Sucursal <> pe.Id_SucursalBase
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido AND pe.PctBase < 100
+
+    INSERT INTO #Reparto (Renglon, Id_Sucursal, EsBase, Pct)
+    SELECT ps.Renglon, pe.Id_SucursalBase, 1, 0
+      FROM PedidoServicios ps
+     INNER JOIN Nom_ProrrateoEmpleado pe
+             ON pe.Id_Empresa = ps.Id_Empresa AND CAST(pe.Id_Empleado AS NVARCHAR(20)) = LTRIM(RTRIM(ps.Sublibro)) AND pe.Activo = 1
+     INNER JOIN Nom_ProrrateoEsquema q
+             ON q.Id_Empresa = pe.Id_Empresa AND q.Clave = pe.Clave AND q.Estatus = 'VIGENTE'
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    SELECT @Repartidos = COUNT(*) FROM #Reparto WHERE EsBase = 1
+    IF @Repartidos = 0
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Ningun renglon de la orden ' + @Pedido + ' es de un empleado prorrateado'
+        RETURN
+    END
+
+    CREATE TABLE #Nuevo (Orden INT, Sub INT, Concepto NVARCHAR(200), ctactb_concepto NVARCHAR(60), Id_Sucursal NVARCHAR(10),
+                         Depto NVARCHAR(50), Costo DECIMAL(18,2), CostoNeto DECIMAL(18,2), Impuestos DECIMAL(18,2),
+                         Retenciones DECIMAL(18,2), Sublibro NVARCHAR(20), ctactb_Sublibro NVARCHAR(60),
+                         Nombre_Sublibro NVARCHAR(200), Aplica_Imp NVARCHAR(2), Aplica_Ret NVARCHAR(2))
+
+    -- Las partes de las otras sucursales, a centavos
+    INSERT INTO #Nuevo
+    SELECT ps.Renglon, 1, ps.Concepto, ps.ctactb_concepto, r.Id_Sucursal, ps.Depto,
+           ROUND(ps.Costo * r.Pct / 100, 2), ROUND(ps.CostoNeto * r.Pct / 100, 2),
+           ROUND(ISNULL(ps.Impuestos, 0) * r.Pct / 100, 2), ROUND(ISNULL(ps.Retenciones, 0) * r.Pct / 100, 2),
+           ps.Sublibro, ps.ctactb_Sublibro, ps.Nombre_Sublibro, ps.Aplica_Imp, ps.Aplica_Ret
+      FROM PedidoServicios ps
+     INNER JOIN #Reparto r ON r.Renglon = ps.Renglon AND r.EsBase = 0
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    -- Su sucursal se queda con lo demas; los renglones que no se reparten quedan como estan
+    INSERT INTO #Nuevo
+    SELECT ps.Renglon, 0, ps.Concepto, ps.ctactb_concepto, ISNULL(r.Id_Sucursal, ps.Id_Sucursal), ps.Depto,
+           ps.Costo - ISNULL((SELECT SUM(n.Costo) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ps.CostoNeto - ISNULL((SELECT SUM(n.CostoNeto) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ISNULL(ps.Impuestos, 0) - ISNULL((SELECT SUM(n.Impuestos) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ISNULL(ps.Retenciones, 0) - ISNULL((SELECT SUM(n.Retenciones) FROM #Nuevo n WHERE n.Orden = ps.Renglon), 0),
+           ps.Sublibro, ps.ctactb_Sublibro, ps.Nombre_Sublibro, ps.Aplica_Imp, ps.Aplica_Ret
+      FROM PedidoServicios ps
+      LEFT JOIN #Reparto r ON r.Renglon = ps.Renglon AND r.EsBase = 1
+     WHERE ps.Id_Empresa = @Id_Empresa AND ps.Pedido = @Pedido
+
+    DELETE FROM #Nuevo WHERE Sub = 0 AND Costo = 0 AND CostoNeto = 0 AND Orden IN (SELECT Renglon FROM #Reparto)
+
+    BEGIN TRY
+        BEGIN TRAN
+
+        DELETE FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+
+        INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto,
+                                     Costo, CostoNeto, Impuestos, Retenciones, Sublibro, ctactb_Sublibro,
+                                     Nombre_Sublibro, Aplica_Imp, Aplica_Ret)
+        SELECT @Id_Empresa, @Pedido, ROW_NUMBER() OVER (ORDER BY Orden, Sub, Id_Sucursal),
+               Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, Impuestos, Retenciones,
+               Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret
+          FROM #Nuevo
+
+        SELECT @Renglones = COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+
+        INSERT INTO Nom_ProrrateoHistorial (Id_Empresa, Tipo, Referencia, ValorAnterior, ValorNuevo, Motivo, Id_Usuario)
+        VALUES (@Id_Empresa, 'ORDEN', @Pedido, NULL, CAST(@Renglones AS NVARCHAR(10)) + ' renglones',
+                'Prorrateo de la orden entre sucursales', @Id_Usuario)
+
+        COMMIT
+        SET @msg = 'Se repartieron ' + CAST(@Repartidos AS NVARCHAR(10)) + ' renglones entre las sucursales; la orden '
+                 + @Pedido + ' queda con ' + CAST(@Renglones AS NVARCHAR(10)) + ' renglones y el mismo total'
+    END TRY
+    BEGIN CATCH
+        IF @@TRANCOUNT > 0 ROLLBACK
+        SET @Renglones = 0
+        SET @iError = 1
+        SET @msg = ERROR_MESSAGE()
+    END CATCH
+END
+GO
+
+
 -- nomina
 -- =============================================================================================
 --  Nomina: movimientos de asistencia, percepciones, deducciones, conceptos, limites por
@@ -425,7 +1317,6 @@ GO
 
 -- borrowed: Nom_Empleados (owner empleados): las columnas que leen las listas de rayas
 ALTER TABLE Nom_Empleados ADD Id_Empresa NVARCHAR(10) NULL
-ALTER TABLE Nom_Empleados ADD Id_Sucursal NVARCHAR(10) NULL
 ALTER TABLE Nom_Empleados ADD Rfc NVARCHAR(25) NULL
 ALTER TABLE Nom_Empleados ADD Id_Puesto INT NULL
 ALTER TABLE Nom_Empleados ADD Cve_Depto NVARCHAR(50) NULL
@@ -498,33 +1389,6 @@ CREATE TABLE Nom_DeptoGastos (
     Id              INT IDENTITY(1,1) PRIMARY KEY,
     Cve_Depto       NVARCHAR(50)   NOT NULL,
     Descripcion     NVARCHAR(200)  NOT NULL DEFAULT ''
-)
-GO
-
--- borrowed: Nom_Pagos_Vacaciones (owner prestamos): periodos vacacionales del empleado
-CREATE TABLE Nom_Pagos_Vacaciones (
-    Id              INT IDENTITY(1,1) PRIMARY KEY,
-    Id_Empleado     INT            NOT NULL,
-    Movimiento      NVARCHAR(10)   NOT NULL,
-    Fecha_Inicial   DATETIME       NULL,
-    Fecha_Final     DATETIME       NULL,
-    Años            INT            NOT NULL DEFAULT 0,
-    Dias            INT            NOT NULL DEFAULT 0,
-    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO'
-)
-GO
-
--- borrowed: Nom_Movimientos_Nomina (owner prestamos): conceptos pagados por periodo (Concepto
--- empieza con P = percepcion, D = deduccion)
-CREATE TABLE Nom_Movimientos_Nomina (
-    Id              INT IDENTITY(1,1) PRIMARY KEY,
-    Id_Empleado     INT            NOT NULL,
-    Concepto        NVARCHAR(100)  NOT NULL DEFAULT '',
-    Movimiento      NVARCHAR(10)   NOT NULL DEFAULT '',
-    Dias_Pago       INT            NOT NULL DEFAULT 0,
-    Importe         MONEY          NOT NULL DEFAULT 0,
-    Fecha           DATETIME       NULL,
-    FechaFin        DATETIME       NULL
 )
 GO
 
@@ -646,7 +1510,7 @@ GO
 CREATE VIEW NomEmpleados AS
 SELECT ne.Id_Empleado, CAST(ne.Id_Empleado AS NVARCHAR(20)) AS Empleado, ne.Nombre, ne.Id_Empresa,
        ne.Id_Sucursal, ne.Cve_Depto, ne.Cve_DeptoGasto, ne.Id_Puesto, ne.Tipo, ne.Estatus,
-       ne.Tarjeta, ne.SueldoReal, ne.SueldoNominal
+       ne.Tarjeta, ne.SueldoReal, ne.SueldoNominal, ne.FechaIngreso
   FROM Nom_Empleados ne
 GO
 CREATE VIEW nominas_movimientos AS
@@ -654,12 +1518,8 @@ SELECT nm.Id_Empleado, CAST(nm.Id_Empleado AS NVARCHAR(20)) AS Empleado, nm.Fech
        nm.Movimiento, nm.Id_Empresa
   FROM Nom_Movimientos nm
 GO
-CREATE VIEW nominas_movimientos_nomina AS
-SELECT Id_Empleado, Concepto, Movimiento, Dias_Pago, Importe, Fecha, FechaFin
-  FROM Nom_Movimientos_Nomina
-GO
 CREATE VIEW nominas_departamentos AS
-SELECT Cve_Depto, Nombre, Descripcion, Frecuencia_Pago, Estatus
+SELECT Cve_Depto, Nombre, Descripcion, Frecuencia_Pago, Estatus, Id_Empresa
   FROM Nom_Departamentos
 GO
 -- El puesto y el departamento de gastos de cada empleado
@@ -810,4 +1670,733 @@ BEGIN
        AND M.Nomina_Id = @Nomina_Id
      ORDER BY M.Numero, M.Concepto_No_Id
 END
+GO
+
+
+-- =============================================================================================
+-- comisiones
+-- =============================================================================================
+-- Regiones, zonas y vendedores (agentes/asesores) de las listas de frmComisiones_KpiDash,
+-- frmComisiones_VentasAgente y FrmCapacitacionesAsesores; ventas y cobranza por tipo de cuenta;
+-- objetivos y actividades del mes que dan los KPIs; capacitaciones de los asesores.
+CREATE SCHEMA com
+GO
+
+-- borrowed: Nom_Empleados (owner empleados)
+-- Se leen Id_Empleado y Nombre, que ya estan (sin ALTER); seed.sql agrega los dos agentes.
+-- Gob_Usuarios.Empleado da el empleado del usuario (su propio estado de comision).
+
+-- Valores seleccionados de una lista (columna "valor" de VOficina.CrearDtTempString)
+CREATE TYPE com.TipoValores AS TABLE (
+    valor           NVARCHAR(100)  NULL
+)
+GO
+
+-- Capacitaciones marcadas de un asesor (FrmCapacitacionesAsesores.EstructuraCapacitaciones):
+-- Completado 1 = tomada, 2 = pendiente
+CREATE TYPE com.TipoAsignaciones AS TABLE (
+    Id_Asesor       INT            NULL,
+    Id_Capacitacion INT            NULL,
+    Completado      INT            NULL
+)
+GO
+
+-- Conexiones.RellenarListaRegiones ("01 NORTE")
+CREATE TABLE com.Regiones (
+    Id_Region       INT            NOT NULL PRIMARY KEY,
+    Region          NVARCHAR(100)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Conexiones.RellenarListaZonas ("01 CENTRO")
+CREATE TABLE com.Zonas (
+    Id_Zona         INT            NOT NULL PRIMARY KEY,
+    Id_Region       INT            NOT NULL,
+    Zona            NVARCHAR(100)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Agentes de ventas: empleado (Nom_Empleados), zona, clasificacion (posicion) y sueldo fijo
+CREATE TABLE com.Vendedores (
+    Id_Empleado     INT            NOT NULL PRIMARY KEY,
+    Id_Zona         INT            NOT NULL,
+    Clasificacion   NVARCHAR(50)   NOT NULL DEFAULT '',
+    SueldoReal      DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Porcentaje de comision sobre lo cobrado por tipo de cuenta (PROPIA, CAPTADA, ASIGNADA)
+CREATE TABLE com.TiposCuenta (
+    TipoCuenta      NVARCHAR(20)   NOT NULL PRIMARY KEY,
+    PorcComision    DECIMAL(9,4)   NOT NULL DEFAULT 0
+)
+GO
+
+-- Facturas de los agentes: la venta cuenta en el mes de FechaFactura, la cobranza en el de FechaPago
+CREATE TABLE com.Ventas (
+    Id                  INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa          NVARCHAR(10)   NOT NULL DEFAULT '',
+    Id_Sucursal         NVARCHAR(10)   NOT NULL DEFAULT '',
+    Id_Empleado         INT            NOT NULL,
+    IdCliente           NVARCHAR(20)   NOT NULL DEFAULT '',
+    Cliente             NVARCHAR(200)  NOT NULL DEFAULT '',
+    TipoCuenta          NVARCHAR(20)   NOT NULL DEFAULT 'PROPIA',
+    Factura             NVARCHAR(20)   NOT NULL DEFAULT '',
+    FechaFactura        DATETIME       NOT NULL,
+    VolumenLts          DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Importe             DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Pago                NVARCHAR(20)   NULL,
+    FechaPago           DATETIME       NULL,
+    ImporteCobrado      DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    VolumenLtsCobrado   DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Indicadores del estado de comision y su peso (los pesos suman 100): 1 agenda (horas),
+-- 2 censos, 3 litros cotizados, 5 precios, 6 dias de pago, 7 control de informacion,
+-- 8 capacitaciones (la Opcion de frmDetalleKPI)
+CREATE TABLE com.Kpis (
+    Id_Kpi          INT            NOT NULL PRIMARY KEY,
+    Kpi             NVARCHAR(50)   NOT NULL DEFAULT '',
+    Peso            DECIMAL(9,2)   NOT NULL DEFAULT 0
+)
+GO
+
+-- Objetivos del mes por agente
+CREATE TABLE com.Objetivos (
+    Id_Empleado     INT            NOT NULL,
+    Ejercicio       INT            NOT NULL,
+    Mes             INT            NOT NULL,
+    Horas           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Censos          DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    LitrosCotizados DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Precios         DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Dias            DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Informacion     DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Capacitacion    DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    PRIMARY KEY (Id_Empleado, Ejercicio, Mes)
+)
+GO
+
+-- Actividades de los agentes que dan el real de los KPIs 1, 2, 3, 5 y 7 (Cantidad: horas de
+-- agenda, censos levantados, litros cotizados, precio por litro, registros de informacion)
+CREATE TABLE com.Actividades (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Id_Kpi          INT            NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Cliente         NVARCHAR(200)  NOT NULL DEFAULT '',
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Cantidad        DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- Catalogo de capacitaciones (FrmListadoCapac)
+CREATE TABLE com.Capacitaciones (
+    Id              INT            NOT NULL PRIMARY KEY,
+    Capacitacion    NVARCHAR(100)  NOT NULL DEFAULT '',
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Capacitaciones de un asesor en un mes: Completado 1 = tomada, 0 = pendiente
+CREATE TABLE com.Capacitaciones_Asesores (
+    Id_Asesor       INT            NOT NULL,
+    Id_Capacitacion INT            NOT NULL,
+    Ejercicio       INT            NOT NULL,
+    Mes             INT            NOT NULL,
+    Completado      INT            NOT NULL DEFAULT 0,
+    Fum             DATETIME       NOT NULL DEFAULT GETDATE(),
+    PRIMARY KEY (Id_Asesor, Id_Capacitacion, Ejercicio, Mes)
+)
+GO
+
+-- Ventas, cobranza y retribucion del mes por agente de @Empleados, en total y por tipo de
+-- cuenta (frmComisiones_VentasAgente.dgGral, frmComisiones_KpiDash.DatagridData)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Gral
+    @Empleados  com.TipoValores READONLY,
+    @Ejercicio  INT,
+    @Mes        INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    SELECT V.Id_Empleado,
+           E.Nombre,
+           V.Clasificacion AS Posicion,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS ImporteVtaTotal,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS VolumenVtaTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobTotal,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenCobTotal,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaPropia_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaPropia_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaPropia_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaPropia_VolumenCob,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaCaptada_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaCaptada_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaCaptada_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaCaptada_VolumenCob,
+           (SELECT ISNULL(SUM(T.Importe), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaAsignada_ImporteVta,
+           (SELECT ISNULL(SUM(T.VolumenLts), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes) AS CtaAsignada_VolumenVta,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaAsignada_ImporteCob,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS CtaAsignada_VolumenCob,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaPropia,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS RetribucionCtaAsignada,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ComisionTotal
+      FROM com.Vendedores V
+     INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+     WHERE V.Id_Empleado IN (SELECT CAST(P.valor AS INT) FROM @Empleados P)
+     ORDER BY E.Nombre
+END
+GO
+
+-- KPIs del mes por agente de @Empleados: objetivo, real y "Porcentaje" de cada indicador (peso
+-- del indicador por su cumplimiento, tope 1; en dias de pago cumple quien paga en menos dias),
+-- cobranza por tipo de cuenta, comision y sueldo (frmComisiones_KpiDash, frmComision_modalDash)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis
+    @Empleados  com.TipoValores READONLY,
+    @Ejercicio  INT,
+    @Mes        INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    CREATE TABLE #Kpi (
+        Id_Empleado INT, Nombre NVARCHAR(200), Clasificacion NVARCHAR(50), Zona NVARCHAR(100), SueldoReal DECIMAL(18,2),
+        HorasObj DECIMAL(18,2), Horas DECIMAL(18,2), CensosObj DECIMAL(18,2), Censos DECIMAL(18,2),
+        InfoObj DECIMAL(18,2), Info DECIMAL(18,2), LitrosObj DECIMAL(18,2), Litros DECIMAL(18,2),
+        DiasObj DECIMAL(18,2), Dias DECIMAL(18,2), PreciosObj DECIMAL(18,2), Precios DECIMAL(18,2),
+        CapObj DECIMAL(18,2), Cap DECIMAL(18,2)
+    )
+
+    INSERT INTO #Kpi (Id_Empleado, Nombre, Clasificacion, Zona, SueldoReal, HorasObj, Horas, CensosObj, Censos, InfoObj, Info,
+                      LitrosObj, Litros, DiasObj, Dias, PreciosObj, Precios, CapObj, Cap)
+    SELECT V.Id_Empleado, E.Nombre, V.Clasificacion, Z.Zona, V.SueldoReal,
+           ISNULL(O.Horas, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 1 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Censos, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 2 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Informacion, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 7 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.LitrosCotizados, 0),
+           (SELECT ISNULL(SUM(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 3 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Dias, 0),
+           (SELECT ISNULL(AVG(CAST(DATEDIFF(DAY, T.FechaFactura, T.FechaPago) AS DECIMAL(18,2))), 0) FROM com.Ventas T WHERE T.Id_Empleado = V.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes),
+           ISNULL(O.Precios, 0),
+           (SELECT ISNULL(AVG(A.Cantidad), 0) FROM com.Actividades A WHERE A.Id_Empleado = V.Id_Empleado AND A.Id_Kpi = 5 AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes),
+           ISNULL(O.Capacitacion, 0),
+           (SELECT COUNT(*) FROM com.Capacitaciones_Asesores C WHERE C.Id_Asesor = V.Id_Empleado AND C.Ejercicio = @Ejercicio AND C.Mes = @Mes AND C.Completado = 1)
+      FROM com.Vendedores V
+     INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+      LEFT JOIN com.Zonas Z ON Z.Id_Zona = V.Id_Zona
+      LEFT JOIN com.Objetivos O ON O.Id_Empleado = V.Id_Empleado AND O.Ejercicio = @Ejercicio AND O.Mes = @Mes
+     WHERE V.Id_Empleado IN (SELECT CAST(P.valor AS INT) FROM @Empleados P)
+
+    DECLARE @P1 DECIMAL(9,2), @P2 DECIMAL(9,2), @P3 DECIMAL(9,2), @P5 DECIMAL(9,2), @P6 DECIMAL(9,2), @P7 DECIMAL(9,2), @P8 DECIMAL(9,2)
+    SELECT @P1 = ISNULL(SUM(CASE WHEN Id_Kpi = 1 THEN Peso ELSE 0 END), 0),
+           @P2 = ISNULL(SUM(CASE WHEN Id_Kpi = 2 THEN Peso ELSE 0 END), 0),
+           @P3 = ISNULL(SUM(CASE WHEN Id_Kpi = 3 THEN Peso ELSE 0 END), 0),
+           @P5 = ISNULL(SUM(CASE WHEN Id_Kpi = 5 THEN Peso ELSE 0 END), 0),
+           @P6 = ISNULL(SUM(CASE WHEN Id_Kpi = 6 THEN Peso ELSE 0 END), 0),
+           @P7 = ISNULL(SUM(CASE WHEN Id_Kpi = 7 THEN Peso ELSE 0 END), 0),
+           @P8 = ISNULL(SUM(CASE WHEN Id_Kpi = 8 THEN Peso ELSE 0 END), 0)
+      FROM com.Kpis
+
+    SELECT K.Id_Empleado, K.Nombre, K.Clasificacion, K.Zona,
+           K.HorasObj AS [Horas Objetivo], K.Horas AS [Horas Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P1 * CASE WHEN K.HorasObj <= 0 THEN 0 WHEN K.Horas >= K.HorasObj THEN 1 ELSE K.Horas * 1.0 / K.HorasObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Calendario],
+           K.CensosObj AS [Censos Objetivo], K.Censos AS [Censos Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P2 * CASE WHEN K.CensosObj <= 0 THEN 0 WHEN K.Censos >= K.CensosObj THEN 1 ELSE K.Censos * 1.0 / K.CensosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Censos],
+           K.InfoObj AS [Cumplimiento Informacion Objetivo], K.Info AS [Cumplimiento Informacion Real],
+           CONVERT(NVARCHAR(20), CAST(@P7 * CASE WHEN K.InfoObj <= 0 THEN 0 WHEN K.Info >= K.InfoObj THEN 1 ELSE K.Info * 1.0 / K.InfoObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Control info.],
+           K.LitrosObj AS [LitrosCotizados Objetivo], K.Litros AS [LitrosCotizados Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P3 * CASE WHEN K.LitrosObj <= 0 THEN 0 WHEN K.Litros >= K.LitrosObj THEN 1 ELSE K.Litros * 1.0 / K.LitrosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje LitrosCotizados],
+           K.DiasObj AS [Dias Objetivo], K.Dias AS [Dias Pago Promedio],
+           CONVERT(NVARCHAR(20), CAST(@P6 * CASE WHEN K.DiasObj <= 0 OR K.Dias <= 0 THEN 0 WHEN K.Dias <= K.DiasObj THEN 1 ELSE K.DiasObj * 1.0 / K.Dias END AS DECIMAL(9,2))) + '%' AS [Porcentaje Dias Pago],
+           K.PreciosObj AS [Precios Objetivo], K.Precios AS [Precios Mensuales],
+           CONVERT(NVARCHAR(20), CAST(@P5 * CASE WHEN K.PreciosObj <= 0 THEN 0 WHEN K.Precios >= K.PreciosObj THEN 1 ELSE K.Precios * 1.0 / K.PreciosObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Precios],
+           K.CapObj AS [Cumplimiento Capacitacion Objetivo], K.Cap AS [Cumplimiento Capacitacion Real],
+           CONVERT(NVARCHAR(20), CAST(@P8 * CASE WHEN K.CapObj <= 0 THEN 0 WHEN K.Cap >= K.CapObj THEN 1 ELSE K.Cap * 1.0 / K.CapObj END AS DECIMAL(9,2))) + '%' AS [Porcentaje Capacitaciones],
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobTotal,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobTotal,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaAsignada,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaPropia,
+           (SELECT ISNULL(SUM(T.VolumenLtsCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS VolumenLtsCobCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'ASIGNADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaAsignada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'PROPIA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaPropia,
+           (SELECT ISNULL(SUM(T.ImporteCobrado), 0) FROM com.Ventas T WHERE T.Id_Empleado = K.Id_Empleado AND T.TipoCuenta = 'CAPTADA' AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ImporteCobCtaCaptada,
+           (SELECT ISNULL(SUM(T.ImporteCobrado * C.PorcComision / 100.0), 0) FROM com.Ventas T INNER JOIN com.TiposCuenta C ON C.TipoCuenta = T.TipoCuenta WHERE T.Id_Empleado = K.Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes) AS ComisionTotal,
+           K.SueldoReal
+      FROM #Kpi K
+     ORDER BY K.Nombre
+
+    DROP TABLE #Kpi
+END
+GO
+
+-- Facturas del mes de un agente con su pago (detalle de frmComisiones_VentasAgente.dgDetalle)
+CREATE PROCEDURE COM_SPR_Comisiones_VtasPorAgente_Det
+    @Id_Empleado INT,
+    @Ejercicio   INT,
+    @Mes         INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    SELECT T.Id_Empresa AS Empresa, T.Id_Sucursal AS Sucursal, T.FechaPago AS FehcaPago, T.Pago,
+           T.FechaFactura, T.Factura, T.IdCliente, T.Cliente AS NombreDet, T.TipoCuenta,
+           T.VolumenLts AS VolumenLtsVenta, T.Importe AS ImporteVenta, T.ImporteCobrado
+      FROM com.Ventas T
+     WHERE T.Id_Empleado = @Id_Empleado
+       AND ((YEAR(T.FechaFactura) = @Ejercicio AND MONTH(T.FechaFactura) = @Mes)
+         OR (YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes))
+     ORDER BY T.FechaFactura, T.Factura
+END
+GO
+
+-- Registros del mes de un agente detras de un KPI (frmDetalleKPI): @Opcion 6 las facturas
+-- pagadas en el mes con sus dias de pago, 8 las capacitaciones del mes, otro las actividades
+CREATE PROCEDURE COM_SPR_Comisiones_DetalleKpi
+    @Id_Empleado INT,
+    @Ejercicio   INT,
+    @Mes         INT,
+    @Opcion      INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    IF @Opcion = 6
+    BEGIN
+        SELECT T.Factura, T.Cliente, T.FechaFactura, T.FechaPago, DATEDIFF(DAY, T.FechaFactura, T.FechaPago) AS Dias, T.ImporteCobrado
+          FROM com.Ventas T
+         WHERE T.Id_Empleado = @Id_Empleado AND YEAR(T.FechaPago) = @Ejercicio AND MONTH(T.FechaPago) = @Mes
+         ORDER BY T.FechaPago
+        RETURN
+    END
+
+    IF @Opcion = 8
+    BEGIN
+        SELECT C.Capacitacion, CASE WHEN A.Completado = 1 THEN 'TOMADA' ELSE 'PENDIENTE' END AS Estado, A.Fum AS Fecha
+          FROM com.Capacitaciones_Asesores A
+         INNER JOIN com.Capacitaciones C ON C.Id = A.Id_Capacitacion
+         WHERE A.Id_Asesor = @Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes
+         ORDER BY C.Capacitacion
+        RETURN
+    END
+
+    SELECT A.Fecha, A.Cliente, A.Descripcion, A.Cantidad
+      FROM com.Actividades A
+     WHERE A.Id_Empleado = @Id_Empleado AND A.Id_Kpi = @Opcion AND YEAR(A.Fecha) = @Ejercicio AND MONTH(A.Fecha) = @Mes
+     ORDER BY A.Fecha
+END
+GO
+
+-- Capacitaciones de los asesores (FrmCapacitacionesAsesores):
+--   @Opc 1: asesores de las zonas de @Zonas con sus capacitaciones del mes (columna 0 = empleado)
+--   @Opc 2: el catalogo con lo tomado y pendiente de @IdEmpleado en el mes (Id, Capacitacion, Tomada, Pendiente)
+--   @Opc 3: guarda las capacitaciones marcadas de @IdEmpleado en el mes (@Asignaciones: Completado
+--           1 = tomada, 2 = pendiente); las que no vienen quedan sin asignar
+CREATE PROCEDURE com.ABC_ListadoCapacitaciones_Vendedores
+    @Opc          INT,
+    @IdEmpleado   INT,
+    @Zonas        com.TipoValores READONLY,
+    @Asignaciones com.TipoAsignaciones READONLY,
+    @Ejercicio    INT,
+    @Mes          INT
+AS
+BEGIN
+    SET NOCOUNT ON
+
+    IF @Opc = 1
+    BEGIN
+        SELECT V.Id_Empleado, E.Nombre AS Asesor, Z.Zona,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes) AS Asignadas,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes AND A.Completado = 1) AS Tomadas,
+               (SELECT COUNT(*) FROM com.Capacitaciones_Asesores A WHERE A.Id_Asesor = V.Id_Empleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes AND A.Completado = 0) AS Pendientes
+          FROM com.Vendedores V
+         INNER JOIN Nom_Empleados E ON E.Id_Empleado = V.Id_Empleado
+         INNER JOIN com.Zonas Z ON Z.Id_Zona = V.Id_Zona
+         WHERE V.Estatus = 1
+           AND V.Id_Zona IN (SELECT CAST(P.valor AS INT) FROM @Zonas P)
+         ORDER BY E.Nombre
+        RETURN
+    END
+
+    IF @Opc = 2
+    BEGIN
+        SELECT C.Id, C.Capacitacion,
+               CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END AS Tomada,
+               CASE WHEN A.Completado = 0 THEN 1 ELSE 0 END AS Pendiente
+          FROM com.Capacitaciones C
+          LEFT JOIN com.Capacitaciones_Asesores A ON A.Id_Capacitacion = C.Id AND A.Id_Asesor = @IdEmpleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes
+         WHERE C.Estatus = 1
+         ORDER BY C.Id
+        RETURN
+    END
+
+    IF @Opc = 3
+    BEGIN
+        DELETE FROM com.Capacitaciones_Asesores
+         WHERE Id_Asesor = @IdEmpleado AND Ejercicio = @Ejercicio AND Mes = @Mes
+
+        INSERT INTO com.Capacitaciones_Asesores (Id_Asesor, Id_Capacitacion, Ejercicio, Mes, Completado, Fum)
+        SELECT @IdEmpleado, A.Id_Capacitacion, @Ejercicio, @Mes, CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END, GETDATE()
+          FROM @Asignaciones A
+         WHERE A.Id_Asesor = @IdEmpleado AND A.Completado IN (1, 2)
+
+        SELECT COUNT(*) AS Capacitaciones
+          FROM com.Capacitaciones_Asesores
+         WHERE Id_Asesor = @IdEmpleado AND Ejercicio = @Ejercicio AND Mes = @Mes
+    END
+END
+GO
+
+-- sat
+-- =============================================================================================
+--  Catalogos del SAT: nomina (Erp_Busqueda_Cat_Nomina_Sat), CFDI 3.3 (Erp_Catalogos_Sat_Cfdi_3_3)
+--  y claves de productos y servicios (Erp_Busqueda_CatProdServ_General). Las fechas de fin de
+--  vigencia vacias van como 1900-01-01, como las deja SQL Server con ''.
+-- =============================================================================================
+CREATE TABLE c_banco (
+    c_banco                  NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    nombre_o_razon_social    NVARCHAR(250) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_estado (
+    c_estado          NVARCHAR(3)   NOT NULL,
+    c_pais            NVARCHAR(3)   NOT NULL,
+    nombre_del_estado NVARCHAR(100) NOT NULL DEFAULT '',
+    PRIMARY KEY (c_estado, c_pais)
+)
+GO
+CREATE TABLE c_codigopostal (
+    c_codigopostal NVARCHAR(5) NOT NULL PRIMARY KEY,
+    c_estado       NVARCHAR(3) NOT NULL DEFAULT '',
+    c_municipio    NVARCHAR(3) NOT NULL DEFAULT '',
+    c_localidad    NVARCHAR(2) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_periodicidadpago (
+    c_periodicidadpago       NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipopercepcion (
+    c_tipopercepcion         NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipodeduccion (
+    c_tipodeduccion          NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tiponomina (
+    c_tiponomina NVARCHAR(1)   NOT NULL PRIMARY KEY,
+    descripcion  NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_origenrecurso (
+    c_origenrecurso NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion     NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tiporegimen (
+    c_tiporegimen            NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipohoras (
+    c_tipohoras NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_regimenfiscal (
+    c_regimenfiscal          NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fisica                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    moral                    NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipojornada (
+    c_tipojornada NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion   NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tipootropago (
+    c_tipootropago           NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(250) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_riesgopuesto (
+    c_riesgopuesto           NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipoincapacidad (
+    c_tipoincapacidad NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion       NVARCHAR(100) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_tipocontrato (
+    c_tipocontrato NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion    NVARCHAR(200) NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_aduana (
+    c_aduana                 NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_claveunidad (
+    c_claveunidad            NVARCHAR(3)    NOT NULL PRIMARY KEY,
+    nombre                   NVARCHAR(150)  NOT NULL DEFAULT '',
+    descripcion              NVARCHAR(1000) NOT NULL DEFAULT '',
+    nota                     NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME       NOT NULL,
+    fecha_fin_de_vigencia    DATETIME       NOT NULL DEFAULT '19000101',
+    simbolo                  NVARCHAR(20)   NOT NULL DEFAULT '',
+    basico                   NVARCHAR(2)    NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_formapago (
+    c_formapago                             NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion                             NVARCHAR(100) NOT NULL DEFAULT '',
+    bancarizado                             NVARCHAR(10)  NOT NULL DEFAULT '',
+    numerodeoperacion                       NVARCHAR(10)  NOT NULL DEFAULT '',
+    rfcdelemisordelacuentaordenante         NVARCHAR(10)  NOT NULL DEFAULT '',
+    cuentaordenante                         NVARCHAR(10)  NOT NULL DEFAULT '',
+    patronparacuentaordenante               NVARCHAR(100) NOT NULL DEFAULT '',
+    rfcdelemisorcuentadebeneficiario        NVARCHAR(10)  NOT NULL DEFAULT '',
+    cuentadebeneficiario                    NVARCHAR(10)  NOT NULL DEFAULT '',
+    patronparacuentabeneficiaria            NVARCHAR(100) NOT NULL DEFAULT '',
+    tipocadenapago                          NVARCHAR(10)  NOT NULL DEFAULT '',
+    nombredelbancoemisordelacuentaordenante NVARCHAR(100) NOT NULL DEFAULT '',
+    basico                                  NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia                DATETIME      NOT NULL,
+    fecha_fin_de_vigencia                   DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_impuesto (
+    c_impuesto               NVARCHAR(3)  NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(50) NOT NULL DEFAULT '',
+    retencion                NVARCHAR(2)  NOT NULL DEFAULT '',
+    traslado                 NVARCHAR(2)  NOT NULL DEFAULT '',
+    localofederal            NVARCHAR(10) NOT NULL DEFAULT '',
+    entidadenlaqueaplica     NVARCHAR(50) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME     NOT NULL,
+    fecha_fin_de_vigencia    DATETIME     NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_metodopago (
+    c_metodopago             NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_moneda (
+    c_moneda                 NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(100) NOT NULL DEFAULT '',
+    decimales                INT           NOT NULL DEFAULT 0,
+    porcentajeVariacion      NVARCHAR(10)  NOT NULL DEFAULT '',
+    basico                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_numpedimentoaduana (
+    c_numpedimentoaduana     NVARCHAR(2) NOT NULL,
+    patente                  NVARCHAR(4) NOT NULL,
+    ejercicio                INT         NOT NULL,
+    cantidad                 NVARCHAR(6) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME    NOT NULL,
+    fecha_fin_de_vigencia    DATETIME    NOT NULL DEFAULT '19000101',
+    PRIMARY KEY (c_numpedimentoaduana, patente, ejercicio)
+)
+GO
+CREATE TABLE c_pais (
+    c_pais                                     NVARCHAR(3)   NOT NULL PRIMARY KEY,
+    descripcion                                NVARCHAR(100) NOT NULL DEFAULT '',
+    formatodecodigopostal                      NVARCHAR(100) NOT NULL DEFAULT '',
+    formatoderegistrodeidentidadtributaria     NVARCHAR(100) NOT NULL DEFAULT '',
+    validaciondelregistrodeidentidadtributaria NVARCHAR(200) NOT NULL DEFAULT '',
+    agrupaciones                               NVARCHAR(100) NOT NULL DEFAULT '',
+    basico                                     NVARCHAR(2)   NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE c_patenteaduanal (
+    c_patenteaduanal         NVARCHAR(4) NOT NULL PRIMARY KEY,
+    fecha_inicio_de_vigencia DATETIME    NOT NULL,
+    fecha_fin_de_vigencia    DATETIME    NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tasaocuota (
+    rangoofijo               NVARCHAR(10)  NOT NULL,
+    valorminimo              DECIMAL(9,6)  NOT NULL DEFAULT 0,
+    valormaximo              DECIMAL(9,6)  NOT NULL DEFAULT 0,
+    impuesto                 NVARCHAR(10)  NOT NULL,
+    factor                   NVARCHAR(10)  NOT NULL DEFAULT '',
+    traslado                 NVARCHAR(2)   NOT NULL DEFAULT '',
+    retencion                NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipodecomprobante (
+    c_tipodecomprobante      NVARCHAR(1)  NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(50) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME     NOT NULL,
+    fecha_fin_de_vigencia    DATETIME     NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_tipofactor (
+    c_tipofactor NVARCHAR(10) NOT NULL PRIMARY KEY
+)
+GO
+CREATE TABLE c_tiporelacion (
+    c_tiporelacion           NVARCHAR(2)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+CREATE TABLE c_usocfdi (
+    c_usocfdi                NVARCHAR(4)   NOT NULL PRIMARY KEY,
+    descripcion              NVARCHAR(200) NOT NULL DEFAULT '',
+    fisica                   NVARCHAR(2)   NOT NULL DEFAULT '',
+    moral                    NVARCHAR(2)   NOT NULL DEFAULT '',
+    fecha_inicio_de_vigencia DATETIME      NOT NULL,
+    fecha_fin_de_vigencia    DATETIME      NOT NULL DEFAULT '19000101'
+)
+GO
+-- Claves de productos y servicios: nivel 3 (clase, clave que termina en 00) y nivel 4 (clave);
+-- la descripcion empieza con la clave, de ahi arma el arbol la busqueda.
+CREATE TABLE c_claveprodserv (
+    c_claveprodserv    NVARCHAR(8)    NOT NULL PRIMARY KEY,
+    tipo               NVARCHAR(20)   NOT NULL DEFAULT '',
+    nivel              NVARCHAR(1)    NOT NULL DEFAULT '',
+    descripcion        NVARCHAR(300)  NOT NULL DEFAULT '',
+    c_unidad           NVARCHAR(100)  NOT NULL DEFAULT '',
+    palabras_similares NVARCHAR(1000) NOT NULL DEFAULT ''
+)
+GO
+-- Segmentos (nivel 1, descripcion con 2 digitos al frente) y familias (nivel 2, con 4)
+CREATE TABLE c_clases_prod_serv (
+    id          INT IDENTITY(1,1) PRIMARY KEY,
+    nivel       NVARCHAR(1)   NOT NULL DEFAULT '',
+    descripcion NVARCHAR(300) NOT NULL DEFAULT ''
+)
+GO
+
+
+-- prestamos
+-- =============================================================================================
+--  Prestamos de nomina, periodos vacacionales y descuentos programados
+--  (ErpNominas_Abc_Prestamos_Empleados, ErpNominas_Pagos_Prestamos, ErpNominas_Abc_Pagos_Vacaciones,
+--  ErpNominas_Pagos_Infonavit_Fonacot, ErpNominas_Percepciones, ErpNominas_Deducciones,
+--  ErpNominas_Cambiar_Fecha_Prestamo)
+-- =============================================================================================
+
+-- borrowed: Nom_Empleados (owner empleados)
+ALTER TABLE Nom_Empleados ADD SalarioDiarioInt MONEY NULL
+GO
+-- borrowed: Gob_Empresas (solicitud de prestamo)
+ALTER TABLE Gob_Empresas ADD Direccion NVARCHAR(250) NOT NULL DEFAULT ''
+GO
+-- borrowed: Nom_Puestos (owner empleados), Nom_Conceptos (owner nomina): por empresa
+ALTER TABLE Nom_Puestos ADD Id_Empresa NVARCHAR(10) NOT NULL DEFAULT ''
+ALTER TABLE Nom_Conceptos ADD Id_Empresa NVARCHAR(10) NOT NULL DEFAULT ''
+GO
+CREATE SYNONYM nominas_percepciones FOR dbo.Nom_Percepciones
+GO
+CREATE SYNONYM nominas_deducciones FOR dbo.Nom_Deducciones
+GO
+
+-- Prestamos de nomina: CAPTURA -> AUTORIZADO -> PROGRAMADO (descuentos en Nom_Deducciones con
+-- concepto 'DESCUENTOS PRESTAMOS' y movimiento = prestamo); CANCELADO.
+CREATE TABLE Nom_Prestamos (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    prestamo             INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    dias                 INT            NOT NULL DEFAULT 7,
+    sueldo_diario        MONEY          NOT NULL DEFAULT 0,
+    sueldo               MONEY          NOT NULL DEFAULT 0,
+    adeudo_anterior      MONEY          NOT NULL DEFAULT 0,
+    descuento_actual     MONEY          NOT NULL DEFAULT 0,
+    periodo_normal       MONEY          NOT NULL DEFAULT 0,
+    periodo_solicitado   MONEY          NOT NULL DEFAULT 0,
+    tipo_prestamo        NVARCHAR(20)   NOT NULL DEFAULT 'SEMANAL',
+    importe              MONEY          NOT NULL DEFAULT 0,
+    descuento            MONEY          NOT NULL DEFAULT 0,
+    periodos             INT            NOT NULL DEFAULT 0,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'CAPTURA',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+CREATE SYNONYM nominas_prestamos FOR dbo.Nom_Prestamos
+GO
+
+-- Periodos vacacionales por aniversario (años de antiguedad, dias que da la ley).
+CREATE TABLE Nom_Pagos_Vacaciones (
+    Id                   INT IDENTITY(1,1) PRIMARY KEY,
+    movimiento           INT            NOT NULL,
+    id_empresa           NVARCHAR(25)   NOT NULL,
+    id_empleado          INT            NOT NULL,
+    fecha                DATETIME       NULL,
+    fecha_inicial        DATETIME       NULL,
+    fecha_final          DATETIME       NULL,
+    años                 INT            NOT NULL DEFAULT 0,
+    dias                 INT            NOT NULL DEFAULT 0,
+    observaciones        NVARCHAR(500)  NOT NULL DEFAULT '',
+    fecha_alta           DATETIME       NULL,
+    glb_nombre_equipo_pc NVARCHAR(100)  NOT NULL DEFAULT '',
+    estatus              NVARCHAR(20)   NOT NULL DEFAULT 'ACTIVO',
+    fum                  DATETIME       NULL,
+    id_usuario           NVARCHAR(100)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Movimientos de nomina programados: las percepciones y las deducciones en una sola lista
+-- (importe; fechafin = fecha). DameImportePrestamoProg suma aqui los descuentos de un prestamo.
+CREATE VIEW Nom_Movimientos_Nomina AS
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           percepcion AS importe, dias_pago, salario_diario
+      FROM Nom_Percepciones
+    UNION ALL
+    SELECT id_empresa, id_empleado, id_empleado AS empleado, concepto, movimiento, fecha, fecha AS fechafin,
+           deduccion AS importe, 0 AS dias_pago, 0 AS salario_diario
+      FROM Nom_Deducciones
+GO
+CREATE SYNONYM nominas_movimientos_nomina FOR dbo.Nom_Movimientos_Nomina
 GO

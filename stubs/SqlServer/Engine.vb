@@ -456,6 +456,7 @@ Public Class SqlSession
 
     Private Function RunModule(name As String, defs As IList(Of ProcedureParameter), stmts As IList(Of TSqlStatement), args As List(Of ProcArg), positionalAfterNamed As Boolean) As (Object, Dictionary(Of String, (TType, Object)))
         Dim fr As New Frame With {.InProc = True, .ProcName = name}
+        Dim savedNoCount = NoCount ' a module's SET NOCOUNT ends with it, as in SQL Server
         Frames.Push(fr)
         Try
             For i = 0 To defs.Count - 1
@@ -497,6 +498,7 @@ Public Class SqlSession
             Throw
         Finally
             DropFrame()
+            NoCount = savedNoCount
         End Try
     End Function
 
@@ -775,6 +777,9 @@ Public Class SqlSession
                 Dim name = SqlRenderer.TableName(s.ProcedureReference.Name)
                 If TypeOf st Is CreateProcedureStatement AndAlso Catalog.GetModule(name) IsNot Nothing Then Throw New TsqlError(2714, "There is already an object named '" & name & "' in the database.")
                 Catalog.SaveModule(Me, name, "P", TextOf(st))
+            Case TypeOf st Is CreateSynonymStatement
+                Dim s = CType(st, CreateSynonymStatement)
+                Catalog.SaveModule(Me, SqlRenderer.TableName(s.Name), "SN", SqlRenderer.TableName(s.ForName))
             Case TypeOf st Is FunctionStatementBody
                 Dim s = CType(st, FunctionStatementBody)
                 Catalog.SaveModule(Me, SqlRenderer.TableName(s.Name), "FN", TextOf(st))
