@@ -422,7 +422,9 @@ Public Class NominaTests
     Public Sub LaListaDeRayasDetalladaYSuRespaldo()
         Dim id = Empleado("RAYA DETALLADA", 100)
         Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-04")
-        LoginTests.Ejecutar("INSERT INTO Nom_Movimientos_Nomina (Id_Empleado, Concepto, Importe, Fecha, FechaFin) VALUES (@p0, 'P-BONO', 80, '2026-11-03', '2026-11-03'), (@p0, 'D-PRESTAMO', 30, '2026-11-03', '2026-11-03')", id)
+        ' La nomina anterior (nominas_movimientos_nomina) ve las percepciones y deducciones por su concepto: P... o D...
+        Movimiento("Nom_Percepciones", id, "2026-11-03", "P-BONO", 80)
+        Movimiento("Nom_Deducciones", id, "2026-11-03", "D-PRESTAMO", 30)
         Using c = New Contestador().Al("Descripcion Respaldo", Sub(d)
                                                                  d.Controls.OfType(Of TextBox).Single().Text = "RESPALDO SEMANA 45"
                                                                  d.DialogResult = DialogResult.OK
