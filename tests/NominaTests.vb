@@ -49,12 +49,12 @@ Public Class NominaTests
 
     Private Shared Sub Movimiento(tabla As String, id As Integer, fecha As String, concepto As String, importe As Decimal)
         Dim columna = If(tabla = "Nom_Percepciones", "Percepcion", "Deduccion")
-        LoginTests.Ejecutar("INSERT INTO " & tabla & " (Id_Empleado, Concepto, Fecha, " & columna & ", Id_Empresa) VALUES (@p0, @p1, @p2, @p3, '01')", id, concepto, fecha, importe)
+        LoginTests.Ejecutar("INSERT INTO " & tabla & " (Id_Empleado, Concepto, Fecha, " & columna & ", Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES (@p0, @p1, @p2, @p3, '01', '0', GETDATE(), GETDATE(), 'admin')", id, concepto, fecha, importe)
     End Sub
 
     Private Shared Sub Asistencia(id As Integer, ParamArray fechas() As String)
         For Each f In fechas
-            LoginTests.Ejecutar("INSERT INTO Nom_Movimientos (Id_Empleado, Fecha, Fecha_y_Hora, Hora, Id_Empresa) VALUES (@p0, @p1, @p1, 'Asist', '01')", id, f)
+            LoginTests.Ejecutar("INSERT INTO Nom_Movimientos (Id_Empleado, Fecha, Fecha_y_Hora, Hora, Id_Empresa, Fum, Id_Usuario) VALUES (@p0, @p1, @p1, 'Asist', '01', GETDATE(), 'admin')", id, f)
         Next
     End Sub
 
@@ -454,7 +454,7 @@ Public Class NominaTests
     Private Shared Function Aguinaldos(nombre As String) As ErpNominas_Lista_Rayas_Aguinaldos
         Dim id = Empleado(nombre, 300)
         Asistencia(id, "2026-12-01", "2026-12-02")
-        Movimiento("Nom_Percepciones", id, "2026-12-15", "AGUINALDO", 4500)
+        Movimiento("Nom_Percepciones", id, "2026-12-10", "AGUINALDO", 4500)
         Dim f = Abrir(Of ErpNominas_Lista_Rayas_Aguinaldos)("Operaciones")
         f.DpFechaIniConsulta.Value = New Date(2026, 12, 1)
         f.DpFechaFinConsulta.Value = New Date(2026, 12, 31)
