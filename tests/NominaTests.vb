@@ -193,8 +193,9 @@ Public Class NominaTests
     End Sub
 
     ''' <summary>Abre un dialogo desde la columna dada de la lista de rayas y le aplica "trabajo".</summary>
-    Private Shared Sub DesdeLaLista(nombre As String, columna As String, dialogo As String, c As Contestador, trabajo As Action(Of Form))
-        Dim f = ListaDeRayas(nombre)
+    Private Shared Sub DesdeLaLista(nombre As String, columna As String, dialogo As String, c As Contestador, trabajo As Action(Of Form), Optional ptu As Boolean = False)
+        Dim f As Form = If(ptu, CType(ListaPtu(nombre), Form), ListaDeRayas(nombre))
+        Dim grid = Contestador.Control(Of DataGridView)(f, "Grid")
         Dim fallo As Exception = Nothing
         c.Al(dialogo, Sub(d)
                           Try
@@ -204,7 +205,7 @@ Public Class NominaTests
                           End Try
                           d.Close()
                       End Sub)
-        ClicCelda(f, f.Grid, columna, 0)
+        ClicCelda(f, grid, columna, 0)
         If fallo IsNot Nothing Then Throw New Exception("En " & dialogo, fallo)
     End Sub
 
@@ -546,6 +547,24 @@ Public Class NominaTests
             Assert.NotEqual(antes, XlApp.LastSavedPath)
             Assert.Contains(ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing), Function(r) r.Contains(nombre))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaPercepcionSeRegistraDesdeLaListaDePtu()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("PTU PERCEPCION", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                    p.DpFechaIniPercepciones.Value = New Date(2026, 5, 29)
+                    p.CmbConcepto.Text = "PTU"
+                    Disparar(p.CmbConcepto, "OnLostFocus")
+                    p.TxtImportePercepciones.Value = 350
+                    Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                End Sub, ptu:=True)
+            Assert.Empty(c.Mensajes)
+        End Using
+        Assert.Equal(1550D, CDec(Escalar("SELECT SUM(np.Percepcion) FROM Nom_Percepciones np INNER JOIN Nom_Empleados ne ON ne.Id_Empleado = np.Id_Empleado WHERE ne.Nombre = 'PTU PERCEPCION' AND np.Concepto = 'PTU'")))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
