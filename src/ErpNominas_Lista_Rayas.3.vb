@@ -294,7 +294,7 @@ errores:
                 rowTemp("Percepciones") = FormatNumber(Gratificaciones, 2)
                 rowTemp("Deducciones") = FormatNumber(Registros.Item("deducciones"), 2)
                 rowTemp("TotalaPagar") = FormatNumber(Neto, 2)
-                rowTemp("Depto") = Trim(Registros.Item("departamento"))
+                rowTemp("Depto") = Trim(Registros.Item("cve_depto"))
                 rowTemp("DescripcionDepto") = Trim(Registros.Item("nombre_departamento"))
 
                 Dim TieneTarjeta As String
@@ -445,7 +445,7 @@ errores:
 
                 If DT > 0 Then
                     Dim Gratificaciones As Double = Registros.Item("gratificaciones")
-                    ErpNominas_Layout_Bancomer.Grid.Rows.Add(Registros.Item("empleado"),
+                    ErpNominas_Layout_Bancomer.Grid.Rows.Add(Registros.Item("id_empleado"),
                                                           Secuencia_Folio, '2 El numero de secuencia ya con el formato definido
                                                           "                ", '3
                                                           "99", '4

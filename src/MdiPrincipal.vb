@@ -732,7 +732,8 @@ Public Class MdiPrincipal
                                               modal.Close()
                                           End Sub))
             End If
-            thLoading.Abort()
+            ' Closing the splash ends the thread's loop; it is aborted only if it does not end
+            If Not thLoading.Join(3000) Then thLoading.Abort()
         End If
     End Sub
 

@@ -4,6 +4,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 Imports misaNix
+Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
 ''' Nomina (issue 11): nominas de Microsip, lista de rayas con sus dialogos, reportes y layouts
@@ -22,7 +23,9 @@ Public Class NominaTests
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
         LoginTests.Ejecutar("IF NOT EXISTS (SELECT 1 FROM Nom_Departamentos WHERE Cve_Depto = 'N1') " &
                             "INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion, Id_Empresa, Frecuencia_Pago, Estatus, Limite_Percepciones) " &
-                            "VALUES ('N1', 'NOMINA', '01', 'SEMANAL', 'ACTIVO', 1000)")
+                            "VALUES ('N1', 'NOMINA', '01', 'SEMANAL', 'ACTIVO', 1000); " &
+                            "IF NOT EXISTS (SELECT 1 FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA') INSERT INTO Nom_Puestos (Descripcion, Cve_Depto) VALUES ('OPERADOR NOMINA', 'N1'); " &
+                            "IF NOT EXISTS (SELECT 1 FROM Nom_DeptoGastos WHERE Cve_Depto = 'GN') INSERT INTO Nom_DeptoGastos (Cve_Depto, Descripcion) VALUES ('GN', 'GASTOS NOMINA')")
     End Sub
 
     Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
@@ -35,9 +38,9 @@ Public Class NominaTests
     End Function
 
     ''' <summary>Un empleado activo del departamento N1 en la empresa 01; regresa su clave.</summary>
-    Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "4152313300001111", Optional banco As String = "BANCOMER") As Integer
-        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Id_Empresa, Id_Sucursal, Rfc, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
-                            "VALUES (@p0, '01', '01', 'XAXX010101000', 'N1', '', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, @p3, '012180001234567891', @p1, @p1, '2020-01-01')",
+    Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "1234567890", Optional banco As String = "BANCOMER") As Integer
+        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Id_Empleado, Nombre, Id_Empresa, Id_Sucursal, Rfc, Id_Puesto, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
+                            "SELECT (SELECT ISNULL(MAX(Id_Empleado), 0) + 1 FROM Nom_Empleados), @p0, '01', '01', 'XAXX010101000', Id_Puesto, 'N1', 'GN', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, '12345678901', '012180001234567891', @p1, @p1, '2020-01-01' FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA'",
                             nombre, sueldo, banco, tarjeta)
         Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
         LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
@@ -46,12 +49,12 @@ Public Class NominaTests
 
     Private Shared Sub Movimiento(tabla As String, id As Integer, fecha As String, concepto As String, importe As Decimal)
         Dim columna = If(tabla = "Nom_Percepciones", "Percepcion", "Deduccion")
-        LoginTests.Ejecutar("INSERT INTO " & tabla & " (Id_Empleado, Concepto, Fecha, " & columna & ", Id_Empresa) VALUES (@p0, @p1, @p2, @p3, '01')", id, concepto, fecha, importe)
+        LoginTests.Ejecutar("INSERT INTO " & tabla & " (Id_Empleado, Concepto, Fecha, " & columna & ", Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES (@p0, @p1, @p2, @p3, '01', '0', GETDATE(), GETDATE(), 'admin')", id, concepto, fecha, importe)
     End Sub
 
     Private Shared Sub Asistencia(id As Integer, ParamArray fechas() As String)
         For Each f In fechas
-            LoginTests.Ejecutar("INSERT INTO Nom_Movimientos (Id_Empleado, Fecha, Fecha_y_Hora, Hora, Id_Empresa) VALUES (@p0, @p1, @p1, 'Asist', '01')", id, f)
+            LoginTests.Ejecutar("INSERT INTO Nom_Movimientos (Id_Empleado, Fecha, Fecha_y_Hora, Hora, Id_Empresa, Fum, Id_Usuario) VALUES (@p0, @p1, @p1, 'Asist', '01', GETDATE(), 'admin')", id, f)
         Next
     End Sub
 
@@ -124,12 +127,17 @@ Public Class NominaTests
     Private Shared Sub Sincronizar(mes As String, c As Contestador)
         Microsip()
         Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+        Dim dialogo As frmSincronizaMicrosip = Nothing
         c.Al("frmSincronizaMicrosip", Sub(d)
+                                          dialogo = CType(d, frmSincronizaMicrosip)
                                           Contestador.Control(Of TextBox)(d, "txtEjercicio").Text = "2026"
                                           Contestador.Control(Of ComboBox)(d, "cboMes").Text = mes
                                           Contestador.Control(Of Button)(d, "cmdConsultar").PerformClick()
                                       End Sub)
         Contestador.Control(Of Button)(f, "CmdActualizar").PerformClick()
+        ' La conexion ODBC que abre el dialogo se cierra aqui: cerrada por el finalizador, el
+        ' controlador de PostgreSQL puede tumbar a mono
+        If dialogo IsNot Nothing AndAlso dialogo.Conexion IsNot Nothing Then dialogo.Conexion.Dispose()
     End Sub
 
     <Fact>
@@ -179,10 +187,395 @@ Public Class NominaTests
         End Using
     End Sub
 
+    ''' <summary>Un evento protegido de un control (OnLostFocus, ...), como al salir de el.</summary>
+    Private Shared Sub Disparar(ctrl As Control, evento As String)
+        GetType(Control).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctrl, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Abre un dialogo desde la columna dada de la lista de rayas y le aplica "trabajo".</summary>
+    Private Shared Sub DesdeLaLista(nombre As String, columna As String, dialogo As String, c As Contestador, trabajo As Action(Of Form), Optional ptu As Boolean = False)
+        Dim f As Form = If(ptu, CType(ListaPtu(nombre), Form), ListaDeRayas(nombre))
+        Dim grid = Contestador.Control(Of DataGridView)(f, "Grid")
+        Dim fallo As Exception = Nothing
+        c.Al(dialogo, Sub(d)
+                          Try
+                              trabajo(d)
+                          Catch ex As Exception
+                              fallo = ex
+                          End Try
+                          d.Close()
+                      End Sub)
+        ClicCelda(f, grid, columna, 0)
+        If fallo IsNot Nothing Then Throw New Exception("En " & dialogo, fallo)
+    End Sub
+
+    <Fact>
+    Public Sub UnaAsistenciaSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA ASISTENCIA", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0 AND Fecha = '2026-11-05' AND Hora = 'Asist'", id))
+        Asistencia(id, "2026-11-04")
+        Using c = New Contestador().MsgBox("Eliminar movimientos", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA ASISTENCIA", "ColVerAsistencias", "ErpNominas_Agregar_General", c,
+                Sub(d)
+                    Dim g = CType(d, ErpNominas_Agregar_General)
+                    Disparar(g.TxtCodEmpleadoAsistencias, "OnLostFocus")
+                    g.DpFechaAsistencias.Value = New Date(2026, 11, 5)
+                    g.CmbTipoMovtoAsistencias.Text = "Asist"
+                    Disparar(g.CmbTipoMovtoAsistencias, "OnLostFocus")
+                    Contestador.Control(Of Button)(g, "CmdAceptarAsistencias").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Dim grid = Contestador.Control(Of DataGridView)(g, "GridAsistencias")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColFecha").Value) = "05/11/2026").Index
+                    ClicCelda(g, grid, "ColBorrar", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Equal(1, c.Mensajes.Count)
+            Assert.Contains("Deseas eliminar movimientos del dia : (05/11/2026)", c.Mensajes(0))
+        End Using
+        Assert.Equal(0, cuenta())
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub UnaAsistenciaRepetidaEnElMismoDiaSeRechaza()
+        Dim id = Empleado("RAYA REPETIDA", 150)
+        Asistencia(id, "2026-11-05")
+        Using c = New Contestador().MsgBox("existente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA REPETIDA", "ColVerAsistencias", "ErpNominas_Agregar_General", c,
+                Sub(d)
+                    Dim g = CType(d, ErpNominas_Agregar_General)
+                    Disparar(g.TxtCodEmpleadoAsistencias, "OnLostFocus")
+                    g.DpFechaAsistencias.Value = New Date(2026, 11, 5)
+                    g.CmbTipoMovtoAsistencias.Text = "Asist"
+                    Contestador.Control(Of Button)(g, "CmdAceptarAsistencias").PerformClick()
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("no es posible ingresarle otro movimiento con la misma fecha", c.Mensajes(0))
+        End Using
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub UnaPercepcionSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA PERCEPCION", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Percepciones WHERE Id_Empleado = @p0 AND Concepto = 'BONO' AND Percepcion = 300 AND Fecha = '2026-11-06'", id))
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA PERCEPCION", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                    p.DpFechaIniPercepciones.Value = New Date(2026, 11, 6)
+                    p.CmbConcepto.Text = "BONO"
+                    Disparar(p.CmbConcepto, "OnLostFocus")
+                    p.TxtImportePercepciones.Value = 300
+                    Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
+                    Dim grid = Contestador.Control(Of DataGridView)(p, "GridPercepciones")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "BONO" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
+                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("Eliminar movimiento : ( BONO )", c.Mensajes(0))
+        End Using
+        Assert.Equal(0, cuenta())
+    End Sub
+
+    <Fact>
+    Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
+        Dim id = Empleado("RAYA DEDUCCION", 150)
+        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
+        Using c = New Contestador().MsgBox("Eliminar la deduccion", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DEDUCCION", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Deducciones)
+                    Disparar(p.TxtCodEmpleadoDeducciones, "OnLostFocus")
+                    p.DpFechaIniDeducciones.Value = New Date(2026, 11, 6)
+                    p.CmbConcepto.Text = "FONACOT"
+                    p.TxtImporteDeducciones.Value = 120
+                    Contestador.Control(Of Button)(p, "CmdAceptarDeducciones").PerformClick()
+                    Assert.Equal(1, cuenta())
+                    Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
+                    Dim grid = Contestador.Control(Of DataGridView)(p, "GridDeducciones")
+                    Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "FONACOT" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
+                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(0, cuenta())
+    End Sub
+
+    ''' <summary>El visor abierto por el ultimo reporte: nombre del .rpt y renglones de sus datos.</summary>
+    Private Shared Function Visor() As CrystalDecisions.Windows.Forms.CrystalReportViewer
+        Dim v = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
+        Application.DoEvents()
+        Return v.Visor
+    End Function
+
+    <Theory>
+    <InlineData("BtnReporteRayas", "rptListaRayas.rpt")>
+    <InlineData("BtnReporteResumenNomina", "rptListaRayasRES.rpt")>
+    <InlineData("BtnReporteBancos", "rptListaBancos.rpt")>
+    <InlineData("BtnReporteBancosDetalle", "rptListaBancosDetallado.rpt")>
+    <InlineData("BtnReporteMicrosip", "rptListaRayasMicrosip.rpt")>
+    <InlineData("BtnReciboNominaGratificaciones", "rptReciboNominaFijos.rpt")>
+    <InlineData("BtnReciboNominaEventuales", "rptReciboNomina.rpt")>
+    Public Sub LosReportesDeLaListaDeRayasSeVenConSusRenglones(boton As String, reporte As String)
+        Dim id = Empleado("RAYA REPORTE", 300)
+        Asistencia(id, "2026-11-02", "2026-11-03")
+        Movimiento("Nom_Percepciones", id, "2026-11-04", "GRATIFICACION", 100)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = ListaDeRayas("RAYA REPORTE")
+            Contestador.Control(Of Button)(f, boton).PerformClick()
+            Assert.Single(c.Mensajes)
+            Dim v = Visor()
+            Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "RAYA REPORTE"))
+        End Using
+    End Sub
+
+    Private Shared Function Temporal() As String
+        Return Path.Combine(Path.GetTempPath(), "misaNix-layout-" & Guid.NewGuid().ToString("N") & ".txt")
+    End Function
+
+    <Fact>
+    Public Sub ElLayoutBancomerEscribeUnRenglonDeAnchoFijoPorEmpleado()
+        Dim nombre = "BANCOMER RAYAS"
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Asistencia(Empleado(nombre, 250), "2026-11-02", "2026-11-03")
+            Dim f = ListaDeRayas(nombre)
+            f.CboTipoPago.Text = "BANCO"
+            Contestador.Control(Of Button)(f, "BtnGenLayoutBancomer").PerformClick()
+            Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Bancomer
+            Assert.True(layout.Visible)
+            layout.TxtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("generado correctamente", c.Mensajes(1))
+        End Using
+        Dim lineas = File.ReadAllLines(archivo)
+        File.Delete(archivo)
+        ' folio 9 (FormatoNumFolio & contador, completado a 9 con ceros a la derecha), RFC 16, tipo de
+        ' cuenta 2, cuenta 20, importe 15 (centavos), nombre 40, banco 3, plaza 3
+        Assert.Equal({"000001000" & Space(16) & "99" & "1234567890".PadRight(20) & "000000000050000" & nombre.PadRight(40) & "001001"}, lineas)
+    End Sub
+
+    ''' <summary>El layout Scotiabank que arma la lista dada (RAYAS: 3 dias de 200; AGUINALDOS: 4500; PTU: 1200).</summary>
+    Private Shared Function LayoutScotiabank(lista As String, nombre As String) As ErpNominas_Layout_Scotiabank
+        Select Case lista
+            Case "AGUINALDOS"
+                Contestador.Control(Of Button)(Aguinaldos(nombre), "BtnGenLayoutScotia").PerformClick()
+            Case "PTU"
+                Dim p = ListaPtu(nombre)
+                p.CboTipoPago.Text = "BANCO"
+                Contestador.Control(Of Button)(p, "BtnGenLayoutScotiabank").PerformClick()
+            Case Else
+                Asistencia(Empleado(nombre, 200), "2026-11-02", "2026-11-03", "2026-11-04")
+                Dim r = ListaDeRayas(nombre)
+                r.CboTipoPago.Text = "BANCO"
+                Contestador.Control(Of Button)(r, "BtnGenLayoutScotiabank").PerformClick()
+        End Select
+        Return misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
+    End Function
+
+    <Theory>
+    <InlineData("RAYAS", "600.00", "000000000060000")>
+    <InlineData("AGUINALDOS", "4,500.00", "000000000450000")>
+    <InlineData("PTU", "1,200.00", "000000000120000")>
+    Public Sub ElLayoutScotiabankEscribeEncabezadosDetalleYTotales(lista As String, total As String, importe As String)
+        Dim archivo = Temporal()
+        Dim nombre = "SCOTIA " & lista
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("seleccionar la opcion de tipo de pago", DialogResult.Yes).
+                                    MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout = LayoutScotiabank(lista, nombre)
+            Assert.Equal(total, layout.TxtImportePagos.Text)
+            layout.txtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Contains("generado correctamente", c.Mensajes.Last())
+        End Using
+        Dim lineas = File.ReadAllLines(archivo)
+        File.Delete(archivo)
+        Assert.Equal({"EEHA", "EEHB", "EEDA", "EETB", "EETA"}, lineas.Select(Function(l) l.Substring(0, 4)))
+        Assert.StartsWith("EEHA1234501", lineas(0))
+        Assert.StartsWith("EEDA0400" & importe & Format(Date.Today, "yyyyMMdd") & "01", lineas(2))
+        Assert.Contains(nombre, lineas(2))
+        Assert.Contains("00000000012345678901", lineas(2))
+        Assert.StartsWith("EETB0000001" & "00" & importe, lineas(3))
+    End Sub
+
+    <Fact>
+    Public Sub ElLayoutScotiabankSinContratoDeCincoDigitosSeRechaza()
+        Dim archivo = Temporal()
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("5 posiciones", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout = LayoutScotiabank("RAYAS", "RAYA SIN CONTRATO")
+            layout.TxtNumeroContrato.SelectedIndex = -1
+            layout.txtNombreLayout.Text = archivo
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("debe ser un valor numerico de 5 posiciones", c.Mensajes(1))
+            Assert.True(layout.Visible)
+            layout.Close()
+        End Using
+        Assert.False(File.Exists(archivo))
+    End Sub
+
+    <Fact>
+    Public Sub LaListaDeRayasDetalladaYSuRespaldo()
+        Dim id = Empleado("RAYA DETALLADA", 100)
+        Asistencia(id, "2026-11-02", "2026-11-03", "2026-11-04")
+        ' La nomina anterior (nominas_movimientos_nomina) ve las percepciones y deducciones por su concepto: P... o D...
+        Movimiento("Nom_Percepciones", id, "2026-11-03", "P-BONO", 80)
+        Movimiento("Nom_Deducciones", id, "2026-11-03", "D-PRESTAMO", 30)
+        Using c = New Contestador().Al("Descripcion Respaldo", Sub(d)
+                                                                 d.Controls.OfType(Of TextBox).Single().Text = "RESPALDO SEMANA 45"
+                                                                 d.DialogResult = DialogResult.OK
+                                                             End Sub).
+                                    MsgBox("Deseas Generar el respaldo", DialogResult.Yes).MsgBox("se genero de forma correcta", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "RAYA DETALLADA"
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Equal({CStr(id), "RAYA DETALLADA", "3", "100.00", "270.00", "80.00", "350.00"},
+                         Celdas(f.Grid, 0, "ColClave", "ColNombre", "ColDiasTrab", "ColSalDia", "ColSueldo", "ColPercepciones", "ColTotal"))
+            Contestador.Control(Of Button)(f, "BtnRespaldar").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Contains("se genero de forma correcta", c.Mensajes(1))
+        End Using
+        Using cmd As New SqlCommand("SELECT Descripcion, FechaIni, FechaFin, DiasT, TotalaPagar, Nombre_Departamento FROM nominas_respaldos_rayas WHERE Id_Empleado = @p0", Conexiones.Glb_cnnServer())
+            cmd.Parameters.AddWithValue("@p0", id)
+            Using r = cmd.ExecuteReader()
+                Assert.True(r.Read())
+                Assert.Equal({"RESPALDO SEMANA 45", "2026/11/02", "2026/11/08", "3", "350", "NOMINA"}, Enumerable.Range(0, 6).Select(Function(i) CStr(If(TypeOf r(i) Is Decimal, CInt(r(i)), r(i)))))
+                Assert.False(r.Read())
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Function Aguinaldos(nombre As String) As ErpNominas_Lista_Rayas_Aguinaldos
+        Dim id = Empleado(nombre, 300)
+        Asistencia(id, "2026-12-01", "2026-12-02")
+        Movimiento("Nom_Percepciones", id, "2026-12-10", "AGUINALDO", 4500)
+        Dim f = Abrir(Of ErpNominas_Lista_Rayas_Aguinaldos)("Operaciones")
+        f.DpFechaIniConsulta.Value = New Date(2026, 12, 1)
+        f.DpFechaFinConsulta.Value = New Date(2026, 12, 31)
+        f.TxtFiltroEmpleado.Text = nombre
+        Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LaListaDeAguinaldosMuestraElAguinaldoDelPeriodo()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Aguinaldos("AGUINALDO LISTA")
+            Assert.Empty(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+            Assert.Equal({"AGUINALDO LISTA", "OPERADOR NOMINA", "1234567890", "4,500.00", "FIJO", "NOMINA"},
+                         Celdas(f.Grid, 0, "ColNombre", "ColEncargado", "ColTarjeta", "ColAguinaldo", "ColTipo", "ColDepto"))
+            Assert.Equal("4,500.00", f.Grid.Rows(1).Cells("ColAguinaldo").Value)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("BtnReciboNomina", "rptReciboNominaFijos.rpt")>
+    <InlineData("BtnResumenNomina", "rptListaRayasRES.rpt")>
+    Public Sub LosReportesDeAguinaldosSeVenConSusRenglones(boton As String, reporte As String)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Aguinaldos("RAYA AGUINALDO REPORTE")
+            Contestador.Control(Of Button)(f, boton).PerformClick()
+            Assert.Single(c.Mensajes)
+            Dim v = Visor()
+            Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "RAYA AGUINALDO REPORTE"))
+        End Using
+    End Sub
+
+    Private Shared Function ListaPtu(nombre As String) As ErpNominas_Lista_PTU
+        Dim id = Empleado(nombre, 200)
+        Asistencia(id, "2026-05-04")
+        Movimiento("Nom_Percepciones", id, "2026-05-15", "PTU", 1200)
+        Dim f = Abrir(Of ErpNominas_Lista_PTU)("Operaciones")
+        f.DpFechaIniConsulta.Value = New Date(2026, 5, 1)
+        f.DpFechaFinConsulta.Value = New Date(2026, 5, 31)
+        f.TxtFiltroEmpleado.Text = nombre
+        Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LaListaDePtuMuestraElRepartoDelPeriodo()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = ListaPtu("PTU LISTA")
+            Assert.Empty(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+            Assert.Equal({"PTU LISTA", "NOMINA", "GASTOS NOMINA", "OPERADOR NOMINA", "1,200.00", "1,200.00", "BANCO"},
+                         Celdas(f.Grid, 0, "ColNombre", "ColDepto", "ColSubdepartamento", "ColPuesto", "ColPercepciones", "ColTotal", "ColTipoPago"))
+            Assert.Equal("1,200.00", f.Grid.Rows(1).Cells("ColTotal").Value)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("RAYAS")>
+    <InlineData("DETALLADA")>
+    <InlineData("AGUINALDOS")>
+    <InlineData("PTU")>
+    Public Sub CadaListaSeExportaAExcel(lista As String)
+        Dim nombre = "EXPORTA " & lista
+        Using c = New Contestador().MsgBox("Deseas exportar", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f As Form
+            Select Case lista
+                Case "AGUINALDOS"
+                    f = Aguinaldos(nombre)
+                Case "PTU"
+                    f = ListaPtu(nombre)
+                Case Else
+                    Asistencia(Empleado(nombre, 100), "2026-11-02")
+                    If lista = "RAYAS" Then
+                        f = ListaDeRayas(nombre)
+                    Else
+                        Dim d = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+                        d.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+                        d.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+                        d.TxtFiltroEmpleado.Text = nombre
+                        Contestador.Control(Of Button)(d, "cmdRefrescar").PerformClick()
+                        f = d
+                    End If
+            End Select
+            Dim antes = XlApp.LastSavedPath
+            Contestador.Control(Of ToolStripMenuItem)(f, "SubMenuExportarTablaAMicrosoftExcel").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Assert.Contains(ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing), Function(r) r.Contains(nombre))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaPercepcionSeRegistraDesdeLaListaDePtu()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("PTU PERCEPCION", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                    p.DpFechaIniPercepciones.Value = New Date(2026, 5, 29)
+                    p.CmbConcepto.Text = "PTU"
+                    Disparar(p.CmbConcepto, "OnLostFocus")
+                    p.TxtImportePercepciones.Value = 350
+                    Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                End Sub, ptu:=True)
+            Assert.Empty(c.Mensajes)
+        End Using
+        Assert.Equal(1550D, CDec(Escalar("SELECT SUM(np.Percepcion) FROM Nom_Percepciones np INNER JOIN Nom_Empleados ne ON ne.Id_Empleado = np.Id_Empleado WHERE ne.Nombre = 'PTU PERCEPCION' AND np.Concepto = 'PTU'")))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        ' Los finalizadores (fuentes, imagenes, conexiones) corren aqui, con la interfaz quieta,
+        ' y no a media pintura de la prueba siguiente
+        Application.DoEvents()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Thread.CurrentThread.CurrentCulture = Cultura
     End Sub
 End Class
