@@ -456,6 +456,7 @@ Public Class SqlSession
 
     Private Function RunModule(name As String, defs As IList(Of ProcedureParameter), stmts As IList(Of TSqlStatement), args As List(Of ProcArg), positionalAfterNamed As Boolean) As (Object, Dictionary(Of String, (TType, Object)))
         Dim fr As New Frame With {.InProc = True, .ProcName = name}
+        Dim noCountAntes = NoCount   ' a SET NOCOUNT inside the procedure ends with it, as in SQL Server
         Frames.Push(fr)
         Try
             For i = 0 To defs.Count - 1
@@ -497,6 +498,7 @@ Public Class SqlSession
             Throw
         Finally
             DropFrame()
+            NoCount = noCountAntes
         End Try
     End Function
 
