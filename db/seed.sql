@@ -6,7 +6,7 @@
 --     usuario: admin      contraseña: admin
 -- con perfil ADMINISTRADOR (todos los derechos sobre cada pantalla del menu) en el grupo
 -- ADMINISTRADORES, que tiene la empresa 01.
--- No hay relojes checadores: la sincronizacion del login no encuentra ninguno.
+-- Un reloj checador (127.0.0.1:4370) que el usuario admin sincroniza al entrar (apartado asistencias).
 --
 -- Archivo en UTF-8: con sqlcmd, usar -f 65001.
 -- =============================================================================================
@@ -151,4 +151,63 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 
+GO
+
+
+-- =============================================================================================
+-- asistencias
+-- =============================================================================================
+
+-- El reloj checador de la empresa 01, en esta maquina (el sustituto de zkemkeeper guarda sus
+-- usuarios y marcadas en zkem_127.0.0.1_4370.txt); lo sincroniza el usuario admin al entrar.
+INSERT INTO Nom_Checadores (Id_Empresa, Id_Checador, Descripcion, Ip_Checador, Puerto_Checador, Pass_Checador,
+                            EstaSincronizado, Estatus, Ruta_Archivo_Dat, Serie)
+VALUES ('01', 1, 'RELOJ MATRIZ', '127.0.0.1', 4370, '', 0, 1, 'C:\Asistencias\001', 'SIM-127.0.0.1-4370')
+GO
+INSERT INTO Nom_Rel_Checador_Usuario (Id_Empresa, Id_Checador, Id_Usuario)
+VALUES ('01', 1, 'admin')
+GO
+
+-- Corregir marcadas desde el reporte de asistencias
+INSERT INTO Gob_Usuarios_Permisos (Usuario, Permiso, Estatus)
+VALUES ('admin', 'ACTUALIZA_H_CHECADOR', 1)
+GO
+
+-- Horario de la sucursal 01 de lunes (2) a sabado (7)
+INSERT INTO rh.ZonasHorarias (Id_Sucursal, HoraEntrada, HoraComidaS, HoraComidaE, HoraSalida, DiaSemana)
+SELECT '01', '09:00', '14:00', '15:00', '18:00', '2' UNION ALL
+SELECT '01', '09:00', '14:00', '15:00', '18:00', '3' UNION ALL
+SELECT '01', '09:00', '14:00', '15:00', '18:00', '4' UNION ALL
+SELECT '01', '09:00', '14:00', '15:00', '18:00', '5' UNION ALL
+SELECT '01', '09:00', '14:00', '15:00', '18:00', '6' UNION ALL
+SELECT '01', '09:00', '14:00', '14:00', '14:00', '7'
+GO
+
+INSERT INTO rh.TiposPermiso (IdTipoPermiso, Descripcion, Captura)
+SELECT 1, 'PERMISO CON GOCE DE SUELDO', 1 UNION ALL
+SELECT 2, 'PERMISO SIN GOCE DE SUELDO', 1 UNION ALL
+SELECT 3, 'INCAPACIDAD', 1 UNION ALL
+SELECT 4, 'COMISION DE TRABAJO', 1
+GO
+
+-- Menu
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Registro_Asistencias_Multiple', N'Registro múltiple de asistencias', 'OPERACIONES', 'WIN', 11)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Registro_Asistencias_Multiple'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Checadores_Copiar_Empleados_Detalle', N'Copiar empleado entre checadores', 'OPERACIONES', 'WIN', 12)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Checadores_Copiar_Empleados_Detalle'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'FrmPermisosAsistencias', N'Permisos de asistencia', 'OPERACIONES', 'WIN', 13)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'FrmPermisosAsistencias'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmNominas_Reporte_Asistencias', N'Reporte de asistencias', 'REPORTES', 'WIN', 10)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmNominas_Reporte_Asistencias'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmReporteMensualAsistencias', N'Resumen mensual de asistencias', 'REPORTES', 'WIN', 11)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmReporteMensualAsistencias'
 GO

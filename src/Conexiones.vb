@@ -205,6 +205,31 @@ Module Conexiones
         End Try
     End Function
 
+    '// Filtros de los reportes de asistencias: Tables(0) sucursales, (1) departamentos, (2) tipos de
+    '// empleado y (3) puestos de la empresa actual, columnas id y descripcion
+    Public Function utils_SPR_NominaFiltros(dtFiltro As DataTable) As DataSet
+        Dim Cmd As New SqlCommand("utils_SPR_NominaFiltros", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.Add("@Filtro", SqlDbType.Structured).Value = dtFiltro
+        Cmd.Parameters.Item("@Filtro").TypeName = "dbo.TipoFiltroNomina"
+        Dim Ds As New DataSet
+        Using da As New SqlDataAdapter(Cmd)
+            da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// True si el usuario tiene el permiso especial (Gob_Usuarios_Permisos) activo
+    Public Function ChecaPermisoDeUsuario(Usuario As String, Permiso As String) As Boolean
+        Dim Cmd As New SqlCommand("Select Count(*) From Gob_Usuarios_Permisos Where Usuario = @Usuario And Permiso = @Permiso And Estatus = 1", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(Usuario))
+        Cmd.Parameters.AddWithValue("@Permiso", Trim(Permiso))
+        Dim n As Integer = CInt(Cmd.ExecuteScalar())
+        Cmd.Dispose()
+        Return n > 0
+    End Function
+
     '=============================================================================================
     '//  Numeros, meses y claves de empresa y sucursal (los usa VOficina)                      ====
     '=============================================================================================

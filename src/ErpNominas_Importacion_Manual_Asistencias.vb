@@ -149,7 +149,7 @@ ErrorDatosTotalesChecador:
                 ' The employee is looked up by checador number plus the key read from the clock.
                 ' Single quotes are doubled because the key goes into a quoted SQL filter.
                 glb_empleado = DameValorTabla("nominas_checadores_empleados", "checador = '" & Valor_Int(Mid(CmbNumeroChecador.Text, 1, 3)) & "' And clave_checador = '" & Replace(Trim(PIN2), "'", "''") & "' And glb_usuario_hosting = '" &
-                                               Trim(glb_usuario_hosting) & "'", "empleado", Nothing)
+                                               Trim(glb_usuario_hosting) & "'", "id_empleado", Nothing)
                 '
                 If glb_empleado <> "" Then
                     ' Traer los datos de nominas de la variable publica
@@ -337,9 +337,9 @@ ErrorSelArchivoDatChecador:
                     Hora = Mid(Trim(GridUsuariosChecador.Rows(glb_contador).Cells("ColFechayHora").Value.ToString), Trim(GridUsuariosChecador.Rows(glb_contador).Cells("ColFechayHora").Value.ToString).Length - 4, 5)
 
                     ' Vamos a checar que no tenga la misma hora en el mismo dia para no duplicar otro registro
-                    EliminaAntiAsistEmpleado(glb_empleado, glb_fecha, miTransaccion)
+                    EliminaAntiAsistEmpleado(empleado, dia, miTransaccion)
                     ' Se agrega el movimiento al servidor 
-                    If Inserta_nominas_movimientos(empleado, dia, Hora, fecha, "0", checadorActual, batch, glb_nombre_equipo_pc, glb_usuario_hosting, Format(Date.Now, "yyyy/MM/dd"), Trim(Glb_Id_Usuario), miTransaccion) <> 1 Then
+                    If Inserta_nominas_movimientos(empleado, dia, Hora, fecha, "0", checadorActual, batch, glb_nombre_equipo_pc, Glb_Id_Empresa, Format(Date.Now, "yyyy/MM/dd"), Trim(Glb_Id_Usuario), miTransaccion) <> 1 Then
                         miTransaccion.Rollback()
                         MsgBox(glb_mensaje_error, vbCritical + vbOKOnly, "Ocurrio un error al agregar los registros")
                         Exit Sub

@@ -253,4 +253,30 @@ Falla:
         End Using
     End Function
 
+    '-----------------------------------------------------------------------------
+    ' Llena el combo con las sucursales activas (Id_Sucursal) de la empresa actual, o de la
+    ' empresa que se pasa en texto como segundo dato. Todos = True agrega "TODOS" al inicio.
+    ' Tipos es {grupo, bandera, "'Tipo1','Tipo2'"} o una lista de tipos: solo esos tipos de sucursal.
+    '-----------------------------------------------------------------------------
+    Public Sub pubRellenarCboSucursales(ByVal Combo As ComboBox, ByVal Todos As Object, Optional ByVal Tipos As Object = Nothing)
+        Dim Empresa As String = If(TypeOf Todos Is String, CStr(Todos), NetVariables.Glb_Id_Empresa)
+        Dim ListaTipos As New List(Of String)
+        If Tipos IsNot Nothing AndAlso TypeOf Tipos Is Array AndAlso CType(Tipos, Array).Length > 0 Then
+            Dim Arreglo As Array = CType(Tipos, Array)
+            For Each Tipo As String In CStr(Arreglo.GetValue(Arreglo.Length - 1) & "").Split(","c)
+                If Trim(Replace(Tipo, "'", "")) <> "" Then ListaTipos.Add(Trim(Replace(Tipo, "'", "")))
+            Next
+        End If
+        Combo.Items.Clear()
+        If TypeOf Todos Is Boolean AndAlso CBool(Todos) Then Combo.Items.Add("TODOS")
+        Dim Cmd As New SqlClient.SqlCommand("Select Id_Sucursal, Tipo From Gob_Sucursales Where Id_Empresa = @Id_Empresa And Estatus = 'ACTIVO' Order By Id_Sucursal", Glb_cnnServer)
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Empresa))
+        Using Rs As SqlClient.SqlDataReader = Cmd.ExecuteReader
+            While Rs.Read
+                If ListaTipos.Count = 0 OrElse ListaTipos.Contains(Trim(Rs("Tipo") & "")) Then Combo.Items.Add(Trim(Rs("Id_Sucursal") & ""))
+            End While
+        End Using
+        Cmd.Dispose()
+    End Sub
+
 End Module
