@@ -446,6 +446,20 @@ GO
 ALTER TABLE Nom_Empleados ADD Curp NVARCHAR(25) NOT NULL DEFAULT ''
 GO
 
+-- borrowed: usuarios_grids_vistas (owner empleados)
+CREATE TABLE usuarios_grids_vistas (
+    id                  INT IDENTITY(1,1) PRIMARY KEY,
+    formulario          NVARCHAR(200)  NOT NULL,
+    columna             NVARCHAR(200)  NOT NULL,
+    descripcion         NVARCHAR(200)  NOT NULL DEFAULT '',
+    grid                NVARCHAR(200)  NOT NULL DEFAULT '',
+    valor               NVARCHAR(10)   NOT NULL DEFAULT 'SI',
+    id_usuario          NVARCHAR(100)  NOT NULL DEFAULT '',
+    orden               INT            NOT NULL DEFAULT 0,
+    glb_usuario_hosting INT            NOT NULL DEFAULT 0
+)
+GO
+
 -- borrowed: Nom_Rel_Emp_Emp (owner empleados)
 CREATE TABLE Nom_Rel_Emp_Emp (
     Id              INT IDENTITY(1,1) PRIMARY KEY,

@@ -122,6 +122,76 @@ Public Class AsistenciasTests
                      Filas("SELECT Id_Empleado, Hora FROM Nom_Movimientos WHERE Fecha = '2026/12/07' AND Id_Empresa = '01' AND Batch_Id > 0 AND Checador = '1' ORDER BY Id_Empleado, Hora"))
     End Sub
 
+    <Fact>
+    Public Sub RegistraLaAsistenciaDeVariosEmpleadosALaVez()
+        Dim ids = {CrearEmpleado("MULTI UNO"), CrearEmpleado("MULTI DOS")}
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Registro_Asistencias_Multiple)("Operaciones")
+            f.DpFecha.Value = New Date(2026, 12, 9)
+            f.TxtNombreConsulta.Text = "MULTI"
+            f.ChkSoloEmpleadosSinAsistencias.Checked = True
+            Pulsar(f, "CmdRefrescar")
+            Assert.Equal(ids.Select(Function(i) CStr(i)), f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ColEmpleado").Value)))
+            Pulsar(f, "BtnActivacionMultiple")
+            c.MsgBox("registrar las asistencias", DialogResult.Yes).MsgBox("registraron correctamente", DialogResult.OK)
+            Pulsar(f, "CmdAceptar")
+            Assert.Equal(2, c.Mensajes.Count)
+            ' ya registrados, la lista de los que no tienen asistencia queda vacia
+            Assert.Equal(0, f.Grid.Rows.Count)
+        End Using
+        Assert.Equal(ids.Select(Function(i) i & "|Asist"),
+                     Filas("SELECT Id_Empleado, Hora FROM Nom_Movimientos WHERE Fecha = '2026/12/09' AND Id_Empresa = '01' ORDER BY Id_Empleado"))
+    End Sub
+
+    Private Shared Sub Checada(empleado As Integer, cuando As String)
+        LoginTests.Ejecutar("INSERT INTO Nom_Check_In_Out (Id_Empresa, Id_Checador, Id_Empleado, EnrollNumber, FechayHora, Fecha, Hora) " &
+                            "VALUES ('01', 1, @p0, @p0, @p1, CAST(@p1 AS DATE), RIGHT(@p1, 5))", empleado, cuando)
+    End Sub
+
+    <Fact>
+    Public Sub ElReporteColoreaRetardosYFaltasCorrigeYBorraChecadasYSeExporta()
+        Dim ana = CrearEmpleado("REPO ANA"), luis = CrearEmpleado("REPO LUIS")
+        For Each h In {"08:55", "14:05", "15:20", "18:02"}
+            Checada(ana, "2026-12-07 " & h)
+        Next
+        Using c As New Contestador()
+            Dim f = Abrir(Of frmNominas_Reporte_Asistencias)("Reportes")
+            f.DpFechaIniConsulta.Value = New Date(2026, 12, 7)
+            f.DpFechaFinConsulta.Value = New Date(2026, 12, 7)
+            f.TxtFiltroEmpleado.Text = "REPO"
+            Pulsar(f, "CmdRefrescar")
+            Dim g = f.Grid
+            Assert.Equal({"REPO ANA|08:55:00|14:05:00|15:20:00|18:02:00|0010", "REPO LUIS|||||2222"},
+                         g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", {"Empleado", "Entrada", "Comida S", "Comida E", "Salida"}.Select(Function(n) CStr(r.Cells(n).Value))) & "|" &
+                                                                     String.Concat({"RetardoE", "RetardoCS", "RetardoCE", "RetardoS"}.Select(Function(n) CStr(r.Cells(n).Value)))))
+            g.Refresh()
+            Application.DoEvents()
+            Assert.Equal(Color.Yellow, g.Rows(0).Cells("Comida E").Style.BackColor)
+            Assert.Equal(Color.LightCoral, g.Rows(1).Cells(0).Style.BackColor)
+
+            ' el regreso de comida se corrige a las 15:00 y despues la salida se borra
+            Dim boton = "Button3"
+            c.Al("FrmModalUpdateChecadas", Sub(d)
+                                                Contestador.Control(Of DateTimePicker)(d, "DateTimePicker3").Value = New Date(2026, 12, 7, 15, 0, 0)
+                                                Contestador.Control(Of Button)(d, boton).PerformClick()
+                                            End Sub).MsgBox("Checada actualizada", DialogResult.OK).MsgBox("Checada eliminada", DialogResult.OK)
+            Invocar(f, "Grid_CellDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal("15:00:00", g.Rows(0).Cells("Comida E").Value)
+            boton = "Button9"
+            Invocar(f, "Grid_CellDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal({"08:55", "14:05", "15:00"}, Filas("SELECT CONVERT(NVARCHAR(5), FechayHora, 108) FROM Nom_Check_In_Out WHERE Id_Empleado = @p0 ORDER BY FechayHora", ana))
+
+            Dim antes = Microsoft.Office.Interop.Excel.Application.LastSavedPath
+            c.MsgBox("exportar la informacion", DialogResult.Yes)
+            Pulsar(f, "BtnExportarAExcel")
+            Assert.NotEqual(antes, Microsoft.Office.Interop.Excel.Application.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(Microsoft.Office.Interop.Excel.Application.LastSavedPath, Nothing)
+            Assert.Equal("Empleado", hoja(0)(0))
+            Assert.Equal({"REPO ANA", "REPO LUIS"}, hoja.Skip(1).Select(Function(r) r(0)))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
