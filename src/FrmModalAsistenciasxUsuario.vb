@@ -143,5 +143,9 @@ Public Class FrmModalAsistenciasxUsuario
     End Sub
 
     Private Sub Grid_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
+        ' Comentario y permiso del dia del renglon
+        If e.RowIndex < 0 Then Exit Sub
+        Dim comentario As New FrmAsistenciasComentartios With {.Empleado = Empleado, .Fecha = CDate(Grid.Rows(e.RowIndex).Cells("FechaC").Value)}
+        comentario.ShowDialog()
     End Sub
 End Class

@@ -192,6 +192,46 @@ Public Class AsistenciasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElResumenMensualAbreElDetalleDelEmpleadoYSuComentarioDelDia()
+        Dim ana = CrearEmpleado("MES ANA")
+        CrearEmpleado("MES LUIS")
+        Checada(ana, "2026-12-07 09:10")
+        Checada(ana, "2026-12-08 08:50")
+        Dim detalle As New List(Of String)
+        Using c As New Contestador()
+            Dim f = Abrir(Of frmReporteMensualAsistencias)("Reportes")
+            f.DpFechaIniConsulta.Value = New Date(2026, 12, 7)
+            f.DpFechaFinConsulta.Value = New Date(2026, 12, 8)
+            Contestador.Control(Of TextBox)(f, "TxtFiltroEmpleado").Text = "MES "
+            Pulsar(f, "CmdRefrescar")
+            Assert.Equal({"MES ANA|2|1|0", "MES LUIS|0|0|2"},
+                         f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", {"Empleado", "Asistencias", "Retardos", "Faltas"}.Select(Function(n) CStr(r.Cells(n).Value)))))
+
+            Dim antes = Microsoft.Office.Interop.Excel.Application.LastSavedPath
+            c.MsgBox("exportar la informacion", DialogResult.Yes)
+            Pulsar(f, "BtnExportarAExcel")
+            Assert.NotEqual(antes, Microsoft.Office.Interop.Excel.Application.LastSavedPath)
+            Assert.Equal({"MES ANA", "MES LUIS"}, ExportarYReportesTests.Renglones(Microsoft.Office.Interop.Excel.Application.LastSavedPath, Nothing).Skip(1).Select(Function(r) r(0)))
+
+            ' doble clic en Ana: su detalle dia por dia, y en el primer dia su comentario
+            c.Al("FrmAsistenciasComentartios", Sub(d)
+                                                    Contestador.Control(Of TextBox)(d, "Txt_Comentarios").Text = "LLEGO TARDE POR TRAFICO"
+                                                    Contestador.Control(Of CheckBox)(d, "chk_Permiso").Checked = True
+                                                    Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
+                                                End Sub).MsgBox("Comentario guardado", DialogResult.OK)
+            c.Al("FrmModalAsistenciasxUsuario", Sub(d)
+                                                     Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
+                                                     detalle.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Fecha").Value) & "|" & CStr(r.Cells("Entrada").Value) & "|" & CStr(r.Cells("RetardoE").Value)))
+                                                     Invocar(d, "Grid_CellContentDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
+                                                     d.Close()
+                                                 End Sub)
+            Invocar(f, "Grid_CellDoubleClick", f.Grid, New DataGridViewCellEventArgs(0, 0))
+        End Using
+        Assert.Equal({"07/12/2026|09:10:00|1", "08/12/2026|08:50:00|0"}, detalle)
+        Assert.Equal({"LLEGO TARDE POR TRAFICO|1"}, Filas("SELECT Comentario, Permiso FROM rh.ComentariosAsistencia WHERE Empleado = 'MES ANA' AND Fecha = '2026-12-07'"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
