@@ -1006,12 +1006,17 @@ BEGIN
     END
     IF @opc = 2
     BEGIN
+        DECLARE @DiaInicio DATE, @DiaFin DATE, @HoraInicio TIME, @HoraFin TIME, @RangoFechas BIT,
+                @TodoElDia BIT, @TipoPermiso INT, @Observaciones NVARCHAR(500)
+        SELECT @DiaInicio = DiaInicio, @DiaFin = DiaFin, @HoraInicio = HoraInicio, @HoraFin = HoraFin,
+               @RangoFechas = RangoFechas, @TodoElDia = TodoElDia, @TipoPermiso = TipoPermiso,
+               @Observaciones = ISNULL(Observaciones, '')
+          FROM @Data
         UPDATE rh.Permisos SET
-               DiaInicio = D.DiaInicio, DiaFin = D.DiaFin, HoraInicio = D.HoraInicio, HoraFin = D.HoraFin,
-               RangoFechas = D.RangoFechas, TodoElDia = D.TodoElDia, TipoPermiso = D.TipoPermiso,
-               Observaciones = ISNULL(D.Observaciones, ''), UsuarioFum = @Usuario, Fum = GETDATE()
-          FROM @Data D
-         WHERE rh.Permisos.IdPermiso = @IdPermiso
+               DiaInicio = @DiaInicio, DiaFin = @DiaFin, HoraInicio = @HoraInicio, HoraFin = @HoraFin,
+               RangoFechas = @RangoFechas, TodoElDia = @TodoElDia, TipoPermiso = @TipoPermiso,
+               Observaciones = @Observaciones, UsuarioFum = @Usuario, Fum = GETDATE()
+         WHERE IdPermiso = @IdPermiso
         DELETE FROM rh.PermisosEmpleados WHERE IdPermiso = @IdPermiso
         INSERT INTO rh.PermisosEmpleados (IdPermiso, IdEmpleado)
         SELECT DISTINCT @IdPermiso, Valor FROM @Empleados

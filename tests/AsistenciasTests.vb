@@ -12,6 +12,8 @@ Public Class AsistenciasTests
     Implements IDisposable
 
     Private ReadOnly Servidor As ServidorPrograma
+    ' Los dialogos que abre el programa con ShowDialog quedan ocultos: se liberan al terminar y no en el finalizador
+    Private ReadOnly Dialogos As New List(Of Form)
 
     Public Sub New(servidor As ServidorPrograma)
         Me.Servidor = servidor
@@ -105,6 +107,7 @@ Public Class AsistenciasTests
 
             ' la clave 102 del reloj se relaciona con Beto desde su renglon
             c.Al("ErpNominas_Agregar_Empleado_Checador", Sub(d)
+                                                 Dialogos.Add(d)
                                                              Contestador.Control(Of TextBox)(d, "TxtEmpleado").Text = CStr(beto)
                                                              Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
                                                          End Sub)
@@ -172,6 +175,7 @@ Public Class AsistenciasTests
             ' el regreso de comida se corrige a las 15:00 y despues la salida se borra
             Dim boton = "Button3"
             c.Al("FrmModalUpdateChecadas", Sub(d)
+                                                Dialogos.Add(d)
                                                 Contestador.Control(Of DateTimePicker)(d, "DateTimePicker3").Value = New Date(2026, 12, 7, 15, 0, 0)
                                                 Contestador.Control(Of Button)(d, boton).PerformClick()
                                             End Sub).MsgBox("Checada actualizada", DialogResult.OK).MsgBox("Checada eliminada", DialogResult.OK)
@@ -216,11 +220,13 @@ Public Class AsistenciasTests
 
             ' doble clic en Ana: su detalle dia por dia, y en el primer dia su comentario
             c.Al("FrmAsistenciasComentartios", Sub(d)
+                                                 Dialogos.Add(d)
                                                     Contestador.Control(Of TextBox)(d, "Txt_Comentarios").Text = "LLEGO TARDE POR TRAFICO"
                                                     Contestador.Control(Of CheckBox)(d, "chk_Permiso").Checked = True
                                                     Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
                                                 End Sub).MsgBox("Comentario guardado", DialogResult.OK)
             c.Al("FrmModalAsistenciasxUsuario", Sub(d)
+                                                 Dialogos.Add(d)
                                                      Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
                                                      detalle.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Fecha").Value) & "|" & CStr(r.Cells("Entrada").Value) & "|" & CStr(r.Cells("RetardoE").Value)))
                                                      Invocar(d, "Grid_CellContentDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
@@ -232,7 +238,87 @@ Public Class AsistenciasTests
         Assert.Equal({"LLEGO TARDE POR TRAFICO|1"}, Filas("SELECT Comentario, Permiso FROM rh.ComentariosAsistencia WHERE Empleado = 'MES ANA' AND Fecha = '2026-12-07'"))
     End Sub
 
+    <Fact>
+    Public Sub PermisosSeDanDeAltaModificanConsultanCancelanYMarcanSabados()
+        Dim ana = CrearEmpleado("PERM ANA"), luis = CrearEmpleado("PERM LUIS")
+        Dim empleados As New List(Of String), sabados As New List(Of String)
+        Using c As New Contestador()
+            Dim f = Abrir(Of FrmPermisosAsistencias)("Operaciones")
+            f.dtp_InicioFiltro.Value = New Date(2026, 12, 1)
+            f.dtp_FinFiltro.Value = New Date(2026, 12, 31)
+            ' los sabados de descanso del mes (boton SABADOS de los filtros)
+            c.Al("FrmModalSabados", Sub(d)
+                                                 Dialogos.Add(d)
+                                         Contestador.Control(Of DateTimePicker)(d, "DpMes").Value = New Date(2026, 12, 1)
+                                         Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
+                                         sabados.Add(String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value))))
+                                         g.Rows(1).Cells(1).Value = True
+                                         Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
+                                     End Sub).MsgBox("sabados de descanso se guardaron", DialogResult.OK)
+            Invocar(f, "Button2_Click", Nothing, EventArgs.Empty)
+            Pulsar(f, "cmdNuevo")
+            ' lo que deja el buscador de empleados (Erp_Sel_Empleado) al elegir a cada uno
+            For Each e In {(ana, "PERM ANA"), (luis, "PERM LUIS")}
+                glb_empleado = CStr(e.Item1)
+                glb_nomEmpleadoSelmodal = e.Item2
+                f.txtIdempleado.Text = glb_empleado
+                f.txtNombreEmpleado.Text = glb_nomEmpleadoSelmodal
+                Pulsar(f, "Button1")
+            Next
+            f.dtpFechaInicio.Value = New Date(2026, 12, 10)
+            f.chkRangoDias.Checked = True
+            f.dtpFechaFin.Value = New Date(2026, 12, 11)
+            f.cmbTipoPermiso.SelectedValue = 3
+            f.txtObservaciones.Text = "CITA MEDICA"
+            c.MsgBox("ingresado correctamente", DialogResult.OK)
+            Pulsar(f, "CmdAceptar")
+            Dim id = CInt(Escalar("SELECT MAX(IdPermiso) FROM rh.Permisos"))
+            Assert.Equal({"2026-12-10|2026-12-11|True|True|3|CITA MEDICA|True"},
+                         Filas("SELECT CONVERT(NVARCHAR(10), DiaInicio, 120), CONVERT(NVARCHAR(10), DiaFin, 120), RangoFechas, TodoElDia, TipoPermiso, Observaciones, Estatus FROM rh.Permisos WHERE IdPermiso = @p0", id))
+            Assert.Equal({CStr(ana), CStr(luis)}, Filas("SELECT IdEmpleado FROM rh.PermisosEmpleados WHERE IdPermiso = @p0 ORDER BY IdEmpleado", id))
+
+            Dim fila = f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id)
+            fila.Selected = True
+            ' modificar: se quita a Luis y cambia la observacion
+            Pulsar(f, "cmdModificar")
+            Assert.Equal({CStr(ana), CStr(luis)}, f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            Assert.Equal("CITA MEDICA", f.txtObservaciones.Text)
+            Invocar(f, "Grid_CellClick", f.Grid, New DataGridViewCellEventArgs(3, 1))
+            f.txtObservaciones.Text = "CITA MEDICA IMSS"
+            c.MsgBox("modificado correctamente", DialogResult.OK)
+            Pulsar(f, "CmdAceptar")
+            Assert.Equal({"CITA MEDICA IMSS|" & ana}, Filas("SELECT P.Observaciones, X.IdEmpleado FROM rh.Permisos P INNER JOIN rh.PermisosEmpleados X ON X.IdPermiso = P.IdPermiso WHERE P.IdPermiso = @p0", id))
+
+            ' consultar y ver sus empleados
+            f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id).Selected = True
+            Pulsar(f, "cmdConsultar")
+            Assert.Equal("CITA MEDICA IMSS", f.txtObservaciones.Text)
+            Assert.False(f.txtObservaciones.Enabled)
+            Pulsar(f, "CmdAceptar")
+            c.Al("FrmEmpleadosConPermisos", Sub(d)
+                                                 Dialogos.Add(d)
+                                                 empleados.AddRange(Contestador.Control(Of DataGridView)(d, "DGV_Permisos").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+                                                 d.Close()
+                                             End Sub)
+            Dim i = f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id).Index
+            Invocar(f, "DGV_Permisos_CellDoubleClick", f.DGV_Permisos, New DataGridViewCellEventArgs(0, i))
+            Assert.Equal({"PERM ANA"}, empleados)
+
+            ' cancelar
+            f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id).Selected = True
+            c.MsgBox("cancelar este permiso", DialogResult.Yes).MsgBox("cancelado exitosamente", DialogResult.OK)
+            Pulsar(f, "cmdEliminar")
+            Assert.Equal("False", CStr(Escalar("SELECT Estatus FROM rh.Permisos WHERE IdPermiso = @p0", id)))
+
+        End Using
+        Assert.Equal({"05/12/2026,12/12/2026,19/12/2026,26/12/2026"}, sabados)
+        Assert.Equal({"01|2026-12-12"}, Filas("SELECT Id_Empresa, CONVERT(NVARCHAR(10), Fecha, 120) FROM rh.Sabados_Descanso"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each d In Dialogos
+            d.Dispose()
+        Next
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
