@@ -103,7 +103,6 @@ Partial Class FrmModalZonasHorarias
         'Grid
         '
         Me.Grid.AllowDrop = True
-        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Grid.BackgroundColor = System.Drawing.Color.White
         Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Grid.Dock = System.Windows.Forms.DockStyle.Fill

@@ -315,6 +315,27 @@ Public Class AsistenciasTests
         Assert.Equal({"01|2026-12-12"}, Filas("SELECT Id_Empresa, CONVERT(NVARCHAR(10), Fecha, 120) FROM rh.Sabados_Descanso"))
     End Sub
 
+    <Fact>
+    Public Sub LosHorariosDeLaSucursalSeEditanDesdeElReporte()
+        Using c As New Contestador()
+            Dim f = Abrir(Of frmNominas_Reporte_Asistencias)("Reportes")
+            Dim antes As New List(Of String)
+            c.Al("FrmModalZonasHorarias", Sub(d)
+                                               Dialogos.Add(d)
+                                               Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
+                                               antes.AddRange(g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("DiaSemana").Value)))
+                                               Dim sabado = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("DiaSemana").Value) = "7")
+                                               sabado.Cells("HoraSalida").Value = New TimeSpan(13, 0, 0)
+                                               Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
+                                           End Sub).MsgBox("Horarios actualizados", DialogResult.OK)
+            Invocar(f, "Button1_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"2", "3", "4", "5", "6", "7"}, antes)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal({"2|18:00", "3|18:00", "4|18:00", "5|18:00", "6|18:00", "7|13:00"},
+                     Filas("SELECT DiaSemana, CONVERT(NVARCHAR(5), HoraSalida, 108) FROM rh.ZonasHorarias WHERE Id_Sucursal = '01' ORDER BY DiaSemana"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()
