@@ -336,6 +336,47 @@ Public Class AsistenciasTests
                      Filas("SELECT DiaSemana, CONVERT(NVARCHAR(5), HoraSalida, 108) FROM rh.ZonasHorarias WHERE Id_Sucursal = '01' ORDER BY DiaSemana"))
     End Sub
 
+    <Fact>
+    Public Sub AlEntrarSeLeenLasChecadasDelRelojSeMandanAlErpWebYSeBorranDelReloj()
+        Dim pepe = CrearEmpleado("RELOJ PEPE")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "misaNix-reloj-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        Dim estado = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "EagleERP", "checadas")
+        For Each n In {"lectura_1.txt", "entregado_1.txt", "serie_1.txt"}
+            File.Delete(Path.Combine(estado, n))
+        Next
+        Dim hoy = Date.Today.AddDays(-1)
+        Dim marcas = {hoy.AddHours(8.5), hoy.AddHours(18)}
+        Dim dispositivo = Path.Combine(carpeta, "zkem_127.0.0.1_4370.txt")
+        File.WriteAllLines(dispositivo, {"SERIAL" & vbTab & "RELOJ-MATRIZ-01", "USER" & vbTab & pepe & vbTab & "RELOJ PEPE" & vbTab & vbTab & "0" & vbTab & "1"}.
+                           Concat(marcas.Select(Function(m) "LOG" & vbTab & pepe & vbTab & m.ToString("yyyy-MM-dd HH:mm:ss"))))
+        Dim recibido = Path.Combine(carpeta, "erp_web.txt")
+        ' el puerto de ChecadasWeb_Url en tests/App.config
+        Dim puerto = New Uri(Configuration.ConfigurationManager.AppSettings("ChecadasWeb_Url")).Port
+        Dim web = Process.Start(New ProcessStartInfo("dotnet", """" & Path.Combine(SqlServerFixture.Raiz(), "stubs", "ChecadasWeb", "bin", "Release", "net10.0", "ChecadasWeb.dll") & """ --port " & puerto & " --data """ & recibido & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            Assert.True(SqlServerFixture.PuertoAbierto(web, puerto, 30))
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", carpeta)
+            Using c As New Contestador()
+                Entrar()
+            End Using
+            Assert.Equal(marcas.Select(Function(m) pepe & "|" & m.ToString("yyyy-MM-dd HH:mm") & "|" & m.ToString("HH:mm")),
+                         Filas("SELECT Id_Empleado, CONVERT(NVARCHAR(16), FechayHora, 120), Hora FROM Nom_Check_In_Out WHERE Id_Checador = 1 AND EnrollNumber = @p0 ORDER BY FechayHora", pepe))
+            Assert.DoesNotContain(File.ReadAllLines(dispositivo), Function(l) l.StartsWith("LOG"))
+            ' el envio corre en su propio hilo
+            Dim esperado = marcas.Select(Function(m) "ATTLOG" & vbTab & "RELOJ-MATRIZ-01" & vbTab & pepe & vbTab & m.ToString("yyyy-MM-dd HH:mm:00") & vbTab & "0" & vbTab & "0").ToList()
+            Dim limite = Date.Now.AddSeconds(20)
+            While Date.Now < limite AndAlso Not (File.Exists(recibido) AndAlso esperado.All(Function(e) File.ReadAllLines(recibido).Contains(e)))
+                Threading.Thread.Sleep(200)
+            End While
+            Assert.Subset(New HashSet(Of String)(File.ReadAllLines(recibido)), New HashSet(Of String)(esperado))
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
+            web.Kill()
+            web.Dispose()
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()

@@ -3,6 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build stubs/SqlServer/SqlServer.vbproj -c Release -v q -nologo
+dotnet build stubs/ChecadasWeb/ChecadasWeb.vbproj -c Release -v q -nologo
 dotnet build tests/misaNix.Tests.vbproj -c Release -v q -nologo
 export MONO_IOMAP=all
 runner="$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
