@@ -377,6 +377,46 @@ Public Class AsistenciasTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SinElPermisoActualizaHChecadorElDobleClicNoAbreLaCorreccion()
+        Dim ana = CrearEmpleado("SINPERM ANA")
+        Checada(ana, "2026-12-07 08:55")
+        LoginTests.Ejecutar("UPDATE Gob_Usuarios_Permisos SET Estatus = 0 WHERE Usuario = 'admin' AND Permiso = 'ACTUALIZA_H_CHECADOR'")
+        Try
+            Dim abiertas As New List(Of Form)
+            Using c As New Contestador()
+                c.Al("FrmModalUpdateChecadas", Sub(d)
+                                                    abiertas.Add(d)
+                                                    d.Close()
+                                                End Sub)
+                Dim f = Abrir(Of frmNominas_Reporte_Asistencias)("Reportes")
+                f.DpFechaIniConsulta.Value = New Date(2026, 12, 7)
+                f.DpFechaFinConsulta.Value = New Date(2026, 12, 7)
+                f.TxtFiltroEmpleado.Text = "SINPERM"
+                Pulsar(f, "CmdRefrescar")
+                Assert.Equal(1, f.Grid.Rows.Count)
+                Invocar(f, "Grid_CellDoubleClick", f.Grid, New DataGridViewCellEventArgs(0, 0))
+                Application.DoEvents()
+                Assert.Empty(abiertas)
+            End Using
+        Finally
+            LoginTests.Ejecutar("UPDATE Gob_Usuarios_Permisos SET Estatus = 1 WHERE Usuario = 'admin' AND Permiso = 'ACTUALIZA_H_CHECADOR'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnArchivoDatQueNoExisteNoCargaNada()
+        Using c As New Contestador()
+            c.MsgBox("no existe", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Importacion_Manual_Asistencias)("Operaciones")
+            f.TxtRutaArchivoDat.Text = Path.Combine(Path.GetTempPath(), "no-existe-" & Guid.NewGuid().ToString("N") & "_attlog.dat")
+            Pulsar(f, "BtnCargarAsistencias")
+            Assert.Single(c.Mensajes)
+            Assert.Equal(0, f.GridUsuariosChecador.Rows.Count)
+            Assert.False(Contestador.Control(Of Button)(f, "CmdImportar").Enabled)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()
