@@ -230,11 +230,13 @@ Public Class AsistenciasTests
                                                      Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
                                                      detalle.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Fecha").Value) & "|" & CStr(r.Cells("Entrada").Value) & "|" & CStr(r.Cells("RetardoE").Value)))
                                                      Invocar(d, "Grid_CellContentDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
+                                                     Contestador.Control(Of Button)(d, "BtnExportarAExcel").PerformClick()
+                                                     detalle.Add(String.Join(",", ExportarYReportesTests.Renglones(Microsoft.Office.Interop.Excel.Application.LastSavedPath, Nothing).Skip(1).Select(Function(r) r(0) & " " & r(4))))
                                                      d.Close()
                                                  End Sub)
             Invocar(f, "Grid_CellDoubleClick", f.Grid, New DataGridViewCellEventArgs(0, 0))
         End Using
-        Assert.Equal({"07/12/2026|09:10:00|1", "08/12/2026|08:50:00|0"}, detalle)
+        Assert.Equal({"07/12/2026|09:10:00|1", "08/12/2026|08:50:00|0", "MES ANA 07/12/2026,MES ANA 08/12/2026"}, detalle)
         Assert.Equal({"LLEGO TARDE POR TRAFICO|1"}, Filas("SELECT Comentario, Permiso FROM rh.ComentariosAsistencia WHERE Empleado = 'MES ANA' AND Fecha = '2026-12-07'"))
     End Sub
 
