@@ -3,7 +3,7 @@ Public Class ErpNominas_Checadores_Copiar_Empleados_Detalle
     Private Sub CmdAceptar_Click(sender As Object, e As EventArgs) Handles CmdAceptar.Click
 
         ' Accept only shows this warning; no copy is made here.
-        If glb_esta_conectado_el_checador_origen = False Or glb_esta_conectado_el_checador_origen = False Then
+        If glb_esta_conectado_el_checador_origen = False Or glb_esta_conectado_el_checador_destino = False Then
             MsgBox("¡¡ Atencion ¡¡ Aun no te has conectado a los dos checadores" + Chr(13) + _
        "de asistencia, para poder copiar los registros de las" + Chr(13) + _
        "huellas de los empleados de un checador a otro, el sistema" + Chr(13) + _
