@@ -230,6 +230,18 @@ Module Conexiones
         Return n > 0
     End Function
 
+    '// Conecta el dispositivo al reloj Id_Checador de la empresa actual (Nom_Checadores: ip, puerto y clave)
+    Public Function ConectaChecador(Id_Checador As Integer, Dispositivo As zkemkeeper.CZKEM) As Boolean
+        Dim Cmd As New SqlCommand("Select Ip_Checador, Puerto_Checador, Pass_Checador From Nom_Checadores Where Id_Empresa = @Id_Empresa And Id_Checador = @Id_Checador", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Id_Checador", Id_Checador)
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            If Not Rs.Read Then Return False
+            If Trim(Rs("Pass_Checador") & "") <> "" Then Dispositivo.SetCommPassword(Val(Rs("Pass_Checador")))
+            Return Dispositivo.Connect_Net(Trim(Rs("Ip_Checador") & ""), CInt(Rs("Puerto_Checador")))
+        End Using
+    End Function
+
     '=============================================================================================
     '//  Numeros, meses y claves de empresa y sucursal (los usa VOficina)                      ====
     '=============================================================================================

@@ -566,6 +566,17 @@ ErrorLeerAttLog:
                         GridUsuariosChecador.Rows(GridUsuariosChecador.CurrentCell.RowIndex).Cells("ColEstatusEmpleado").Style.BackColor = Color.LightCyan
                 End Select
             End If
+        ElseIf Trim(UCase(GridUsuariosChecador.Columns(e.ColumnIndex).Name)) = "COLCLAVECHECADOR" And GridUsuariosChecador.Rows.Count >= 1 Then
+            ' El usuario de esa clave en el reloj seleccionado: se elimina (Si) o se modifica (No)
+            Dim Accion = MsgBox("¿Eliminar del checador a la clave " & Trim(GridUsuariosChecador.Rows(e.RowIndex).Cells("ColClaveChecador").Value) & "? (No = modificar sus datos)", vbQuestion + vbYesNoCancel, "Usuario en el checador")
+            If Accion = vbCancel Then Exit Sub
+            AxCZKEM1 = New zkemkeeper.CZKEM
+            glb_esta_conectado_el_checador = ConectaChecador(Valor_Int(Mid(Trim(CmbNumeroChecador.Text), 1, 3)), AxCZKEM1)
+            ErpNominas_Modificar_Data_Empleado_Checador.TxtAccion.Text = IIf(Accion = vbYes, "ELIMINAR", "MODIFICAR")
+            ErpNominas_Modificar_Data_Empleado_Checador.NumChecador.Value = Valor_Int(Mid(Trim(CmbNumeroChecador.Text), 1, 3))
+            ErpNominas_Modificar_Data_Empleado_Checador.NumClaveEnChecador.Value = Valor_Int(GridUsuariosChecador.Rows(e.RowIndex).Cells("ColClaveChecador").Value)
+            ErpNominas_Modificar_Data_Empleado_Checador.TxtNombreEmpleado.Text = Trim(GridUsuariosChecador.Rows(e.RowIndex).Cells("ColNombreEmpleado").Value & "")
+            ErpNominas_Modificar_Data_Empleado_Checador.ShowDialog()
         End If
 
     End Sub

@@ -419,6 +419,50 @@ Public Class AsistenciasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DesdeLaCargaDelDatSeModificaYSeEliminaAUnUsuarioDelReloj()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "misaNix-reloj-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        Dim dispositivo = Path.Combine(carpeta, "zkem_127.0.0.1_4370.txt")
+        File.WriteAllLines(dispositivo, {"USER" & vbTab & "201" & vbTab & "ANA VIEJO" & vbTab & vbTab & "0" & vbTab & "1",
+                                         "USER" & vbTab & "202" & vbTab & "LUIS BAJA" & vbTab & vbTab & "0" & vbTab & "1",
+                                         "FP" & vbTab & "202" & vbTab & "0" & vbTab & "HUELLA202"})
+        Dim dat = Path.Combine(carpeta, "reloj_attlog.dat")
+        File.WriteAllText(dat, "      201" & vbTab & "2026-11-02 08:00:00" & vbTab & "1" & vbTab & "0" & vbTab & "1" & vbTab & "0" & vbCrLf &
+                               "      202" & vbTab & "2026-11-02 08:05:00" & vbTab & "1" & vbTab & "0" & vbTab & "1" & vbTab & "0" & vbCrLf)
+        Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", carpeta)
+        Try
+            ' el dialogo es la instancia por omision: cada vez lo contesta un Contestador nuevo
+            Dim contestar = Function(respuesta As DialogResult) New Contestador().MsgBox("se encontraron", DialogResult.OK).MsgBox("Usuario en el checador", respuesta).
+                                Al("ErpNominas_Modificar_Data_Empleado_Checador", Sub(d)
+                                                                                     Dialogos.Add(d)
+                                                                                     If Contestador.Control(Of TextBox)(d, "TxtAccion").Text = "MODIFICAR" Then
+                                                                                         Contestador.Control(Of TextBox)(d, "TxtNombreEmpleado").Text = "Ana Nuevo"
+                                                                                         Contestador.Control(Of ComboBox)(d, "CmbTipoEmpleadoChecador").SelectedIndex = 1
+                                                                                         Contestador.Control(Of TextBox)(d, "TxtPassword").Text = "1234"
+                                                                                     End If
+                                                                                     Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
+                                                                                 End Sub).
+                                MsgBox("modificados correctamente", DialogResult.OK).MsgBox("Seguro que deseas eliminar", DialogResult.Yes).MsgBox("eliminado correctamente", DialogResult.OK)
+            Dim f As ErpNominas_Importacion_Manual_Asistencias
+            Using c = contestar(DialogResult.No)
+                f = Abrir(Of ErpNominas_Importacion_Manual_Asistencias)("Operaciones")
+                f.TxtRutaArchivoDat.Text = dat
+                Pulsar(f, "BtnCargarAsistencias")
+                Assert.Equal({"201", "202"}, f.GridUsuariosChecador.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ColClaveChecador").Value)))
+                Invocar(f, "Grid_CellContentDoubleClick", f.GridUsuariosChecador, New DataGridViewCellEventArgs(f.GridUsuariosChecador.Columns("ColClaveChecador").Index, 0))
+                Assert.Equal(3, c.Mensajes.Count)
+            End Using
+            Using c = contestar(DialogResult.Yes)
+                Invocar(f, "Grid_CellContentDoubleClick", f.GridUsuariosChecador, New DataGridViewCellEventArgs(f.GridUsuariosChecador.Columns("ColClaveChecador").Index, 1))
+                Assert.Equal(3, c.Mensajes.Count)
+            End Using
+            Assert.Equal({"USER" & vbTab & "201" & vbTab & "ANA NUEVO" & vbTab & "1234" & vbTab & "3" & vbTab & "1"}, File.ReadAllLines(dispositivo))
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()
