@@ -376,6 +376,7 @@ Public Class AsistenciasTests
             Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
             web.Kill()
             web.Dispose()
+            Directory.Delete(carpeta, True)
         End Try
     End Sub
 
@@ -460,6 +461,7 @@ Public Class AsistenciasTests
             Assert.Equal({"USER" & vbTab & "201" & vbTab & "ANA NUEVO" & vbTab & "1234" & vbTab & "3" & vbTab & "1"}, File.ReadAllLines(dispositivo))
         Finally
             Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
+            Directory.Delete(carpeta, True)
         End Try
     End Sub
 
