@@ -205,6 +205,43 @@ Module Conexiones
         End Try
     End Function
 
+    '// Filtros de los reportes de asistencias: Tables(0) sucursales, (1) departamentos, (2) tipos de
+    '// empleado y (3) puestos de la empresa actual, columnas id y descripcion
+    Public Function utils_SPR_NominaFiltros(dtFiltro As DataTable) As DataSet
+        Dim Cmd As New SqlCommand("utils_SPR_NominaFiltros", Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.Add("@Filtro", SqlDbType.Structured).Value = dtFiltro
+        Cmd.Parameters.Item("@Filtro").TypeName = "dbo.TipoFiltroNomina"
+        Dim Ds As New DataSet
+        Using da As New SqlDataAdapter(Cmd)
+            da.Fill(Ds)
+        End Using
+        Return Ds
+    End Function
+
+    '// True si el usuario tiene el permiso especial (Gob_Usuarios_Permisos) activo
+    Public Function ChecaPermisoDeUsuario(Usuario As String, Permiso As String) As Boolean
+        Dim Cmd As New SqlCommand("Select Count(*) From Gob_Usuarios_Permisos Where Usuario = @Usuario And Permiso = @Permiso And Estatus = 1", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(Usuario))
+        Cmd.Parameters.AddWithValue("@Permiso", Trim(Permiso))
+        Dim n As Integer = CInt(Cmd.ExecuteScalar())
+        Cmd.Dispose()
+        Return n > 0
+    End Function
+
+    '// Conecta el dispositivo al reloj Id_Checador de la empresa actual (Nom_Checadores: ip, puerto y clave)
+    Public Function ConectaChecador(Id_Checador As Integer, Dispositivo As zkemkeeper.CZKEM) As Boolean
+        Dim Cmd As New SqlCommand("Select Ip_Checador, Puerto_Checador, Pass_Checador From Nom_Checadores Where Id_Empresa = @Id_Empresa And Id_Checador = @Id_Checador", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Id_Checador", Id_Checador)
+        Using Rs As SqlDataReader = Cmd.ExecuteReader
+            If Not Rs.Read Then Return False
+            If Trim(Rs("Pass_Checador") & "") <> "" Then Dispositivo.SetCommPassword(Val(Rs("Pass_Checador")))
+            Return Dispositivo.Connect_Net(Trim(Rs("Ip_Checador") & ""), CInt(Rs("Puerto_Checador")))
+        End Using
+    End Function
+
     '=============================================================================================
     '//  Numeros, meses y claves de empresa y sucursal (los usa VOficina)                      ====
     '=============================================================================================
