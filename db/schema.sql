@@ -415,3 +415,765 @@ BEGIN
      WHERE NameAccount = @nameAccount AND Estatus = 1
 END
 GO
+
+
+-- pedidos
+-- =============================================================================================
+--  Presupuesto de gastos (frmCargaPrespuestosGts, FrmLitrosPrespuestosGts, FrmImporteExcelGastos)
+--  y pedidos sin inventario de nomina (frmPedidosSinInvRH y sus selectores)
+-- =============================================================================================
+
+-- Proveedores y acreedores (frmSelProveedor, TraeProveedor, ExisteProveedor). Estatus 'NORMAL'
+-- es el unico con el que se captura un pedido.
+CREATE TABLE Proveedores (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Proveedor       NVARCHAR(20)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT '',
+    Tipo            NVARCHAR(20)   NOT NULL DEFAULT 'PROVEEDOR',
+    Rfc             NVARCHAR(13)   NOT NULL DEFAULT '',
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'NORMAL',
+    Email           NVARCHAR(200)  NOT NULL DEFAULT '',
+    ctactb1         NVARCHAR(30)   NULL,
+    ctactb2         NVARCHAR(30)   NULL,
+    ctactb_dd       NVARCHAR(30)   NULL
+)
+GO
+
+-- Encabezado del pedido (Tipo 'NOMINA' en frmPedidosSinInvRH). Estatus: Captura, Actualizad,
+-- Cancelado, Eliminado. TempAutorizado/Confirmo: PENDIENTE, SI, NO (la autorizacion por correo).
+CREATE TABLE Pedidos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Folio           INT            NOT NULL DEFAULT 0,
+    Tipo            NVARCHAR(20)   NOT NULL,
+    Fecha           DATETIME       NOT NULL,
+    Proveedor       NVARCHAR(20)   NOT NULL,
+    Id_Cliente      NVARCHAR(20)   NULL,
+    Solicita        NVARCHAR(100)  NOT NULL DEFAULT '',
+    Depto           NVARCHAR(30)   NOT NULL DEFAULT '',
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT 'Captura',
+    Id_Comprador    INT            NOT NULL DEFAULT 0,
+    Observ1         NVARCHAR(500)  NOT NULL DEFAULT '',
+    Observ2         NVARCHAR(500)  NOT NULL DEFAULT '',
+    Formato         NVARCHAR(20)   NOT NULL DEFAULT '',
+    Moneda          NVARCHAR(20)   NOT NULL DEFAULT 'PESOS',
+    TCambio1        DECIMAL(18,4)  NOT NULL DEFAULT 1,
+    AutoNumSuc      NVARCHAR(20)   NULL,
+    Fum             DATETIME       NOT NULL DEFAULT GETDATE(),
+    Id_Usuario      NVARCHAR(20)   NOT NULL DEFAULT '',
+    EstatusImp      NVARCHAR(2)    NOT NULL DEFAULT 'NO',
+    CentroGastos    NVARCHAR(30)   NULL,
+    LimiteCompras   NVARCHAR(20)   NOT NULL DEFAULT '',
+    Articulos       DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    RecArticulos    DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Cantidad        DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    RecCantidad     DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Costo           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    ImpIva          DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Subtotal        DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Impuestos       DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Impuestos_Ret   DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Total           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    RecNeto         DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    RecCosto        DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Concepto_Gasto  NVARCHAR(200)  NULL,
+    Poliza          NVARCHAR(25)   NULL,
+    CPoliza         NVARCHAR(25)   NULL,
+    TempAccion      NVARCHAR(20)   NULL,
+    TempAutorizado  NVARCHAR(20)   NULL,
+    Confirmo        NVARCHAR(20)   NULL,
+    Id_Autorizacion INT            NOT NULL DEFAULT 0
+)
+GO
+
+-- Renglones de gasto del pedido: cuenta del concepto, sucursal, departamento y el empleado
+-- como sublibro. Costo = importe, CostoNeto = importe + impuestos - retenciones.
+CREATE TABLE PedidoServicios (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Renglon         INT            NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    ctactb_concepto NVARCHAR(30)   NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL DEFAULT '',
+    Depto           NVARCHAR(30)   NULL,
+    Costo           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    CostoNeto       DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Impuestos       DECIMAL(18,2)  NULL,
+    Retenciones     DECIMAL(18,2)  NULL,
+    Sublibro        NVARCHAR(20)   NULL,
+    ctactb_Sublibro NVARCHAR(30)   NULL,
+    Nombre_Sublibro NVARCHAR(200)  NULL,
+    Aplica_Imp      NVARCHAR(1)    NOT NULL DEFAULT 'N',
+    Aplica_Ret      NVARCHAR(1)    NOT NULL DEFAULT 'N'
+)
+GO
+
+-- Impuestos (Tipo_Imp 'A') y retenciones ('R') del pedido, en porcentaje
+CREATE TABLE pedidosimpuestos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    ctactb_Imp      NVARCHAR(30)   NULL,
+    Tipo_Imp        NVARCHAR(1)    NULL,
+    Concepto        NVARCHAR(200)  NULL,
+    Porc_Imp        DECIMAL(9,4)   NULL
+)
+GO
+
+-- Pedidos de tienda (fuente del reporte resumido de pedidos)
+CREATE TABLE PedidosTienda (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL
+)
+GO
+
+-- Solicitudes de pago, su relacion con los pedidos y los cheques pagados
+CREATE TABLE solpago (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Movimiento      NVARCHAR(20)   NOT NULL,
+    FormaPago       NVARCHAR(20)   NOT NULL DEFAULT '',
+    Folio           NVARCHAR(20)   NOT NULL DEFAULT ''
+)
+GO
+CREATE TABLE RelPedidoPagos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Movimiento      NVARCHAR(20)   NOT NULL
+)
+GO
+CREATE TABLE RelPedidoCheque (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Cheque          NVARCHAR(20)   NOT NULL DEFAULT ''
+)
+GO
+
+-- Catalogo de cuentas contables. Afectable 'SI' = se le cargan movimientos; Id_Empleado = la
+-- cuenta de gastos es de ese empleado (NOM_SP_RegeneraCuentasGtosEmpleado la vuelve afectable).
+CREATE TABLE CuentasCtb (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_CuentaCtb    NVARCHAR(30)   NOT NULL,
+    Nombre          NVARCHAR(200)  NOT NULL DEFAULT '',
+    Afectable       NVARCHAR(2)    NOT NULL DEFAULT 'SI',
+    Id_Empleado     INT            NULL
+)
+GO
+
+-- Afectaciones contables: que cuentas (prefijo Cuenta) puede usar cada tipo de pedido
+-- (AfContable) y departamento (Clave); Clave4 'SI' = cuentas de gasto por empleado.
+CREATE TABLE afcontable (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Clave           NVARCHAR(30)   NOT NULL,
+    Cuenta          NVARCHAR(30)   NOT NULL,
+    AfContable      NVARCHAR(20)   NOT NULL,
+    Clave4          NVARCHAR(2)    NOT NULL DEFAULT 'NO'
+)
+GO
+
+-- Tablas generales (tabla 'TIPOS_IMPUESTO': Clave = cuenta, Campo1 = empresa, Campo2 = tipo A/R,
+-- Valor1 = porcentaje)
+CREATE TABLE Tablas (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Tabla           NVARCHAR(50)   NOT NULL,
+    Clave           NVARCHAR(30)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Campo1          NVARCHAR(50)   NULL,
+    Campo2          NVARCHAR(50)   NULL,
+    Valor1          DECIMAL(18,4)  NULL
+)
+GO
+
+-- Direcciones de las sucursales de cada empresa (TraerDatosPedido toma de aqui la sucursal)
+CREATE TABLE Gob_Rel_DirEmpSuc (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    Direccion       NVARCHAR(200)  NOT NULL DEFAULT ''
+)
+GO
+
+-- Departamentos que compran, por tipo de pedido; UsaSublibro 1 = sus renglones llevan empleado
+CREATE TABLE DeptosCompra (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Depto           NVARCHAR(30)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    Tipo            NVARCHAR(20)   NOT NULL,
+    UsaSublibro     INT            NOT NULL DEFAULT 0,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Permisos especiales de los usuarios (ChecaPermisoDeUsuario, frmSupervisor,
+-- CargaSupervisoresconPermiso: '<tipo>_<documento>' a quien se pide autorizacion)
+CREATE TABLE Gob_Usuarios_Permisos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Usuario         NVARCHAR(100)  NOT NULL,
+    Permiso         NVARCHAR(100)  NOT NULL,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+
+-- Solicitudes de autorizacion (FrmComSolicitaAutorizacion); Estatus PENDIENTE hasta que
+-- quien autoriza contesta desde la liga del correo
+CREATE TABLE ComHistorialAutorizaciones (
+    Id_Autorizacion  INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa       NVARCHAR(10)   NOT NULL DEFAULT '',
+    Movimiento       NVARCHAR(20)   NOT NULL,
+    Tabla            NVARCHAR(50)   NOT NULL,
+    TipoAutorizacion NVARCHAR(50)   NOT NULL,
+    Mensaje          NVARCHAR(1000) NOT NULL DEFAULT '',
+    Solicita         INT            NULL,
+    Id_Autoriza      INT            NULL,
+    Autoriza         NVARCHAR(200)  NOT NULL DEFAULT '',
+    DeptoAutoriza    NVARCHAR(50)   NOT NULL DEFAULT '',
+    Estatus          NVARCHAR(20)   NOT NULL DEFAULT 'PENDIENTE',
+    Fecha            DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+
+-- Renglones de las polizas contables (frmVerCtbPoliza)
+CREATE TABLE CtbPolizasDet (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Poliza          NVARCHAR(25)   NOT NULL,
+    Renglon         INT            NOT NULL,
+    Id_CuentaCtb    NVARCHAR(30)   NOT NULL,
+    Concepto        NVARCHAR(200)  NOT NULL DEFAULT '',
+    Cargo           DECIMAL(18,2)  NOT NULL DEFAULT 0,
+    Abono           DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+
+-- borrowed: Nom_Rel_Emp_Emp (owner empleados): Id_Empleado, Id_Empresa, Estatus
+CREATE TABLE Nom_Rel_Emp_Emp (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empleado     INT            NOT NULL,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Estatus         INT            NOT NULL DEFAULT 1
+)
+GO
+-- borrowed: Nom_DeptoGastos (owner empleados): Cve_Depto, Descripcion, ctactbGastos
+CREATE TABLE Nom_DeptoGastos (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Cve_Depto       NVARCHAR(20)   NOT NULL,
+    Descripcion     NVARCHAR(200)  NOT NULL DEFAULT '',
+    ctactbGastos    NVARCHAR(30)   NOT NULL DEFAULT ''
+)
+GO
+-- borrowed: Nom_Empleados (owner empleados): Estatus, Tipo, s_Empleado, ctactb_empleado, Cve_DeptoGasto
+ALTER TABLE Nom_Empleados ADD Estatus NVARCHAR(20) NOT NULL DEFAULT 'ACTIVO'
+GO
+ALTER TABLE Nom_Empleados ADD Tipo NVARCHAR(20) NULL
+GO
+ALTER TABLE Nom_Empleados ADD s_Empleado NVARCHAR(20) NULL
+GO
+ALTER TABLE Nom_Empleados ADD ctactb_empleado NVARCHAR(30) NULL
+GO
+ALTER TABLE Nom_Empleados ADD Cve_DeptoGasto NVARCHAR(20) NULL
+GO
+
+-- Tipos de las tablas que reciben los procedimientos de pedidos (columnas en el orden de las
+-- DataTable de frmPedidosSinInvRH)
+CREATE TYPE dbo.TipoDetallePedidoSinInv AS TABLE (
+    Pedido          NVARCHAR(20),
+    Renglon         INT,
+    ctactb_concepto NVARCHAR(30),
+    sucursal        NVARCHAR(10),
+    departamento    NVARCHAR(30),
+    concepto        NVARCHAR(200),
+    Importe         FLOAT,
+    Impuestos       FLOAT,
+    Retenciones     FLOAT,
+    Subtotal        FLOAT,
+    Sublibro        NVARCHAR(20),
+    ctactb_Sublibro NVARCHAR(30),
+    Nombre_Sublibro NVARCHAR(200),
+    Aplica_Imp      NVARCHAR(1),
+    Aplica_Ret      NVARCHAR(1)
+)
+GO
+CREATE TYPE dbo.TipoImpuestosPedido AS TABLE (
+    Pedido          NVARCHAR(20),
+    ctactb_Imp      NVARCHAR(30),
+    Tipo            NVARCHAR(1),
+    Concepto        NVARCHAR(200),
+    Porc_Impuesto   DECIMAL(9,4)
+)
+GO
+CREATE TYPE dbo.TipoDetalleOCNomina AS TABLE (
+    Ren             INT,
+    Depto           NVARCHAR(30),
+    Sucursal        NVARCHAR(10),
+    Descripcion     NVARCHAR(200),
+    SubLibro        INT,
+    Empleado        NVARCHAR(200),
+    Importe         DECIMAL(18,2),
+    Impuestos       DECIMAL(18,2),
+    Retenciones     DECIMAL(18,2),
+    Subtotal        DECIMAL(18,2),
+    Aplica_Imp      NVARCHAR(1),
+    Aplica_Ret      NVARCHAR(1)
+)
+GO
+
+-- Alta del encabezado: folio consecutivo por empresa, pedido = sucursal + folio a 6 digitos
+CREATE PROCEDURE PRO_SP_InsertaPedidosCompras
+    @Id_Empresa   NVARCHAR(10),
+    @Id_Sucursal  NVARCHAR(10),
+    @Tipo         NVARCHAR(20),
+    @Fecha        DATETIME,
+    @Proveedor    NVARCHAR(20),
+    @Id_Cliente   NVARCHAR(20),
+    @Id_Comprador INT,
+    @CentroGastos NVARCHAR(30),
+    @Id_Usuario   NVARCHAR(20),
+    @Solicita     NVARCHAR(100),
+    @Formato      NVARCHAR(20),
+    @Observ1      NVARCHAR(500),
+    @Observ2      NVARCHAR(500),
+    @Moneda       NVARCHAR(20),
+    @TCambio      DECIMAL(18,4),
+    @Pedido       NVARCHAR(20) OUTPUT,
+    @iError       INT OUTPUT,
+    @msg          NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    DECLARE @Folio INT
+    SELECT @Folio = ISNULL(MAX(Folio), 0) + 1 FROM Pedidos WHERE Id_Empresa = @Id_Empresa
+    SET @Pedido = @Id_Sucursal + RIGHT('000000' + CAST(@Folio AS NVARCHAR(10)), 6)
+    INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Folio, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Estatus,
+                         Id_Comprador, Observ1, Observ2, Formato, Moneda, TCambio1, Fum, Id_Usuario, EstatusImp,
+                         CentroGastos, TempAccion, TempAutorizado, Confirmo, Id_Autorizacion)
+    VALUES (@Id_Empresa, @Id_Sucursal, @Pedido, @Folio, @Tipo, @Fecha, @Proveedor, @Id_Cliente, @Solicita, 'Captura',
+            @Id_Comprador, @Observ1, @Observ2, @Formato, @Moneda, @TCambio, GETDATE(), @Id_Usuario, 'NO',
+            @CentroGastos, '', 'PENDIENTE', 'PENDIENTE', 0)
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Cambios al encabezado
+CREATE PROCEDURE PRO_SP_ModificaPedidosCompras
+    @Id_Empresa   NVARCHAR(10),
+    @Id_Sucursal  NVARCHAR(10),
+    @Proveedor    NVARCHAR(20),
+    @Fecha        DATETIME,
+    @CentroGastos NVARCHAR(30),
+    @Id_Usuario   NVARCHAR(20),
+    @Observ1      NVARCHAR(500),
+    @Moneda       NVARCHAR(20),
+    @TCambio      DECIMAL(18,4),
+    @Pedido       NVARCHAR(20),
+    @iError       INT OUTPUT,
+    @msg          NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    IF NOT EXISTS (SELECT 1 FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido)
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El pedido ' + @Pedido + ' no existe'
+        RETURN
+    END
+    UPDATE Pedidos
+       SET Proveedor = @Proveedor, Fecha = @Fecha, CentroGastos = @CentroGastos, Observ1 = @Observ1,
+           Moneda = @Moneda, TCambio1 = @TCambio, Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Reemplaza renglones e impuestos del pedido y recalcula sus totales; el departamento del
+-- pedido es el de su primer renglon
+CREATE PROCEDURE PRO_SP_ModificaDetallePedidosSinInv
+    @Detalle     dbo.TipoDetallePedidoSinInv READONLY,
+    @Impuestos   dbo.TipoImpuestosPedido READONLY,
+    @Pedido      NVARCHAR(20),
+    @Id_Empresa  NVARCHAR(10),
+    @Id_Usuario  NVARCHAR(20),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    DELETE FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto,
+                                 Impuestos, Retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret)
+    SELECT @Id_Empresa, @Pedido, Renglon, ISNULL(concepto, ''), ctactb_concepto, ISNULL(sucursal, ''), departamento, Importe, Subtotal,
+           Impuestos, Retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, ISNULL(Aplica_Imp, 'N'), ISNULL(Aplica_Ret, 'N')
+      FROM @Detalle
+    DELETE FROM pedidosimpuestos WHERE Pedido = @Pedido
+    INSERT INTO pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp)
+    SELECT @Pedido, ctactb_Imp, Tipo, Concepto, Porc_Impuesto FROM @Impuestos
+    UPDATE Pedidos
+       SET Articulos = (SELECT COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Cantidad = (SELECT COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Subtotal = (SELECT ISNULL(SUM(Costo), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Impuestos = (SELECT ISNULL(SUM(Impuestos), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Impuestos_Ret = (SELECT ISNULL(SUM(Retenciones), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Total = (SELECT ISNULL(SUM(CostoNeto), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Depto = ISNULL((SELECT TOP 1 Depto FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido ORDER BY Renglon), Depto),
+           Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Borra un pedido en captura (queda con estatus Eliminado y sale del indice)
+CREATE PROCEDURE PRO_SP_EliminaPedidosCompras
+    @Id_Empresa  NVARCHAR(10),
+    @Id_Sucursal NVARCHAR(10),
+    @Pedido      NVARCHAR(20),
+    @Id_Usuario  NVARCHAR(20),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    IF NOT EXISTS (SELECT 1 FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido AND Estatus = 'Captura')
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'Solo se elimina un pedido en captura'
+        RETURN
+    END
+    UPDATE Pedidos SET Estatus = 'Eliminado', Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Cancela un pedido que no este cancelado ni eliminado
+CREATE PROCEDURE PRO_SP_CancelaPedidosCompras
+    @Id_Empresa  NVARCHAR(10),
+    @Id_Sucursal NVARCHAR(10),
+    @Pedido      NVARCHAR(20),
+    @Id_Usuario  NVARCHAR(20),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    IF NOT EXISTS (SELECT 1 FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido AND Estatus NOT IN ('Cancelado', 'Eliminado'))
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El pedido ' + @Pedido + ' no se puede cancelar'
+        RETURN
+    END
+    UPDATE Pedidos SET Estatus = 'Cancelado', Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Actualiza (pasa a orden) un pedido en captura ya autorizado
+CREATE PROCEDURE PRO_SP_ActualizaPedidosComprasSinInv
+    @Id_Empresa  NVARCHAR(10),
+    @Id_Sucursal NVARCHAR(10),
+    @Pedido      NVARCHAR(20),
+    @Id_Usuario  NVARCHAR(20),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    IF NOT EXISTS (SELECT 1 FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido AND Estatus = 'Captura' AND TempAutorizado = 'SI')
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'El pedido ' + @Pedido + ' no esta en captura o no esta autorizado'
+        RETURN
+    END
+    UPDATE Pedidos SET Estatus = 'Actualizad', Formato = 'ORDEN', TempAccion = '', Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Solicitud de autorizacion: la registra pendiente y la liga al pedido
+CREATE PROCEDURE COM_SP_InsertaHistorialAutorizaciones
+    @Movimiento       NVARCHAR(20),
+    @Tabla            NVARCHAR(50),
+    @Mensaje          NVARCHAR(1000),
+    @TipoAutorizacion NVARCHAR(50),
+    @Solicita         INT,
+    @Autoriza         INT,
+    @DeptoAutoriza    NVARCHAR(50),
+    @Id_Empresa       NVARCHAR(10),
+    @Id_Autorizacion  INT OUTPUT,
+    @iError           INT OUTPUT,
+    @msg              NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    INSERT INTO ComHistorialAutorizaciones (Id_Empresa, Movimiento, Tabla, TipoAutorizacion, Mensaje, Solicita, Id_Autoriza, Autoriza, DeptoAutoriza)
+    SELECT @Id_Empresa, @Movimiento, @Tabla, @TipoAutorizacion, @Mensaje, @Solicita, @Autoriza, Nombre, @DeptoAutoriza
+      FROM Gob_Usuarios WHERE Id = @Autoriza
+    SELECT @Id_Autorizacion = MAX(Id_Autorizacion) FROM ComHistorialAutorizaciones WHERE Movimiento = @Movimiento AND Tabla = @Tabla
+    IF @Tabla = 'Pedidos'
+        UPDATE Pedidos SET Id_Autorizacion = @Id_Autorizacion WHERE Id_Empresa = @Id_Empresa AND Pedido = @Movimiento
+    SET @iError = 0
+    SET @msg = ''
+END
+GO
+
+-- Vuelve afectables las cuentas de gastos depuradas de un empleado; @Cuentas = cuantas
+CREATE PROCEDURE NOM_SP_RegeneraCuentasGtosEmpleado
+    @Id_Empleado INT,
+    @Id_Empresa  NVARCHAR(10),
+    @Cuentas     INT OUTPUT
+AS
+BEGIN
+    SELECT @Cuentas = COUNT(*) FROM CuentasCtb WHERE Id_Empresa = @Id_Empresa AND Id_Empleado = @Id_Empleado AND Afectable = 'NO'
+    UPDATE CuentasCtb SET Afectable = 'SI' WHERE Id_Empresa = @Id_Empresa AND Id_Empleado = @Id_Empleado AND Afectable = 'NO'
+END
+GO
+
+-- Detalle de la orden de nomina para exportar a Excel
+CREATE PROCEDURE dbo.Exporta_DetalleOC_Nomina
+    @Tabla dbo.TipoDetalleOCNomina READONLY
+AS
+BEGIN
+    SELECT Ren AS Renglon, Depto, Sucursal, Descripcion AS Concepto, SubLibro AS Empleado, Empleado AS Nombre,
+           Importe, Impuestos, Retenciones, Subtotal, Aplica_Imp, Aplica_Ret
+      FROM @Tabla
+     ORDER BY Ren
+END
+GO
+
+-- Presupuesto de gastos por ejercicio: un renglon por clave (Para = empleado o sucursal, segun
+-- Agrupacion) y concepto (Subcuenta = cuenta contable), con los doce importes. Autorizacion 1 =
+-- autorizado: ya no se cambia desde la carga.
+CREATE SCHEMA gto
+GO
+CREATE TABLE gto.PresupuestoGastos (
+    Id          INT IDENTITY(1,1) PRIMARY KEY,
+    Agrupacion  NVARCHAR(20)   NOT NULL,
+    Para        NVARCHAR(20)   NOT NULL,
+    Subcuenta   NVARCHAR(30)   NOT NULL,
+    Ejercicio   INT            NOT NULL,
+    Enero_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Febrero_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Marzo_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Abril_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Mayo_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Junio_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Julio_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Agosto_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Septiembre_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Octubre_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Noviembre_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Diciembre_Importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+    Autorizacion INT           NOT NULL DEFAULT 0,
+    Id_usuario  NVARCHAR(100)  NOT NULL DEFAULT '',
+    Fum         DATETIME       NOT NULL DEFAULT GETDATE()
+)
+GO
+-- Litros presupuestados por empleado y mes
+CREATE TABLE gto.LitrosPresupuesto (
+    Id          INT IDENTITY(1,1) PRIMARY KEY,
+    Ejercicio   INT            NOT NULL,
+    Empleado    NVARCHAR(20)   NOT NULL,
+    Mes         INT            NOT NULL,
+    Litros      DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
+GO
+-- Botones de exportar/importar por usuario: 0 ninguno, 1 exportar, 2 los dos, 3 importar
+CREATE TABLE gto.PermisosGastos (
+    Id          INT IDENTITY(1,1) PRIMARY KEY,
+    Usuario     NVARCHAR(100)  NOT NULL,
+    Permiso     INT            NOT NULL DEFAULT 0
+)
+GO
+CREATE TYPE gto.TipoPresupuestoGastos AS TABLE (
+    Agrupacion  NVARCHAR(20),
+    Subcuenta   NVARCHAR(30),
+    Para        NVARCHAR(20),
+    Ejercicio   INT,
+    Enero_Importe DECIMAL(18,2),
+    Febrero_Importe DECIMAL(18,2),
+    Marzo_Importe DECIMAL(18,2),
+    Abril_Importe DECIMAL(18,2),
+    Mayo_Importe DECIMAL(18,2),
+    Junio_Importe DECIMAL(18,2),
+    Julio_Importe DECIMAL(18,2),
+    Agosto_Importe DECIMAL(18,2),
+    Septiembre_Importe DECIMAL(18,2),
+    Octubre_Importe DECIMAL(18,2),
+    Noviembre_Importe DECIMAL(18,2),
+    Diciembre_Importe DECIMAL(18,2),
+    Id_usuario  NVARCHAR(100),
+    Fum         DATETIME,
+    Autorizacion INT
+)
+GO
+CREATE TYPE gto.TipoMesesLitros AS TABLE (
+    Campo1 NVARCHAR(100),
+    Campo2 NVARCHAR(100),
+    Campo3 NVARCHAR(100),
+    Campo4 NVARCHAR(100),
+    Campo5 NVARCHAR(100)
+)
+GO
+
+-- Plantilla de carga. @Opc 2: claves de sucursal; 3: claves de empleado (col 1 = litros del
+-- año, el boton de litros); 4: detalle de la clave @Detalle (@Agrupa 3 = 30 columnas con
+-- litros, 2 = 17), con Autorizar y Color (C = por cargar, A = autorizado).
+CREATE PROCEDURE [gto].[ConsultaPlantillaCarga_v2]
+    @Usuario   NVARCHAR(100),
+    @Ejercicio INT,
+    @Opc       INT,
+    @Agrupa    INT,
+    @EmpSuc    NVARCHAR(100),
+    @Concepto  NVARCHAR(100),
+    @Detalle   NVARCHAR(100)
+AS
+BEGIN
+    IF @Opc = 2
+        SELECT P.Para AS Sucursal, MAX(ISNULL(S.Sucursal, '')) AS Nombre, COUNT(*) AS Conceptos,
+               SUM(P.Enero_Importe + P.Febrero_Importe + P.Marzo_Importe + P.Abril_Importe + P.Mayo_Importe + P.Junio_Importe + P.Julio_Importe + P.Agosto_Importe + P.Septiembre_Importe + P.Octubre_Importe + P.Noviembre_Importe + P.Diciembre_Importe) AS Total
+          FROM gto.PresupuestoGastos P
+          LEFT JOIN Gob_Sucursales S ON S.Id_Sucursal = P.Para
+         WHERE P.Agrupacion = 'Sucursal' AND P.Ejercicio = @Ejercicio
+           AND P.Para LIKE '%' + ISNULL(@EmpSuc, '') + '%' AND P.Subcuenta LIKE '%' + ISNULL(@Concepto, '') + '%'
+         GROUP BY P.Para
+         ORDER BY P.Para
+    ELSE IF @Opc = 3
+        SELECT P.Para AS Empleado,
+               ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = @Ejercicio AND L.Empleado = P.Para), 0) AS Litros,
+               MAX(ISNULL(E.Nombre, '')) AS Nombre, COUNT(*) AS Conceptos,
+               SUM(P.Enero_Importe + P.Febrero_Importe + P.Marzo_Importe + P.Abril_Importe + P.Mayo_Importe + P.Junio_Importe + P.Julio_Importe + P.Agosto_Importe + P.Septiembre_Importe + P.Octubre_Importe + P.Noviembre_Importe + P.Diciembre_Importe) AS Total
+          FROM gto.PresupuestoGastos P
+          LEFT JOIN Nom_Empleados E ON CAST(E.Id_Empleado AS NVARCHAR(20)) = P.Para
+         WHERE P.Agrupacion = 'Empleado' AND P.Ejercicio = @Ejercicio
+           AND (P.Para LIKE '%' + ISNULL(@EmpSuc, '') + '%' OR E.Nombre LIKE '%' + ISNULL(@EmpSuc, '') + '%')
+           AND P.Subcuenta LIKE '%' + ISNULL(@Concepto, '') + '%'
+         GROUP BY P.Para
+         ORDER BY P.Para
+    ELSE IF @Opc = 4 AND @Agrupa = 3
+        SELECT P.Autorizacion AS Autorizar, P.Para AS Empleado, ISNULL(E.Nombre, '') AS Nombre, P.Subcuenta AS Concepto,
+               ISNULL(C.Nombre, '') AS Descripcion,
+           P.Enero_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 1), 0) AS Enero_Litros,
+           P.Febrero_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 2), 0) AS Febrero_Litros,
+           P.Marzo_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 3), 0) AS Marzo_Litros,
+           P.Abril_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 4), 0) AS Abril_Litros,
+           P.Mayo_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 5), 0) AS Mayo_Litros,
+           P.Junio_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 6), 0) AS Junio_Litros,
+           P.Julio_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 7), 0) AS Julio_Litros,
+           P.Agosto_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 8), 0) AS Agosto_Litros,
+           P.Septiembre_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 9), 0) AS Septiembre_Litros,
+           P.Octubre_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 10), 0) AS Octubre_Litros,
+           P.Noviembre_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 11), 0) AS Noviembre_Litros,
+           P.Diciembre_Importe, ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = P.Ejercicio AND L.Empleado = P.Para AND L.Mes = 12), 0) AS Diciembre_Litros,
+               CASE WHEN P.Autorizacion = 1 THEN 'A' ELSE 'C' END AS Color
+          FROM gto.PresupuestoGastos P
+          LEFT JOIN Nom_Empleados E ON CAST(E.Id_Empleado AS NVARCHAR(20)) = P.Para
+          LEFT JOIN CuentasCtb C ON C.Id_CuentaCtb = P.Subcuenta
+         WHERE P.Agrupacion = 'Empleado' AND P.Ejercicio = @Ejercicio AND P.Para = @Detalle
+           AND P.Subcuenta LIKE '%' + ISNULL(@Concepto, '') + '%'
+         ORDER BY P.Subcuenta
+    ELSE IF @Opc = 4
+        SELECT P.Autorizacion AS Autorizar, P.Para AS Sucursal, P.Subcuenta AS Concepto, ISNULL(C.Nombre, '') AS Descripcion,
+               P.Enero_Importe, P.Febrero_Importe, P.Marzo_Importe, P.Abril_Importe, P.Mayo_Importe, P.Junio_Importe, P.Julio_Importe, P.Agosto_Importe, P.Septiembre_Importe, P.Octubre_Importe, P.Noviembre_Importe, P.Diciembre_Importe,
+               CASE WHEN P.Autorizacion = 1 THEN 'A' ELSE 'C' END AS Color
+          FROM gto.PresupuestoGastos P
+          LEFT JOIN CuentasCtb C ON C.Id_CuentaCtb = P.Subcuenta
+         WHERE P.Agrupacion = 'Sucursal' AND P.Ejercicio = @Ejercicio AND P.Para = @Detalle
+           AND P.Subcuenta LIKE '%' + ISNULL(@Concepto, '') + '%'
+         ORDER BY P.Subcuenta
+END
+GO
+
+-- Vista de reporte (solo lectura) de la misma plantilla: claves y detalle con su total anual
+CREATE PROCEDURE [gto].[ConsultaPlantillaCarga_Reporte]
+    @Usuario   NVARCHAR(100),
+    @Ejercicio INT,
+    @Opc       INT,
+    @Agrupa    INT,
+    @Detalle   NVARCHAR(100)
+AS
+BEGIN
+    IF @Opc = 4
+        SELECT P.Para AS Clave, P.Subcuenta AS Concepto, ISNULL(C.Nombre, '') AS Descripcion, P.Enero_Importe, P.Febrero_Importe, P.Marzo_Importe, P.Abril_Importe, P.Mayo_Importe, P.Junio_Importe, P.Julio_Importe, P.Agosto_Importe, P.Septiembre_Importe, P.Octubre_Importe, P.Noviembre_Importe, P.Diciembre_Importe,
+               P.Enero_Importe + P.Febrero_Importe + P.Marzo_Importe + P.Abril_Importe + P.Mayo_Importe + P.Junio_Importe + P.Julio_Importe + P.Agosto_Importe + P.Septiembre_Importe + P.Octubre_Importe + P.Noviembre_Importe + P.Diciembre_Importe AS Total, CASE WHEN P.Autorizacion = 1 THEN 'AUTORIZADO' ELSE 'POR CARGAR' END AS Estatus
+          FROM gto.PresupuestoGastos P
+          LEFT JOIN CuentasCtb C ON C.Id_CuentaCtb = P.Subcuenta
+         WHERE P.Agrupacion = CASE WHEN @Agrupa = 2 THEN 'Sucursal' ELSE 'Empleado' END
+           AND P.Ejercicio = @Ejercicio AND P.Para = @Detalle
+         ORDER BY P.Subcuenta
+    ELSE
+        SELECT P.Para AS Clave,
+               ISNULL((SELECT SUM(L.Litros) FROM gto.LitrosPresupuesto L WHERE L.Ejercicio = @Ejercicio AND L.Empleado = P.Para), 0) AS Litros,
+               COUNT(*) AS Conceptos, SUM(P.Autorizacion) AS Autorizados, SUM(P.Enero_Importe + P.Febrero_Importe + P.Marzo_Importe + P.Abril_Importe + P.Mayo_Importe + P.Junio_Importe + P.Julio_Importe + P.Agosto_Importe + P.Septiembre_Importe + P.Octubre_Importe + P.Noviembre_Importe + P.Diciembre_Importe) AS Total
+          FROM gto.PresupuestoGastos P
+         WHERE P.Agrupacion = CASE WHEN @Opc = 2 THEN 'Sucursal' ELSE 'Empleado' END AND P.Ejercicio = @Ejercicio
+         GROUP BY P.Para
+         ORDER BY P.Para
+END
+GO
+
+-- Guarda los renglones de la carga: los que no estan autorizados se reemplazan, los nuevos se
+-- agregan y los autorizados no se tocan. @Opc 2 = sucursal, 3 = empleado.
+CREATE PROCEDURE [gto].[CargaPresupuestoGastos]
+    @DTGastos gto.TipoPresupuestoGastos READONLY,
+    @Opc      INT,
+    @Usuario  NVARCHAR(100)
+AS
+BEGIN
+    DECLARE @Agrupacion NVARCHAR(20)
+    SET @Agrupacion = CASE WHEN @Opc = 2 THEN 'Sucursal' ELSE 'Empleado' END
+    DELETE FROM gto.PresupuestoGastos
+     WHERE Agrupacion = @Agrupacion AND Autorizacion = 0
+       AND Para + '|' + Subcuenta + '|' + CAST(Ejercicio AS NVARCHAR(10)) IN
+           (SELECT T.Para + '|' + T.Subcuenta + '|' + CAST(T.Ejercicio AS NVARCHAR(10)) FROM @DTGastos T)
+    INSERT INTO gto.PresupuestoGastos (Agrupacion, Para, Subcuenta, Ejercicio, Enero_Importe, Febrero_Importe, Marzo_Importe, Abril_Importe, Mayo_Importe, Junio_Importe, Julio_Importe, Agosto_Importe, Septiembre_Importe, Octubre_Importe, Noviembre_Importe, Diciembre_Importe, Autorizacion, Id_usuario, Fum)
+    SELECT @Agrupacion, T.Para, T.Subcuenta, T.Ejercicio, T.Enero_Importe, T.Febrero_Importe, T.Marzo_Importe, T.Abril_Importe, T.Mayo_Importe, T.Junio_Importe, T.Julio_Importe, T.Agosto_Importe, T.Septiembre_Importe, T.Octubre_Importe, T.Noviembre_Importe, T.Diciembre_Importe, ISNULL(T.Autorizacion, 0), @Usuario, GETDATE()
+      FROM @DTGastos T
+     WHERE T.Para + '|' + T.Subcuenta + '|' + CAST(T.Ejercicio AS NVARCHAR(10)) NOT IN
+           (SELECT P.Para + '|' + P.Subcuenta + '|' + CAST(P.Ejercicio AS NVARCHAR(10)) FROM gto.PresupuestoGastos P WHERE P.Agrupacion = @Agrupacion)
+END
+GO
+
+-- Litros por mes de un empleado: @Opc 1 lee (una fila, Enero_Litros ... Diciembre_Litros),
+-- 2 guarda @Meses (Campo1 = mes, Campo2 = litros)
+CREATE PROCEDURE [gto].[CargaConsultaLitrosPresupuesto]
+    @Ejercicio INT,
+    @Empleado  NVARCHAR(20),
+    @Opc       INT,
+    @Meses     gto.TipoMesesLitros READONLY
+AS
+BEGIN
+    IF @Opc = 2
+    BEGIN
+        DELETE FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado
+        INSERT INTO gto.LitrosPresupuesto (Ejercicio, Empleado, Mes, Litros)
+        SELECT @Ejercicio, @Empleado, CAST(Campo1 AS INT), CAST(ISNULL(Campo2, '0') AS DECIMAL(18,2)) FROM @Meses
+    END
+    ELSE
+        SELECT ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 1), 0) AS Enero_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 2), 0) AS Febrero_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 3), 0) AS Marzo_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 4), 0) AS Abril_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 5), 0) AS Mayo_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 6), 0) AS Junio_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 7), 0) AS Julio_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 8), 0) AS Agosto_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 9), 0) AS Septiembre_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 10), 0) AS Octubre_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 11), 0) AS Noviembre_Litros,
+           ISNULL((SELECT SUM(Litros) FROM gto.LitrosPresupuesto WHERE Ejercicio = @Ejercicio AND Empleado = @Empleado AND Mes = 12), 0) AS Diciembre_Litros
+END
+GO
+
+-- Botones de exportar e importar del usuario
+CREATE PROCEDURE [gto].[PermisoExportarGastos]
+    @Usuario NVARCHAR(100)
+AS
+BEGIN
+    SELECT CAST(ISNULL((SELECT MAX(Permiso) FROM gto.PermisosGastos WHERE Usuario = @Usuario), 0) AS NVARCHAR(1)) AS Permiso
+END
+GO

@@ -152,3 +152,97 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 
 
 GO
+
+
+-- pedidos
+-- =============================================================================================
+--  Pedidos sin inventario de nomina y presupuesto de gastos
+-- =============================================================================================
+INSERT INTO Proveedores (Id_Empresa, Proveedor, Nombre, Tipo, Rfc, Estatus, Email, ctactb1, ctactb2, ctactb_dd)
+VALUES ('01', '100', 'NOMINA EMPLEADOS', 'PROVEEDOR', 'XAXX010101000', 'NORMAL', '', '2105.01', '', '')
+GO
+INSERT INTO Proveedores (Id_Empresa, Proveedor, Nombre, Tipo, Rfc, Estatus, Email, ctactb1, ctactb2, ctactb_dd)
+VALUES ('01', '200', 'SERVICIOS DE PERSONAL S.A.', 'ACREEDOR', 'SPE010101AAA', 'NORMAL', '', '2107.01', '', '')
+GO
+INSERT INTO Gob_Rel_DirEmpSuc (Id_Empresa, Id_Sucursal, Direccion) VALUES ('01', '01', 'DOMICILIO CONOCIDO')
+GO
+INSERT INTO DeptosCompra (Depto, Descripcion, Tipo, UsaSublibro) VALUES ('RECURSOS HUMANOS', 'RECURSOS HUMANOS', 'NOMINA', 1)
+GO
+INSERT INTO DeptosCompra (Depto, Descripcion, Tipo, UsaSublibro) VALUES ('ADMON', 'ADMINISTRACION', 'NOMINA', 0)
+GO
+-- Cuentas de gasto de nomina: 6100.01 personal de RH, con subcuentas por concepto (.01 sueldos,
+-- .02 comisiones) y por empleado (.<s_Empleado>); 6100.02 gastos de administracion
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable) VALUES ('01', '6100', 'GASTOS DE PERSONAL', 'NO')
+GO
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable) VALUES ('01', '6100.01', 'GASTOS DE PERSONAL RH', 'NO')
+GO
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable) VALUES ('01', '6100.01.01', 'SUELDOS Y SALARIOS', 'NO')
+GO
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable) VALUES ('01', '6100.01.02', 'COMISIONES', 'NO')
+GO
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable) VALUES ('01', '6100.02', 'GASTOS DE ADMINISTRACION', 'SI')
+GO
+INSERT INTO afcontable (Id_Empresa, Clave, Cuenta, AfContable, Clave4) VALUES ('01', 'RECURSOS HUMANOS', '6100.01', 'NOMINA', 'SI')
+GO
+INSERT INTO afcontable (Id_Empresa, Clave, Cuenta, AfContable, Clave4) VALUES ('01', 'ADMON', '6100.02', 'NOMINA', 'NO')
+GO
+INSERT INTO Tablas (Tabla, Clave, Descripcion, Campo1, Campo2, Valor1) VALUES ('TIPOS_IMPUESTO', '1180.01', 'IVA ACREDITABLE 16%', '01', 'A', 16)
+GO
+INSERT INTO Tablas (Tabla, Clave, Descripcion, Campo1, Campo2, Valor1) VALUES ('TIPOS_IMPUESTO', '2160.01', 'RETENCION ISR 10%', '01', 'R', 10)
+GO
+-- Dos empleados de la empresa con su departamento de gastos (Nom_Empleados lo extiende empleados)
+INSERT INTO Nom_DeptoGastos (Cve_Depto, Descripcion, ctactbGastos) VALUES ('RH', 'RECURSOS HUMANOS', '6100.01')
+GO
+INSERT INTO Nom_Empleados (Nombre, Estatus, Tipo, s_Empleado, ctactb_empleado, Cve_DeptoGasto) VALUES ('JUAN PEREZ LOPEZ', 'ACTIVO', 'SEMANAL', '000001', '1130.01.000001', 'RH')
+GO
+INSERT INTO Nom_Empleados (Nombre, Estatus, Tipo, s_Empleado, ctactb_empleado, Cve_DeptoGasto) VALUES ('MARIA GOMEZ RUIZ', 'BAJA', 'SEMANAL', '000002', '1130.01.000002', 'RH')
+GO
+INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) SELECT Id_Empleado, '01', 1 FROM Nom_Empleados WHERE s_Empleado IN ('000001', '000002')
+GO
+-- Cuentas de gasto de cada empleado (la de MARIA, dada de baja, quedo depurada)
+INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable, Id_Empleado)
+SELECT '01', '6100.01.01.' + s_Empleado, 'SUELDOS ' + Nombre, CASE WHEN Estatus = 'ACTIVO' THEN 'SI' ELSE 'NO' END, Id_Empleado FROM Nom_Empleados WHERE s_Empleado IN ('000001', '000002')
+GO
+-- Supervisor que autoriza ordenes de nomina por correo, modifica y reimprime pedidos
+INSERT INTO Gob_Usuarios (Usuario, Contraseña, Nombre, Correo, Id_Perfil, Id_Grupo, TipoPerfil, Estatus, Id_Empresa_Default, Id_Sucursal_Default, fum_pass, chk_Log, Autoriza)
+SELECT 'supervisor', 'super', 'SUPERVISOR DE COMPRAS', 'supervisor@misanix.local', Id_Perfil, Id_Grupo, TipoPerfil, 1, '01', '01', GETDATE(), 0, 'SI'
+  FROM Gob_Usuarios WHERE Usuario = 'admin'
+GO
+INSERT INTO Gob_Usuarios_Permisos (Usuario, Permiso) VALUES ('supervisor', 'AUTORIZACION_NOMINA')
+GO
+INSERT INTO Gob_Usuarios_Permisos (Usuario, Permiso) VALUES ('supervisor', 'MODIFICA_PEDSININV')
+GO
+INSERT INTO Gob_Usuarios_Permisos (Usuario, Permiso) VALUES ('supervisor', 'REIMP_PEDSININV')
+GO
+INSERT INTO Gob_Usuarios_Permisos (Usuario, Permiso) VALUES ('admin', 'ACTUALIZAR_SININVENT')
+GO
+-- Presupuesto: el administrador exporta e importa; plantilla del año en curso
+INSERT INTO gto.PermisosGastos (Usuario, Permiso) VALUES ('admin', 2)
+GO
+INSERT INTO gto.PresupuestoGastos (Agrupacion, Para, Subcuenta, Ejercicio, Enero_Importe, Febrero_Importe, Marzo_Importe, Abril_Importe, Mayo_Importe, Junio_Importe,
+                                   Julio_Importe, Agosto_Importe, Septiembre_Importe, Octubre_Importe, Noviembre_Importe, Diciembre_Importe, Autorizacion, Id_usuario)
+SELECT 'Empleado', CAST(Id_Empleado AS NVARCHAR(20)), '6100.01.01', YEAR(GETDATE()), 1000, 1000, 1000, 1000, 1000, 1000, 1000, 1000, 1000, 1000, 1000, 1000, 0, 'admin'
+  FROM Nom_Empleados WHERE s_Empleado = '000001'
+GO
+INSERT INTO gto.PresupuestoGastos (Agrupacion, Para, Subcuenta, Ejercicio, Enero_Importe, Febrero_Importe, Marzo_Importe, Abril_Importe, Mayo_Importe, Junio_Importe,
+                                   Julio_Importe, Agosto_Importe, Septiembre_Importe, Octubre_Importe, Noviembre_Importe, Diciembre_Importe, Autorizacion, Id_usuario)
+SELECT 'Empleado', CAST(Id_Empleado AS NVARCHAR(20)), '6100.01.02', YEAR(GETDATE()), 500, 500, 500, 500, 500, 500, 500, 500, 500, 500, 500, 500, 1, 'admin'
+  FROM Nom_Empleados WHERE s_Empleado = '000001'
+GO
+INSERT INTO gto.PresupuestoGastos (Agrupacion, Para, Subcuenta, Ejercicio, Enero_Importe, Febrero_Importe, Marzo_Importe, Abril_Importe, Mayo_Importe, Junio_Importe,
+                                   Julio_Importe, Agosto_Importe, Septiembre_Importe, Octubre_Importe, Noviembre_Importe, Diciembre_Importe, Autorizacion, Id_usuario)
+VALUES ('Sucursal', '01', '6100.02', YEAR(GETDATE()), 3000, 3000, 3000, 3000, 3000, 3000, 3000, 3000, 3000, 3000, 3000, 3000, 0, 'admin')
+GO
+
+-- Menu de pedidos y presupuesto
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmPedidosSinInvRH', N'Órdenes de compra de nómina', 'OPERACIONES', 'WIN', 20)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmPedidosSinInvRH'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmCargaPrespuestosGts', N'Presupuesto de gastos', 'OPERACIONES', 'WIN', 21)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmCargaPrespuestosGts'
+GO

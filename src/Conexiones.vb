@@ -346,4 +346,257 @@ Module Conexiones
         End Try
     End Function
 
+    '=============================================================================================
+    '//  Pedidos sin inventario (frmPedidosSinInvRH): procedimientos y consultas               ====
+    '=============================================================================================
+    '// Corre un procedimiento de pedidos con sus parametros (nombre, valor o SqlParameter, ...) y @iError/@msg
+    '// de salida; regresa {iError, msg} y deja el comando para leer otras salidas
+    Private Function EjecutaSPPedidos(ByVal Nombre As String, ByRef Cmd As SqlCommand, ParamArray Parametros() As Object) As String()
+        Cmd = New SqlCommand(Nombre, Glb_cnnServer())
+        Cmd.CommandType = CommandType.StoredProcedure
+        For i As Integer = 0 To Parametros.Length - 2 Step 2
+            If TypeOf Parametros(i + 1) Is SqlParameter Then
+                Cmd.Parameters.Add(Parametros(i + 1))
+            ElseIf TypeOf Parametros(i + 1) Is DataTable Then
+                Cmd.Parameters.Add(Parametros(i), SqlDbType.Structured).Value = Parametros(i + 1)
+            Else
+                Cmd.Parameters.AddWithValue(Parametros(i), If(Parametros(i + 1), DBNull.Value))
+            End If
+        Next
+        Cmd.Parameters.Add("@iError", SqlDbType.Int).Direction = ParameterDirection.Output
+        Cmd.Parameters.Add("@msg", SqlDbType.NVarChar, 500).Direction = ParameterDirection.Output
+        Cmd.ExecuteNonQuery()
+        Return {CStr(Cmd.Parameters("@iError").Value), Cmd.Parameters("@msg").Value.ToString}
+    End Function
+
+    '// Alta del encabezado: regresa {Pedido, msg, iError}
+    Public Function PRO_SP_InsertaPedidosCompras(ByVal Datos() As String) As String()
+        Try
+            Dim Cmd As SqlCommand = Nothing
+            Dim r = EjecutaSPPedidos("PRO_SP_InsertaPedidosCompras", Cmd,
+                                     "@Id_Empresa", Datos(0), "@Id_Sucursal", Datos(1), "@Tipo", Datos(2), "@Fecha", Datos(3),
+                                     "@Proveedor", Datos(4), "@Id_Cliente", Datos(5), "@Id_Comprador", Datos(6), "@CentroGastos", Datos(7),
+                                     "@Id_Usuario", Datos(8), "@Solicita", Datos(9), "@Formato", Datos(10), "@Observ1", Datos(11),
+                                     "@Observ2", Datos(12), "@Moneda", Datos(13), "@TCambio", Datos(14),
+                                     "@Pedido", New SqlParameter("@Pedido", SqlDbType.NVarChar, 20) With {.Direction = ParameterDirection.Output})
+            Return {Cmd.Parameters("@Pedido").Value.ToString, r(1), r(0)}
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_InsertaPedidosCompras )")
+            Return {"", ex.Message, "1"}
+        End Try
+    End Function
+
+    '// Cambios al encabezado (Datos(29) = pedido): regresa {iError, msg}
+    Public Function PRO_SP_ModificaPedidosCompras(ByVal Datos() As String) As String()
+        Try
+            Return EjecutaSPPedidos("PRO_SP_ModificaPedidosCompras", Nothing,
+                                    "@Id_Empresa", Datos(0), "@Id_Sucursal", Datos(1), "@Proveedor", Datos(2), "@Fecha", Datos(4),
+                                    "@CentroGastos", Datos(5), "@Id_Usuario", Datos(6), "@Observ1", Datos(9), "@Moneda", Datos(14),
+                                    "@TCambio", Datos(15), "@Pedido", Datos(29))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ModificaPedidosCompras )")
+            Return {"1", ex.Message}
+        End Try
+    End Function
+
+    '// Reemplaza los renglones y los impuestos del pedido y recalcula sus totales
+    Public Function PRO_SP_ModificaDetallePedidosSinInv(ByVal Detalle As DataTable, ByVal Impuestos As DataTable, ByVal Pedido As String) As Boolean
+        Try
+            Dim r = EjecutaSPPedidos("PRO_SP_ModificaDetallePedidosSinInv", Nothing, "@Detalle", Detalle, "@Impuestos", Impuestos,
+                                     "@Pedido", Pedido, "@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa), "@Id_Usuario", NetVariables.Glb_Id_Usuario)
+            If Val(r(0)) <> 0 Then MsgBox(r(1), MsgBoxStyle.Critical, "Pedido De Compras")
+            Return Val(r(0)) = 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ModificaDetallePedidosSinInv )")
+            Return False
+        End Try
+    End Function
+
+    '// Borra (estatus Eliminado) un pedido en captura: regresa {iError, msg}
+    Public Function PRO_SP_EliminaPedidosCompras(ByVal Id_Empresa As String, ByVal Id_Sucursal As String, ByVal Pedido As String) As String()
+        Return PedidoPorClave("PRO_SP_EliminaPedidosCompras", Id_Empresa, Id_Sucursal, Pedido)
+    End Function
+
+    '// Cancela un pedido: regresa {iError, msg}
+    Public Function PRO_SP_CancelaPedidosCompras(ByVal Id_Empresa As String, ByVal Id_Sucursal As String, ByVal Pedido As String) As String()
+        Return PedidoPorClave("PRO_SP_CancelaPedidosCompras", Id_Empresa, Id_Sucursal, Pedido)
+    End Function
+
+    '// Actualiza (pasa a orden) un pedido autorizado
+    Public Function PRO_SP_ActualizaPedidosComprasSinInv(ByVal Id_Empresa As String, ByVal Id_Sucursal As String, ByVal Pedido As String) As Boolean
+        Dim r = PedidoPorClave("PRO_SP_ActualizaPedidosComprasSinInv", Id_Empresa, Id_Sucursal, Pedido)
+        If Val(r(0)) <> 0 Then MsgBox(r(1), MsgBoxStyle.Critical, "Actualizar Pedido")
+        Return Val(r(0)) = 0
+    End Function
+
+    Private Function PedidoPorClave(ByVal Nombre As String, ByVal Id_Empresa As String, ByVal Id_Sucursal As String, ByVal Pedido As String) As String()
+        Try
+            Return EjecutaSPPedidos(Nombre, Nothing, "@Id_Empresa", Trim(Id_Empresa), "@Id_Sucursal", Trim(Id_Sucursal),
+                                    "@Pedido", Trim(Pedido), "@Id_Usuario", NetVariables.Glb_Id_Usuario)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( " & Nombre & " )")
+            Return {"1", ex.Message}
+        End Try
+    End Function
+
+    '// Regenera las cuentas contables de gastos depuradas de un empleado; Cuentas = cuantas
+    Public Function NOM_SP_RegeneraCuentasGtosEmpleado(ByVal Id_Empleado As Long, ByRef Cuentas As Integer) As Boolean
+        Try
+            Dim Cmd As SqlCommand = Nothing
+            Cmd = New SqlCommand("NOM_SP_RegeneraCuentasGtosEmpleado", Glb_cnnServer())
+            Cmd.CommandType = CommandType.StoredProcedure
+            Cmd.Parameters.AddWithValue("@Id_Empleado", Id_Empleado)
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+            Cmd.Parameters.Add("@Cuentas", SqlDbType.Int).Direction = ParameterDirection.Output
+            Cmd.ExecuteNonQuery()
+            Cuentas = CInt(Cmd.Parameters("@Cuentas").Value)
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( NOM_SP_RegeneraCuentasGtosEmpleado )")
+            Return False
+        End Try
+    End Function
+
+    '// Registra una solicitud de autorizacion: regresa {iError, msg, Id_Autorizacion}
+    Public Function COM_SP_InsertaHistorialAutorizaciones(ByVal Movimiento As String, ByVal Tabla As String, ByVal Mensaje As String,
+                                                          ByVal TipoAutorizacion As String, ByVal Solicita As Object, ByVal Autoriza As Object,
+                                                          ByVal DeptoAutoriza As String) As String()
+        Try
+            Dim Cmd As SqlCommand = Nothing
+            Dim r = EjecutaSPPedidos("COM_SP_InsertaHistorialAutorizaciones", Cmd, "@Movimiento", Movimiento, "@Tabla", Tabla,
+                                     "@Mensaje", Mensaje, "@TipoAutorizacion", TipoAutorizacion, "@Solicita", Solicita,
+                                     "@Autoriza", Autoriza, "@DeptoAutoriza", DeptoAutoriza, "@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa),
+                                     "@Id_Autorizacion", New SqlParameter("@Id_Autorizacion", SqlDbType.Int) With {.Direction = ParameterDirection.Output})
+            Return {r(0), r(1), Cmd.Parameters("@Id_Autorizacion").Value.ToString}
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( COM_SP_InsertaHistorialAutorizaciones )")
+            Return {"1", ex.Message, "0"}
+        End Try
+    End Function
+
+    '// Reemplaza los renglones del pedido con la nomina de Microsip (Nomina_Id) ya importada
+    Public Function NOM_SP_CargaDetallePedidosMicrosipRH(ByVal Pedido As String, ByVal Nomina_Id As Integer) As Boolean
+        Try
+            Dim r = EjecutaSPPedidos("NOM_SP_CargaDetallePedidosMicrosipRH", Nothing, "@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa),
+                                     "@Pedido", Trim(Pedido), "@Nomina_Id", Nomina_Id, "@Id_Usuario", NetVariables.Glb_Id_Usuario)
+            If Val(r(0)) <> 0 Then MsgBox(r(1), MsgBoxStyle.Critical, "Cargar Nomina")
+            Return Val(r(0)) = 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( NOM_SP_CargaDetallePedidosMicrosipRH )")
+            Return False
+        End Try
+    End Function
+
+    '// Un dato del pedido: ESTATUS, AUTORIZADO (TempAutorizado) o ESTATUSIMP
+    Public Function DameValorPedido(ByVal Pedido As String, ByVal Campo As String) As String
+        Dim Columna As String = Nothing
+        Select Case UCase(Trim(Campo))
+            Case "ESTATUS" : Columna = "Estatus"
+            Case "AUTORIZADO" : Columna = "TempAutorizado"
+            Case "ESTATUSIMP" : Columna = "EstatusImp"
+        End Select
+        If Columna Is Nothing Then Return ""
+        Dim Cmd As New SqlCommand("Select Coalesce(" & Columna & ",'') From Pedidos Where Id_Empresa = @Id_Empresa And Pedido = @Pedido", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+        Return Trim(Cmd.ExecuteScalar() & "")
+    End Function
+
+    Public Function DameFechaPedido(ByVal Pedido As String) As Date
+        Dim Cmd As New SqlCommand("Select Fecha From Pedidos Where Id_Empresa = @Id_Empresa And Pedido = @Pedido", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+        Return CDate(Cmd.ExecuteScalar())
+    End Function
+
+    '// Marca el pedido como impreso
+    Public Function ActualizaEstatusImpresionPedido(ByVal Pedido As String) As Boolean
+        Try
+            Dim Cmd As New SqlCommand("Update Pedidos Set EstatusImp = 'SI' Where Id_Empresa = @Id_Empresa And Pedido = @Pedido", Glb_cnnServer())
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+            Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+            Return Cmd.ExecuteNonQuery() > 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( ActualizaEstatusImpresionPedido )")
+            Return False
+        End Try
+    End Function
+
+    '// Nombre del proveedor o acreedor (Tipo); deja su estatus y RFC en Glb_EstatusProveedor/Glb_RfcProveedor
+    Public Function TraeProveedor(ByVal Proveedor As String, ByVal Rfc As String, ByVal Tipo As String) As String
+        NetVariables.Glb_EstatusProveedor = ""
+        NetVariables.Glb_RfcProveedor = ""
+        Dim Cmd As New SqlCommand("Select Nombre, Estatus, Rfc From Proveedores Where Id_Empresa = @Id_Empresa And Proveedor = @Proveedor" &
+                                  IIf(Trim(Tipo) <> "", " And Tipo = @Tipo", "") & IIf(Trim(Rfc) <> "", " And Rfc = @Rfc", ""), Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Proveedor", Trim(Proveedor))
+        Cmd.Parameters.AddWithValue("@Tipo", Trim(Tipo))
+        Cmd.Parameters.AddWithValue("@Rfc", Trim(Rfc))
+        Using Dr = Cmd.ExecuteReader()
+            If Not Dr.Read() Then Return ""
+            NetVariables.Glb_EstatusProveedor = Trim(Dr("Estatus") & "")
+            NetVariables.Glb_RfcProveedor = Trim(Dr("Rfc") & "")
+            Return Trim(Dr("Nombre") & "")
+        End Using
+    End Function
+
+    '// Los renglones del departamento llevan el empleado como sublibro (DeptosCompra.UsaSublibro)
+    Public Function UsarSublibroEmpleado(ByVal Depto As String) As Boolean
+        Dim Cmd As New SqlCommand("Select Coalesce(Max(UsaSublibro),0) From DeptosCompra Where Depto = @Depto", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Depto", Trim(Depto))
+        Return CInt(Cmd.ExecuteScalar()) = 1
+    End Function
+
+    '// Departamentos de compras de un tipo de pedido; Todos agrega "TODOS" al inicio
+    Public Sub CargaDeptosPedidos_SinInventariar(ByVal Combo As ComboBox, ByVal Todos As Boolean, ByVal Tipo As String)
+        Dim Cmd As New SqlCommand("Select Depto From DeptosCompra Where Tipo = @Tipo And Estatus = 1 Order By Depto", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Tipo", Trim(Tipo))
+        Combo.Items.Clear()
+        If Todos Then Combo.Items.Add("TODOS")
+        Using Dr = Cmd.ExecuteReader()
+            While Dr.Read()
+                Combo.Items.Add(Trim(Dr("Depto")))
+            End While
+        End Using
+    End Sub
+
+    '// Usuarios activos (Id, Nombre) para escoger quien solicita
+    Public Sub CargaNombreUsuario(ByVal Combo As ComboBox, ByVal Todos As Boolean)
+        LlenaComboUsuarios(Combo, "Select Id, Nombre From Gob_Usuarios Where Estatus = 1 Order By Nombre", "")
+    End Sub
+
+    '// Usuarios con el permiso dado (Gob_Usuarios_Permisos) y correo, a quienes se pide la autorizacion
+    Public Sub CargaSupervisoresconPermiso(ByVal Combo As ComboBox, ByVal Permiso As String)
+        LlenaComboUsuarios(Combo, "Select U.Id, U.Nombre From Gob_Usuarios U Inner Join Gob_Usuarios_Permisos P On P.Usuario = U.Usuario " &
+                                  "Where P.Permiso = @Permiso And P.Estatus = 1 And U.Estatus = 1 And U.Correo <> '' Order By U.Nombre", Permiso)
+    End Sub
+
+    Private Sub LlenaComboUsuarios(ByVal Combo As ComboBox, ByVal Sql As String, ByVal Permiso As String)
+        Dim dt As New DataTable
+        Using da As New SqlDataAdapter(Sql, Glb_cnnServer())
+            da.SelectCommand.Parameters.AddWithValue("@Permiso", Trim(Permiso))
+            da.Fill(dt)
+        End Using
+        Combo.DataSource = dt
+        Combo.DisplayMember = "Nombre"
+        Combo.ValueMember = "Id"
+    End Sub
+
+    '// Usuario (clave de acceso) de un Id de Gob_Usuarios
+    Public Function PubTraer_Usuario_de_Id(ByVal Id As Object) As String
+        Dim Cmd As New SqlCommand("Select Usuario From Gob_Usuarios Where Id = @Id", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Id", Id)
+        Return Trim(Cmd.ExecuteScalar() & "")
+    End Function
+
+    '// Permiso especial de un usuario (Gob_Usuarios_Permisos)
+    Public Function ChecaPermisoDeUsuario(Usuario As String, Permiso As String) As Boolean
+        Dim Cmd As New SqlCommand("Select Count(*) From Gob_Usuarios_Permisos Where Usuario = @Usuario And Permiso = @Permiso And Estatus = 1", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Usuario", Trim(Usuario))
+        Cmd.Parameters.AddWithValue("@Permiso", Trim(Permiso))
+        Dim n As Integer = CInt(Cmd.ExecuteScalar())
+        Cmd.Dispose()
+        Return n > 0
+    End Function
+
 End Module

@@ -78,6 +78,31 @@ Module NetVariables
     Public Glb_EstadoProveedor As String = ""
     Public Glb_PaisProveedor As String = ""
 
+    '============================= PEDIDOS SIN INVENTARIO (frmPedidosSinInvRH y selectores) ==
+    Public Glb_EstatusProveedor As String = ""
+    Public Glb_RfcProveedor As String = ""
+    Public Glb_CtaPro1 As String = ""
+    Public Glb_CtaPro2 As String = ""
+    Public Glb_CtaPro_dd As String = ""
+    Public Glb_Ctactb_Gastos As String = ""
+    Public Glb_Ctactb_Empleado As String = ""
+    Public Glb_Id_Empleado As Integer
+    Public Glb_CtaCtbImpuesto As String = ""
+    Public Glb_ConceptoImpuesto As String = ""
+    Public Glb_TipoImpuesto As String = ""
+    Public Glb_Porc_Impuesto As String = ""
+    Public NumCuentaContable As String = ""
+    Public NomConceptoDetalle As String = ""
+    Public GlbTipoPedido As String = ""
+    Public Glb_DomicilioEmpresa As String = ""
+    Public Glb_CiudadEdoPaisEmpresa As String = ""
+    Public Glb_TelefonoEmpresa As String = ""
+    Public Glb_Prefijo_Reporte As String = ""
+    '// Liga de los correos de autorizacion de ordenes de compra y colores de sus botones
+    Public GlbRUTA_LINK_AUT_ORDENCOMPRA As String = ""
+    Public Glb_BackColorActivoAuthMail As String = "#2E7D32"
+    Public Glb_BackColorInactivoAuthMail As String = "#C62828"
+
     '============================= OFICINA (VOficina) =========================================
     Public Glb_ValidaPeriodo As Boolean
     Public dTotal_OC_Sel As Decimal

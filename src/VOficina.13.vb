@@ -253,4 +253,91 @@ Falla:
         End Using
     End Function
 
+    '-----------------------------------------------------------------------------
+    ' Rellena el combo con las sucursales activas de una empresa (Gob_Sucursales). Todos es
+    ' True/False (agrega "TODOS" al inicio; empresa Glb_Id_Empresa y Filtro = tipos de sucursal
+    ' a mostrar, vacio = todos los tipos) o la clave de la empresa, con Filtro =
+    ' {Grupo, Todos, "Tipo" o "'Tipo1','Tipo2'"}.
+    '-----------------------------------------------------------------------------
+    Public Sub pubRellenarCboSucursales(ByVal Combo As ComboBox, ByVal Todos As Object, Optional ByVal Filtro As Object = Nothing)
+        On Error GoTo Salir
+        Dim Id_Empresa As String = Glb_Id_Empresa
+        Dim Tipos As New List(Of String)
+
+        If TypeOf Todos Is Boolean Then
+            If Filtro IsNot Nothing Then
+                For Each Tipo In Filtro
+                    Tipos.Add(Trim(Tipo))
+                Next
+            End If
+        Else
+            Id_Empresa = Trim(Todos)
+            Todos = CBool(Filtro(1))
+            Tipos.AddRange(Split(Replace(Filtro(2), "'", ""), ","))
+        End If
+
+        Dim Comando As New SqlClient.SqlCommand("", Glb_cnnServer)
+        Dim Sql As String = " Select Id_Sucursal From Gob_Sucursales Where Id_Empresa = @Id_Empresa And Estatus = 'ACTIVO' "
+        Comando.Parameters.AddWithValue("@Id_Empresa", Id_Empresa)
+        For i As Integer = 0 To Tipos.Count - 1
+            Sql = Sql & IIf(i = 0, " And Tipo In (", ", ") & "@Tipo" & i
+            Comando.Parameters.AddWithValue("@Tipo" & i, Trim(Tipos(i)))
+        Next
+        If Tipos.Count > 0 Then Sql = Sql & ") "
+        Comando.CommandText = Sql & " Order By Id_Sucursal"
+
+        Combo.Items.Clear()
+        If Todos = True Then
+            Combo.Items.Add("TODOS")
+        End If
+
+        Dim Reader As SqlClient.SqlDataReader = Comando.ExecuteReader()
+        While Reader.Read()
+            Combo.Items.Add(Trim(Reader.Item("Id_Sucursal")))
+        End While
+        Reader.Close()
+        Comando.Dispose()
+        Exit Sub
+Salir:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( pubRellenarCboSucursales )")
+    End Sub
+
+    '-----------------------------------------------------------------------------
+    ' Existencia de empresa, sucursal, proveedor y departamento de compras: cuantos registros
+    ' hay con esa clave (0 = no existe). Las usa frmPedidosSinInvRH antes de crear un pedido.
+    '-----------------------------------------------------------------------------
+    Public Function ExisteEmpresa(ByVal Id_Empresa As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Gob_Empresas Where Id_Empresa = @p0", Id_Empresa)
+    End Function
+
+    Public Function ExisteSucursal(ByVal Id_Empresa As String, ByVal Id_Sucursal As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Gob_Sucursales Where Id_Empresa = @p0 And Id_Sucursal = @p1", Id_Empresa, Id_Sucursal)
+    End Function
+
+    Public Function ExisteProveedor(ByVal Proveedor As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Proveedores Where Id_Empresa = @p0 And Proveedor = @p1", Glb_Id_Empresa, Proveedor)
+    End Function
+
+    Public Function ExisteDeptoCompra(ByVal Depto As String) As Integer
+        Return CuentaRegistros("Select Count(*) From DeptosCompra Where Depto = @p0 And Estatus = 1", Depto)
+    End Function
+
+    '// Solicitud de autorizacion pendiente (ComHistorialAutorizaciones) de un movimiento
+    Public Function ExisteComSolicitudAutorizacion(ByVal Movimiento As String, ByVal Tabla As String, ByVal TipoAutorizacion As String) As Boolean
+        Return CuentaRegistros("Select Count(*) From ComHistorialAutorizaciones Where Movimiento = @p0 And Tabla = @p1 And TipoAutorizacion = @p2 And Estatus = 'PENDIENTE'",
+                               Movimiento, Tabla, TipoAutorizacion) > 0
+    End Function
+
+    Private Function CuentaRegistros(ByVal Sql As String, ParamArray Valores() As String) As Integer
+        On Error GoTo Falla
+        Dim Cmd As New SqlClient.SqlCommand(Sql, Glb_cnnServer)
+        For i As Integer = 0 To Valores.Length - 1
+            Cmd.Parameters.AddWithValue("@p" & i, Trim(Valores(i)))
+        Next
+        Return CInt(Cmd.ExecuteScalar)
+Falla:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( CuentaRegistros )")
+        Return 0
+    End Function
+
 End Module

@@ -395,7 +395,7 @@ Refrescar:
 
             ' The totals row is added after the loop, so X counts only data rows. Its amounts are
             ' then placed by column name.
-            .Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ".")
+            .Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ".")
             .Rows(.Rows.Count - 1).Cells("ColCantidad").Value = FormatNumber(TotCan, 2)
             .Rows(.Rows.Count - 1).Cells("ColImpuestos").Value = FormatNumber(TotImp, 2)
             .Rows(.Rows.Count - 1).Cells("ColImpuestosRet").Value = FormatNumber(TotRet, 2)

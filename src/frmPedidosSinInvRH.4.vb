@@ -315,7 +315,7 @@ L0:
     ''' </summary>
     Private Sub BtnActualiza()
         If MsgBox("Deseas actualizar el pedido de compra  : " & Trim(TxtPedido.Text), vbQuestion + vbYesNo, "Actualizar Pedido") = vbNo Then Exit Sub
-        hiloLoading = New Thread(AddressOf procesoLoading)
+        hiloLoading = New Thread(procesoLoading)
         hiloLoading.Start()
         If PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, cboSuc.Text, Trim(TxtPedido.Text)) = True Then
             hiloLoading.Abort()

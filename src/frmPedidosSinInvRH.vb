@@ -67,7 +67,7 @@ Partial Public Class frmPedidosSinInvRH
     Private Folio As Integer
     Private ConfirmoPedidoSolicitud As String
 
-    Private dtTempPedidosSinInv As dsReportest.dtPedidosSinInvDataTable
+    Private dtTempPedidosSinInv As New dsReportest.dtPedidosSinInvDataTable
 
     ''' <summary>
     ''' A DataRow belongs to the DataTable that created it. Adding it to a different table raises
@@ -79,9 +79,9 @@ Partial Public Class frmPedidosSinInvRH
     ''' These tables are Nothing until they are assigned. Any Rows or Columns access before that
     ''' throws NullReferenceException.
     ''' </summary>
-    Dim dtImpuestos As DataTable
-    Dim dtDetallePedido As DataTable
-    Dim dtDetallePedidoTempo As DataTable
+    Dim dtImpuestos As New DataTable("dtImpuestos")
+    Dim dtDetallePedido As New DataTable("DetallePedido")
+    Dim dtDetallePedidoTempo As New DataTable("DetallePedidoTempo")
     ''' <summary>
     ''' The same DataRow ownership rule applies here. A row from one table cannot simply be added to
     ''' another.
@@ -100,7 +100,23 @@ Partial Public Class frmPedidosSinInvRH
     ''' WinForms controls may only be used from the thread that created them, so such updates have
     ''' to go through Invoke or BeginInvoke.
     ''' </summary>
-    Dim procesoLoading As Threading.ThreadStart
+    Dim procesoLoading As New Threading.ThreadStart(AddressOf MostrarBoxLoading)
     Dim hiloLoading As Threading.Thread
-    Dim _claseGenericaExcel As claseGenericaNom_Empleados
+    Dim _claseGenericaExcel As New claseGenericaNom_Empleados
+
+    ' Accion en curso (1 nuevo, 2 modificar, 3 consultar, 5 cancelar, 6 actualizar) y renglon del indice
+    Private AccionPedidosSinInv As Integer
+    Private Fila As Integer
+    Private Columna As Integer
+    Private NumPedido As String
+    Private Refresca As Boolean
+    Private EstatusPedidoNew As String
+    Private FormatoPedidoNew As String
+    Private RefrescaEstatusPedidoNew As Boolean
+    Private RefrescaEstatusImpresionPedidoNew As Boolean
+    Private NombreReporteCrystal As String
+
+    Private Sub MostrarBoxLoading()
+        Application.Run(New frmIntroSistema())
+    End Sub
 End Class

@@ -1,0 +1,168 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports misaNix
+Imports OfficeOpenXml
+Imports XlApp = Microsoft.Office.Interop.Excel.Application
+
+''' <summary>
+''' Presupuesto de gastos (jobs.md §3.4) y ordenes de compra de nomina (§3.5) desde el menu de
+''' OPERACIONES, contra la base sembrada.
+''' </summary>
+<Collection("Programa")>
+Public Class PedidosTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Property Formas As misaNix.My.MyProject.MyForms
+        Get
+            Return misaNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    ''' <summary>El programa corre en equipos con la cultura de Mexico (fechas dd/MM/yyyy).</summary>
+    Public Sub New(servidor As ServidorPrograma)
+        servidor.Conectar()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+    End Sub
+
+    Private Shared Function Valor(sql As String, ParamArray valores() As Object) As Object
+        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Corre el manejador de evento privado de la forma (un clic en la celda de un grid).</summary>
+    Private Shared Sub Manejador(f As Object, nombre As String, ParamArray args() As Object)
+        f.GetType().GetMethod(nombre, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(f, args)
+    End Sub
+
+    Private Shared Function C(Of T)(f As Object, nombre As String) As T
+        Return Contestador.Control(Of T)(f, nombre)
+    End Function
+
+    ''' <summary>Entra como admin y abre la pantalla de su renglon del menu OPERACIONES.</summary>
+    Private Shared Function Abrir(Of T As Form)(forma As String) As T
+        Dim login = Formas.frmLogin
+        login.Show()
+        login.txtUsuario.Text = "admin"
+        login.txtPassword.Text = "admin"
+        C(Of Button)(login, "cmdAceptar").PerformClick()
+        Dim mdi = Formas.MdiPrincipal
+        C(Of Button)(mdi, "btnOperaciones").PerformClick()
+        CType(C(Of Panel)(mdi, "panelOperacionesSubMenu").Controls(forma), Button).PerformClick()
+        Dim f = CType(C(Of TabControl)(mdi, "TabControlX").SelectedTab.Tag, T)
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared ReadOnly Property Empleado1 As String
+        Get
+            Return CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = '000001'"))
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub ElPresupuestoPorEmpleadoMuestraSusClavesYElDetalleDeUnaConSusTotales()
+        Using cc = New Contestador().Al("Error", Sub(m)
+                                                      Console.WriteLine(Contestador.TextoDe(m))
+                                                      m.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Assert.Equal(1, filtros.Rows.Count)
+            Assert.Equal(Empleado1, CStr(filtros.Rows(0).Cells(0).Value))
+            Assert.IsType(Of DataGridViewButtonColumn)(filtros.Columns(1))
+            Dim detalle = C(Of DataGridView)(f, "dgv_detalle")
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal(30, detalle.Columns.Count)
+            Assert.Equal(2, detalle.Rows.Count)
+            Dim totales = C(Of DataGridView)(f, "dgv_totales")
+            Assert.Equal(1500D, CDec(totales.Rows(0).Cells(0).Value))
+            Assert.Equal(18000D, CDec(totales.Rows(0).Cells(12).Value))
+            Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes))
+        End Using
+    End Sub
+
+    ''' <summary>Escoge el primer renglon del selector (frmSel*), consultando si aun no hay renglones, y lo acepta.</summary>
+    Private Shared Sub Escoger(f As Form)
+        Try
+            Dim g = C(Of DataGridView)(f, "Grid")
+            If g.Rows.Count = 0 Then C(Of Button)(f, "cmdRefrescar").PerformClick()
+            g.CurrentCell = g.Rows(0).Cells(0)
+            Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(0, 0))
+            C(Of Button)(f, "cmdAceptar").PerformClick()
+        Catch ex As Exception
+            Console.WriteLine(f.Name & " [" & f.Text & "]: " & ex.ToString())
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Orden nueva desde el indice: proveedor, departamento y concepto; la deja creada en captura.</summary>
+    Private Shared Function NuevaOrden(cc As Contestador) As frmPedidosSinInvRH
+        cc.MsgBox("creado correctamente", DialogResult.OK)
+        Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+        C(Of Button)(f, "CmdNuevo").PerformClick()
+        C(Of ComboBox)(f, "cboSuc").Text = "01"
+        C(Of TextBox)(f, "TxtCodProveedor").Text = "100"
+        Manejador(f, "TxtCodProveedor_LostFocus", Nothing, EventArgs.Empty)
+        C(Of ComboBox)(f, "CmbDepartamento").Text = "RECURSOS HUMANOS"
+        C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA SEMANA 1"
+        C(Of Button)(f, "CmdAceptar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub UnaOrdenNuevaConGastoDeEmpleadoEImpuestoGuardaSusRenglonesYTotales()
+        Using cc = New Contestador().Al("Error", Sub(m)
+                                                      Console.WriteLine(Contestador.TextoDe(m))
+                                                      m.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Dim f = NuevaOrden(cc)
+            Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
+            Assert.Equal("100", C(Of TextBox)(f, "TxtCodProveedor").Text)
+            Assert.Equal("Captura", CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido)))
+            cc.MsgBox("modificar el pedido", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Assert.Equal("NOMINA EMPLEADOS", C(Of TextBox)(f, "TxtNomProveedor").Text)
+            Assert.True(C(Of CheckBox)(f, "chkSublibro").Checked)
+            C(Of TextBox)(f, "txt_Id_Empleado").Text = Empleado1
+            C(Of TextBox)(f, "txtNomEmpleado").Text = "JUAN PEREZ LOPEZ"
+            C(Of TextBox)(f, "txtCtaCtbEmpleado").Text = "1130.01.000001"
+            C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.01.01.000001"
+            C(Of TextBox)(f, "txtConceptoDetalle").Text = "SUELDOS Y SALARIOS"
+            C(Of TextBox)(f, "txtImporte").Text = "1000"
+            C(Of Button)(f, "cmdAgregarDet").PerformClick()
+            C(Of TextBox)(f, "txt_CtactbImpuesto").Text = "1180.01"
+            C(Of TextBox)(f, "txtConceptoImpuesto").Text = "IVA ACREDITABLE 16%"
+            C(Of TextBox)(f, "txt_PorcImp").Text = "16"
+            C(Of Button)(f, "btnAdd").PerformClick()
+            Assert.Equal("1,160.00", C(Of TextBox)(f, "TxtTotal").Text)
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes.Where(Function(m) m.Contains("Error"))))
+            Using cmd As New SqlCommand("SELECT Renglon, ctactb_concepto, Sublibro, Costo, Impuestos, CostoNeto FROM PedidoServicios WHERE Pedido = @p0", Conexiones.Glb_cnnServer())
+                cmd.Parameters.AddWithValue("@p0", pedido)
+                Using r = cmd.ExecuteReader()
+                    Assert.True(r.Read())
+                    Assert.Equal({"1", "6100.01.01.000001", Empleado1, "1000", "160", "1160"},
+                                 Enumerable.Range(0, 6).Select(Function(i) CStr(CDec(If(IsNumeric(r(i)), r(i), 0)).ToString("0.##")) & If(IsNumeric(r(i)), "", CStr(r(i)))).Select(Function(t) If(t.StartsWith("0") AndAlso t.Length > 1, t.Substring(1), t)).ToArray())
+                    Assert.False(r.Read())
+                End Using
+            End Using
+            Assert.Equal(1160D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("RECURSOS HUMANOS", CStr(Valor("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("1180.01", CStr(Valor("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
+            Dim grid = C(Of DataGridView)(f, "Grid")
+            Assert.Equal(pedido, CStr(grid.Rows(0).Cells("ColPedido").Value))
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Cultura
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
