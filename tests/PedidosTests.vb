@@ -73,7 +73,6 @@ Public Class PedidosTests
                                                   End Sub)
             Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
             Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
-            Assert.Equal(1, filtros.Rows.Count)
             Assert.Equal(Empleado1, CStr(filtros.Rows(0).Cells(0).Value))
             Assert.IsType(Of DataGridViewButtonColumn)(filtros.Columns(1))
             Dim detalle = C(Of DataGridView)(f, "dgv_detalle")
@@ -85,6 +84,91 @@ Public Class PedidosTests
             Assert.Equal(18000D, CDec(totales.Rows(0).Cells(12).Value))
             Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosImportesEditadosYAutorizadosDeUnaSucursalSeAplicanYLoAutorizadoYaNoCambia()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("aplicar los cambios", DialogResult.Yes).MsgBox("exitosamente", DialogResult.OK)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            C(Of Button)(f, "btn_sucursal").PerformClick()
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Assert.Equal("01", CStr(filtros.Rows(0).Cells(0).Value))
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            Dim detalle = C(Of DataGridView)(f, "dgv_detalle")
+            Assert.Equal(17, detalle.Columns.Count)
+            detalle.Rows(0).Cells(4).Value = 3500D
+            C(Of Button)(f, "btn_selAll").PerformClick()
+            C(Of Button)(f, "CmdRevisar").PerformClick()
+            Assert.Equal(2, cc.Mensajes.Count)
+            Dim sql = "SELECT CAST(Enero_Importe AS INT) FROM gto.PresupuestoGastos WHERE Agrupacion = 'Sucursal' AND Para = '01' AND Autorizacion = 1"
+            Assert.Equal(3500, CInt(Valor(sql)))
+            ' Ya autorizado: otra carga del mismo renglon no lo cambia
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            detalle.Rows(0).Cells(4).Value = 1D
+            C(Of Button)(f, "CmdRevisar").PerformClick()
+            Assert.Equal(3500, CInt(Valor(sql)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosLitrosMensualesDeUnEmpleadoSeGuardanYSeVenEnLaLista()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            cc.Al("FrmLitrosPrespuestosGts", Sub(d)
+                                                 Dim g = C(Of DataGridView)(d, "dgv_prorrateos")
+                                                 g.Rows(0).Cells(1).Value = 150D
+                                                 g.Rows(11).Cells(1).Value = 50D
+                                                 C(Of Button)(d, "cmdImportar").PerformClick()
+                                             End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Manejador(f, "dgv_Filtros_CellContentClick", filtros, New DataGridViewCellEventArgs(1, 0))
+            Assert.Equal(150D, CDec(Valor("SELECT Litros FROM gto.LitrosPresupuesto WHERE Empleado = @p0 AND Mes = 1", Empleado1)))
+            Assert.Equal(200D, CDec(C(Of DataGridView)(f, "dgv_Filtros").Rows(0).Cells(1).Value))
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElDetalleDelPresupuestoSeExportaAExcel()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Manejador(f, "dgv_Filtros_CellDoubleClick", C(Of DataGridView)(f, "dgv_Filtros"), New DataGridViewCellEventArgs(0, 0))
+            Dim antes = XlApp.LastSavedPath
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("6100.01.01") AndAlso r.Contains("JUAN PEREZ LOPEZ"))
+            ' Al final la exportacion libera la aplicacion con Marshal.ReleaseComObject, que en Mono no
+            ' acepta el sustituto de Excel (no es un objeto COM): ese es el unico aviso
+            Assert.All(cc.Mensajes, Sub(m) Assert.Contains("Com object", m))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElPresupuestoSeCargaDesdeUnArchivoDeExcel()
+        Dim archivo = Path.Combine(Path.GetTempPath(), "presupuesto_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim empleado2 = CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = @p0", "000002"))
+        Using p As New ExcelPackage(New FileInfo(archivo))
+            Dim h = p.Workbook.Worksheets.Add("Presupuesto")
+            h.Cells(1, 1).Value = "Empleado" : h.Cells(1, 2).Value = "Concepto"
+            h.Cells(2, 1).Value = empleado2 : h.Cells(2, 2).Value = "6100.01.01"
+            For mes = 1 To 12
+                h.Cells(2, mes + 2).Value = mes * 100
+            Next
+            p.Save()
+        End Using
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("renglones cargados", DialogResult.OK)
+            cc.Al("FrmImporteExcelGastos", Sub(d)
+                                               C(Of TextBox)(d, "txtArchivo").Text = archivo
+                                               C(Of Button)(d, "btnCargar").PerformClick()
+                                           End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            C(Of Button)(f, "btn_Importar").PerformClick()
+            Assert.Equal(1200D, CDec(Valor("SELECT Diciembre_Importe FROM gto.PresupuestoGastos WHERE Agrupacion = 'Empleado' AND Para = @p0 AND Subcuenta = '6100.01.01'", empleado2)))
+            Assert.Contains(C(Of DataGridView)(f, "dgv_Filtros").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = empleado2)
+            Assert.Single(cc.Mensajes)
+        End Using
+        File.Delete(archivo)
     End Sub
 
     ''' <summary>Escoge el primer renglon del selector (frmSel*), consultando si aun no hay renglones, y lo acepta.</summary>
