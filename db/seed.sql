@@ -203,6 +203,9 @@ GO
 INSERT INTO CuentasCtb (Id_Empresa, Id_CuentaCtb, Nombre, Afectable, Id_Empleado)
 SELECT '01', '6100.01.01.' + s_Empleado, 'SUELDOS ' + Nombre, CASE WHEN Estatus = 'ACTIVO' THEN 'SI' ELSE 'NO' END, Id_Empleado FROM Nom_Empleados WHERE s_Empleado IN ('000001', '000002')
 GO
+-- Correo del administrador: remitente de sus solicitudes de autorizacion
+UPDATE Gob_Usuarios SET Correo = 'admin@misanix.local' WHERE Usuario = 'admin' AND Correo = ''
+GO
 -- Supervisor que autoriza ordenes de nomina por correo, modifica y reimprime pedidos
 INSERT INTO Gob_Usuarios (Usuario, Contraseña, Nombre, Correo, Id_Perfil, Id_Grupo, TipoPerfil, Estatus, Id_Empresa_Default, Id_Sucursal_Default, fum_pass, chk_Log, Autoriza)
 SELECT 'supervisor', 'super', 'SUPERVISOR DE COMPRAS', 'supervisor@misanix.local', Id_Perfil, Id_Grupo, TipoPerfil, 1, '01', '01', GETDATE(), 0, 'SI'

@@ -522,12 +522,13 @@ Module Conexiones
         End Try
     End Function
 
-    '// Nombre del proveedor o acreedor (Tipo); deja su estatus y RFC en Glb_EstatusProveedor/Glb_RfcProveedor
+    '// Nombre del proveedor; Tipo PROVEEDOR o ACREEDOR lo busca solo entre esos (otro tipo, como el
+    '// del pedido, no filtra). Deja su estatus y RFC en Glb_EstatusProveedor/Glb_RfcProveedor
     Public Function TraeProveedor(ByVal Proveedor As String, ByVal Rfc As String, ByVal Tipo As String) As String
         NetVariables.Glb_EstatusProveedor = ""
         NetVariables.Glb_RfcProveedor = ""
         Dim Cmd As New SqlCommand("Select Nombre, Estatus, Rfc From Proveedores Where Id_Empresa = @Id_Empresa And Proveedor = @Proveedor" &
-                                  IIf(Trim(Tipo) <> "", " And Tipo = @Tipo", "") & IIf(Trim(Rfc) <> "", " And Rfc = @Rfc", ""), Glb_cnnServer())
+                                  " And (@Tipo Not In ('PROVEEDOR', 'ACREEDOR') Or Tipo = @Tipo)" & IIf(Trim(Rfc) <> "", " And Rfc = @Rfc", ""), Glb_cnnServer())
         Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(NetVariables.Glb_Id_Empresa))
         Cmd.Parameters.AddWithValue("@Proveedor", Trim(Proveedor))
         Cmd.Parameters.AddWithValue("@Tipo", Trim(Tipo))

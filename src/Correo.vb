@@ -33,6 +33,8 @@ Module Correo
                 Mail.Subject = MyMail.eAsunto
                 Mail.Body = MyMail.eCuerpo
                 Mail.IsBodyHtml = True
+                ' En UTF-8 el cuerpo se codifica (base64) y va en renglones cortos, como pide SMTP (RFC 5321)
+                Mail.BodyEncoding = System.Text.Encoding.UTF8
                 Mail.Priority = CType(MyMail.eReelevancia, MailPriority)
                 If Trim(Adjunto) <> "" Then Mail.Attachments.Add(New Attachment(Adjunto))
                 Using Smtp As New SmtpClient(ConfigurationManager.AppSettings("CorreoSmtpHost"), CInt(ConfigurationManager.AppSettings("CorreoSmtpPuerto")))

@@ -238,9 +238,232 @@ Public Class PedidosTests
             Assert.Equal(1160D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Equal("RECURSOS HUMANOS", CStr(Valor("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Equal("1180.01", CStr(Valor("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
-            Dim grid = C(Of DataGridView)(f, "Grid")
-            Assert.Equal(pedido, CStr(grid.Rows(0).Cells("ColPedido").Value))
+            Assert.Contains(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
         End Using
+    End Sub
+
+    ''' <summary>Una orden de nomina con un renglon de gasto de JUAN (1000 + IVA), en el estatus dado.</summary>
+    Private Shared Function Orden(pedido As String, estatus As String, autorizado As String) As String
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, Observ1, Formato, Moneda, TempAccion, TempAutorizado, Confirmo, " &
+                            "Depto, Articulos, Cantidad, Subtotal, Impuestos, Impuestos_Ret, Total, EstatusImp, CentroGastos) " &
+                            "VALUES ('01', '01', @p0, 'NOMINA', @p3, '100', @p1, 'NOMINA QUINCENA', 'ORDEN', 'PESOS', '', @p2, @p2, 'RECURSOS HUMANOS', 1, 1, 1000, 160, 0, 1160, 'NO', 'GENERAL'); " &
+                            "INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, Impuestos, Retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret) " &
+                            "VALUES ('01', @p0, 1, 'SUELDOS Y SALARIOS', '6100.01.01.000001', '01', 'RECURSOS HUMANOS', 1000, 1160, 160, 0, @p4, '1130.01.000001', 'JUAN PEREZ LOPEZ', 'S', 'N'); " &
+                            "INSERT INTO pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp) VALUES (@p0, '1180.01', 'A', 'IVA ACREDITABLE 16%', 16)",
+                            pedido, estatus, autorizado, Date.Today, Empleado1)
+        Return pedido
+    End Function
+
+    ''' <summary>Refresca el indice y se pone en el renglon de la orden.</summary>
+    Private Shared Function EnIndice(f As frmPedidosSinInvRH, pedido As String) As DataGridView
+        C(Of TabControl)(f, "SSTab").SelectedTab = C(Of TabPage)(f, "TabIndice")
+        C(Of Button)(f, "CmdRefrescar").PerformClick()
+        Dim g = C(Of DataGridView)(f, "Grid")
+        Dim fila = g.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
+        If fila IsNot Nothing Then g.CurrentCell = fila.Cells("ColPedido")
+        Return g
+    End Function
+
+    Private Shared Function Estatus(pedido As String) As String
+        Return CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido))
+    End Function
+
+    <Fact>
+    Public Sub ConsultarUnaOrdenMuestraSuEncabezadoRenglonesEImpuestos()
+        Dim pedido = Orden("T-CONS", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Assert.Same(C(Of TabPage)(f, "TabPedidos"), C(Of TabControl)(f, "SSTab").SelectedTab)
+            Assert.Equal(pedido, C(Of TextBox)(f, "TxtPedido").Text)
+            Assert.Equal("NOMINA EMPLEADOS", C(Of TextBox)(f, "TxtNomProveedor").Text)
+            Dim arti = C(Of DataGridView)(f, "GridArti")
+            Assert.Equal("SUELDOS Y SALARIOS", CStr(arti.Rows(0).Cells("ColDescripcion").Value))
+            Assert.Equal(1, C(Of DataGridView)(f, "gridImpuestos").Rows.Count)
+            Assert.Equal("1,160.00", C(Of TextBox)(f, "TxtTotal").Text)
+            Assert.False(C(Of GroupBox)(f, "gpConceptos").Enabled)
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaOrdenEnCapturaSeEliminaYUnaActualizadaSeCancela()
+        Dim captura = Orden("T-ELIM", "Captura", "PENDIENTE")
+        Dim actualizada = Orden("T-CANC", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas Cancelar", DialogResult.Yes).MsgBox("Ha Sido Eliminado", DialogResult.OK).
+                                     MsgBox("Estas Seguro", DialogResult.Yes).MsgBox("Ha Sido Cancelado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, captura)
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Eliminado", Estatus(captura))
+            Assert.DoesNotContain(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = captura)
+            EnIndice(f, actualizada)
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Cancelado", Estatus(actualizada))
+            Assert.Equal(4, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaOrdenAutorizadaSeActualizaYUnaSinAutorizarNo()
+        Dim autorizada = Orden("T-ACT", "Captura", "SI")
+        Dim pendiente = Orden("T-PEND", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas actualizar", DialogResult.Yes).
+                                     MsgBox("se actualizo satisfactoriamente", DialogResult.OK).MsgBox("no ha sido correctamente autorizado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, autorizada)
+            C(Of Button)(f, "CmdActualizar").PerformClick()
+            Assert.Equal("Actualizad", Estatus(autorizada))
+            EnIndice(f, pendiente)
+            C(Of Button)(f, "CmdActualizar").PerformClick()
+            Assert.Equal("Captura", Estatus(pendiente))
+            Assert.Equal(3, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarUnaOrdenYaActualizadaPideElPermisoDelSupervisor()
+        Dim pedido = Orden("T-MOD", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).
+                                     MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            cc.Al("frmSupervisor", Sub(d)
+                                       C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
+                                       C(Of TextBox)(d, "txtContraseña").Text = "super"
+                                       C(Of Button)(d, "cmdAceptar").PerformClick()
+                                   End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            Assert.True(C(Of GroupBox)(f, "gpConceptos").Enabled)
+            C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA QUINCENA CORREGIDA"
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal("NOMINA QUINCENA CORREGIDA", CStr(Valor("SELECT Observ1 FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(3, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaOrdenActualizadaSeImprimeYSuReimpresionPideAlSupervisor()
+        Dim pedido = Orden("T-IMP", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
+            Dim supervisor = 0
+            cc.Al("frmSupervisor", Sub(d)
+                                       supervisor += 1
+                                       C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
+                                       C(Of TextBox)(d, "txtContraseña").Text = "super"
+                                       C(Of Button)(d, "cmdAceptar").PerformClick()
+                                   End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdReporte").PerformClick()
+            Assert.Equal("SI", CStr(Valor("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
+            Dim rpt = CType(visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            Assert.EndsWith("rptPedidosSinInv_.rpt", rpt.FileName)
+            Assert.Equal("SUELDOS Y SALARIOS", CStr(visor.Visor.Grid.Rows(0).Cells("DetConcepto").Value))
+            Assert.Equal(0, supervisor)
+            C(Of Button)(f, "CmdReporte").PerformClick()
+            Assert.Equal(1, supervisor)
+            Assert.Equal(2, Application.OpenForms.OfType(Of Erp_Visor_Reportes).Count())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElDetalleDeLaOrdenSeExportaAExcel()
+        Dim pedido = Orden("T-EXP", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Dim antes = XlApp.LastSavedPath
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("SUELDOS Y SALARIOS") AndAlso r.Contains("JUAN PEREZ LOPEZ"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaSolicitudDeAutorizacionSeRegistraYLlegaPorCorreoAlSupervisor()
+        Dim pedido = Orden("T-AUT", "Captura", "PENDIENTE")
+        Dim buzon = Path.Combine(Path.GetTempPath(), "correo_" & Guid.NewGuid().ToString("N"))
+        Dim puerto = CInt(Configuration.ConfigurationManager.AppSettings("CorreoSmtpPuerto"))
+        Using smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & puerto & " -c aiosmtpd.handlers.Mailbox " & buzon) With {.UseShellExecute = False})
+            Try
+                Assert.True(SqlServerFixture.PuertoAbierto(smtp, puerto, 20))
+                Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas enviar la solicitud", DialogResult.Yes).
+                                             MsgBox("registrado Correctamente", DialogResult.OK).MsgBox("Autorizacion por Web", DialogResult.OK).
+                                             MsgBox("Se Envio Correctamente", DialogResult.OK).MsgBox("Autorizacion Enviada", DialogResult.OK)
+                    cc.Al("FrmComSolicitaAutorizacion", Sub(d)
+                                                            Assert.Equal("SUPERVISOR DE COMPRAS", C(Of ComboBox)(d, "cmbCorreoPara").Text)
+                                                            C(Of TextBox)(d, "txtMensaje").Text = "Favor de autorizar la nomina"
+                                                            C(Of Button)(d, "cmdSend").PerformClick()
+                                                        End Sub)
+                    Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+                    Dim g = EnIndice(f, pedido)
+                    g.CurrentCell = g.CurrentRow.Cells("ColAutorizado")
+                    Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColAutorizado").Index, g.CurrentRow.Index))
+                    Assert.True(cc.Mensajes.Count = 5, String.Join(" // ", cc.Mensajes))
+                End Using
+                Dim id = CInt(Valor("SELECT Id_Autorizacion FROM Pedidos WHERE Pedido = @p0", pedido))
+                Assert.Equal("PENDIENTE", CStr(Valor("SELECT Estatus FROM ComHistorialAutorizaciones WHERE Id_Autorizacion = @p0 AND Movimiento = @p1", id, pedido)))
+                Dim correos = Directory.GetFiles(buzon, "*", SearchOption.AllDirectories)
+                Assert.Single(correos)
+                Dim texto = File.ReadAllText(correos(0))
+                Assert.Contains("To: supervisor@misanix.local", texto)
+                Dim cuerpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(String.Concat(texto.Substring(texto.IndexOf(vbLf & vbLf)).Where(Function(ch) Not Char.IsWhiteSpace(ch)))))
+                Assert.Contains("AUTORIZACION - NOMINA - " & pedido, cuerpo)
+            Finally
+                smtp.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElReporteResumidoMuestraLasOrdenesDelPeriodo()
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, CentroGastos, Observ1, Cantidad, Costo, ImpIva) " &
+                            "VALUES ('01', '01', 'T-RES', 'SININVENT', @p0, '100', 'Actualizad', 'GENERAL', 'GASTO RESUMIDO', 1, 500, 80); " &
+                            "INSERT INTO PedidosTienda (Id_Empresa, Id_Sucursal, Pedido) VALUES ('01', '01', 'T-RES')", Date.Today)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Reporte Resumido", DialogResult.Yes)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            C(Of Button)(f, "BtnReporteResumido").PerformClick()
+            Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Single()
+            Dim rpt = CType(visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            Assert.EndsWith("rpt_RepPedidos.rpt", rpt.FileName)
+            Assert.Contains(visor.Visor.FormulaList.Items.Cast(Of String), Function(t) t.StartsWith("Periodo = 'Periodo Del"))
+            Assert.Single(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosRenglonesDeLaOrdenSeImportanDeExcelYSeGuardan()
+        Dim pedido = Orden("T-XLS", "Captura", "PENDIENTE")
+        Dim archivo = Path.Combine(Path.GetTempPath(), "detalle_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using p As New ExcelPackage(New FileInfo(archivo))
+            Dim h = p.Workbook.Worksheets.Add("Detalle")
+            Dim fila = {pedido, "1", "6100.01.01.000001", "01", "RECURSOS HUMANOS", "SUELDOS Y SALARIOS", "700", "0", "0", "700", Empleado1, "1130.01.000001", "JUAN PEREZ LOPEZ", "N", "N"}
+            For col = 1 To 15
+                h.Cells(1, col).Value = "C" & col
+                h.Cells(2, col).Value = fila(col - 1)
+                h.Cells(3, col).Value = If(col = 2, "2", If(col = 6, "COMISIONES", If(col = 7 Or col = 10, "300", fila(col - 1))))
+            Next
+            p.Save()
+        End Using
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            ' El boton abre el dialogo de archivos y pasa el escogido a ImportExcellToDataGridView
+            Manejador(f, "ImportExcellToDataGridView", archivo)
+            Assert.Equal(2, C(Of DataGridView)(f, "GridArti").Rows.Count)
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal(2, cc.Mensajes.Count)
+        End Using
+        Assert.Equal(1000D, CDec(Valor("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0", pedido)))
+        Assert.Equal("COMISIONES", CStr(Valor("SELECT Concepto FROM PedidoServicios WHERE Pedido = @p0 AND Renglon = 2", pedido)))
+        File.Delete(archivo)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
