@@ -14,7 +14,7 @@ Partial Public Class frmPedidosSinInvRH_Ant
     ''' Cancels the selected order. An order still in Captura is deleted through the stored
     ''' procedure. Any other status goes through CmdAceptar_Click after a critical confirmation.
     ''' </summary>
-    Private Sub CmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCancelar.Click
 
 
         If Grid.Rows.Count < 1 Then
@@ -114,7 +114,7 @@ Partial Public Class frmPedidosSinInvRH_Ant
         End If
     End Sub
 
-    Private Sub CmdActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdActualizar.Click
         Actualiza()
 
     End Sub

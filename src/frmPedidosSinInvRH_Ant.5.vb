@@ -415,7 +415,7 @@ Err_Handler:
 
     End Sub
 
-    Private Sub BtnExportarAExcel_Click(sender As Object, e As EventArgs)
+    Private Sub BtnExportarAExcel_Click(sender As Object, e As EventArgs) Handles BtnExportarAExcel.Click
         ' Any other value shows the message and never opens the file dialog.
         If AccionPedidosSinInv = 2 Then
             Dim dlgAbrir As OpenFileDialog = New OpenFileDialog()

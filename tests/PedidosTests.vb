@@ -466,6 +466,34 @@ Public Class PedidosTests
         File.Delete(archivo)
     End Sub
 
+    <Fact>
+    Public Sub LaFormaAnteriorCreaUnaOrdenLaConsultaYLaElimina()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("creado correctamente", DialogResult.OK).
+                                     MsgBox("Accion Cancelada", DialogResult.OK).MsgBox("Deseas Cancelar", DialogResult.Yes).MsgBox("Ha Sido Eliminado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH_Ant)("frmPedidosSinInvRH_Ant")
+            C(Of Button)(f, "CmdNuevo").PerformClick()
+            C(Of ComboBox)(f, "cboSuc").Text = "01"
+            C(Of TextBox)(f, "TxtCodProveedor").Text = "100"
+            Manejador(f, "TxtCodProveedor_LostFocus", Nothing, EventArgs.Empty)
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "RECURSOS HUMANOS"
+            C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA ANTERIOR"
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
+            Assert.Equal("Captura", Estatus(pedido))
+            C(Of Button)(f, "CmdCancela").PerformClick()
+            C(Of Button)(f, "CmdRefrescar").PerformClick()
+            Dim g = C(Of DataGridView)(f, "Grid")
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Cells("ColPedido")
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Assert.Equal("NOMINA ANTERIOR", C(Of TextBox)(f, "TxtConcepto").Text)
+            C(Of Button)(f, "CmdCancela").PerformClick()
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Cells("ColPedido")
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Eliminado", Estatus(pedido))
+            Assert.Equal(4, cc.Mensajes.Count)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Threading.Thread.CurrentThread.CurrentCulture = Cultura
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
