@@ -182,7 +182,7 @@ Partial Class frmPedidosSinInvRH
         Me.SSTab.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SSTab.Location = New System.Drawing.Point(0, 0)
         Me.SSTab.Name = "SSTab"
-        Me.SSTab.Size = New System.Drawing.Size(1280, 672)
+        Me.SSTab.Size = New System.Drawing.Size(1000, 672)
         Me.SSTab.TabIndex = 0
         '
         'TabIndice
@@ -193,7 +193,7 @@ Partial Class frmPedidosSinInvRH
         Me.TabIndice.UseVisualStyleBackColor = True
         Me.TabIndice.Location = New System.Drawing.Point(4, 22)
         Me.TabIndice.Name = "TabIndice"
-        Me.TabIndice.Size = New System.Drawing.Size(1272, 646)
+        Me.TabIndice.Size = New System.Drawing.Size(992, 646)
         Me.TabIndice.TabIndex = 1
         '
         'TabPedidos
@@ -205,7 +205,7 @@ Partial Class frmPedidosSinInvRH
         Me.TabPedidos.UseVisualStyleBackColor = True
         Me.TabPedidos.Location = New System.Drawing.Point(4, 22)
         Me.TabPedidos.Name = "TabPedidos"
-        Me.TabPedidos.Size = New System.Drawing.Size(1272, 646)
+        Me.TabPedidos.Size = New System.Drawing.Size(992, 646)
         Me.TabPedidos.TabIndex = 2
         '
         'FrameConsultas
@@ -246,7 +246,7 @@ Partial Class frmPedidosSinInvRH
         Me.FrameConsultas.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.FrameConsultas.Location = New System.Drawing.Point(3, 3)
         Me.FrameConsultas.Name = "FrameConsultas"
-        Me.FrameConsultas.Size = New System.Drawing.Size(1262, 120)
+        Me.FrameConsultas.Size = New System.Drawing.Size(982, 120)
         Me.FrameConsultas.TabIndex = 3
         '
         'Label3
@@ -341,22 +341,22 @@ Partial Class frmPedidosSinInvRH
         Me.CboConsultaPedidoCheque.Items.AddRange(New Object() {"TODOS", "PAGADAS", "NO PAGADAS"})
         Me.CboConsultaPedidoCheque.Location = New System.Drawing.Point(835, 18)
         Me.CboConsultaPedidoCheque.Name = "CboConsultaPedidoCheque"
-        Me.CboConsultaPedidoCheque.Size = New System.Drawing.Size(120, 21)
+        Me.CboConsultaPedidoCheque.Size = New System.Drawing.Size(140, 21)
         Me.CboConsultaPedidoCheque.TabIndex = 15
         '
         'Label33
         '
         Me.Label33.AutoSize = True
         Me.Label33.Text = "Pedido"
-        Me.Label33.Location = New System.Drawing.Point(965, 21)
+        Me.Label33.Location = New System.Drawing.Point(845, 51)
         Me.Label33.Name = "Label33"
         Me.Label33.TabIndex = 16
         '
         'TxtFiltro
         '
-        Me.TxtFiltro.Location = New System.Drawing.Point(1015, 18)
+        Me.TxtFiltro.Location = New System.Drawing.Point(895, 48)
         Me.TxtFiltro.Name = "TxtFiltro"
-        Me.TxtFiltro.Size = New System.Drawing.Size(120, 20)
+        Me.TxtFiltro.Size = New System.Drawing.Size(80, 20)
         Me.TxtFiltro.TabIndex = 17
         '
         'Label49
@@ -427,7 +427,7 @@ Partial Class frmPedidosSinInvRH
         Me.txtProveedorConsulta.ReadOnly = True
         Me.txtProveedorConsulta.Location = New System.Drawing.Point(655, 48)
         Me.txtProveedorConsulta.Name = "txtProveedorConsulta"
-        Me.txtProveedorConsulta.Size = New System.Drawing.Size(300, 20)
+        Me.txtProveedorConsulta.Size = New System.Drawing.Size(180, 20)
         Me.txtProveedorConsulta.TabIndex = 26
         '
         'CmdNuevo
@@ -523,7 +523,7 @@ Partial Class frmPedidosSinInvRH
         Me.Grid.RowHeadersWidth = 25
         Me.Grid.Location = New System.Drawing.Point(3, 128)
         Me.Grid.Name = "Grid"
-        Me.Grid.Size = New System.Drawing.Size(1262, 510)
+        Me.Grid.Size = New System.Drawing.Size(982, 510)
         Me.Grid.TabIndex = 36
         '
         'Fra_Pedidos
@@ -566,7 +566,7 @@ Partial Class frmPedidosSinInvRH
         Me.Fra_Pedidos.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Fra_Pedidos.Location = New System.Drawing.Point(3, 3)
         Me.Fra_Pedidos.Name = "Fra_Pedidos"
-        Me.Fra_Pedidos.Size = New System.Drawing.Size(1262, 295)
+        Me.Fra_Pedidos.Size = New System.Drawing.Size(982, 295)
         Me.Fra_Pedidos.TabIndex = 37
         '
         'Label13
@@ -732,7 +732,7 @@ Partial Class frmPedidosSinInvRH
         '
         Me.TxtConcepto.Location = New System.Drawing.Point(760, 46)
         Me.TxtConcepto.Name = "TxtConcepto"
-        Me.TxtConcepto.Size = New System.Drawing.Size(490, 20)
+        Me.TxtConcepto.Size = New System.Drawing.Size(212, 20)
         Me.TxtConcepto.TabIndex = 58
         '
         'gpConceptos
@@ -761,7 +761,7 @@ Partial Class frmPedidosSinInvRH
         Me.gpConceptos.Enabled = False
         Me.gpConceptos.Location = New System.Drawing.Point(8, 74)
         Me.gpConceptos.Name = "gpConceptos"
-        Me.gpConceptos.Size = New System.Drawing.Size(820, 140)
+        Me.gpConceptos.Size = New System.Drawing.Size(600, 140)
         Me.gpConceptos.TabIndex = 59
         '
         'Label29
@@ -840,7 +840,7 @@ Partial Class frmPedidosSinInvRH
         Me.txtCtaCtbEmpleado.ReadOnly = True
         Me.txtCtaCtbEmpleado.Location = New System.Drawing.Point(430, 46)
         Me.txtCtaCtbEmpleado.Name = "txtCtaCtbEmpleado"
-        Me.txtCtaCtbEmpleado.Size = New System.Drawing.Size(150, 20)
+        Me.txtCtaCtbEmpleado.Size = New System.Drawing.Size(160, 20)
         Me.txtCtaCtbEmpleado.TabIndex = 69
         '
         'Label36
@@ -872,7 +872,7 @@ Partial Class frmPedidosSinInvRH
         Me.txtConceptoDetalle.ReadOnly = True
         Me.txtConceptoDetalle.Location = New System.Drawing.Point(255, 74)
         Me.txtConceptoDetalle.Name = "txtConceptoDetalle"
-        Me.txtConceptoDetalle.Size = New System.Drawing.Size(330, 20)
+        Me.txtConceptoDetalle.Size = New System.Drawing.Size(335, 20)
         Me.txtConceptoDetalle.TabIndex = 73
         '
         'Label2
@@ -915,7 +915,7 @@ Partial Class frmPedidosSinInvRH
         '
         Me.cmdAgregarDet.Text = "Agregar"
         Me.cmdAgregarDet.UseVisualStyleBackColor = True
-        Me.cmdAgregarDet.Location = New System.Drawing.Point(380, 98)
+        Me.cmdAgregarDet.Location = New System.Drawing.Point(410, 98)
         Me.cmdAgregarDet.Name = "cmdAgregarDet"
         Me.cmdAgregarDet.Size = New System.Drawing.Size(85, 28)
         Me.cmdAgregarDet.TabIndex = 78
@@ -924,7 +924,7 @@ Partial Class frmPedidosSinInvRH
         '
         Me.cmdQuitarDet.Text = "Quitar"
         Me.cmdQuitarDet.UseVisualStyleBackColor = True
-        Me.cmdQuitarDet.Location = New System.Drawing.Point(470, 98)
+        Me.cmdQuitarDet.Location = New System.Drawing.Point(500, 98)
         Me.cmdQuitarDet.Name = "cmdQuitarDet"
         Me.cmdQuitarDet.Size = New System.Drawing.Size(85, 28)
         Me.cmdQuitarDet.TabIndex = 79
@@ -943,9 +943,9 @@ Partial Class frmPedidosSinInvRH
         Me.gpImp.Controls.Add(Me.rbtnImpuestos)
         Me.gpImp.Text = "Impuestos y retenciones"
         Me.gpImp.Enabled = False
-        Me.gpImp.Location = New System.Drawing.Point(834, 74)
+        Me.gpImp.Location = New System.Drawing.Point(614, 74)
         Me.gpImp.Name = "gpImp"
-        Me.gpImp.Size = New System.Drawing.Size(420, 210)
+        Me.gpImp.Size = New System.Drawing.Size(360, 210)
         Me.gpImp.TabIndex = 80
         '
         'rbtnImpuestos
@@ -988,7 +988,7 @@ Partial Class frmPedidosSinInvRH
         Me.txtConceptoImpuesto.ReadOnly = True
         Me.txtConceptoImpuesto.Location = New System.Drawing.Point(163, 44)
         Me.txtConceptoImpuesto.Name = "txtConceptoImpuesto"
-        Me.txtConceptoImpuesto.Size = New System.Drawing.Size(245, 20)
+        Me.txtConceptoImpuesto.Size = New System.Drawing.Size(188, 20)
         Me.txtConceptoImpuesto.TabIndex = 85
         '
         'Label7
@@ -1036,7 +1036,7 @@ Partial Class frmPedidosSinInvRH
         Me.gridImpuestos.RowHeadersWidth = 25
         Me.gridImpuestos.Location = New System.Drawing.Point(8, 100)
         Me.gridImpuestos.Name = "gridImpuestos"
-        Me.gridImpuestos.Size = New System.Drawing.Size(404, 102)
+        Me.gridImpuestos.Size = New System.Drawing.Size(344, 102)
         Me.gridImpuestos.TabIndex = 90
         '
         'cmdCargarNomina
@@ -1097,7 +1097,7 @@ Partial Class frmPedidosSinInvRH
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Text = "Importe / Impuestos / Retenciones / Total"
+        Me.Label11.Text = "Importe / Imp. / Ret. / Total"
         Me.Label11.Location = New System.Drawing.Point(140, 261)
         Me.Label11.Name = "Label11"
         Me.Label11.TabIndex = 97
@@ -1106,36 +1106,36 @@ Partial Class frmPedidosSinInvRH
         '
         Me.TxtSubtotal.ReadOnly = True
         Me.TxtSubtotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TxtSubtotal.Location = New System.Drawing.Point(365, 258)
+        Me.TxtSubtotal.Location = New System.Drawing.Point(300, 258)
         Me.TxtSubtotal.Name = "TxtSubtotal"
-        Me.TxtSubtotal.Size = New System.Drawing.Size(110, 20)
+        Me.TxtSubtotal.Size = New System.Drawing.Size(75, 20)
         Me.TxtSubtotal.TabIndex = 98
         '
         'txtImpuestos
         '
         Me.txtImpuestos.ReadOnly = True
         Me.txtImpuestos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtImpuestos.Location = New System.Drawing.Point(480, 258)
+        Me.txtImpuestos.Location = New System.Drawing.Point(378, 258)
         Me.txtImpuestos.Name = "txtImpuestos"
-        Me.txtImpuestos.Size = New System.Drawing.Size(110, 20)
+        Me.txtImpuestos.Size = New System.Drawing.Size(75, 20)
         Me.txtImpuestos.TabIndex = 99
         '
         'txtRetenciones
         '
         Me.txtRetenciones.ReadOnly = True
         Me.txtRetenciones.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtRetenciones.Location = New System.Drawing.Point(595, 258)
+        Me.txtRetenciones.Location = New System.Drawing.Point(456, 258)
         Me.txtRetenciones.Name = "txtRetenciones"
-        Me.txtRetenciones.Size = New System.Drawing.Size(110, 20)
+        Me.txtRetenciones.Size = New System.Drawing.Size(75, 20)
         Me.txtRetenciones.TabIndex = 100
         '
         'TxtTotal
         '
         Me.TxtTotal.ReadOnly = True
         Me.TxtTotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TxtTotal.Location = New System.Drawing.Point(710, 258)
+        Me.TxtTotal.Location = New System.Drawing.Point(534, 258)
         Me.TxtTotal.Name = "TxtTotal"
-        Me.TxtTotal.Size = New System.Drawing.Size(110, 20)
+        Me.TxtTotal.Size = New System.Drawing.Size(75, 20)
         Me.TxtTotal.TabIndex = 101
         '
         'GridArti
@@ -1151,13 +1151,13 @@ Partial Class frmPedidosSinInvRH
         Me.GridArti.RowHeadersWidth = 25
         Me.GridArti.Location = New System.Drawing.Point(3, 302)
         Me.GridArti.Name = "GridArti"
-        Me.GridArti.Size = New System.Drawing.Size(1262, 336)
+        Me.GridArti.Size = New System.Drawing.Size(982, 336)
         Me.GridArti.TabIndex = 102
         '
         'dgv_Exportar
         '
         Me.dgv_Exportar.Visible = False
-        Me.dgv_Exportar.Location = New System.Drawing.Point(900, 600)
+        Me.dgv_Exportar.Location = New System.Drawing.Point(860, 600)
         Me.dgv_Exportar.Name = "dgv_Exportar"
         Me.dgv_Exportar.Size = New System.Drawing.Size(100, 30)
         Me.dgv_Exportar.TabIndex = 103
@@ -1170,7 +1170,7 @@ Partial Class frmPedidosSinInvRH
         Me.FrameOpciones.Controls.Add(Me.CmdAceptar)
         Me.FrameOpciones.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.FrameOpciones.Name = "FrameOpciones"
-        Me.FrameOpciones.Size = New System.Drawing.Size(1280, 60)
+        Me.FrameOpciones.Size = New System.Drawing.Size(1000, 60)
         Me.FrameOpciones.TabIndex = 104
         '
         'CmdAceptar
@@ -1397,7 +1397,7 @@ Partial Class frmPedidosSinInvRH
         Me.ColImpuesto.DataPropertyName = "Concepto"
         Me.ColImpuesto.HeaderText = "Concepto"
         Me.ColImpuesto.Name = "ColImpuesto"
-        Me.ColImpuesto.Width = 120
+        Me.ColImpuesto.Width = 80
         '
         'ColPorcImp
         '
@@ -1516,7 +1516,7 @@ Partial Class frmPedidosSinInvRH
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1280, 732)
+        Me.ClientSize = New System.Drawing.Size(1000, 732)
         Me.Controls.Add(Me.SSTab)
         Me.Controls.Add(Me.FrameOpciones)
         Me.Name = "frmPedidosSinInvRH"

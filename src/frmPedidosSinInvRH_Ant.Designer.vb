@@ -177,7 +177,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.SSTab.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SSTab.Location = New System.Drawing.Point(0, 0)
         Me.SSTab.Name = "SSTab"
-        Me.SSTab.Size = New System.Drawing.Size(1280, 672)
+        Me.SSTab.Size = New System.Drawing.Size(1000, 672)
         Me.SSTab.TabIndex = 0
         '
         'TabIndice
@@ -188,7 +188,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.TabIndice.UseVisualStyleBackColor = True
         Me.TabIndice.Location = New System.Drawing.Point(4, 22)
         Me.TabIndice.Name = "TabIndice"
-        Me.TabIndice.Size = New System.Drawing.Size(1272, 646)
+        Me.TabIndice.Size = New System.Drawing.Size(992, 646)
         Me.TabIndice.TabIndex = 1
         '
         'TabPedidos
@@ -199,7 +199,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.TabPedidos.UseVisualStyleBackColor = True
         Me.TabPedidos.Location = New System.Drawing.Point(4, 22)
         Me.TabPedidos.Name = "TabPedidos"
-        Me.TabPedidos.Size = New System.Drawing.Size(1272, 646)
+        Me.TabPedidos.Size = New System.Drawing.Size(992, 646)
         Me.TabPedidos.TabIndex = 2
         '
         'FrameConsultas
@@ -240,7 +240,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.FrameConsultas.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.FrameConsultas.Location = New System.Drawing.Point(3, 3)
         Me.FrameConsultas.Name = "FrameConsultas"
-        Me.FrameConsultas.Size = New System.Drawing.Size(1262, 120)
+        Me.FrameConsultas.Size = New System.Drawing.Size(982, 120)
         Me.FrameConsultas.TabIndex = 3
         '
         'Label3
@@ -335,22 +335,22 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.CboConsultaPedidoCheque.Items.AddRange(New Object() {"TODOS", "PAGADAS", "NO PAGADAS"})
         Me.CboConsultaPedidoCheque.Location = New System.Drawing.Point(835, 18)
         Me.CboConsultaPedidoCheque.Name = "CboConsultaPedidoCheque"
-        Me.CboConsultaPedidoCheque.Size = New System.Drawing.Size(120, 21)
+        Me.CboConsultaPedidoCheque.Size = New System.Drawing.Size(140, 21)
         Me.CboConsultaPedidoCheque.TabIndex = 15
         '
         'Label33
         '
         Me.Label33.AutoSize = True
         Me.Label33.Text = "Pedido"
-        Me.Label33.Location = New System.Drawing.Point(965, 21)
+        Me.Label33.Location = New System.Drawing.Point(845, 51)
         Me.Label33.Name = "Label33"
         Me.Label33.TabIndex = 16
         '
         'TxtFiltro
         '
-        Me.TxtFiltro.Location = New System.Drawing.Point(1015, 18)
+        Me.TxtFiltro.Location = New System.Drawing.Point(895, 48)
         Me.TxtFiltro.Name = "TxtFiltro"
-        Me.TxtFiltro.Size = New System.Drawing.Size(120, 20)
+        Me.TxtFiltro.Size = New System.Drawing.Size(80, 20)
         Me.TxtFiltro.TabIndex = 17
         '
         'Label49
@@ -421,7 +421,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.txtProveedorConsulta.ReadOnly = True
         Me.txtProveedorConsulta.Location = New System.Drawing.Point(655, 48)
         Me.txtProveedorConsulta.Name = "txtProveedorConsulta"
-        Me.txtProveedorConsulta.Size = New System.Drawing.Size(300, 20)
+        Me.txtProveedorConsulta.Size = New System.Drawing.Size(180, 20)
         Me.txtProveedorConsulta.TabIndex = 26
         '
         'CmdNuevo
@@ -517,7 +517,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.Grid.RowHeadersWidth = 25
         Me.Grid.Location = New System.Drawing.Point(3, 128)
         Me.Grid.Name = "Grid"
-        Me.Grid.Size = New System.Drawing.Size(1262, 510)
+        Me.Grid.Size = New System.Drawing.Size(982, 510)
         Me.Grid.TabIndex = 36
         '
         'Fra_Pedidos
@@ -557,7 +557,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.Fra_Pedidos.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Fra_Pedidos.Location = New System.Drawing.Point(3, 3)
         Me.Fra_Pedidos.Name = "Fra_Pedidos"
-        Me.Fra_Pedidos.Size = New System.Drawing.Size(1262, 295)
+        Me.Fra_Pedidos.Size = New System.Drawing.Size(982, 295)
         Me.Fra_Pedidos.TabIndex = 37
         '
         'Label13
@@ -723,7 +723,7 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.TxtConcepto.Location = New System.Drawing.Point(760, 46)
         Me.TxtConcepto.Name = "TxtConcepto"
-        Me.TxtConcepto.Size = New System.Drawing.Size(490, 20)
+        Me.TxtConcepto.Size = New System.Drawing.Size(212, 20)
         Me.TxtConcepto.TabIndex = 58
         '
         'gpConceptos
@@ -752,7 +752,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.gpConceptos.Enabled = False
         Me.gpConceptos.Location = New System.Drawing.Point(8, 74)
         Me.gpConceptos.Name = "gpConceptos"
-        Me.gpConceptos.Size = New System.Drawing.Size(820, 140)
+        Me.gpConceptos.Size = New System.Drawing.Size(600, 140)
         Me.gpConceptos.TabIndex = 59
         '
         'Label29
@@ -831,7 +831,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.txtCtaCtbEmpleado.ReadOnly = True
         Me.txtCtaCtbEmpleado.Location = New System.Drawing.Point(430, 46)
         Me.txtCtaCtbEmpleado.Name = "txtCtaCtbEmpleado"
-        Me.txtCtaCtbEmpleado.Size = New System.Drawing.Size(150, 20)
+        Me.txtCtaCtbEmpleado.Size = New System.Drawing.Size(160, 20)
         Me.txtCtaCtbEmpleado.TabIndex = 69
         '
         'Label36
@@ -863,7 +863,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.txtConceptoDetalle.ReadOnly = True
         Me.txtConceptoDetalle.Location = New System.Drawing.Point(255, 74)
         Me.txtConceptoDetalle.Name = "txtConceptoDetalle"
-        Me.txtConceptoDetalle.Size = New System.Drawing.Size(330, 20)
+        Me.txtConceptoDetalle.Size = New System.Drawing.Size(335, 20)
         Me.txtConceptoDetalle.TabIndex = 73
         '
         'Label2
@@ -906,7 +906,7 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.cmdAgregarDet.Text = "Agregar"
         Me.cmdAgregarDet.UseVisualStyleBackColor = True
-        Me.cmdAgregarDet.Location = New System.Drawing.Point(380, 98)
+        Me.cmdAgregarDet.Location = New System.Drawing.Point(410, 98)
         Me.cmdAgregarDet.Name = "cmdAgregarDet"
         Me.cmdAgregarDet.Size = New System.Drawing.Size(85, 28)
         Me.cmdAgregarDet.TabIndex = 78
@@ -915,7 +915,7 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.cmdQuitarDet.Text = "Quitar"
         Me.cmdQuitarDet.UseVisualStyleBackColor = True
-        Me.cmdQuitarDet.Location = New System.Drawing.Point(470, 98)
+        Me.cmdQuitarDet.Location = New System.Drawing.Point(500, 98)
         Me.cmdQuitarDet.Name = "cmdQuitarDet"
         Me.cmdQuitarDet.Size = New System.Drawing.Size(85, 28)
         Me.cmdQuitarDet.TabIndex = 79
@@ -934,9 +934,9 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.gpImp.Controls.Add(Me.rbtnImpuestos)
         Me.gpImp.Text = "Impuestos y retenciones"
         Me.gpImp.Enabled = False
-        Me.gpImp.Location = New System.Drawing.Point(834, 74)
+        Me.gpImp.Location = New System.Drawing.Point(614, 74)
         Me.gpImp.Name = "gpImp"
-        Me.gpImp.Size = New System.Drawing.Size(420, 210)
+        Me.gpImp.Size = New System.Drawing.Size(360, 210)
         Me.gpImp.TabIndex = 80
         '
         'rbtnImpuestos
@@ -979,7 +979,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.txtConceptoImpuesto.ReadOnly = True
         Me.txtConceptoImpuesto.Location = New System.Drawing.Point(163, 44)
         Me.txtConceptoImpuesto.Name = "txtConceptoImpuesto"
-        Me.txtConceptoImpuesto.Size = New System.Drawing.Size(245, 20)
+        Me.txtConceptoImpuesto.Size = New System.Drawing.Size(188, 20)
         Me.txtConceptoImpuesto.TabIndex = 85
         '
         'Label7
@@ -1027,7 +1027,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.gridImpuestos.RowHeadersWidth = 25
         Me.gridImpuestos.Location = New System.Drawing.Point(8, 100)
         Me.gridImpuestos.Name = "gridImpuestos"
-        Me.gridImpuestos.Size = New System.Drawing.Size(404, 102)
+        Me.gridImpuestos.Size = New System.Drawing.Size(344, 102)
         Me.gridImpuestos.TabIndex = 90
         '
         'BtnExportarAExcel
@@ -1059,7 +1059,7 @@ Partial Class frmPedidosSinInvRH_Ant
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Text = "Importe / Impuestos / Retenciones / Total"
+        Me.Label11.Text = "Importe / Imp. / Ret. / Total"
         Me.Label11.Location = New System.Drawing.Point(140, 261)
         Me.Label11.Name = "Label11"
         Me.Label11.TabIndex = 97
@@ -1068,36 +1068,36 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.TxtSubtotal.ReadOnly = True
         Me.TxtSubtotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TxtSubtotal.Location = New System.Drawing.Point(365, 258)
+        Me.TxtSubtotal.Location = New System.Drawing.Point(300, 258)
         Me.TxtSubtotal.Name = "TxtSubtotal"
-        Me.TxtSubtotal.Size = New System.Drawing.Size(110, 20)
+        Me.TxtSubtotal.Size = New System.Drawing.Size(75, 20)
         Me.TxtSubtotal.TabIndex = 98
         '
         'txtImpuestos
         '
         Me.txtImpuestos.ReadOnly = True
         Me.txtImpuestos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtImpuestos.Location = New System.Drawing.Point(480, 258)
+        Me.txtImpuestos.Location = New System.Drawing.Point(378, 258)
         Me.txtImpuestos.Name = "txtImpuestos"
-        Me.txtImpuestos.Size = New System.Drawing.Size(110, 20)
+        Me.txtImpuestos.Size = New System.Drawing.Size(75, 20)
         Me.txtImpuestos.TabIndex = 99
         '
         'txtRetenciones
         '
         Me.txtRetenciones.ReadOnly = True
         Me.txtRetenciones.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtRetenciones.Location = New System.Drawing.Point(595, 258)
+        Me.txtRetenciones.Location = New System.Drawing.Point(456, 258)
         Me.txtRetenciones.Name = "txtRetenciones"
-        Me.txtRetenciones.Size = New System.Drawing.Size(110, 20)
+        Me.txtRetenciones.Size = New System.Drawing.Size(75, 20)
         Me.txtRetenciones.TabIndex = 100
         '
         'TxtTotal
         '
         Me.TxtTotal.ReadOnly = True
         Me.TxtTotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TxtTotal.Location = New System.Drawing.Point(710, 258)
+        Me.TxtTotal.Location = New System.Drawing.Point(534, 258)
         Me.TxtTotal.Name = "TxtTotal"
-        Me.TxtTotal.Size = New System.Drawing.Size(110, 20)
+        Me.TxtTotal.Size = New System.Drawing.Size(75, 20)
         Me.TxtTotal.TabIndex = 101
         '
         'GridArti
@@ -1113,7 +1113,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.GridArti.RowHeadersWidth = 25
         Me.GridArti.Location = New System.Drawing.Point(3, 302)
         Me.GridArti.Name = "GridArti"
-        Me.GridArti.Size = New System.Drawing.Size(1262, 336)
+        Me.GridArti.Size = New System.Drawing.Size(982, 336)
         Me.GridArti.TabIndex = 102
         '
         'FrameOpciones
@@ -1124,7 +1124,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.FrameOpciones.Controls.Add(Me.CmdAceptar)
         Me.FrameOpciones.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.FrameOpciones.Name = "FrameOpciones"
-        Me.FrameOpciones.Size = New System.Drawing.Size(1280, 60)
+        Me.FrameOpciones.Size = New System.Drawing.Size(1000, 60)
         Me.FrameOpciones.TabIndex = 104
         '
         'CmdAceptar
@@ -1351,7 +1351,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.ColImpuesto.DataPropertyName = "Concepto"
         Me.ColImpuesto.HeaderText = "Concepto"
         Me.ColImpuesto.Name = "ColImpuesto"
-        Me.ColImpuesto.Width = 120
+        Me.ColImpuesto.Width = 80
         '
         'ColPorcImp
         '
@@ -1470,7 +1470,7 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1280, 732)
+        Me.ClientSize = New System.Drawing.Size(1000, 732)
         Me.Controls.Add(Me.SSTab)
         Me.Controls.Add(Me.FrameOpciones)
         Me.Name = "frmPedidosSinInvRH_Ant"
