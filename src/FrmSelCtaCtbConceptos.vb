@@ -142,6 +142,8 @@ L0:
     End Sub
 
     Private Sub Grid_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellEnter
+        ' Mono entra a la primera celda de un renglon que Rows.Add aun no llena: se espera a que tenga valores
+        If Grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
         Grid_CellContentClick(sender, e)
     End Sub
 

@@ -180,6 +180,8 @@ Err_Carga:
     Private Sub Grid_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellEnter
         ' Entering a cell by keyboard or mouse also refreshes the selection globals, so they
         ' always follow the current row.
+        ' Mono entra a la primera celda de un renglon que Rows.Add aun no llena: se espera a que tenga valores
+        If Grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
         Call Grid_CellContentClick(sender, e)
     End Sub
 

@@ -139,6 +139,8 @@ Error_Rutina:
     ''' clicks do.
     ''' </summary>
     Private Sub Grid_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellEnter
+        ' Mono entra a la primera celda de un renglon que Rows.Add aun no llena: se espera a que tenga valores
+        If Grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
         Grid_CellContentClick(sender, e)
     End Sub
 #End Region
