@@ -485,7 +485,8 @@ CREATE TABLE Pedidos (
     TempAccion      NVARCHAR(20)   NULL,
     TempAutorizado  NVARCHAR(20)   NULL,
     Confirmo        NVARCHAR(20)   NULL,
-    Id_Autorizacion INT            NOT NULL DEFAULT 0
+    Id_Autorizacion INT            NOT NULL DEFAULT 0,
+    Nomina_Id       INT            NULL
 )
 GO
 
@@ -677,6 +678,22 @@ GO
 ALTER TABLE Nom_Empleados ADD ctactb_empleado NVARCHAR(30) NULL
 GO
 ALTER TABLE Nom_Empleados ADD Cve_DeptoGasto NVARCHAR(20) NULL
+GO
+
+-- borrowed: Nom_NominasMicrosip (owner nomina; the name and columns that prorrateo's
+-- NOM_SP_ListaNominasMicrosip reads): Id_Empresa, NOMINA_ID, FECHA_PAGO, TIPO_NOM, DIAS_PERIODO,
+-- EMPLEADO_ID, NATURALEZA (P/D), IMPORTE
+CREATE TABLE Nom_NominasMicrosip (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    NOMINA_ID       INT            NOT NULL,
+    FECHA_PAGO      DATETIME       NOT NULL,
+    TIPO_NOM        NVARCHAR(5)    NOT NULL DEFAULT 'N',
+    DIAS_PERIODO    INT            NOT NULL DEFAULT 0,
+    EMPLEADO_ID     INT            NOT NULL,
+    NATURALEZA      NVARCHAR(5)    NOT NULL DEFAULT 'P',
+    IMPORTE         DECIMAL(18,2)  NOT NULL DEFAULT 0
+)
 GO
 
 -- Tipos de las tablas que reciben los procedimientos de pedidos (columnas en el orden de las
@@ -930,6 +947,58 @@ AS
 BEGIN
     SELECT @Cuentas = COUNT(*) FROM CuentasCtb WHERE Id_Empresa = @Id_Empresa AND Id_Empleado = @Id_Empleado AND Afectable = 'NO'
     UPDATE CuentasCtb SET Afectable = 'SI' WHERE Id_Empresa = @Id_Empresa AND Id_Empleado = @Id_Empleado AND Afectable = 'NO'
+END
+GO
+
+-- Carga en la orden de RH (en captura) la nomina de Microsip @Nomina_Id: reemplaza sus renglones
+-- con uno por empleado (neto = percepciones - deducciones) a su cuenta de sueldos
+-- (<cuenta de gastos de su departamento>.01.<s_Empleado>) y deja la nomina en la orden.
+CREATE PROCEDURE NOM_SP_CargaDetallePedidosMicrosipRH
+    @Id_Empresa  NVARCHAR(10),
+    @Pedido      NVARCHAR(20),
+    @Nomina_Id   INT,
+    @Id_Usuario  NVARCHAR(20),
+    @iError      INT OUTPUT,
+    @msg         NVARCHAR(500) OUTPUT
+AS
+BEGIN
+    DECLARE @Id_Sucursal NVARCHAR(10)
+    SELECT @Id_Sucursal = Id_Sucursal FROM Pedidos WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido AND Estatus = 'Captura'
+    IF @Id_Sucursal IS NULL
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La orden ' + @Pedido + ' no existe o no esta en captura'
+        RETURN
+    END
+    IF NOT EXISTS (SELECT 1 FROM Nom_NominasMicrosip WHERE Id_Empresa = @Id_Empresa AND NOMINA_ID = @Nomina_Id)
+    BEGIN
+        SET @iError = 1
+        SET @msg = 'La nomina ' + CAST(@Nomina_Id AS NVARCHAR(10)) + ' no esta importada de Microsip'
+        RETURN
+    END
+    DELETE FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto,
+                                 Impuestos, Retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret)
+    SELECT @Id_Empresa, @Pedido, ROW_NUMBER() OVER (ORDER BY M.EMPLEADO_ID), 'NOMINA MICROSIP ' + CAST(@Nomina_Id AS NVARCHAR(10)),
+           ISNULL(G.ctactbGastos, '') + '.01.' + ISNULL(E.s_Empleado, ''), @Id_Sucursal, ISNULL(G.Descripcion, ''),
+           SUM(CASE WHEN M.NATURALEZA = 'P' THEN M.IMPORTE ELSE -M.IMPORTE END),
+           SUM(CASE WHEN M.NATURALEZA = 'P' THEN M.IMPORTE ELSE -M.IMPORTE END),
+           0, 0, CAST(M.EMPLEADO_ID AS NVARCHAR(20)), ISNULL(E.ctactb_empleado, ''), ISNULL(E.Nombre, ''), 'N', 'N'
+      FROM Nom_NominasMicrosip M
+      LEFT JOIN Nom_Empleados E ON E.Id_Empleado = M.EMPLEADO_ID
+      LEFT JOIN Nom_DeptoGastos G ON G.Cve_Depto = E.Cve_DeptoGasto
+     WHERE M.Id_Empresa = @Id_Empresa AND M.NOMINA_ID = @Nomina_Id
+     GROUP BY M.EMPLEADO_ID, E.s_Empleado, E.ctactb_empleado, E.Nombre, G.ctactbGastos, G.Descripcion
+    UPDATE Pedidos
+       SET Articulos = (SELECT COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Cantidad = (SELECT COUNT(*) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Subtotal = (SELECT ISNULL(SUM(Costo), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Impuestos = 0, Impuestos_Ret = 0,
+           Total = (SELECT ISNULL(SUM(CostoNeto), 0) FROM PedidoServicios WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido),
+           Nomina_Id = @Nomina_Id, Fum = GETDATE(), Id_Usuario = @Id_Usuario
+     WHERE Id_Empresa = @Id_Empresa AND Pedido = @Pedido
+    SET @iError = 0
+    SET @msg = ''
 END
 GO
 
