@@ -514,6 +514,27 @@ Public Class PedidosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaPolizaContableDeLaOrdenSeAbreDesdeElIndice()
+        Dim pedido = Orden("T-POL", "Actualizad", "SI")
+        LoginTests.Ejecutar("UPDATE Pedidos SET Poliza = 'D-100' WHERE Pedido = @p0; " &
+                            "INSERT INTO CtbPolizasDet (Id_Empresa, Poliza, Renglon, Id_CuentaCtb, Concepto, Cargo, Abono) VALUES " &
+                            "('01', 'D-100', 1, '6100.01.01.000001', 'SUELDOS', 1000, 0), ('01', 'D-100', 2, '2105.01', 'NOMINA', 0, 1000)", pedido)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim vista As String() = Nothing
+            cc.Al("frmVerCtbPoliza", Sub(d)
+                                         vista = {d.Text, C(Of DataGridView)(d, "Grid").Rows.Count.ToString(), C(Of TextBox)(d, "TxtCargos").Text, C(Of TextBox)(d, "TxtAbonos").Text}
+                                         C(Of Button)(d, "CmdSalir").PerformClick()
+                                     End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            Dim g = EnIndice(f, pedido)
+            g.CurrentCell = g.CurrentRow.Cells("ColPoliza")
+            Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColPoliza").Index, g.CurrentRow.Index))
+            Assert.Equal({"Poliza D-100 ( CONSULTA )", "2", "1,000.00", "1,000.00"}, vista)
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Threading.Thread.CurrentThread.CurrentCulture = Cultura
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
