@@ -218,24 +218,31 @@ Public Class PedidosTests
             C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.01.01.000001"
             C(Of TextBox)(f, "txtConceptoDetalle").Text = "SUELDOS Y SALARIOS"
             C(Of TextBox)(f, "txtImporte").Text = "1000"
+            C(Of CheckBox)(f, "chk_Apl_Ret").Checked = True
             C(Of Button)(f, "cmdAgregarDet").PerformClick()
             C(Of TextBox)(f, "txt_CtactbImpuesto").Text = "1180.01"
             C(Of TextBox)(f, "txtConceptoImpuesto").Text = "IVA ACREDITABLE 16%"
             C(Of TextBox)(f, "txt_PorcImp").Text = "16"
             C(Of Button)(f, "btnAdd").PerformClick()
-            Assert.Equal("1,160.00", C(Of TextBox)(f, "TxtTotal").Text)
+            C(Of RadioButton)(f, "rbtnRetenciones").Checked = True
+            C(Of TextBox)(f, "txt_CtactbImpuesto").Text = "2160.01"
+            C(Of TextBox)(f, "txtConceptoImpuesto").Text = "RETENCION ISR 10%"
+            C(Of TextBox)(f, "txt_PorcImp").Text = "10"
+            C(Of Button)(f, "btnAdd").PerformClick()
+            Assert.Equal("1,060.00", C(Of TextBox)(f, "TxtTotal").Text)
             C(Of Button)(f, "CmdAceptar").PerformClick()
             Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes.Where(Function(m) m.Contains("Error"))))
-            Using cmd As New SqlCommand("SELECT Renglon, ctactb_concepto, Sublibro, Costo, Impuestos, CostoNeto FROM PedidoServicios WHERE Pedido = @p0", Conexiones.Glb_cnnServer())
+            Using cmd As New SqlCommand("SELECT Renglon, ctactb_concepto, Sublibro, Costo, Impuestos, Retenciones, CostoNeto FROM PedidoServicios WHERE Pedido = @p0", Conexiones.Glb_cnnServer())
                 cmd.Parameters.AddWithValue("@p0", pedido)
                 Using r = cmd.ExecuteReader()
                     Assert.True(r.Read())
-                    Assert.Equal({"1", "6100.01.01.000001", Empleado1, "1000", "160", "1160"},
-                                 Enumerable.Range(0, 6).Select(Function(i) CStr(CDec(If(IsNumeric(r(i)), r(i), 0)).ToString("0.##")) & If(IsNumeric(r(i)), "", CStr(r(i)))).Select(Function(t) If(t.StartsWith("0") AndAlso t.Length > 1, t.Substring(1), t)).ToArray())
+                    Assert.Equal({"1", "6100.01.01.000001", Empleado1}, {CStr(r(0)), CStr(r(1)), CStr(r(2))})
+                    Assert.Equal({1000D, 160D, 100D, 1060D}, {CDec(r(3)), CDec(r(4)), CDec(r(5)), CDec(r(6))})
                     Assert.False(r.Read())
                 End Using
             End Using
-            Assert.Equal(1160D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1060D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(100D, CDec(Valor("SELECT Impuestos_Ret FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Equal("RECURSOS HUMANOS", CStr(Valor("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Equal("1180.01", CStr(Valor("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
             Assert.Contains(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
