@@ -18,6 +18,9 @@ Public Class PedidosTests
         End Get
     End Property
 
+    ''' <summary>Dialogos que la prueba contesto: ShowDialog los deja ocultos y se liberan al terminar, no en el finalizador.</summary>
+    Private Shared ReadOnly Dialogos As New List(Of Form)
+
     Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     ''' <summary>El programa corre en equipos con la cultura de Mexico (fechas dd/MM/yyyy).</summary>
@@ -114,6 +117,7 @@ Public Class PedidosTests
     Public Sub LosLitrosMensualesDeUnEmpleadoSeGuardanYSeVenEnLaLista()
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
             cc.Al("FrmLitrosPrespuestosGts", Sub(d)
+                                                 Dialogos.Add(d)
                                                  Dim g = C(Of DataGridView)(d, "dgv_prorrateos")
                                                  g.Rows(0).Cells(1).Value = 150D
                                                  g.Rows(11).Cells(1).Value = 50D
@@ -159,6 +163,7 @@ Public Class PedidosTests
         End Using
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("renglones cargados", DialogResult.OK)
             cc.Al("FrmImporteExcelGastos", Sub(d)
+                                               Dialogos.Add(d)
                                                C(Of TextBox)(d, "txtArchivo").Text = archivo
                                                C(Of Button)(d, "btnCargar").PerformClick()
                                            End Sub)
@@ -173,6 +178,7 @@ Public Class PedidosTests
 
     ''' <summary>Escoge el primer renglon del selector (frmSel*), consultando si aun no hay renglones, y lo acepta.</summary>
     Private Shared Sub Escoger(f As Form)
+        Dialogos.Add(f)
         Try
             Dim g = C(Of DataGridView)(f, "Grid")
             If g.Rows.Count = 0 Then C(Of Button)(f, "cmdRefrescar").PerformClick()
@@ -334,6 +340,7 @@ Public Class PedidosTests
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).
                                      MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
             cc.Al("frmSupervisor", Sub(d)
+                                       Dialogos.Add(d)
                                        C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
                                        C(Of TextBox)(d, "txtContraseña").Text = "super"
                                        C(Of Button)(d, "cmdAceptar").PerformClick()
@@ -356,6 +363,7 @@ Public Class PedidosTests
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
             Dim supervisor = 0
             cc.Al("frmSupervisor", Sub(d)
+                                       Dialogos.Add(d)
                                        supervisor += 1
                                        C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
                                        C(Of TextBox)(d, "txtContraseña").Text = "super"
@@ -403,6 +411,7 @@ Public Class PedidosTests
                                              MsgBox("registrado Correctamente", DialogResult.OK).MsgBox("Autorizacion por Web", DialogResult.OK).
                                              MsgBox("Se Envio Correctamente", DialogResult.OK).MsgBox("Autorizacion Enviada", DialogResult.OK)
                     cc.Al("FrmComSolicitaAutorizacion", Sub(d)
+                                                            Dialogos.Add(d)
                                                             Assert.Equal("SUPERVISOR DE COMPRAS", C(Of ComboBox)(d, "cmbCorreoPara").Text)
                                                             C(Of TextBox)(d, "txtMensaje").Text = "Favor de autorizar la nomina"
                                                             C(Of Button)(d, "cmdSend").PerformClick()
@@ -530,6 +539,7 @@ Public Class PedidosTests
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
             Dim vista As String() = Nothing
             cc.Al("frmVerCtbPoliza", Sub(d)
+                                         Dialogos.Add(d)
                                          vista = {d.Text, C(Of DataGridView)(d, "Grid").Rows.Count.ToString(), C(Of TextBox)(d, "TxtCargos").Text, C(Of TextBox)(d, "TxtAbonos").Text}
                                          C(Of Button)(d, "CmdSalir").PerformClick()
                                      End Sub)
@@ -547,5 +557,9 @@ Public Class PedidosTests
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        For Each d In Dialogos.Where(Function(x) Not x.IsDisposed)
+            d.Dispose()
+        Next
+        Dialogos.Clear()
     End Sub
 End Class
