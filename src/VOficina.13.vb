@@ -253,4 +253,42 @@ Falla:
         End Using
     End Function
 
+    '-----------------------------------------------------------------------------
+    ' Existencia de empresa, sucursal, proveedor y departamento de compras: cuantos registros
+    ' hay con esa clave (0 = no existe). Las usa frmPedidosSinInvRH antes de crear un pedido.
+    '-----------------------------------------------------------------------------
+    Public Function ExisteEmpresa(ByVal Id_Empresa As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Gob_Empresas Where Id_Empresa = @p0", Id_Empresa)
+    End Function
+
+    Public Function ExisteSucursal(ByVal Id_Empresa As String, ByVal Id_Sucursal As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Gob_Sucursales Where Id_Empresa = @p0 And Id_Sucursal = @p1", Id_Empresa, Id_Sucursal)
+    End Function
+
+    Public Function ExisteProveedor(ByVal Proveedor As String) As Integer
+        Return CuentaRegistros("Select Count(*) From Proveedores Where Id_Empresa = @p0 And Proveedor = @p1", Glb_Id_Empresa, Proveedor)
+    End Function
+
+    Public Function ExisteDeptoCompra(ByVal Depto As String) As Integer
+        Return CuentaRegistros("Select Count(*) From DeptosCompra Where Depto = @p0 And Estatus = 1", Depto)
+    End Function
+
+    '// Solicitud de autorizacion pendiente (ComHistorialAutorizaciones) de un movimiento
+    Public Function ExisteComSolicitudAutorizacion(ByVal Movimiento As String, ByVal Tabla As String, ByVal TipoAutorizacion As String) As Boolean
+        Return CuentaRegistros("Select Count(*) From ComHistorialAutorizaciones Where Movimiento = @p0 And Tabla = @p1 And TipoAutorizacion = @p2 And Estatus = 'PENDIENTE'",
+                               Movimiento, Tabla, TipoAutorizacion) > 0
+    End Function
+
+    Private Function CuentaRegistros(ByVal Sql As String, ParamArray Valores() As String) As Integer
+        On Error GoTo Falla
+        Dim Cmd As New SqlClient.SqlCommand(Sql, Glb_cnnServer)
+        For i As Integer = 0 To Valores.Length - 1
+            Cmd.Parameters.AddWithValue("@p" & i, Trim(Valores(i)))
+        Next
+        Return CInt(Cmd.ExecuteScalar)
+Falla:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( CuentaRegistros )")
+        Return 0
+    End Function
+
 End Module

@@ -210,7 +210,7 @@ Public Class EmpleadosTests
             Boton(f, "CmdRefrescar").PerformClick()
             Assert.Contains("1", Celdas(g, "ColEmpleado"))
             Assert.DoesNotContain("4", Celdas(g, "ColEmpleado"))
-            Contestador.Control(Of TextBox)(f, "TxtNombreConsulta").Text = "LOPEZ"
+            Contestador.Control(Of TextBox)(f, "TxtNombreConsulta").Text = "LOPEZ PEREZ"
             Boton(f, "CmdRefrescar").PerformClick()
             Assert.Equal({"1"}, Celdas(g, "ColEmpleado"))
             Assert.Equal({"ANA LOPEZ PEREZ|VENTAS|VENDEDOR|GASTOS DE VENTA"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ColNombre").Value & "|" & r.Cells("ColNombreDepartamento").Value & "|" & r.Cells("ColPuesto").Value & "|" & r.Cells("ColDepartamento").Value))

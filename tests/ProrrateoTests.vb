@@ -304,7 +304,7 @@ Public Class ProrrateoTests
     Public Sub LaOrdenDeNominaSeReparteEntreSucursalesSinCambiarSuTotal()
         Dim ana = IdEmpleado("ALVAREZ RUIZ ANA")
         Dim juan = IdEmpleado("CASTRO PEÑA JUAN")
-        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Pedido, Estatus, Id_Usuario) VALUES ('01', 'RH-PRO-1', 'Captura', 'admin'); " &
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, Id_Usuario) VALUES ('01', '01', 'RH-PRO-1', 'NOMINA', GETDATE(), '1', 'Captura', 'admin'); " &
                             "INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, Id_Sucursal, Costo, CostoNeto, Impuestos, Retenciones, Sublibro) VALUES " &
                             "('01', 'RH-PRO-1', 1, 'SUELDO', '01', 1000.01, 1000.01, 0, 0, @p0), ('01', 'RH-PRO-1', 2, 'SUELDO', '01', 500, 500, 0, 0, @p1)",
                             CStr(ana), CStr(juan) & "X")
@@ -321,9 +321,9 @@ Public Class ProrrateoTests
 
     <Fact>
     Public Sub UnaNominaDeMicrosipYaCargadaEnOtraOrdenNoSeCargaDeNuevo()
-        LoginTests.Ejecutar("INSERT INTO Nom_NominasMicrosip (Id_Empresa, NOMINA_ID, FECHA_PAGO, TIPO_NOM, DIAS_PERIODO, EMPLEADO_ID, NATURALEZA, IMPORTE) VALUES " &
-                            "('01', 901, GETDATE(), 'N', 15, 1, 'P', 5000), ('01', 901, GETDATE(), 'N', 15, 1, 'D', 800), ('01', 901, GETDATE(), 'N', 15, 2, 'P', 4000); " &
-                            "INSERT INTO Pedidos (Id_Empresa, Pedido, Estatus, Id_Usuario, Nomina_Id) VALUES ('01', 'RH-MS-1', 'Captura', 'admin', 901), ('01', 'RH-MS-2', 'Captura', 'admin', NULL)")
+        LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, NOMINA_ID, FECHA_PAGO, Pago_Nomina_Id, TIPO_NOM, DIAS_PERIODO, EMPLEADO_ID, Numero, Concepto_No_Id, NATURALEZA, IMPORTE) VALUES " &
+                            "('01', 901, GETDATE(), 1, 'N', 15, 1, 1, 1, 'P', 5000), ('01', 901, GETDATE(), 1, 'N', 15, 1, 1, 2, 'D', 800), ('01', 901, GETDATE(), 2, 'N', 15, 2, 2, 1, 'P', 4000); " &
+                            "INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, Id_Usuario, Nomina_Id) VALUES ('01', '01', 'RH-MS-1', 'NOMINA', GETDATE(), '1', 'Captura', 'admin', 901), ('01', '01', 'RH-MS-2', 'NOMINA', GETDATE(), '1', 'Captura', 'admin', NULL)")
         Dim lista = Erp_Prorrateo.NOM_SP_ListaNominasMicrosip(False, 6).Select("Nomina_Id = 901").Single()
         Assert.Equal({"Cargada", "Quincenal", "2", "8200.00", "RH-MS-1", "1"},
                      {CStr(lista("Estado")), CStr(lista("TipoDescripcion")), CStr(lista("Empleados")), CDec(lista("Neto")).ToString("0.00", Globalization.CultureInfo.InvariantCulture), CStr(lista("OC")), CStr(lista("YaCargada"))})

@@ -1,0 +1,565 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports misaNix
+Imports OfficeOpenXml
+Imports XlApp = Microsoft.Office.Interop.Excel.Application
+
+''' <summary>
+''' Presupuesto de gastos (jobs.md §3.4) y ordenes de compra de nomina (§3.5) desde el menu de
+''' OPERACIONES, contra la base sembrada.
+''' </summary>
+<Collection("Programa")>
+Public Class PedidosTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Property Formas As misaNix.My.MyProject.MyForms
+        Get
+            Return misaNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Dialogos que la prueba contesto: ShowDialog los deja ocultos y se liberan al terminar, no en el finalizador.</summary>
+    Private Shared ReadOnly Dialogos As New List(Of Form)
+
+    Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    ''' <summary>El programa corre en equipos con la cultura de Mexico (fechas dd/MM/yyyy).</summary>
+    Public Sub New(servidor As ServidorPrograma)
+        servidor.Conectar()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+    End Sub
+
+    Private Shared Function Valor(sql As String, ParamArray valores() As Object) As Object
+        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Corre el manejador de evento privado de la forma (un clic en la celda de un grid).</summary>
+    Private Shared Sub Manejador(f As Object, nombre As String, ParamArray args() As Object)
+        f.GetType().GetMethod(nombre, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(f, args)
+    End Sub
+
+    Private Shared Function C(Of T)(f As Object, nombre As String) As T
+        Return Contestador.Control(Of T)(f, nombre)
+    End Function
+
+    ''' <summary>Entra como admin y abre la pantalla de su renglon del menu OPERACIONES.</summary>
+    Private Shared Function Abrir(Of T As Form)(forma As String) As T
+        Dim login = Formas.frmLogin
+        login.Show()
+        login.txtUsuario.Text = "admin"
+        login.txtPassword.Text = "admin"
+        C(Of Button)(login, "cmdAceptar").PerformClick()
+        Dim mdi = Formas.MdiPrincipal
+        C(Of Button)(mdi, "btnOperaciones").PerformClick()
+        CType(C(Of Panel)(mdi, "panelOperacionesSubMenu").Controls(forma), Button).PerformClick()
+        Dim f = CType(C(Of TabControl)(mdi, "TabControlX").SelectedTab.Tag, T)
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared ReadOnly Property Empleado1 As String
+        Get
+            Return CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = '000001'"))
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub ElPresupuestoPorEmpleadoMuestraSusClavesYElDetalleDeUnaConSusTotales()
+        Using cc = New Contestador().Al("Error", Sub(m)
+                                                      Console.WriteLine(Contestador.TextoDe(m))
+                                                      m.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Assert.Equal(Empleado1, CStr(filtros.Rows(0).Cells(0).Value))
+            Assert.IsType(Of DataGridViewButtonColumn)(filtros.Columns(1))
+            Dim detalle = C(Of DataGridView)(f, "dgv_detalle")
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal(30, detalle.Columns.Count)
+            Assert.Equal(2, detalle.Rows.Count)
+            Dim totales = C(Of DataGridView)(f, "dgv_totales")
+            Assert.Equal(1500D, CDec(totales.Rows(0).Cells(0).Value))
+            Assert.Equal(18000D, CDec(totales.Rows(0).Cells(12).Value))
+            Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosImportesEditadosYAutorizadosDeUnaSucursalSeAplicanYLoAutorizadoYaNoCambia()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("aplicar los cambios", DialogResult.Yes).MsgBox("exitosamente", DialogResult.OK)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            C(Of Button)(f, "btn_sucursal").PerformClick()
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Assert.Equal("01", CStr(filtros.Rows(0).Cells(0).Value))
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            Dim detalle = C(Of DataGridView)(f, "dgv_detalle")
+            Assert.Equal(17, detalle.Columns.Count)
+            detalle.Rows(0).Cells(4).Value = 3500D
+            C(Of Button)(f, "btn_selAll").PerformClick()
+            C(Of Button)(f, "CmdRevisar").PerformClick()
+            Assert.Equal(2, cc.Mensajes.Count)
+            Dim sql = "SELECT CAST(Enero_Importe AS INT) FROM gto.PresupuestoGastos WHERE Agrupacion = 'Sucursal' AND Para = '01' AND Autorizacion = 1"
+            Assert.Equal(3500, CInt(Valor(sql)))
+            ' Ya autorizado: otra carga del mismo renglon no lo cambia
+            Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
+            detalle.Rows(0).Cells(4).Value = 1D
+            C(Of Button)(f, "CmdRevisar").PerformClick()
+            Assert.Equal(3500, CInt(Valor(sql)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosLitrosMensualesDeUnEmpleadoSeGuardanYSeVenEnLaLista()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            cc.Al("FrmLitrosPrespuestosGts", Sub(d)
+                                                 Dialogos.Add(d)
+                                                 Dim g = C(Of DataGridView)(d, "dgv_prorrateos")
+                                                 g.Rows(0).Cells(1).Value = 150D
+                                                 g.Rows(11).Cells(1).Value = 50D
+                                                 C(Of Button)(d, "cmdImportar").PerformClick()
+                                             End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
+            Manejador(f, "dgv_Filtros_CellContentClick", filtros, New DataGridViewCellEventArgs(1, 0))
+            Assert.Equal(150D, CDec(Valor("SELECT Litros FROM gto.LitrosPresupuesto WHERE Empleado = @p0 AND Mes = 1", Empleado1)))
+            Assert.Equal(200D, CDec(C(Of DataGridView)(f, "dgv_Filtros").Rows(0).Cells(1).Value))
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElDetalleDelPresupuestoSeExportaAExcel()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            Manejador(f, "dgv_Filtros_CellDoubleClick", C(Of DataGridView)(f, "dgv_Filtros"), New DataGridViewCellEventArgs(0, 0))
+            Dim antes = XlApp.LastSavedPath
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("6100.01.01") AndAlso r.Contains("JUAN PEREZ LOPEZ"))
+            ' Al final la exportacion libera la aplicacion con Marshal.ReleaseComObject, que en Mono no
+            ' acepta el sustituto de Excel (no es un objeto COM): ese es el unico aviso
+            Assert.All(cc.Mensajes, Sub(m) Assert.Contains("Com object", m))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElPresupuestoSeCargaDesdeUnArchivoDeExcel()
+        Dim archivo = Path.Combine(Path.GetTempPath(), "presupuesto_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim empleado2 = CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = @p0", "000002"))
+        Using p As New ExcelPackage(New FileInfo(archivo))
+            Dim h = p.Workbook.Worksheets.Add("Presupuesto")
+            h.Cells(1, 1).Value = "Empleado" : h.Cells(1, 2).Value = "Concepto"
+            h.Cells(2, 1).Value = empleado2 : h.Cells(2, 2).Value = "6100.01.01"
+            For mes = 1 To 12
+                h.Cells(2, mes + 2).Value = mes * 100
+            Next
+            p.Save()
+        End Using
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("renglones cargados", DialogResult.OK)
+            cc.Al("FrmImporteExcelGastos", Sub(d)
+                                               Dialogos.Add(d)
+                                               C(Of TextBox)(d, "txtArchivo").Text = archivo
+                                               C(Of Button)(d, "btnCargar").PerformClick()
+                                           End Sub)
+            Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
+            C(Of Button)(f, "btn_Importar").PerformClick()
+            Assert.Equal(1200D, CDec(Valor("SELECT Diciembre_Importe FROM gto.PresupuestoGastos WHERE Agrupacion = 'Empleado' AND Para = @p0 AND Subcuenta = '6100.01.01'", empleado2)))
+            Assert.Contains(C(Of DataGridView)(f, "dgv_Filtros").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = empleado2)
+            Assert.Single(cc.Mensajes)
+        End Using
+        File.Delete(archivo)
+    End Sub
+
+    ''' <summary>Escoge el primer renglon del selector (frmSel*), consultando si aun no hay renglones, y lo acepta.</summary>
+    Private Shared Sub Escoger(f As Form)
+        Dialogos.Add(f)
+        Try
+            Dim g = C(Of DataGridView)(f, "Grid")
+            If g.Rows.Count = 0 Then C(Of Button)(f, "cmdRefrescar").PerformClick()
+            g.CurrentCell = g.Rows(0).Cells(0)
+            Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(0, 0))
+            C(Of Button)(f, "cmdAceptar").PerformClick()
+        Catch ex As Exception
+            Console.WriteLine(f.Name & " [" & f.Text & "]: " & ex.ToString())
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Orden nueva desde el indice: proveedor, departamento y concepto; la deja creada en captura.</summary>
+    Private Shared Function NuevaOrden(cc As Contestador) As frmPedidosSinInvRH
+        cc.MsgBox("creado correctamente", DialogResult.OK)
+        Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+        C(Of Button)(f, "CmdNuevo").PerformClick()
+        C(Of ComboBox)(f, "cboSuc").Text = "01"
+        C(Of TextBox)(f, "TxtCodProveedor").Text = "100"
+        Manejador(f, "TxtCodProveedor_LostFocus", Nothing, EventArgs.Empty)
+        C(Of ComboBox)(f, "CmbDepartamento").Text = "RECURSOS HUMANOS"
+        C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA SEMANA 1"
+        C(Of Button)(f, "CmdAceptar").PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub UnaOrdenNuevaConGastoDeEmpleadoEImpuestoGuardaSusRenglonesYTotales()
+        Using cc = New Contestador().Al("Error", Sub(m)
+                                                      Console.WriteLine(Contestador.TextoDe(m))
+                                                      m.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Dim f = NuevaOrden(cc)
+            Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
+            Assert.Equal("100", C(Of TextBox)(f, "TxtCodProveedor").Text)
+            Assert.Equal("Captura", CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido)))
+            cc.MsgBox("modificar el pedido", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Assert.Equal("NOMINA EMPLEADOS", C(Of TextBox)(f, "TxtNomProveedor").Text)
+            Assert.True(C(Of CheckBox)(f, "chkSublibro").Checked)
+            C(Of TextBox)(f, "txt_Id_Empleado").Text = Empleado1
+            C(Of TextBox)(f, "txtNomEmpleado").Text = "JUAN PEREZ LOPEZ"
+            C(Of TextBox)(f, "txtCtaCtbEmpleado").Text = "1130.01.000001"
+            C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.01.01.000001"
+            C(Of TextBox)(f, "txtConceptoDetalle").Text = "SUELDOS Y SALARIOS"
+            C(Of TextBox)(f, "txtImporte").Text = "1000"
+            C(Of CheckBox)(f, "chk_Apl_Ret").Checked = True
+            C(Of Button)(f, "cmdAgregarDet").PerformClick()
+            C(Of TextBox)(f, "txt_CtactbImpuesto").Text = "1180.01"
+            C(Of TextBox)(f, "txtConceptoImpuesto").Text = "IVA ACREDITABLE 16%"
+            C(Of TextBox)(f, "txt_PorcImp").Text = "16"
+            C(Of Button)(f, "btnAdd").PerformClick()
+            C(Of RadioButton)(f, "rbtnRetenciones").Checked = True
+            C(Of TextBox)(f, "txt_CtactbImpuesto").Text = "2160.01"
+            C(Of TextBox)(f, "txtConceptoImpuesto").Text = "RETENCION ISR 10%"
+            C(Of TextBox)(f, "txt_PorcImp").Text = "10"
+            C(Of Button)(f, "btnAdd").PerformClick()
+            Assert.Equal("1,060.00", C(Of TextBox)(f, "TxtTotal").Text)
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal("", String.Join(Environment.NewLine, cc.Mensajes.Where(Function(m) m.Contains("Error"))))
+            Using cmd As New SqlCommand("SELECT Renglon, ctactb_concepto, Sublibro, Costo, Impuestos, Retenciones, CostoNeto FROM PedidoServicios WHERE Pedido = @p0", Conexiones.Glb_cnnServer())
+                cmd.Parameters.AddWithValue("@p0", pedido)
+                Using r = cmd.ExecuteReader()
+                    Assert.True(r.Read())
+                    Assert.Equal({"1", "6100.01.01.000001", Empleado1}, {CStr(r(0)), CStr(r(1)), CStr(r(2))})
+                    Assert.Equal({1000D, 160D, 100D, 1060D}, {CDec(r(3)), CDec(r(4)), CDec(r(5)), CDec(r(6))})
+                    Assert.False(r.Read())
+                End Using
+            End Using
+            Assert.Equal(1060D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(100D, CDec(Valor("SELECT Impuestos_Ret FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("RECURSOS HUMANOS", CStr(Valor("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("1180.01", CStr(Valor("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
+            Assert.Contains(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
+        End Using
+    End Sub
+
+    ''' <summary>Una orden de nomina con un renglon de gasto de JUAN (1000 + IVA), en el estatus dado.</summary>
+    Private Shared Function Orden(pedido As String, estatus As String, autorizado As String) As String
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, Observ1, Formato, Moneda, TempAccion, TempAutorizado, Confirmo, " &
+                            "Depto, Articulos, Cantidad, Subtotal, Impuestos, Impuestos_Ret, Total, EstatusImp, CentroGastos) " &
+                            "VALUES ('01', '01', @p0, 'NOMINA', @p3, '100', @p1, 'NOMINA QUINCENA', 'ORDEN', 'PESOS', '', @p2, @p2, 'RECURSOS HUMANOS', 1, 1, 1000, 160, 0, 1160, 'NO', 'GENERAL'); " &
+                            "INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, Impuestos, Retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret) " &
+                            "VALUES ('01', @p0, 1, 'SUELDOS Y SALARIOS', '6100.01.01.000001', '01', 'RECURSOS HUMANOS', 1000, 1160, 160, 0, @p4, '1130.01.000001', 'JUAN PEREZ LOPEZ', 'S', 'N'); " &
+                            "INSERT INTO pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp) VALUES (@p0, '1180.01', 'A', 'IVA ACREDITABLE 16%', 16)",
+                            pedido, estatus, autorizado, Date.Today, Empleado1)
+        Return pedido
+    End Function
+
+    ''' <summary>Refresca el indice y se pone en el renglon de la orden.</summary>
+    Private Shared Function EnIndice(f As frmPedidosSinInvRH, pedido As String) As DataGridView
+        C(Of TabControl)(f, "SSTab").SelectedTab = C(Of TabPage)(f, "TabIndice")
+        C(Of Button)(f, "CmdRefrescar").PerformClick()
+        Dim g = C(Of DataGridView)(f, "Grid")
+        Dim fila = g.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
+        If fila IsNot Nothing Then g.CurrentCell = fila.Cells("ColPedido")
+        Return g
+    End Function
+
+    Private Shared Function Estatus(pedido As String) As String
+        Return CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido))
+    End Function
+
+    <Fact>
+    Public Sub ConsultarUnaOrdenMuestraSuEncabezadoRenglonesEImpuestos()
+        Dim pedido = Orden("T-CONS", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Assert.Same(C(Of TabPage)(f, "TabPedidos"), C(Of TabControl)(f, "SSTab").SelectedTab)
+            Assert.Equal(pedido, C(Of TextBox)(f, "TxtPedido").Text)
+            Assert.Equal("NOMINA EMPLEADOS", C(Of TextBox)(f, "TxtNomProveedor").Text)
+            Dim arti = C(Of DataGridView)(f, "GridArti")
+            Assert.Equal("SUELDOS Y SALARIOS", CStr(arti.Rows(0).Cells("ColDescripcion").Value))
+            Assert.Equal(1, C(Of DataGridView)(f, "gridImpuestos").Rows.Count)
+            Assert.Equal("1,160.00", C(Of TextBox)(f, "TxtTotal").Text)
+            Assert.False(C(Of GroupBox)(f, "gpConceptos").Enabled)
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaOrdenEnCapturaSeEliminaYUnaActualizadaSeCancela()
+        Dim captura = Orden("T-ELIM", "Captura", "PENDIENTE")
+        Dim actualizada = Orden("T-CANC", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas Cancelar", DialogResult.Yes).MsgBox("Ha Sido Eliminado", DialogResult.OK).
+                                     MsgBox("Estas Seguro", DialogResult.Yes).MsgBox("Ha Sido Cancelado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, captura)
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Eliminado", Estatus(captura))
+            Assert.DoesNotContain(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = captura)
+            EnIndice(f, actualizada)
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Cancelado", Estatus(actualizada))
+            Assert.Equal(4, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Actualizar pide el permiso ACTUALIZAR_SININVENT y una orden autorizada: una pendiente se
+    ''' rechaza antes de llamar al procedimiento. (La actualizacion misma arranca la ventana de espera
+    ''' frmIntroSistema en un segundo hilo de interfaz y la aborta; en Mono eso deja inestable al
+    ''' resto de las ventanas del proceso, por eso aqui no se corre.)</summary>
+    <Fact>
+    Public Sub UnaOrdenSinAutorizarNoSeActualiza()
+        Dim pendiente = Orden("T-PEND", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no ha sido correctamente autorizado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pendiente)
+            C(Of Button)(f, "CmdActualizar").PerformClick()
+            Assert.Equal("Captura", Estatus(pendiente))
+            Assert.Single(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarUnaOrdenYaActualizadaPideElPermisoDelSupervisor()
+        Dim pedido = Orden("T-MOD", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).
+                                     MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            cc.Al("frmSupervisor", Sub(d)
+                                       Dialogos.Add(d)
+                                       C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
+                                       C(Of TextBox)(d, "txtContraseña").Text = "super"
+                                       C(Of Button)(d, "cmdAceptar").PerformClick()
+                                   End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            Assert.True(C(Of GroupBox)(f, "gpConceptos").Enabled)
+            C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA QUINCENA CORREGIDA"
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal("NOMINA QUINCENA CORREGIDA", CStr(Valor("SELECT Observ1 FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(3, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaOrdenActualizadaSeImprimeYSuReimpresionPideAlSupervisor()
+        Dim pedido = Orden("T-IMP", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
+            Dim supervisor = 0
+            cc.Al("frmSupervisor", Sub(d)
+                                       Dialogos.Add(d)
+                                       supervisor += 1
+                                       C(Of TextBox)(d, "txtUsuario").Text = "supervisor"
+                                       C(Of TextBox)(d, "txtContraseña").Text = "super"
+                                       C(Of Button)(d, "cmdAceptar").PerformClick()
+                                   End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdReporte").PerformClick()
+            Assert.Equal("SI", CStr(Valor("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
+            Dim rpt = CType(visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            Assert.EndsWith("rptPedidosSinInv_.rpt", rpt.FileName)
+            Assert.Equal("SUELDOS Y SALARIOS", CStr(visor.Visor.Grid.Rows(0).Cells("DetConcepto").Value))
+            Assert.Equal(0, supervisor)
+            C(Of Button)(f, "CmdReporte").PerformClick()
+            Assert.Equal(1, supervisor)
+            Assert.Equal(2, Application.OpenForms.OfType(Of Erp_Visor_Reportes).Count())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElDetalleDeLaOrdenSeExportaAExcel()
+        Dim pedido = Orden("T-EXP", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Dim antes = XlApp.LastSavedPath
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("SUELDOS Y SALARIOS") AndAlso r.Contains("JUAN PEREZ LOPEZ"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaSolicitudDeAutorizacionSeRegistraYLlegaPorCorreoAlSupervisor()
+        Dim pedido = Orden("T-AUT", "Captura", "PENDIENTE")
+        Dim buzon = Path.Combine(Path.GetTempPath(), "correo_" & Guid.NewGuid().ToString("N"))
+        Dim puerto = CInt(Configuration.ConfigurationManager.AppSettings("CorreoSmtpPuerto"))
+        Using smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & puerto & " -c aiosmtpd.handlers.Mailbox " & buzon) With {.UseShellExecute = False})
+            Try
+                Assert.True(SqlServerFixture.PuertoAbierto(smtp, puerto, 20))
+                Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas enviar la solicitud", DialogResult.Yes).
+                                             MsgBox("registrado Correctamente", DialogResult.OK).MsgBox("Autorizacion por Web", DialogResult.OK).
+                                             MsgBox("Se Envio Correctamente", DialogResult.OK).MsgBox("Autorizacion Enviada", DialogResult.OK)
+                    cc.Al("FrmComSolicitaAutorizacion", Sub(d)
+                                                            Dialogos.Add(d)
+                                                            Assert.Equal("SUPERVISOR DE COMPRAS", C(Of ComboBox)(d, "cmbCorreoPara").Text)
+                                                            C(Of TextBox)(d, "txtMensaje").Text = "Favor de autorizar la nomina"
+                                                            C(Of Button)(d, "cmdSend").PerformClick()
+                                                        End Sub)
+                    Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+                    Dim g = EnIndice(f, pedido)
+                    g.CurrentCell = g.CurrentRow.Cells("ColAutorizado")
+                    Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColAutorizado").Index, g.CurrentRow.Index))
+                    Assert.True(cc.Mensajes.Count = 5, String.Join(" // ", cc.Mensajes))
+                End Using
+                Dim id = CInt(Valor("SELECT Id_Autorizacion FROM Pedidos WHERE Pedido = @p0", pedido))
+                Assert.Equal("PENDIENTE", CStr(Valor("SELECT Estatus FROM ComHistorialAutorizaciones WHERE Id_Autorizacion = @p0 AND Movimiento = @p1", id, pedido)))
+                Dim correos = Directory.GetFiles(buzon, "*", SearchOption.AllDirectories)
+                Assert.Single(correos)
+                Dim texto = File.ReadAllText(correos(0))
+                Assert.Contains("To: supervisor@misanix.local", texto)
+                Dim cuerpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(String.Concat(texto.Substring(texto.IndexOf(vbLf & vbLf)).Where(Function(ch) Not Char.IsWhiteSpace(ch)))))
+                Assert.Contains("AUTORIZACION - NOMINA - " & pedido, cuerpo)
+            Finally
+                smtp.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElReporteResumidoMuestraLasOrdenesDelPeriodo()
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, CentroGastos, Observ1, Cantidad, Costo, ImpIva) " &
+                            "VALUES ('01', '01', 'T-RES', 'SININVENT', @p0, '100', 'Actualizad', 'GENERAL', 'GASTO RESUMIDO', 1, 500, 80); " &
+                            "INSERT INTO PedidosTienda (Id_Empresa, Id_Sucursal, Pedido) VALUES ('01', '01', 'T-RES')", Date.Today)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Reporte Resumido", DialogResult.Yes)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            C(Of Button)(f, "BtnReporteResumido").PerformClick()
+            Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Single()
+            Dim rpt = CType(visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            Assert.EndsWith("rpt_RepPedidos.rpt", rpt.FileName)
+            Assert.Contains(visor.Visor.FormulaList.Items.Cast(Of String), Function(t) t.StartsWith("Periodo = 'Periodo Del"))
+            Assert.Single(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosRenglonesDeLaOrdenSeImportanDeExcelYSeGuardan()
+        Dim pedido = Orden("T-XLS", "Captura", "PENDIENTE")
+        Dim archivo = Path.Combine(Path.GetTempPath(), "detalle_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using p As New ExcelPackage(New FileInfo(archivo))
+            Dim h = p.Workbook.Worksheets.Add("Detalle")
+            Dim fila = {pedido, "1", "6100.01.01.000001", "01", "RECURSOS HUMANOS", "SUELDOS Y SALARIOS", "700", "0", "0", "700", Empleado1, "1130.01.000001", "JUAN PEREZ LOPEZ", "N", "N"}
+            For col = 1 To 15
+                h.Cells(1, col).Value = "C" & col
+                h.Cells(2, col).Value = fila(col - 1)
+                h.Cells(3, col).Value = If(col = 2, "2", If(col = 6, "COMISIONES", If(col = 7 Or col = 10, "300", fila(col - 1))))
+            Next
+            p.Save()
+        End Using
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            ' El boton abre el dialogo de archivos y pasa el escogido a ImportExcellToDataGridView
+            Manejador(f, "ImportExcellToDataGridView", archivo)
+            Assert.Equal(2, C(Of DataGridView)(f, "GridArti").Rows.Count)
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal(2, cc.Mensajes.Count)
+        End Using
+        Assert.Equal(1000D, CDec(Valor("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0", pedido)))
+        Assert.Equal("COMISIONES", CStr(Valor("SELECT Concepto FROM PedidoServicios WHERE Pedido = @p0 AND Renglon = 2", pedido)))
+        File.Delete(archivo)
+    End Sub
+
+    <Fact>
+    Public Sub LaFormaAnteriorCreaUnaOrdenLaConsultaYLaElimina()
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("creado correctamente", DialogResult.OK).
+                                     MsgBox("Accion Cancelada", DialogResult.OK).MsgBox("Deseas Cancelar", DialogResult.Yes).MsgBox("Ha Sido Eliminado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH_Ant)("frmPedidosSinInvRH_Ant")
+            C(Of Button)(f, "CmdNuevo").PerformClick()
+            C(Of ComboBox)(f, "cboSuc").Text = "01"
+            C(Of TextBox)(f, "TxtCodProveedor").Text = "100"
+            Manejador(f, "TxtCodProveedor_LostFocus", Nothing, EventArgs.Empty)
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "RECURSOS HUMANOS"
+            C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA ANTERIOR"
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
+            Assert.Equal("Captura", Estatus(pedido))
+            C(Of Button)(f, "CmdCancela").PerformClick()
+            C(Of Button)(f, "CmdRefrescar").PerformClick()
+            Dim g = C(Of DataGridView)(f, "Grid")
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Cells("ColPedido")
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Assert.Equal("NOMINA ANTERIOR", C(Of TextBox)(f, "TxtConcepto").Text)
+            C(Of Button)(f, "CmdCancela").PerformClick()
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Cells("ColPedido")
+            C(Of Button)(f, "CmdCancelar").PerformClick()
+            Assert.Equal("Eliminado", Estatus(pedido))
+            Assert.Equal(4, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosSelectoresDanProveedorYCuentaDeGasto()
+        Dim pedido = Orden("T-SEL", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            cc.Al("frmSelProveedor", AddressOf Escoger).Al("FrmSelCtaCtbConceptos", AddressOf Escoger)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of TextBox)(f, "TxtCodProveedor").Text = ""
+            C(Of Button)(f, "BtnBuscaProv").PerformClick()
+            Assert.Equal("100", C(Of TextBox)(f, "TxtCodProveedor").Text)
+            Assert.Equal("XAXX010101000", NetVariables.Glb_RfcProveedor)
+            ' Departamento sin sublibro: cuentas de gasto generales
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "ADMON"
+            Manejador(f, "CmbDepartamento_LostFocus", Nothing, EventArgs.Empty)
+            C(Of Button)(f, "BtnBuscarConcepto").PerformClick()
+            Assert.Equal({"6100.02", "GASTOS DE ADMINISTRACION"}, {"TxtCtactb_Concepto", "txtConceptoDetalle"}.Select(Function(n) C(Of TextBox)(f, n).Text))
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaPolizaContableDeLaOrdenSeAbreDesdeElIndice()
+        Dim pedido = Orden("T-POL", "Actualizad", "SI")
+        LoginTests.Ejecutar("UPDATE Pedidos SET Poliza = 'D-100' WHERE Pedido = @p0; " &
+                            "INSERT INTO CtbPolizasDet (Id_Empresa, Poliza, Renglon, Id_CuentaCtb, Concepto, Cargo, Abono) VALUES " &
+                            "('01', 'D-100', 1, '6100.01.01.000001', 'SUELDOS', 1000, 0), ('01', 'D-100', 2, '2105.01', 'NOMINA', 0, 1000)", pedido)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim vista As String() = Nothing
+            cc.Al("frmVerCtbPoliza", Sub(d)
+                                         Dialogos.Add(d)
+                                         vista = {d.Text, C(Of DataGridView)(d, "Grid").Rows.Count.ToString(), C(Of TextBox)(d, "TxtCargos").Text, C(Of TextBox)(d, "TxtAbonos").Text}
+                                         C(Of Button)(d, "CmdSalir").PerformClick()
+                                     End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            Dim g = EnIndice(f, pedido)
+            g.CurrentCell = g.CurrentRow.Cells("ColPoliza")
+            Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColPoliza").Index, g.CurrentRow.Index))
+            Assert.Equal({"Poliza D-100 ( CONSULTA )", "2", "1,000.00", "1,000.00"}, vista)
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Cultura
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        For Each d In Dialogos.Where(Function(x) Not x.IsDisposed)
+            d.Dispose()
+        Next
+        Dialogos.Clear()
+    End Sub
+End Class
