@@ -139,6 +139,9 @@ Public Class PrestamosTests
             Assert.Equal({3000D, 10D, 300D, 4800D}, {CDec(p(1)), CDec(p(2)), CDec(p(3)), CDec(p(5))})
             Assert.Equal("CAPTURA", p(4))
             Assert.Equal(Math.Round((4800D / 7D - 278.8D) * 0.3D * 7D * 10D, 2), Math.Round(CDec(p(6)), 2))
+            ' el renglon que Aceptar agrega al grid lleva el folio nuevo y el importe
+            Dim r = f.Grid.Rows(f.Grid.Rows.Count - 1)
+            Assert.Equal({CStr(p(0)), "3,000.00"}, {r.Cells("ColMovimiento").Value, r.Cells("ColImporte").Value})
 
             f.CboEstatusConsulta.Text = "AUTORIZADO"
             Assert.Equal(1, Consulta(f, "ANA PRESTAMO").Rows.Count)
