@@ -57,6 +57,8 @@ Public Class MdiPrincipal
 
     'eventos
     Private Sub tabControl_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TabControlX.MouseDown
+        ' Sin pestañas no hay pestaña elegida (SelectedIndex = -1) y GetTabRect fallaria.
+        If Me.TabControlX.SelectedIndex < 0 Then Exit Sub
         'obtener área de la pestaña
         Dim rec As Rectangle = Me.TabControlX.GetTabRect(Me.TabControlX.SelectedIndex)
         'establecer área de la X
