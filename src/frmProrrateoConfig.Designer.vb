@@ -578,7 +578,7 @@ Partial Class frmProrrateoConfig
         Me.CmdGuardarEmpleados.Enabled = False
         Me.CmdGuardarEmpleados.FlatAppearance.BorderSize = 0
         Me.CmdGuardarEmpleados.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.CmdGuardarEmpleados.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.CmdGuardarEmpleados.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.CmdGuardarEmpleados.ForeColor = System.Drawing.Color.White
         Me.CmdGuardarEmpleados.Location = New System.Drawing.Point(1112, 16)
         Me.CmdGuardarEmpleados.Name = "CmdGuardarEmpleados"
@@ -776,7 +776,7 @@ Partial Class frmProrrateoConfig
         Me.CmdGuardarCuentas.Enabled = False
         Me.CmdGuardarCuentas.FlatAppearance.BorderSize = 0
         Me.CmdGuardarCuentas.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.CmdGuardarCuentas.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.CmdGuardarCuentas.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.CmdGuardarCuentas.ForeColor = System.Drawing.Color.White
         Me.CmdGuardarCuentas.Location = New System.Drawing.Point(1112, 16)
         Me.CmdGuardarCuentas.Name = "CmdGuardarCuentas"
