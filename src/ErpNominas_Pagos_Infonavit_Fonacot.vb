@@ -183,7 +183,7 @@ L0:
 
         ' A total row is always appended, with a zero total when there is no data. The sum goes in
         ' the seventh cell.
-        Grid.Rows.Add("", "", "", "", "", "", FormatNumber(VarImporte, 2))
+        Grid.Rows.Add("", "", "", "", "", FormatNumber(VarImporte, 2), "")
         Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Yellow
 
         Exit Sub

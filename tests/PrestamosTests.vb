@@ -328,6 +328,8 @@ Public Class PrestamosTests
             Assert.All(filas, Sub(r) Assert.Equal(450D, CDec(r(1))))
             Assert.Equal(4, f.Grid.Rows.Count)
             Assert.Equal("RAUL INFONAVIT", f.Grid.Rows(0).Cells("ColNombre").Value)
+            ' el total va bajo el importe
+            Assert.Equal("1,350.00", f.Grid.Rows(3).Cells("ColImporte").Value)
 
             DobleClic(f.Grid, "ColFecha", 0)
             Assert.DoesNotContain(c.Mensajes, Function(m) m.Contains("Error"))
