@@ -145,7 +145,8 @@ L0:
                                                If(System.Configuration.ConfigurationManager.AppSettings("DescargaFtp_Password"), "<FTP_PASSWORD>"))
 
         ' The download runs on the UI thread; only the loading indicator runs on thLoading.
-        DownloadFtpDirectory(sCarpeta, Credencial, txtDestino.Text)
+        ' GetFullPath da a la carpeta la misma forma que File.Create le da a cada archivo (Mono cambia \ por /).
+        DownloadFtpDirectory(sCarpeta, Credencial, Path.GetFullPath(txtDestino.Text))
         Call TerminarHilo()
         If iOK = 0 Then
             Me.Close()
