@@ -139,6 +139,9 @@ Public Class PrestamosTests
             Assert.Equal({3000D, 10D, 300D, 4800D}, {CDec(p(1)), CDec(p(2)), CDec(p(3)), CDec(p(5))})
             Assert.Equal("CAPTURA", p(4))
             Assert.Equal(Math.Round((4800D / 7D - 278.8D) * 0.3D * 7D * 10D, 2), Math.Round(CDec(p(6)), 2))
+            ' el renglon que Aceptar agrega al grid lleva el folio nuevo y el importe
+            Dim r = f.Grid.Rows(f.Grid.Rows.Count - 1)
+            Assert.Equal({CStr(p(0)), "3,000.00"}, {r.Cells("ColMovimiento").Value, r.Cells("ColImporte").Value})
 
             f.CboEstatusConsulta.Text = "AUTORIZADO"
             Assert.Equal(1, Consulta(f, "ANA PRESTAMO").Rows.Count)
@@ -325,6 +328,8 @@ Public Class PrestamosTests
             Assert.All(filas, Sub(r) Assert.Equal(450D, CDec(r(1))))
             Assert.Equal(4, f.Grid.Rows.Count)
             Assert.Equal("RAUL INFONAVIT", f.Grid.Rows(0).Cells("ColNombre").Value)
+            ' el total va bajo el importe
+            Assert.Equal("1,350.00", f.Grid.Rows(3).Cells("ColImporte").Value)
 
             DobleClic(f.Grid, "ColFecha", 0)
             Assert.DoesNotContain(c.Mensajes, Function(m) m.Contains("Error"))
