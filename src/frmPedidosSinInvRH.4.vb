@@ -311,14 +311,14 @@ L0:
 
     ''' <summary>
     ''' Runs the update stored procedure while procesoLoading shows progress on its own thread. The
-    ''' thread is aborted on both outcomes, so no path leaves it running.
+    ''' box is closed on both outcomes (TerminarHilo), so no path leaves the thread running.
     ''' </summary>
     Private Sub BtnActualiza()
         If MsgBox("Deseas actualizar el pedido de compra  : " & Trim(TxtPedido.Text), vbQuestion + vbYesNo, "Actualizar Pedido") = vbNo Then Exit Sub
         hiloLoading = New Thread(procesoLoading)
         hiloLoading.Start()
         If PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, cboSuc.Text, Trim(TxtPedido.Text)) = True Then
-            hiloLoading.Abort()
+            TerminarHilo()
             MsgBox("El pedido de compra se actualizo satisfactoriamente ", MsgBoxStyle.Information, "Pedido de compra actualizado")
             EstatusPedidoNew = "Actualizad"
             FormatoPedidoNew = "ORDEN"
@@ -334,7 +334,7 @@ L0:
             Grid.Rows.Item(Fila).Cells("ColTipoDocto").Value = FormatoPedidoNew & ""
             Grid.Rows.Item(Fila).DefaultCellStyle.BackColor = Color.White
         Else
-            hiloLoading.Abort()
+            TerminarHilo()
         End If
     End Sub
 

@@ -452,6 +452,7 @@ L0:
         Dim iResp As Integer = 0
         frmSelEmpleado_ctatctb.txtDepto.Text = CmbDepartamento.Text
         frmSelEmpleado_ctatctb.ShowDialog()
+        frmSelEmpleado_ctatctb.Dispose()
         ' A Glb_Id_Empleado of 0 means nothing was picked. The box is then left empty, and the
         ' status check below is skipped.
         txt_Id_Empleado.Text = IIf(Glb_Id_Empleado = 0, "", Glb_Id_Empleado)

@@ -342,6 +342,7 @@ L0:
     Private Sub btnBuscarImpuesto_Click(sender As Object, e As EventArgs) Handles btnBuscarImpuesto.Click
         On Error Resume Next
         frmSelTipoImpuestos.ShowDialog()
+        frmSelTipoImpuestos.Dispose()
 
         ' A blank account after the dialog means nothing was chosen, so the inputs keep their
         ' values.

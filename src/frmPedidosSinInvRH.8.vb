@@ -161,7 +161,7 @@ Partial Public Class frmPedidosSinInvRH
 
         Dim vFolioDet As Integer = 0
 
-        ' The loading thread runs while the procedure executes. Finally stops it even if the
+        ' The loading box shows while the procedure executes. Finally closes it even if the
         ' procedure throws.
         hiloLoading = New System.Threading.Thread(procesoLoading)
         hiloLoading.Start()
@@ -171,7 +171,7 @@ Partial Public Class frmPedidosSinInvRH
                 RellenaGridArti()
             End If
         Finally
-            hiloLoading.Abort()
+            TerminarHilo()
         End Try
     End Sub
 

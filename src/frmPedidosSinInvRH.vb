@@ -116,7 +116,22 @@ Partial Public Class frmPedidosSinInvRH
     Private RefrescaEstatusImpresionPedidoNew As Boolean
     Private NombreReporteCrystal As String
 
+    Private CajaLoading As Form
     Private Sub MostrarBoxLoading()
-        Application.Run(New frmIntroSistema())
+        CajaLoading = New frmIntroSistema()
+        Application.Run(CajaLoading)
+    End Sub
+
+    ''' <summary>
+    ''' Cierra la caja en el hilo que la tiene (como MdiPrincipal.TerminarHilo), lo que acaba su ciclo;
+    ''' el hilo se aborta solo si no termina.
+    ''' </summary>
+    Private Sub TerminarHilo()
+        Dim Espera As Date = Date.Now.AddSeconds(5)
+        While hiloLoading.IsAlive AndAlso (CajaLoading Is Nothing OrElse Not CajaLoading.IsHandleCreated) AndAlso Date.Now < Espera
+            Threading.Thread.Sleep(50)
+        End While
+        If hiloLoading.IsAlive AndAlso CajaLoading IsNot Nothing AndAlso CajaLoading.IsHandleCreated Then CajaLoading.Invoke(New Delegado(Sub() CajaLoading.Close()))
+        If Not hiloLoading.Join(3000) Then hiloLoading.Abort()
     End Sub
 End Class

@@ -1027,14 +1027,14 @@ L0:
 
     ''' <summary>
     ''' Runs the update stored procedure while procesoLoading shows progress on its own thread. The
-    ''' thread is aborted on both outcomes, so no path leaves it running.
+    ''' box is closed on both outcomes (TerminarHilo), so no path leaves the thread running.
     ''' </summary>
     Private Sub BtnActualiza()
         If MsgBox("Deseas actualizar el pedido de compra  : " & Trim(TxtPedido.Text), vbQuestion + vbYesNo, "Actualizar Pedido") = vbNo Then Exit Sub
         hiloLoading = New Thread(procesoLoading)
         hiloLoading.Start()
         If PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, cboSuc.Text, Trim(TxtPedido.Text)) = True Then
-            hiloLoading.Abort()
+            TerminarHilo()
             MsgBox("El pedido de compra se actualizo satisfactoriamente ", MsgBoxStyle.Information, "Pedido de compra actualizado")
             EstatusPedidoNew = "Actualizad"
             FormatoPedidoNew = "ORDEN"
@@ -1050,7 +1050,7 @@ L0:
             Grid.Rows.Item(Fila).Cells("ColTipoDocto").Value = FormatoPedidoNew & ""
             Grid.Rows.Item(Fila).DefaultCellStyle.BackColor = Color.White
         Else
-            hiloLoading.Abort()
+            TerminarHilo()
         End If
     End Sub
 
@@ -1374,8 +1374,23 @@ L0:
 
     End Sub
 
+    Private CajaLoading As Form
     Private Sub MostrarBoxLoading()
-        Application.Run(New frmIntroSistema())
+        CajaLoading = New frmIntroSistema()
+        Application.Run(CajaLoading)
+    End Sub
+
+    ''' <summary>
+    ''' Cierra la caja en el hilo que la tiene (como MdiPrincipal.TerminarHilo), lo que acaba su ciclo;
+    ''' el hilo se aborta solo si no termina.
+    ''' </summary>
+    Private Sub TerminarHilo()
+        Dim Espera As Date = Date.Now.AddSeconds(5)
+        While hiloLoading.IsAlive AndAlso (CajaLoading Is Nothing OrElse Not CajaLoading.IsHandleCreated) AndAlso Date.Now < Espera
+            Threading.Thread.Sleep(50)
+        End While
+        If hiloLoading.IsAlive AndAlso CajaLoading IsNot Nothing AndAlso CajaLoading.IsHandleCreated Then CajaLoading.Invoke(New Delegado(Sub() CajaLoading.Close()))
+        If Not hiloLoading.Join(3000) Then hiloLoading.Abort()
     End Sub
 
     ''' <summary>

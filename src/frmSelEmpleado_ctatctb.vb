@@ -153,7 +153,7 @@ L0:
             Glb_Nombre_Empleado = ""
         End If
 
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub Grid_CellContentDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
@@ -173,7 +173,7 @@ L0:
 
     Private Sub cmdCancelar_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
         ResetVar()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 

@@ -127,7 +127,7 @@ Error_Rutina:
             Glb_ConceptoImpuesto = ""
             Glb_Porc_Impuesto = 0
         End If
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub Grid_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
@@ -155,7 +155,7 @@ Error_Rutina:
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         Reset()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 

@@ -319,9 +319,7 @@ Public Class PedidosTests
     End Sub
 
     ''' <summary>Actualizar pide el permiso ACTUALIZAR_SININVENT y una orden autorizada: una pendiente se
-    ''' rechaza antes de llamar al procedimiento. (La actualizacion misma arranca la ventana de espera
-    ''' frmIntroSistema en un segundo hilo de interfaz y la aborta; en Mono eso deja inestable al
-    ''' resto de las ventanas del proceso, por eso aqui no se corre.)</summary>
+    ''' rechaza antes de llamar al procedimiento.</summary>
     <Fact>
     Public Sub UnaOrdenSinAutorizarNoSeActualiza()
         Dim pendiente = Orden("T-PEND", "Captura", "PENDIENTE")
@@ -331,6 +329,80 @@ Public Class PedidosTests
             C(Of Button)(f, "CmdActualizar").PerformClick()
             Assert.Equal("Captura", Estatus(pendiente))
             Assert.Single(cc.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>La ventana de espera corre en su propio hilo mientras se actualiza; se cierra en ese hilo y el hilo termina.</summary>
+    <Fact>
+    Public Sub UnaOrdenAutorizadaSeActualiza()
+        Dim pedido = Orden("T-ACT", "Captura", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas actualizar", DialogResult.Yes).MsgBox("actualizo satisfactoriamente", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdActualizar").PerformClick()
+            Assert.Equal("Actualizad", Estatus(pedido))
+            Assert.Equal("Actualizad", CStr(C(Of DataGridView)(f, "Grid").CurrentRow.Cells("ColEstatus").Value))
+            Dim hilo = CType(f.GetType().GetField("hiloLoading", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), Threading.Thread)
+            Assert.False(hilo.IsAlive)
+            Assert.Equal(2, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Una nomina chica de Microsip (ALVAREZ, prorrateado 60% en 01, y JUAN) se carga en la orden y
+    ''' la orden se reparte entre sucursales: la parte de ALVAREZ fuera de su sucursal va a 02.</summary>
+    <Fact>
+    Public Sub UnaNominaDeMicrosipSeCargaEnLaOrdenYSeProrrateaEntreSucursales()
+        Dim pedido = Orden("T-MSP", "Captura", "PENDIENTE")
+        Dim alvarez = CInt(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'ALVAREZ RUIZ ANA'"))
+        For Each r In {New Object() {alvarez, 1, "P", 1000}, New Object() {alvarez, 2, "D", 100}, New Object() {CInt(Empleado1), 1, "P", 500}}
+            LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom, Dias_Periodo, Empleado_Id, Numero, Concepto_No_Id, Nombre, Naturaleza, Importe) " &
+                                "VALUES ('01', 9001, @p0, 1, 'N', 15, @p1, @p1, @p2, 'CONCEPTO', @p3, @p4)", Date.Today, r(0), r(1), r(2), r(3))
+        Next
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Cargar la nomina", DialogResult.Yes).
+                                     MsgBox("Prorratear entre sucursales", DialogResult.Yes).MsgBox("Orden prorrateada", DialogResult.OK)
+            cc.Al("frmSel_NominaMicrosip", Sub(d)
+                                               Dialogos.Add(d)
+                                               Dim g = C(Of DataGridView)(d, "Grid")
+                                               g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells("Nomina_Id").Value) = 9001).Cells(0)
+                                               Manejador(d, "Grid_SelectionChanged", g, EventArgs.Empty)
+                                               C(Of Button)(d, "CmdAceptar").PerformClick()
+                                           End Sub)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of Button)(f, "cmdCargarNomina").PerformClick()
+            Assert.Equal(9001, CInt(Valor("SELECT Nomina_Id FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(2, C(Of DataGridView)(f, "GridArti").Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
+            Assert.Equal(1400D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            C(Of Button)(f, "cmdProrratear").PerformClick()
+            Assert.Equal(3, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1400D, CDec(Valor("SELECT SUM(Costo) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(360D, CDec(Valor("SELECT Costo FROM PedidoServicios WHERE Pedido = @p0 AND Id_Sucursal = '02'", pedido)))
+            Assert.Equal(3, C(Of DataGridView)(f, "GridArti").Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
+            Assert.Equal(3, cc.Mensajes.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Los selectores de empleado y de impuesto se cierran solos y dejan su renglon en la orden; el de
+    ''' empleado se abre otra vez de nuevo.</summary>
+    <Fact>
+    Public Sub LosSelectoresDanEmpleadoEImpuesto()
+        Dim pedido = Orden("T-SEL2", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            cc.Al("frmSelEmpleado_ctatctb", AddressOf Escoger).Al("frmSelTipoImpuestos", AddressOf Escoger)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of Button)(f, "BtnBuscarEmpleado").PerformClick()
+            Assert.Equal(CStr(NetVariables.Glb_Id_Empleado), C(Of TextBox)(f, "txt_Id_Empleado").Text)
+            Assert.NotEqual("", C(Of TextBox)(f, "txtCtaCtbEmpleado").Text)
+            C(Of TextBox)(f, "txt_Id_Empleado").Text = ""
+            C(Of Button)(f, "BtnBuscarEmpleado").PerformClick()
+            Assert.NotEqual("", C(Of TextBox)(f, "txt_Id_Empleado").Text)
+            C(Of Button)(f, "btnBuscarImpuesto").PerformClick()
+            Assert.Equal(Trim(NetVariables.Glb_CtaCtbImpuesto), C(Of TextBox)(f, "txt_CtactbImpuesto").Text)
+            Assert.NotEqual("", C(Of TextBox)(f, "txt_CtactbImpuesto").Text)
+            Assert.Empty(cc.Mensajes)
         End Using
     End Sub
 
