@@ -758,3 +758,23 @@ INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos
 INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'frmCargaPrespuestosGts', N'Presupuesto de gastos', 'OPERACIONES', 'WIN', 21)
 INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'frmCargaPrespuestosGts'
 GO
+
+-- =============================================================================================
+-- asistencias2
+-- =============================================================================================
+
+-- Segundo reloj de la empresa 01 en esta maquina (zkem_127.0.0.1_4371.txt), destino de la copia
+-- de empleados entre relojes
+INSERT INTO Nom_Checadores (Id_Empresa, Id_Checador, Descripcion, Ip_Checador, Puerto_Checador, Pass_Checador,
+                            EstaSincronizado, Estatus, Ruta_Archivo_Dat, Serie)
+VALUES ('01', 2, 'RELOJ BODEGA', '127.0.0.1', 4371, '', 0, 1, 'C:\Asistencias\002', 'SIM-127.0.0.1-4371')
+GO
+
+DECLARE @Id_Modulo INT
+DECLARE @Id_Perfil INT
+SELECT @Id_Modulo = Id_Modulo FROM Modulos WHERE Modulo = 'misaNix'
+SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
+
+INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Checadores_Copiar_Empleados_Detalle', N'Copiar empleado entre checadores', 'OPERACIONES', 'WIN', 12)
+INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Checadores_Copiar_Empleados_Detalle'
+GO

@@ -198,7 +198,6 @@ Partial Class ErpNominas_Checadores_Copiar_Empleados_Detalle
         'NumClaveEnChecadorOrigen
         '
         Me.NumClaveEnChecadorOrigen.BackColor = System.Drawing.Color.LightBlue
-        Me.NumClaveEnChecadorOrigen.Enabled = False
         Me.NumClaveEnChecadorOrigen.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.NumClaveEnChecadorOrigen.Location = New System.Drawing.Point(167, 84)
         Me.NumClaveEnChecadorOrigen.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
@@ -358,7 +357,6 @@ Partial Class ErpNominas_Checadores_Copiar_Empleados_Detalle
         Me.CmbNumeroChecadorOrigen.BackColor = System.Drawing.Color.LightBlue
         Me.CmbNumeroChecadorOrigen.Cursor = System.Windows.Forms.Cursors.Default
         Me.CmbNumeroChecadorOrigen.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CmbNumeroChecadorOrigen.Enabled = False
         Me.CmbNumeroChecadorOrigen.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CmbNumeroChecadorOrigen.ForeColor = System.Drawing.SystemColors.WindowText
         Me.CmbNumeroChecadorOrigen.Items.AddRange(New Object() {"001-CHECADOR OFICINA", "002-CHECADOR BODEGA", "003-CHECADOR ESTABLO"})
@@ -425,7 +423,6 @@ Partial Class ErpNominas_Checadores_Copiar_Empleados_Detalle
         '
         'NumHuellaOrigen
         '
-        Me.NumHuellaOrigen.Enabled = False
         Me.NumHuellaOrigen.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.NumHuellaOrigen.Location = New System.Drawing.Point(393, 289)
         Me.NumHuellaOrigen.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
@@ -589,7 +586,6 @@ Partial Class ErpNominas_Checadores_Copiar_Empleados_Detalle
         Me.CmbNumeroChecadorDestino.BackColor = System.Drawing.Color.LightBlue
         Me.CmbNumeroChecadorDestino.Cursor = System.Windows.Forms.Cursors.Default
         Me.CmbNumeroChecadorDestino.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CmbNumeroChecadorDestino.Enabled = False
         Me.CmbNumeroChecadorDestino.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CmbNumeroChecadorDestino.ForeColor = System.Drawing.SystemColors.WindowText
         Me.CmbNumeroChecadorDestino.Items.AddRange(New Object() {"001-CHECADOR OFICINA", "002-CHECADOR BODEGA", "003-CHECADOR ESTABLO"})

@@ -465,6 +465,38 @@ Public Class AsistenciasTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SeCopiaUnEmpleadoDeUnRelojAOtro()
+        Dim eva = CrearEmpleado("COPIA EVA")
+        LoginTests.Ejecutar("INSERT INTO nominas_checadores_empleados (checador, clave_checador, id_empleado, Id_Empresa) VALUES (1, '301', @p0, '01')", eva)
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "misaNix-reloj-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllLines(Path.Combine(carpeta, "zkem_127.0.0.1_4370.txt"), {"USER" & vbTab & "301" & vbTab & "COPIA EVA" & vbTab & "12" & vbTab & "0" & vbTab & "1",
+                                                                             "FP" & vbTab & "301" & vbTab & "6" & vbTab & "HUELLA301"})
+        Dim destino = Path.Combine(carpeta, "zkem_127.0.0.1_4371.txt")
+        File.WriteAllText(destino, "")
+        Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", carpeta)
+        Try
+            Using c As New Contestador()
+                Dim f = Abrir(Of ErpNominas_Checadores_Copiar_Empleados_Detalle)("Operaciones")
+                Assert.Equal("01", NetVariables.Glb_Id_Empresa)
+                Assert.StartsWith("1", f.CmbNumeroChecadorOrigen.Text)
+                f.CmbNumeroChecadorDestino.SelectedIndex = 1
+                f.NumClaveEnChecadorOrigen.Value = 301
+                f.NumHuellaOrigen.Value = 6
+                c.MsgBox("fue copiado", DialogResult.OK)
+                Pulsar(f, "CmdAceptar")
+                Assert.Single(c.Mensajes)
+            End Using
+            Assert.Equal({"USER" & vbTab & "301" & vbTab & "COPIA EVA" & vbTab & "12" & vbTab & "0" & vbTab & "1", "FP" & vbTab & "301" & vbTab & "6" & vbTab & "HUELLA301"},
+                         File.ReadAllLines(destino))
+            Assert.Equal(CStr(eva), Filas("SELECT id_empleado FROM nominas_checadores_empleados WHERE checador = 2 AND clave_checador = '301' AND Id_Empresa = '01'").Single())
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
+            Directory.Delete(carpeta, True)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()

@@ -1,5 +1,6 @@
 ' Stand-in for zkemkeeper.CZKEM, the COM class of the attendance time-clock SDK. It has only the
-' members misaNix calls (modSincronizaChecador, ErpNominas_Modificar_Data_Empleado_Checador), with
+' members misaNix calls (modSincronizaChecador, ErpNominas_Modificar_Data_Empleado_Checador,
+' ErpNominas_Checadores_Copiar_Empleados_Detalle), with
 ' the argument types they pass; outputs the callers read back are ByRef.
 '
 ' The "device" is a text file per address given to Connect_Net(ip, port):
@@ -158,6 +159,43 @@ Namespace Global.zkemkeeper
                                            Privilege.ToString(CultureInfo.InvariantCulture), If(Enabled, "1", "0")})
             Dim lineas = LeerLineas(_archivo)
             Dim i = lineas.FindIndex(Function(l) Clase(l) = "USER" AndAlso Fld(Partes(l), 1) = clave)
+            If i >= 0 Then lineas(i) = nueva Else lineas.Add(nueva)
+            Return Guardar(lineas)
+        End Function
+
+        ''' <summary>Name, password, privilege and enabled of the user; False (error 0) when the
+        ''' device has no such user.</summary>
+        Public Function SSR_GetUserInfo(ByVal dwMachineNumber As Integer, ByVal dwEnrollNumber As String, ByRef Name As String,
+                                        ByRef Password As String, ByRef Privilege As Integer, ByRef Enabled As Boolean) As Boolean
+            If Not Conectado() Then Return False
+            Dim clave = Limpio(dwEnrollNumber)
+            Dim r = Registros(LeerLineas(_archivo)).FirstOrDefault(Function(x) x(0) = "USER" AndAlso Fld(x, 1) = clave)
+            If r Is Nothing Then Return Falla(0)
+            Name = Fld(r, 2) : Password = Fld(r, 3) : Privilege = CInt(Val(Fld(r, 4))) : Enabled = Fld(r, 5) <> "0"
+            Return Ok()
+        End Function
+
+        ''' <summary>The template of one finger (0-9) of the user; False (error 0) when it has none.</summary>
+        Public Function SSR_GetUserTmpStr(ByVal dwMachineNumber As Integer, ByVal dwEnrollNumber As String, ByVal dwFingerIndex As Integer,
+                                          ByRef TmpData As String, ByRef TmpLength As Integer) As Boolean
+            If Not Conectado() Then Return False
+            Dim clave = Limpio(dwEnrollNumber)
+            Dim r = Registros(LeerLineas(_archivo)).FirstOrDefault(Function(x) x(0) = "FP" AndAlso Fld(x, 1) = clave AndAlso Val(Fld(x, 2)) = dwFingerIndex)
+            If r Is Nothing Then Return Falla(0)
+            TmpData = Fld(r, 3) : TmpLength = TmpData.Length
+            Return Ok()
+        End Function
+
+        ''' <summary>Writes (or replaces) the template of one finger (0-9) of an existing user.</summary>
+        Public Function SSR_SetUserTmpStr(ByVal dwMachineNumber As Integer, ByVal dwEnrollNumber As String, ByVal dwFingerIndex As Integer,
+                                          ByVal TmpData As String) As Boolean
+            If Not Conectado() Then Return False
+            Dim clave = Limpio(dwEnrollNumber)
+            If dwFingerIndex < 0 OrElse dwFingerIndex > 9 OrElse Limpio(TmpData) = "" Then Return Falla(-3)
+            Dim lineas = LeerLineas(_archivo)
+            If Not lineas.Any(Function(l) Clase(l) = "USER" AndAlso Fld(Partes(l), 1) = clave) Then Return Falla(0)
+            Dim nueva = String.Join(vbTab, {"FP", clave, dwFingerIndex.ToString(CultureInfo.InvariantCulture), Limpio(TmpData)})
+            Dim i = lineas.FindIndex(Function(l) Clase(l) = "FP" AndAlso Fld(Partes(l), 1) = clave AndAlso Val(Fld(Partes(l), 2)) = dwFingerIndex)
             If i >= 0 Then lineas(i) = nueva Else lineas.Add(nueva)
             Return Guardar(lineas)
         End Function
