@@ -178,11 +178,11 @@ L0:
     Private Sub Grid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentClick
         If Grid.Rows.Count >= 1 Then
             ' These globals carry the selected employee back to the calling screen.
-            glb_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColCveEmpleado").Value.ToString)
-            glb_departamento_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColDepartamento").Value.ToString)
-            glb_nombre_departamento_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNomDepto").Value.ToString)
-            glb_nomEmpleadoSelmodal = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNombreEmpleado").Value.ToString)
-            Me.Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColCveEmpleado").Value.ToString) + " - " + Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNombreEmpleado").Value.ToString)
+            glb_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColCveEmpleado").Value)
+            glb_departamento_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColDepartamento").Value)
+            glb_nombre_departamento_empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNomDepto").Value)
+            glb_nomEmpleadoSelmodal = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNombreEmpleado").Value)
+            Me.Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColCveEmpleado").Value) + " - " + Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColNombreEmpleado").Value)
 
         Else
             ' With no rows the selection is emptied.

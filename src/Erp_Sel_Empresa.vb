@@ -6,7 +6,7 @@ Public Class Erp_Sel_Empresa
 
         On Error GoTo L0
         Grid.Columns.Item("ColClave").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        Grid.Columns.Item("ColRfc").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        Grid.Columns.Item("ColRFC").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         Grid.DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
         Exit Sub
 L0:
@@ -134,7 +134,7 @@ L0:
         If dr.HasRows = True Then
             Cursor = Cursors.WaitCursor
             While dr.Read
-                Grid.Rows.Add(Trim(dr!id_empresa), Trim(dr!rfc), Trim(dr!clave), Trim(dr!empresa), Trim(dr!tel_oficina1), Trim(dr!tipo_persona), Trim(dr!estatus), Trim(dr!direccion))
+                Grid.Rows.Add(Trim(dr!id_empresa), Trim(dr!rfc), Trim(dr!clave), Trim(dr!empresa), Trim(dr!tel_oficina1), Trim(dr!tipo_persona), Trim(dr!estatus))
 
                 ' Every status other than ACTIVO is highlighted, including NORMAL and SUPERVISIO.
                 If Trim(dr!estatus) <> "ACTIVO" Then
@@ -177,10 +177,10 @@ L0:
     Private Sub Grid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentClick
 
         If Grid.Rows.Count >= 1 Then
-            NetVariables.Glb_Id_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Colid_Empresa").Value.ToString)
-            Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Colid_Empresa").Value.ToString) & " - " & Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColEmpresa").Value.ToString)
-            NetVariables.Glb_Estatus_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColEstatus").Value.ToString)
-            NetVariables.Glb_Rfc_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColRfc").Value.ToString)
+            NetVariables.Glb_Id_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Colid_Empresa").Value)
+            Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Colid_Empresa").Value) & " - " & Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColEmpresa").Value)
+            NetVariables.Glb_Estatus_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColEstatus").Value)
+            NetVariables.Glb_Rfc_Empresa = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColRFC").Value)
         Else
             NetVariables.Glb_Id_Empresa = ""
             NetVariables.Glb_Estatus_Empresa = ""

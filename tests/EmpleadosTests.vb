@@ -465,6 +465,43 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnaIncidenciaNuevaSeRegistraConElEmpleadoElegidoEnElSelector()
+        Using c = New Contestador().MsgBox("se registro correctamente", DialogResult.OK).
+                                 Al("Erp_Sel_Empleado", Sub(d)
+                                                            Contestador.Control(Of TextBox)(d, "TxtFiltro").Text = "GARCIA"
+                                                            Boton(d, "CmdRefrescar").PerformClick()
+                                                            ClicCelda(Contestador.Control(Of DataGridView)(d, "Grid"), "ColNombreEmpleado", 0)
+                                                            Boton(d, "CmdAceptar").PerformClick()
+                                                        End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados_Incidencias)("Operaciones", c)
+            Boton(f, "CmdAgregar").PerformClick()
+            Boton(f, "CmdBuscaEmpleado").PerformClick()
+            Assert.Equal({"2", "LUIS GARCIA RUIZ"}, {f.TxtClaveEmpleado.Text, f.TxtNombreEmpleado.Text})
+            f.cmbTipoIncidencia.Text = "CAMBIO DE SALARIO"
+            f.TxtComentarios.Text = "NUEVA"
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.Equal("CAMBIO DE SALARIO|2", Dato("SELECT tipo_incidencia + '|' + empleado FROM NomEmpleados_incidencias WHERE comentarios = 'NUEVA'"))
+        End Using
+    End Sub
+
+    ' ------------------------------------------------------------------ seleccion de empresa (sin quien la abra en src)
+
+    <Fact>
+    Public Sub UnaEmpresaSeEligeEnElSelector()
+        Using c As New Contestador()
+            Dim d As New Erp_Sel_Empresa()
+            d.Show()
+            Boton(d, "cmdRefrescar").PerformClick()
+            Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
+            ClicCelda(g, "ColEmpresa", Celdas(g, "Colid_Empresa").IndexOf("01"))
+            Boton(d, "cmdAceptar").PerformClick()
+            Assert.Equal("01|ACTIVO", NetVariables.Glb_Id_Empresa & "|" & NetVariables.Glb_Estatus_Empresa)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
     ' ------------------------------------------------------------------ vistas de columnas (D9)
 
     <Fact>
