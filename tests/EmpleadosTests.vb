@@ -8,9 +8,12 @@ Imports misaNix
 ''' </summary>
 <Collection("Programa")>
 Public Class EmpleadosTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of AzuriteFixture)
 
-    Public Sub New(servidor As ServidorPrograma)
+    Private ReadOnly Azurite As AzuriteFixture
+
+    Public Sub New(servidor As ServidorPrograma, azurite As AzuriteFixture)
+        Me.Azurite = azurite
         servidor.Conectar()
     End Sub
 
@@ -412,6 +415,65 @@ Public Class EmpleadosTests
             Assert.Equal(3, c.Mensajes.Count)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub LaFotoDelEmpleadoSeSubeYSeVeAmpliada()
+        LoginTests.Ejecutar("DELETE FROM azure.Conexiones WHERE NameAccount = @p0; INSERT INTO azure.Conexiones (NameAccount, StorageAccount, AccessKey) VALUES (@p0, @p1, @p2)",
+                            "archivosjoker", AzuriteFixture.Cuenta, AzuriteFixture.Llave)
+        Dim foto = IO.Path.Combine(IO.Path.GetTempPath(), "misaNix_foto_" & Guid.NewGuid().ToString("N") & ".png")
+        Using bmp As New Bitmap(4, 3)
+            bmp.Save(foto, Imaging.ImageFormat.Png)
+        End Using
+        Dim vista As Image = Nothing
+        ' El dialogo de abrir archivo de Mono: nombre del archivo y boton Open
+        Using c = New Contestador().Al("DialogForm", Sub(d)
+                                                         Todos(d).First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.Text = "").Text = foto
+                                                         CType(Todos(d).First(Function(x) TypeOf x Is Button AndAlso x.Text = "Open"), Button).PerformClick()
+                                                     End Sub).
+                                 Al("frmVisorImagen", Sub(v)
+                                                          vista = Contestador.Control(Of PictureBox)(v, "picAmpliado").Image
+                                                          v.Close()
+                                                      End Sub)
+            AzureBlobEndpoint(Azurite.Endpoint() & "/{account}")
+            Try
+                Dim f = Empleados(c)
+                Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado", "2")
+                Boton(f, "CmdModificar").PerformClick()
+                Boton(f, "btn_img").PerformClick()
+                Dim blob = New Azure.Storage.Blobs.BlobContainerClient(New Uri(Azurite.Endpoint() & "/" & AzuriteFixture.Cuenta & "/profile"), New Azure.Storage.StorageSharedKeyCredential(AzuriteFixture.Cuenta, AzuriteFixture.Llave)).
+                    GetBlobClient("profile/IMAGE/IMAGE_2_.png")
+                ' CargaBlobImagen es Async Sub: sube mientras corre el ciclo de mensajes
+                Dim hasta = Date.Now.AddSeconds(20)
+                Do While Not blob.Exists().Value AndAlso Date.Now < hasta
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(100)
+                Loop
+                Assert.Equal(IO.File.ReadAllBytes(foto), blob.DownloadContent().Value.Content.ToArray())
+                Dim pic = Contestador.Control(Of PictureBox)(f, "pic_Logo")
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pic, {EventArgs.Empty})
+                Assert.Same(pic.Image, vista)
+                Assert.Empty(c.Mensajes)
+            Finally
+                AzureBlobEndpoint(Nothing)
+                IO.File.Delete(foto)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Pone (o quita con Nothing) AzureBlobEndpoint en el archivo de configuracion de las
+    ''' pruebas y hace que ConfigurationManager lo vuelva a leer (RefreshSection no lo hace en Mono).</summary>
+    Private Shared Sub AzureBlobEndpoint(valor As String)
+        Dim cfg = Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.None)
+        cfg.AppSettings.Settings.Remove("AzureBlobEndpoint")
+        If valor IsNot Nothing Then cfg.AppSettings.Settings.Add("AzureBlobEndpoint", valor)
+        cfg.Save()
+        Dim sistema = GetType(Configuration.ConfigurationManager).GetProperty("ConfigurationSystem", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        sistema.GetType().GetField("cfg", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(sistema, Nothing)
+    End Sub
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Todos(x)))
+    End Function
 
     ' ------------------------------------------------------------------ recodificacion (T17)
 
