@@ -1746,4 +1746,16 @@ ErrRutina:
 
     End Function
 
+    '// Cierra la caja de espera en el hilo que la tiene, lo que acaba su ciclo (abortar un hilo dentro de
+    '// su ciclo de ventanas tumba a Mono), y espera al hilo; lo aborta solo si no termina en 3 s
+    Public Sub CierraCajaEnSuHilo(Hilo As Thread, Caja As Func(Of Form))
+        Dim Espera As Date = Date.Now.AddSeconds(5)
+        While Hilo.IsAlive AndAlso (Caja() Is Nothing OrElse Not Caja().IsHandleCreated) AndAlso Date.Now < Espera
+            Thread.Sleep(50)
+        End While
+        Dim Forma As Form = Caja()
+        If Hilo.IsAlive AndAlso Forma IsNot Nothing AndAlso Forma.IsHandleCreated Then Forma.Invoke(New Delegado(Sub() Forma.Close()))
+        If Not Hilo.Join(3000) Then Hilo.Abort()
+    End Sub
+
 End Module

@@ -215,14 +215,7 @@ L0:
     End Sub
 
     Public Sub TerminarHilo()
-        ' The box is closed on the thread that owns it (as MdiPrincipal.TerminarHilo does), which ends
-        ' that thread's loop; the thread is not aborted inside its message loop.
-        Dim Espera As Date = Date.Now.AddSeconds(5)
-        While thLoading.IsAlive AndAlso (Caja Is Nothing OrElse Not Caja.IsHandleCreated) AndAlso Date.Now < Espera
-            Thread.Sleep(50)
-        End While
-        If thLoading.IsAlive AndAlso Caja IsNot Nothing AndAlso Caja.IsHandleCreated Then Caja.Invoke(New Delegado(Sub() Caja.Close()))
-        thLoading.Join(5000)
+        CierraCajaEnSuHilo(thLoading, Function() Caja)
     End Sub
 
 End Class

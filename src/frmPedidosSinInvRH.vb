@@ -122,16 +122,7 @@ Partial Public Class frmPedidosSinInvRH
         Application.Run(CajaLoading)
     End Sub
 
-    ''' <summary>
-    ''' Cierra la caja en el hilo que la tiene (como MdiPrincipal.TerminarHilo), lo que acaba su ciclo;
-    ''' el hilo se aborta solo si no termina.
-    ''' </summary>
     Private Sub TerminarHilo()
-        Dim Espera As Date = Date.Now.AddSeconds(5)
-        While hiloLoading.IsAlive AndAlso (CajaLoading Is Nothing OrElse Not CajaLoading.IsHandleCreated) AndAlso Date.Now < Espera
-            Threading.Thread.Sleep(50)
-        End While
-        If hiloLoading.IsAlive AndAlso CajaLoading IsNot Nothing AndAlso CajaLoading.IsHandleCreated Then CajaLoading.Invoke(New Delegado(Sub() CajaLoading.Close()))
-        If Not hiloLoading.Join(3000) Then hiloLoading.Abort()
+        CierraCajaEnSuHilo(hiloLoading, Function() CajaLoading)
     End Sub
 End Class
