@@ -149,6 +149,8 @@ Err_RellenaGrid:
     ''' any other value shows the detail.
     ''' </summary>
     Sub ResetTab(ByVal iOpt As Integer)
+        ' The focus leaves the pages first: Mono fails moving it out of a page being detached.
+        SSTAB.Focus()
         If iOpt = 0 Then
             Tab2.Parent = Nothing
             Tab1.Parent = SSTAB

@@ -47,9 +47,9 @@ L0:
                     fstream = File.Open(NombreDeArchivo, FileMode.Open)
                 End If
                 fstream = File.Create(NombreDeArchivo)
-                ' Encoding.Default is the system ANSI code page, so accented names are written as
-                ' one byte each.
-                fstreamw = New StreamWriter(fstream, System.Text.Encoding.Default)
+                ' Windows-1252, the ANSI code page, with no byte-order mark, so accented names are
+                ' written as one byte each.
+                fstreamw = New StreamWriter(fstream, System.Text.Encoding.GetEncoding(1252))
 
                 ' The row index is reset so each export starts at the first grid row.
                 glb_contador = 0
@@ -149,9 +149,9 @@ L0:
         Dialogo.DefaultExt = ".txt"
         Dialogo.Filter = "Archivos de Texto |*.txt"
         Dialogo.ShowDialog()
-        ' A cancelled dialog keeps the suggested name, which has no folder, so a name without "\"
-        ' is treated as no selection.
-        If InStr(1, Dialogo.FileName, "\", CompareMethod.Text) <= 0 Then
+        ' A cancelled dialog keeps the suggested name, which has no folder, so a name without the
+        ' system's folder separator is treated as no selection.
+        If InStr(1, Dialogo.FileName, Path.DirectorySeparatorChar, CompareMethod.Text) <= 0 Then
             Dialogo.FileName = ""
             Exit Sub
         End If

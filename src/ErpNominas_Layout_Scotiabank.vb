@@ -92,10 +92,9 @@ L0:
 
             Me.Cursor = Cursors.WaitCursor
             Aut = File.Create(MiArchivo)
-            ' Encoding.Default is the system ANSI code page. On a single-byte code page each
-            ' character, accented ones included, takes one byte, so the fixed field widths are
-            ' also byte positions.
-            Dest = New StreamWriter(Aut, Encoding.Default)
+            ' Windows-1252, the ANSI code page, with no byte-order mark: each character, accented
+            ' ones included, takes one byte, so the fixed field widths are also byte positions.
+            Dest = New StreamWriter(Aut, Encoding.GetEncoding(1252))
             glb_contador = 0
             Dim xGUID = ""
 
@@ -310,9 +309,9 @@ L0:
         Dialogo.Filter = "Archivos de Texto |*.txt"
         Dialogo.ShowDialog()
 
-        ' After Cancel, FileName still holds the default name, which has no backslash, so no path
-        ' is taken. A confirmed save returns a full path.
-        If InStr(1, Dialogo.FileName, "\", CompareMethod.Text) <= 0 Then
+        ' After Cancel, FileName still holds the default name, which has no folder separator, so no
+        ' path is taken. A confirmed save returns a full path.
+        If InStr(1, Dialogo.FileName, Path.DirectorySeparatorChar, CompareMethod.Text) <= 0 Then
             Dialogo.FileName = ""
             Exit Sub
         Else

@@ -578,4 +578,75 @@ Public Class NominaTests
         GC.WaitForPendingFinalizers()
         Thread.CurrentThread.CurrentCulture = Cultura
     End Sub
+
+    <Fact>
+    Public Sub ElDetalleDeDosNominasDeMicrosipSeAbreDesdeLaListaConFocoYRegresa()
+        For Each r In {({"93", "2025-04-04", "931"}), ({"94", "2025-04-11", "941"})}
+            LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom, Dias_Periodo, Empleado_Id, Numero, NSS, Apellido_Paterno, Apellido_Materno, Nombres, Concepto_No_Id, Nombre, Naturaleza, Clave, Unidades, Importe) " &
+                                "VALUES ('01', @p0, @p1, @p2, 'N', 7, 101, 1, 'NSS1', 'AP', 'AM', 'NOM', 1, 'SUELDO', 'P', 'C1', 7, 300)", CInt(r(0)), r(1), CInt(r(2)))
+        Next
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Nomina)("Operaciones")
+            f.DpFechaIniConsulta.Value = New Date(2025, 4, 1)
+            f.DpFechaFinConsulta.Value = New Date(2025, 4, 30)
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            For renglon = 0 To 1
+                ' El clic del usuario deja el foco en la lista, y el de Regresar en su boton
+                Assert.True(f.Grid.Focus())
+                ClicCelda(f, f.Grid, "Col_NOMINA_ID", renglon)
+                Assert.Equal({f.Tab2}, f.SSTAB.TabPages.Cast(Of TabPage))
+                Assert.Equal(CStr(f.Grid.Rows(renglon).Cells("Col_NOMINA_ID").Value), f.TxtNomina.Text)
+                Dim regresar = Contestador.Control(Of Button)(f, "cmdRegresar")
+                Assert.True(regresar.Focus())
+                regresar.PerformClick()
+                Assert.Equal({f.Tab1}, f.SSTAB.TabPages.Cast(Of TabPage))
+                Assert.True(f.Grid.Visible)
+            Next
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    Private Shared Function Controles(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controles(x)))
+    End Function
+
+    ''' <summary>
+    ''' El layout se guarda donde el usuario lo elige en el dialogo de Mono (la ruta en su caja de
+    ''' nombre y Save): sin BOM, un byte por letra (Ñ incluida) y cada registro del ancho del banco.
+    ''' </summary>
+    <Theory>
+    <InlineData("BANCOMER", "000001000", 108)>
+    <InlineData("SCOTIABANK", "EEHA", 370)>
+    Public Sub ElLayoutSeGuardaEnLaRutaElegidaConElAnchoDelBanco(banco As String, inicio As String, ancho As Integer)
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "misaNix-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        Dim archivo = Path.Combine(carpeta, banco.ToLower() & ".txt")
+        ' Bancomer escribe el nombre sin acentos (MUNOZ); Scotiabank, con ellos
+        Dim nombre = "MUÑOZ " & banco
+        Using c = New Contestador().Al("DialogForm", Sub(d)
+                                                         Controles(d).OfType(Of ComboBox).First(Function(x) x.Text.StartsWith("Nomina-")).Text = archivo
+                                                         Controles(d).OfType(Of Button).First(Function(x) x.Text = "Save").PerformClick()
+                                                     End Sub).
+                                    MsgBox("Deseas generar", DialogResult.Yes).MsgBox("seleccionar la opcion de tipo de pago", DialogResult.Yes).
+                                    MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim layout As Form
+            If banco = "BANCOMER" Then
+                Asistencia(Empleado(nombre, 250), "2026-11-02")
+                Dim f = ListaDeRayas(nombre)
+                f.CboTipoPago.Text = "BANCO"
+                Contestador.Control(Of Button)(f, "BtnGenLayoutBancomer").PerformClick()
+                layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Bancomer
+            Else
+                layout = LayoutScotiabank("RAYAS", nombre)
+            End If
+            Contestador.Control(Of Button)(layout, "btnBuscaArchivo").PerformClick()
+            Contestador.Control(Of Button)(layout, "BtnReporte").PerformClick()
+            Assert.Contains("generado correctamente", c.Mensajes.Last())
+        End Using
+        Dim lineas = Text.Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(archivo)).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Directory.Delete(carpeta, True)
+        Assert.StartsWith(inicio, lineas(0))
+        Assert.Equal(ancho, lineas(0).Length)
+        Assert.Equal(ancho, lineas.Single(Function(l) l.Contains(" " & banco)).Length)
+    End Sub
 End Class
