@@ -60,8 +60,6 @@ Public Class frmComision_modalDash
         VOficina.CrearDtTempString(dtVtsEmpleados)
         dtVtsEmpleados.Rows.Add(idEmpleado)
 
-        txtNombreMes.Text = ObtenerNombreMes(Mes)
-
         CargarDatos()
     End Sub
 
@@ -187,14 +185,8 @@ Public Class frmComision_modalDash
     End Function
 
     Public Sub CargarDatos()
-        ' These locals shadow the Anio and Mes fields. Changing the combos reloads the screen but
-        ' leaves the fields, and txtNombreMes, at their load values. Export, the detail dialog and
-        ' the PDF header all use those fields.
-        Dim Anio As Integer = 0
-        Dim Mes As Integer = 0
-
         If cmb_Ejercicio_Obj.Text.Length <= 0 Then
-            cmb_Ejercicio_Obj.Text = DateTime.Now.Year
+            cmb_Ejercicio_Obj.Text = Anio.ToString
         End If
         If cmb_Perido_Obj.Text.Length <= 0 Then
             cmb_Perido_Obj.Text = DateTime.Now.Month
@@ -204,6 +196,7 @@ Public Class frmComision_modalDash
         ' InvalidCastException.
         Anio = cmb_Ejercicio_Obj.Text
         Mes = Conexiones.NumMes(UCase(cmb_Perido_Obj.Text))
+        txtNombreMes.Text = ObtenerNombreMes(Mes)
 
         Dim dtrVtsEjecutivos As SqlDataReader = Conexiones.COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis(dtVtsEmpleados, Anio, Mes)
         Dim dtdatos As New DataTable
@@ -443,8 +436,8 @@ Public Class frmComision_modalDash
     End Function
 
     ''' <summary>
-    ''' Opens the detail dialog modally for one indicator, passing the Mes and Anio fields set at
-    ''' load. The label and the three boxes of each row pass the same option.
+    ''' Opens the detail dialog modally for one indicator, passing the Mes and Anio fields of the
+    ''' month shown. The label and the three boxes of each row pass the same option.
     ''' </summary>
     Private Sub abrirDetale(opc As Integer)
         Dim frm As New frmDetalleKPI
@@ -583,6 +576,11 @@ Public Class frmComision_modalDash
             Dim bmp As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height)
             ' Obtenemos la imagen de la ventana
             Me.DrawToBitmap(bmp, Me.ClientRectangle)
+            ' Mono's DrawToBitmap paints only the form itself, so each visible control is painted
+            ' over it in its place, parents before children.
+            For Each c As Control In GetAllControls(Me).Where(Function(x) x.Visible)
+                c.DrawToBitmap(bmp, New Rectangle(Me.PointToClient(c.Parent.PointToScreen(c.Location)), c.Size))
+            Next
 
             ' Guardamos la imagen en un MemoryStream
             Dim ms As New MemoryStream()
