@@ -2123,7 +2123,7 @@ GO
 
 -- Capacitaciones de los asesores (FrmCapacitacionesAsesores):
 --   @Opc 1: asesores de las zonas de @Zonas con sus capacitaciones del mes (columna 0 = empleado)
---   @Opc 2: el catalogo con lo tomado y pendiente de @IdEmpleado en el mes (Id, Capacitacion, Tomada, Pendiente)
+--   @Opc 2: el catalogo con lo tomado y pendiente de @IdEmpleado en el mes (Id, Capacitacion, Tomada y Pendiente en bit)
 --   @Opc 3: guarda las capacitaciones marcadas de @IdEmpleado en el mes (@Asignaciones: Completado
 --           1 = tomada, 2 = pendiente); las que no vienen quedan sin asignar
 CREATE PROCEDURE com.ABC_ListadoCapacitaciones_Vendedores
@@ -2155,8 +2155,8 @@ BEGIN
     IF @Opc = 2
     BEGIN
         SELECT C.Id, C.Capacitacion,
-               CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END AS Tomada,
-               CASE WHEN A.Completado = 0 THEN 1 ELSE 0 END AS Pendiente
+               CAST(CASE WHEN A.Completado = 1 THEN 1 ELSE 0 END AS BIT) AS Tomada,
+               CAST(CASE WHEN A.Completado = 0 THEN 1 ELSE 0 END AS BIT) AS Pendiente
           FROM com.Capacitaciones C
           LEFT JOIN com.Capacitaciones_Asesores A ON A.Id_Capacitacion = C.Id AND A.Id_Asesor = @IdEmpleado AND A.Ejercicio = @Ejercicio AND A.Mes = @Mes
          WHERE C.Estatus = 1

@@ -278,11 +278,11 @@ Public Class FrmCapacitacionesAsesores
 
                     ' Verificar que las celdas no estén vacías o con valor null
                     If row.Cells(2).Value IsNot Nothing AndAlso Not IsDBNull(row.Cells(2).Value) Then
-                        pendiente = CType(row.Cells(2).Value, Integer)
+                        pendiente = If(CBool(row.Cells(2).Value), 1, 0)
                     End If
 
                     If row.Cells(3).Value IsNot Nothing AndAlso Not IsDBNull(row.Cells(3).Value) Then
-                        tomada = CType(row.Cells(3).Value, Integer)
+                        tomada = If(CBool(row.Cells(3).Value), 1, 0)
                     End If
 
                     Dim estado As Integer = 0
