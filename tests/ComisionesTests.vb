@@ -145,6 +145,8 @@ Public Class ComisionesTests
             Dim texto = TextoDelPdf(pdf)
             Assert.Contains("se comunica a: ANA LOPEZ RUIZ el resultado", texto)
             Assert.Contains("alcance a su meta del 78%.", texto)
+            ' La captura del estado en el PDF muestra sus cifras: el recuadro gris oscuro de la retribucion total
+            Assert.Contains(&H404040, ColoresDeLaCaptura(pdf))
             File.Delete(pdf)
         End Using
     End Sub
@@ -212,8 +214,8 @@ Public Class ComisionesTests
             Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 3 AND Completado = 0", id, mes.Year, mes.Month)))
             Assert.Equal(2, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0", id)))
             ' La lista del asesor se vuelve a leer con lo guardado
-            Assert.Equal({1, 0}, {CInt(caps.Rows(0).Cells("Tomada").Value), CInt(caps.Rows(0).Cells("Pendiente").Value)})
-            Assert.Equal({0, 1}, {CInt(caps.Rows(2).Cells("Tomada").Value), CInt(caps.Rows(2).Cells("Pendiente").Value)})
+            Assert.Equal({True, False}, {CBool(caps.Rows(0).Cells("Tomada").Value), CBool(caps.Rows(0).Cells("Pendiente").Value)})
+            Assert.Equal({False, True}, {CBool(caps.Rows(2).Cells("Tomada").Value), CBool(caps.Rows(2).Cells("Pendiente").Value)})
 
             Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
             Dim luis = asesores.Rows(1)
@@ -293,5 +295,59 @@ Public Class ComisionesTests
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+    End Sub
+
+    ''' <summary>Los colores (RGB) de la imagen mas ancha de la pagina del PDF: la captura del estado de comision.</summary>
+    Private Shared Function ColoresDeLaCaptura(ruta As String) As HashSet(Of Integer)
+        Dim doc = PdfSharp.Pdf.IO.PdfReader.Open(ruta, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+        Dim captura = doc.Pages(0).Resources.Elements.GetDictionary("/XObject").Elements.Values.
+            Select(Function(v) CType(CType(v, PdfSharp.Pdf.Advanced.PdfReference).Value, PdfSharp.Pdf.PdfDictionary)).
+            OrderByDescending(Function(d) d.Elements.GetInteger("/Width")).First()
+        Dim rgb = captura.Stream.UnfilteredValue
+        Return New HashSet(Of Integer)(Enumerable.Range(0, rgb.Length \ 3).Select(Function(i) CInt(rgb(3 * i)) << 16 Or CInt(rgb(3 * i + 1)) << 8 Or rgb(3 * i + 2)))
+    End Function
+
+    <Fact>
+    Public Sub ElEstadoPropioDeOtroMesMuestraEseMesYElDetalleDeSusKpis()
+        Dim mes = DateAdd(DateInterval.Month, -2, Date.Today)
+        LoginTests.Ejecutar("INSERT INTO Gob_Usuarios (Usuario, Contraseña, Nombre, Correo, TipoPerfil, Id_Perfil, Id_Grupo, Estatus, Empleado, Id_Empresa_Default, Id_Sucursal_Default, fum_pass, chk_Log) " &
+                            "SELECT 'ana2', 'clave2', 'ANA', '', TipoPerfil, Id_Perfil, Id_Grupo, 1, (SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'ANA LOPEZ RUIZ'), " &
+                            "Id_Empresa_Default, Id_Sucursal_Default, GETDATE(), 0 FROM Gob_Usuarios WHERE Usuario = 'admin'")
+        LoginTests.Ejecutar("INSERT INTO com.Actividades (Id_Empleado, Id_Kpi, Fecha, Cliente, Descripcion, Cantidad) " &
+                            "SELECT Id_Empleado, 2, @p0, 'COLONIA SUR', 'CENSO DEL MES', 4 FROM Nom_Empleados WHERE Nombre = 'ANA LOPEZ RUIZ'", New Date(mes.Year, mes.Month, 5))
+        Dim detalle As DataTable = Nothing
+        Using c = New Contestador().Al("frmDetalleKPI", Sub(d)
+                                                            detalle = CType(Ctl(Of DataGridView)(d, "dgDetalle").DataSource, DataTable)
+                                                            d.Close()
+                                                        End Sub)
+            Dim f = Abrir(Of frmComision_modalDash)("ana2", "clave2")
+            Ctl(Of ComboBox)(f, "cmb_Ejercicio_Obj").Text = CStr(mes.Year)
+            Dim periodo = Ctl(Of ComboBox)(f, "cmb_Perido_Obj")
+            periodo.SelectedIndex = mes.Month - 1
+            Assert.Equal(periodo.Text, Ctl(Of TextBox)(f, "txtNombreMes").Text)
+            ' Censos (KPI 2) del mes elegido, no los del mes con que abrio
+            Lanzar(Ctl(Of Label)(f, "Label13"), "OnClick", EventArgs.Empty)
+            Assert.Equal({4D}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("Cantidad"))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LasCapacitacionesGuardadasDeUnAsesorSeVenMarcadasTomadasOPendientes()
+        Dim mes = DateAdd(DateInterval.Month, -2, Date.Today)
+        ' Dos tomadas y una pendiente (la 3)
+        LoginTests.Ejecutar("INSERT INTO com.Capacitaciones_Asesores (Id_Asesor, Id_Capacitacion, Ejercicio, Mes, Completado, Fum) " &
+                            "SELECT E.Id_Empleado, C.Id, @p0, @p1, CASE WHEN C.Id = 3 THEN 0 ELSE 1 END, GETDATE() " &
+                            "FROM Nom_Empleados E, com.Capacitaciones C WHERE E.Nombre = 'ANA LOPEZ RUIZ'", mes.Year, mes.Month)
+        Using c As New Contestador()
+            Dim f = Abrir(Of FrmCapacitacionesAsesores)()
+            Ctl(Of ComboBox)(f, "cmb_Ejercicio_Obj").Text = CStr(mes.Year)
+            Ctl(Of ComboBox)(f, "cmb_Perido_Obj").SelectedIndex = mes.Month - 1
+            Dim asesores = Ctl(Of DataGridView)(f, "dgv_asesores")
+            asesores.CurrentCell = asesores.Rows(0).Cells(1)
+            Lanzar(asesores, "OnCellClick", New DataGridViewCellEventArgs(1, 0))
+            ' Lo que muestra cada casilla (Tomada, Pendiente) de cada capacitacion
+            Dim casillas = Ctl(Of DataGridView)(f, "dgvCapacitaciones").Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells("Tomada").FormattedValue, r.Cells("Pendiente").FormattedValue})
+            Assert.Equal(New Object() {True, False, True, False, False, True}, casillas)
+        End Using
     End Sub
 End Class
