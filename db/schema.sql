@@ -292,7 +292,6 @@ CREATE TABLE Nom_Empleados (
     Id_Empleado         INT            NOT NULL PRIMARY KEY,
     empleado            AS (CAST(Id_Empleado AS NVARCHAR(20))),
     Id_Empresa          NVARCHAR(10)   NOT NULL DEFAULT '',
-    Cve_Empleado        NVARCHAR(20)   NOT NULL DEFAULT '',
     Nombre              NVARCHAR(200)  NOT NULL DEFAULT '',
     Nom                 NVARCHAR(200)  NOT NULL DEFAULT '',
     App                 NVARCHAR(50)   NOT NULL DEFAULT '',
@@ -2565,12 +2564,12 @@ BEGIN
         IF @iOpcion = 1
         BEGIN
             SELECT @Id_Empleado = ISNULL(MAX(Id_Empleado), 0) + 1 FROM Nom_Empleados
-            INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto,
+            INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto,
                    Id_Puesto, Tipo, FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal,
                    Banco, Cuenta, Tarjeta, Clabe, Tipo_Pago, Id_Sucursal, Estatus, EstatusOpe, NSS, Curp, Rfc,
                    Direccion, Colonia, Ciudad, Estado, c_Pais, c_cpostal, email, tel_oficina, tel_celular,
                    ok_ife, ok_curp, ok_acta, ok_comprobante, ok_otros, tieneLicencia, tipoLicencia, licencia, fum, id_usuario)
-            VALUES (@Id_Empleado, @Id_empresa, CAST(@Id_Empleado AS NVARCHAR(20)), @Nombre, @Nom, @App, @Apm, @Sexo, @CveDepto, @CveDeptoGasto,
+            VALUES (@Id_Empleado, @Id_empresa, @Nombre, @Nom, @App, @Apm, @Sexo, @CveDepto, @CveDeptoGasto,
                    @Id_Puesto, @Tipo, @FechaIngreso, @FechaNacimiento, @SalarioDiarioInt, @SueldoNominal, @SueldoReal,
                    @BancoNomina, @CuentaNomina, @TarjetaNomina, @Clabe, @TipoPago, @Id_Sucursal, 'ACTIVO', 'ACTIVO', @NSS, @Curp, @RFC,
                    @Direccion, @Colonia, @Ciudad, @Estado, @c_Pais, @cPostal, @eMail, @TelOficina, @TelCel,
@@ -4107,4 +4106,11 @@ AS
 BEGIN
     SELECT CAST(ISNULL((SELECT MAX(Permiso) FROM gto.PermisosGastos WHERE Usuario = @Usuario), 0) AS NVARCHAR(1)) AS Permiso
 END
+GO
+
+-- empleados3
+-- =============================================================================================
+--  Periodos vacacionales con su nombre anterior (ErpRecodificarEmpleados cambia nominas_pagos_vacaciones)
+-- =============================================================================================
+CREATE SYNONYM nominas_pagos_vacaciones FOR dbo.Nom_Pagos_Vacaciones
 GO

@@ -112,21 +112,21 @@ INSERT INTO Nom_DeptoGastosCuentas (Cve_Depto, Cve_Concepto, Concepto, Cuenta, M
 INSERT INTO Nom_DeptoGastosCuentas (Cve_Depto, Cve_Concepto, Concepto, Cuenta, Mayor) VALUES ('G2', 'SUE', 'SUELDOS DE ADMINISTRACION', '6200-001', '6200')
 GO
 
-INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
                            FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
-VALUES (1, '01', '1', 'ANA LOPEZ PEREZ', 'ANA', 'LOPEZ', 'PEREZ', 'F', '01', 'G1', 1, 'FIJO',
+VALUES (1, '01', 'ANA LOPEZ PEREZ', 'ANA', 'LOPEZ', 'PEREZ', 'F', '01', 'G1', 1, 'FIJO',
         '20200115', '19900310', 320, 300, 300, '01', '12345678901', 'LOPA900310MDFPRN01', 'LOPA900310AB1', 'MEX', 'admin')
-INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
                            FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
-VALUES (2, '01', '2', 'LUIS GARCIA RUIZ', 'LUIS', 'GARCIA', 'RUIZ', 'M', '01', 'G1', 2, 'EVENTUAL',
+VALUES (2, '01', 'LUIS GARCIA RUIZ', 'LUIS', 'GARCIA', 'RUIZ', 'M', '01', 'G1', 2, 'EVENTUAL',
         '20210601', '19850722', 650, 600, 600, '01', '23456789012', 'GARL850722HDFRZS02', 'GARL850722CD2', 'MEX', 'admin')
-INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
                            FechaIngreso, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, NSS, Curp, Rfc, c_Pais, id_usuario)
-VALUES (3, '01', '3', 'MARIA TORRES DIAZ', 'MARIA', 'TORRES', 'DIAZ', 'F', '02', 'G2', 3, 'FIJO',
+VALUES (3, '01', 'MARIA TORRES DIAZ', 'MARIA', 'TORRES', 'DIAZ', 'F', '02', 'G2', 3, 'FIJO',
         '20190902', '19921105', 370, 350, 350, '02', '34567890123', 'TODM921105MDFRZR03', 'TODM921105EF3', 'MEX', 'admin')
-INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Cve_Empleado, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
+INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo,
                            FechaIngreso, FechaBaja, FechaNacimiento, SalarioDiarioInt, SueldoNominal, SueldoReal, Id_Sucursal, Estatus, NSS, Curp, Rfc, c_Pais, id_usuario)
-VALUES (4, '01', '4', 'JORGE RAMOS SOTO', 'JORGE', 'RAMOS', 'SOTO', 'M', '02', 'G2', 3, 'EVENTUAL',
+VALUES (4, '01', 'JORGE RAMOS SOTO', 'JORGE', 'RAMOS', 'SOTO', 'M', '02', 'G2', 3, 'EVENTUAL',
         '20180110', '20230131', '19800101', 300, 300, 300, '01', 'INACTIVO', '45678901234', 'RASJ800101HDFMTR04', 'RASJ800101GH4', 'MEX', 'admin')
 GO
 INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia, Id_Usuario) VALUES ('01', 1, 1, 1, 'admin')

@@ -479,12 +479,9 @@ Public Class EmpleadosTests
 
     <Fact>
     Public Sub UnEmpleadoSeRecodificaEnTodasSusTablasYUnaClaveOcupadaSeRechaza()
-        ' Las tablas del esquema anterior que la recodificacion cambia (de otras pantallas)
-        For Each t In {"nominas_movimientos", "nominas_percepciones", "nominas_deducciones", "nominas_horas_extra", "nominas_prestamos", "nominas_pagos_vacaciones", "nominas_checadores_empleados"}
-            LoginTests.Ejecutar("IF OBJECT_ID('" & t & "') IS NULL CREATE TABLE " & t & " (id_empleado INT, id_empresa NVARCHAR(10))")
-        Next
         Dim e = NuevoEmpleado("HUGO")
         LoginTests.Ejecutar("INSERT INTO nominas_movimientos (id_empleado, id_empresa, fecha) VALUES (@p0, '01', GETDATE())", CInt(e))
+        LoginTests.Ejecutar("INSERT INTO Nom_Pagos_Vacaciones (movimiento, id_empresa, id_empleado) VALUES (1, '01', @p0)", CInt(e))
         Using c = New Contestador().MsgBox("ya pertenece", DialogResult.OK).MsgBox("se recodifico", DialogResult.OK)
             Dim f = Abrir(Of ErpRecodificarEmpleados)("General", c)
             Boton(f, "cmdRefrescar").PerformClick()
@@ -498,6 +495,7 @@ Public Class EmpleadosTests
             Assert.Equal("HUGO", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 8801"))
             Assert.Equal(0, Dato("SELECT COUNT(*) FROM Nom_Empleados WHERE Id_Empleado = @p0", CInt(e)))
             Assert.Equal(1, Dato("SELECT COUNT(*) FROM nominas_movimientos WHERE id_empleado = 8801"))
+            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Pagos_Vacaciones WHERE id_empleado = 8801"))
             Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = 8801 AND Estatus = 1"))
             Assert.Equal("LUIS GARCIA RUIZ", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 2"))
         End Using
@@ -582,6 +580,20 @@ Public Class EmpleadosTests
             Assert.False(g.Columns("ColAnti").Visible)
             Assert.True(g.Columns("ColNombre").Visible)
             Assert.Equal("NO", Dato("SELECT valor FROM usuarios_grids_vistas WHERE formulario = 'ErpNominas_Abc_Departamentos' AND columna = 'ColAnti'"))
+        End Using
+    End Sub
+
+    ' ------------------------------------------------------------------ issue 22
+
+    <Fact>
+    Public Sub LaListaDeIncidenciasNombraAlEmpleadoDeCadaUna()
+        LoginTests.Ejecutar("INSERT INTO NomEmpleados_incidencias (tipo_incidencia, empleado, fecha, fecha_alta, comentarios) VALUES ('OTRA INCIDENCIA', '2', GETDATE(), GETDATE(), 'LISTA'); " &
+                            "INSERT INTO NomEmpleados_incidencias (tipo_incidencia, empleado, fecha, fecha_alta, comentarios) VALUES ('OTRA INCIDENCIA', '3', GETDATE(), GETDATE(), 'LISTA')")
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados_Incidencias)("Operaciones", c)
+            Boton(f, "CmdRefrescar").PerformClick()
+            Dim filas = Contestador.Control(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("ColComentarios").Value) = "LISTA")
+            Assert.Equal({"2 LUIS GARCIA RUIZ", "3 MARIA TORRES DIAZ"}, filas.Select(Function(r) r.Cells("ColCveEmpleado").Value & " " & r.Cells("ColNombreEmpleado").Value))
         End Using
     End Sub
 
