@@ -55,6 +55,10 @@ Public Class frmSucursalesProrrateo
                 checkBoxColumn.HeaderText = "Seleccion"
                 Grid.Columns.Add(checkBoxColumn)
 
+                ' Configurar propiedades del Grid
+                Grid.Columns(0).ReadOnly = True
+                Grid.Columns(1).ReadOnly = False
+
                 ' Agregar datos al Grid
                 For Each row As DataRow In dtResultado.Rows
                     Dim campo1 As String = row(0).ToString() ' Nombre de la sucursal
@@ -65,10 +69,6 @@ Public Class frmSucursalesProrrateo
                     ' Agregar fila al Grid
                     Grid.Rows.Add(campo1, campo2)
                 Next
-
-                ' Configurar propiedades del Grid
-                Grid.Columns(0).ReadOnly = True
-                Grid.Columns(1).ReadOnly = False
             Else
                 ' No hay datos, dejar el grid vacío
                 Grid.Rows.Clear()

@@ -597,6 +597,26 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElProrrateoGuardaLasDosSucursalesMarcadasConSuNombre()
+        Dim e = NuevoEmpleado("IRMA")
+        Using c = New Contestador().MsgBox("guardada correctamente", DialogResult.OK).
+                                 Al("frmSucursalesProrrateo", Sub(d)
+                                                                  Dim gs = Contestador.Control(Of DataGridView)(d, "Grid")
+                                                                  For Each r As DataGridViewRow In gs.Rows
+                                                                      ClicCelda(gs, "Seleccion", r.Index)
+                                                                  Next
+                                                                  ' el clic en Aceptar le quita el foco al grid
+                                                                  Dim aceptar = Contestador.Control(Of Button)(d, "CmdAceptar")
+                                                                  aceptar.Focus()
+                                                                  aceptar.PerformClick()
+                                                              End Sub)
+            ClicEmpleado(Empleados(c), "Total_Sucursales", e)
+            Assert.Single(c.Mensajes)
+            Assert.Equal(2, Dato("SELECT COUNT(*) FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = @p0 AND Id_Sucursal IN ('01', '02')", CInt(e)))
+        End Using
+    End Sub
+
     Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     Public Sub Dispose() Implements IDisposable.Dispose
