@@ -491,10 +491,8 @@ ErrorAlIniciar:
             TxtPuestoInterno.Text = Trim(glb_puesto_empleado)
 
 
-            ' The picker cannot go before the hire date. The round trip through dd/MM/yyyy drops
-            ' the time of day.
+            ' The round trip through dd/MM/yyyy drops the time of day.
             If IsDate(glb_fecha_ingreso_empleado) Then
-                DpFechaIngreso.MinDate = CDate(glb_fecha_ingreso_empleado)
                 DpFechaIngreso.Value = CDate(Format(CDate(glb_fecha_ingreso_empleado), "dd/MM/yyyy"))
             End If
 

@@ -411,6 +411,29 @@ Public Class PrestamosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnPeriodoDeUnEmpleadoMasAntiguoSeConsultaDespuesDeTeclearUnoMasNuevo()
+        Dim antiguo = NuevoEmpleado("RAUL ANTIGUO", 500D, New Date(2012, 5, 2))
+        Dim nuevo = NuevoEmpleado("SARA NUEVA", 500D, Date.Today.AddYears(-1))
+        LoginTests.Ejecutar("INSERT INTO Nom_Pagos_Vacaciones (movimiento, id_empresa, id_empleado, fecha, fecha_inicial, fecha_final, años, dias, fum) " &
+                            "SELECT COALESCE(MAX(movimiento), 0) + 1, '01', @p0, @p1, @p1, @p1, 12, 22, GETDATE() FROM Nom_Pagos_Vacaciones", antiguo, Date.Today)
+        Using c = New Contestador().MsgBox("Cancelada", DialogResult.OK).MsgBox("periodo vacacional", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("OPERACIONES")
+            Clic(f, "CmdAgregar")
+            f.TxtCodEmpleado.Text = CStr(nuevo)
+            Salir(f.TxtCodEmpleado)
+            Clic(f, "CmdCancela")
+            f.TxtFiltro.Text = "RAUL ANTIGUO"
+            f.DpFechaIniConsulta.Value = Date.Today.AddDays(-1)
+            f.DpFechaFinConsulta.Value = Date.Today.AddDays(1)
+            Clic(f, "cmdRefrescar")
+            f.Grid.CurrentCell = f.Grid.Rows(0).Cells("ColMovto")
+            Clic(f, "CmdConsultar")
+            Assert.Equal({"RAUL ANTIGUO", "02/05/2012"}, {f.TxtNombreEmpleado.Text, f.DpFechaIngreso.Value.ToString("dd/MM/yyyy")})
+            Assert.Single(c.Mensajes)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
