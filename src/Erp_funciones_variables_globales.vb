@@ -1758,4 +1758,9 @@ ErrRutina:
         If Not Hilo.Join(3000) Then Hilo.Abort()
     End Sub
 
+    '// Suelta un objeto de Excel; solo un objeto COM lleva ReleaseComObject (lo demas queda al recolector)
+    Public Sub LiberaObjetoCom(Objeto As Object)
+        If Runtime.InteropServices.Marshal.IsComObject(Objeto) Then Runtime.InteropServices.Marshal.ReleaseComObject(Objeto)
+    End Sub
+
 End Module

@@ -306,7 +306,7 @@ error_Renamed:
                 ' Only the Application reference is released here; the Workbook and Worksheet
                 ' wrappers are left to the forced collection below. Excel itself stays open
                 ' because it was made visible.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                LiberaObjetoCom(xlApp)
                 xlApp = Nothing
             End If
             GC.Collect()

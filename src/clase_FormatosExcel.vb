@@ -54,13 +54,13 @@ Public Class clase_FormatosExcel
         app.Visible = True
 
         ' Liberar objetos
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(tabla)
+        LiberaObjetoCom(tabla)
         ' The COM wrappers are released after Excel is shown, so the workbook stays open for the
         ' user.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(rng)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(hoja)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(libro)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+        LiberaObjetoCom(rng)
+        LiberaObjetoCom(hoja)
+        LiberaObjetoCom(libro)
+        LiberaObjetoCom(app)
 
     End Sub
 

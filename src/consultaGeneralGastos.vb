@@ -412,7 +412,7 @@ err_:
             MsgBox("Ocurrió un error al exportar a Excel: " & ex.Message, MsgBoxStyle.Critical)
         Finally
             If app IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                LiberaObjetoCom(app)
                 app = Nothing
             End If
             GC.Collect()
@@ -600,7 +600,7 @@ err_:
             MsgBox("Ocurrió un error al exportar el consolidado a Excel: " & ex.Message, MsgBoxStyle.Critical)
         Finally
             If app IsNot Nothing Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                LiberaObjetoCom(app)
                 app = Nothing
             End If
             _cronometro = Nothing
@@ -1338,7 +1338,7 @@ err_:
             If app IsNot Nothing Then
                 ' Drops this program's reference to Excel. The collection passes that follow
                 ' release the remaining runtime wrappers; the workbook stays open for the user.
-                Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                LiberaObjetoCom(app)
                 app = Nothing
             End If
             _cronometro = Nothing

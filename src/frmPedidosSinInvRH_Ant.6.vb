@@ -1323,9 +1323,9 @@ L0:
             xlWorkBook.Close()
             XlApp.Quit()
 
-            If Not xlWorkSheet Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkSheet)
-            If Not xlWorkBook Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkBook)
-            If Not XlApp Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(XlApp)
+            If Not xlWorkSheet Is Nothing Then LiberaObjetoCom(xlWorkSheet)
+            If Not xlWorkBook Is Nothing Then LiberaObjetoCom(xlWorkBook)
+            If Not XlApp Is Nothing Then LiberaObjetoCom(XlApp)
             xlWorkBook = Nothing
             XlApp = Nothing
             xlWorkSheet = Nothing
