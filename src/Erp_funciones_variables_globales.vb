@@ -782,6 +782,7 @@ ErrorFunctionCll:
         Dim shXL3 As Excel.Worksheet
 
         appXL = CreateObject("Excel.Application")
+        Dim CulturaAnterior As CultureInfo = Thread.CurrentThread.CurrentCulture
 
         Try
             wbXl = appXL.Workbooks.Add    ' creamos un libro
@@ -862,6 +863,8 @@ ErrorFunctionCll:
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
+        Finally
+            Thread.CurrentThread.CurrentCulture = CulturaAnterior
         End Try
 
     End Sub
