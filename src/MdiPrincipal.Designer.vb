@@ -461,6 +461,7 @@ Partial Class MdiPrincipal
         Me.StatusStrip.BackColor = System.Drawing.Color.Transparent
         Me.StatusStrip.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.StatusStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.StatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.lblUsuario, Me.lblEmpresaAplicacion, Me.lblTituloAplicacion, Me.lblCopyrigth, Me.lblVersionApp})
         Me.StatusStrip.Location = New System.Drawing.Point(292, 736)
         Me.StatusStrip.Name = "StatusStrip"
         Me.StatusStrip.Padding = New System.Windows.Forms.Padding(3, 0, 19, 0)
@@ -546,7 +547,6 @@ Partial Class MdiPrincipal
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.AutoSize = True
         Me.BackColor = System.Drawing.Color.White
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ClientSize = New System.Drawing.Size(1460, 758)
