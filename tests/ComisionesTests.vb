@@ -121,8 +121,6 @@ Public Class ComisionesTests
                                               retribucion = Ctl(Of TextBox)(m, "TxtRetribucionTot").Text
                                               boost = Ctl(Of Label)(m, "lbl_boost").Text
                                               Lanzar(Ctl(Of Label)(m, "Label13"), "OnClick", EventArgs.Empty)
-                                              ' El libro se escribe (Visible = True); luego ExportarDataTableAExcel suelta los objetos con
-                                              ' Marshal.ReleaseComObject, que en Mono solo acepta objetos COM y no los del sustituto de Excel
                                               errorExportar = Record.Exception(Sub() Ctl(Of Button)(m, "BtnExporta_a_Excel").PerformClick())
                                               Ctl(Of Button)(m, "btn_Congelar").PerformClick()
                                               m.Close()
@@ -139,7 +137,7 @@ Public Class ComisionesTests
             Assert.Equal(1, detalle.Rows.Count)
             Assert.Equal(10D, CDec(detalle.Rows(0)("Cantidad")))
             Assert.NotEqual(antes, XlApp.LastSavedPath)
-            Assert.Equal("o", Assert.IsType(Of ArgumentException)(errorExportar).ParamName)
+            Assert.Null(errorExportar)
             Assert.Contains("ANA LOPEZ RUIZ", ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)(1))
             Assert.True(File.Exists(pdf))
             Dim texto = TextoDelPdf(pdf)

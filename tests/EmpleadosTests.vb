@@ -585,6 +585,19 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DespuesDeExportarLaListaAgregarUnEmpleadoMuestraLaFechaDeHoyDiaMesAnio()
+        Using c = New Contestador().MsgBox("Deseas exportar", DialogResult.Yes)
+            Dim f = Empleados(c)
+            Contestador.Control(Of ToolStripMenuItem)(f, "SubMenuExportarTablaAMicrosoftExcel").PerformClick()
+            Boton(f, "CmdAgregar").PerformClick()
+            Dim ingreso = Contestador.Control(Of DateTimePicker)(f, "DpFechaIngreso")
+            Assert.Equal(Date.Today, ingreso.Value)
+            Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), ingreso.Text)
+            Assert.Single(c.Mensajes)
+        End Using
+    End Sub
+
     Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     Public Sub Dispose() Implements IDisposable.Dispose

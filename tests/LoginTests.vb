@@ -146,6 +146,48 @@ Public Class LoginTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaBarraDeEstadoNombraAlUsuarioYALaEmpresaAbierta()
+        Ejecutar("INSERT INTO Gob_Empresas (Id_Empresa, Empresa, Rfc, Clave, Estatus, Tipo_Empresa) VALUES ('03', 'TERCERA EMPRESA', 'XAXX010101000', '03', 'ACTIVO', 'T03'); " &
+                 "INSERT INTO Gob_GruposDet (Grupo, Tipo, Elemento) VALUES ('ADMINISTRADORES', 'EMPRESA', '03')")
+        Using c As New Contestador()
+            Entrar("admin", "admin", c)
+            Dim mdi = Formas.MdiPrincipal
+            Dim barra = Function() mdi.StatusStrip.Items.Cast(Of ToolStripItem).Where(Function(i) i.Visible).Select(Function(i) i.Text.Trim()).ToList()
+            Assert.Contains("admin", barra())
+            Assert.Contains("EMPRESA DEMO S.A. DE C.V.", barra())
+            mdi.CboEmpresas.SelectedIndex = mdi.CboEmpresas.FindStringExact("03")
+            Assert.Contains("TERCERA EMPRESA", barra())
+            mdi.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConUnAdministradorDeVentanasLaVentanaPrincipalLlenaLaPantalla()
+        ' El openbox de Debian, como en un escritorio; se termina al final y las demas pruebas siguen sin el
+        Dim wm = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Try
+            Threading.Thread.Sleep(1000)
+            Using c As New Contestador()
+                Entrar("admin", "admin", c)
+                Dim mdi = Formas.MdiPrincipal
+                Dim area = Screen.PrimaryScreen.WorkingArea
+                Dim hasta = Date.Now.AddSeconds(10)
+                Do Until (mdi.Bounds = area AndAlso mdi.TabControlX.Right = mdi.ClientSize.Width) OrElse Date.Now > hasta
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Loop
+                Assert.Equal(area, mdi.Bounds)
+                ' Las pestañas (Dock Fill) se acomodan hasta el borde derecho de la ventana
+                Assert.Equal(mdi.ClientSize.Width, mdi.TabControlX.Right)
+                mdi.Close()
+            End Using
+        Finally
+            Process.Start("openbox", "--exit").WaitForExit()
+            wm.WaitForExit(5000)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

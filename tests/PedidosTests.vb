@@ -142,9 +142,7 @@ Public Class PedidosTests
             Assert.NotEqual(antes, XlApp.LastSavedPath)
             Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
             Assert.Contains(hoja, Function(r) r.Contains("6100.01.01") AndAlso r.Contains("JUAN PEREZ LOPEZ"))
-            ' Al final la exportacion libera la aplicacion con Marshal.ReleaseComObject, que en Mono no
-            ' acepta el sustituto de Excel (no es un objeto COM): ese es el unico aviso
-            Assert.All(cc.Mensajes, Sub(m) Assert.Contains("Com object", m))
+            Assert.Empty(cc.Mensajes)
         End Using
     End Sub
 
