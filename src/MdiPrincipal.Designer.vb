@@ -455,6 +455,7 @@ Partial Class MdiPrincipal
         Me.lblModulo.Name = "lblModulo"
         Me.lblModulo.Size = New System.Drawing.Size(0, 23)
         Me.lblModulo.TabIndex = 47
+        Me.lblModulo.Visible = False
         '
         'StatusStrip
         '
