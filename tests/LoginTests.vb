@@ -165,7 +165,7 @@ Public Class LoginTests
     <Fact>
     Public Sub ConUnAdministradorDeVentanasLaVentanaPrincipalLlenaLaPantalla()
         ' El openbox de Debian, como en un escritorio; se termina al final y las demas pruebas siguen sin el
-        Dim wm = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim wm = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
             Threading.Thread.Sleep(1000)
             Using c As New Contestador()
@@ -178,8 +178,14 @@ Public Class LoginTests
                     Threading.Thread.Sleep(50)
                 Loop
                 Assert.Equal(area, mdi.Bounds)
-                ' Las pestañas (Dock Fill) se acomodan hasta el borde derecho de la ventana
+                ' Las pestañas (Dock Fill) se acomodan hasta el borde derecho de la ventana y se ven: no las tapa
+                ' el MdiClient, del color del modulo, que ocupa el mismo lugar
                 Assert.Equal(mdi.ClientSize.Width, mdi.TabControlX.Right)
+                mdi.Refresh()
+                Using pixel As New Bitmap(1, 1), g = Graphics.FromImage(pixel)
+                    g.CopyFromScreen(mdi.TabControlX.PointToScreen(New Point(mdi.TabControlX.Width \ 2, mdi.TabControlX.Height \ 2)), Point.Empty, pixel.Size)
+                    Assert.NotEqual(ColorTranslator.FromHtml("#336984").ToArgb(), pixel.GetPixel(0, 0).ToArgb())
+                End Using
                 mdi.Close()
             End Using
         Finally
