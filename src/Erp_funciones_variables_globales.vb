@@ -782,6 +782,7 @@ ErrorFunctionCll:
         Dim shXL3 As Excel.Worksheet
 
         appXL = CreateObject("Excel.Application")
+        Dim CulturaAnterior As CultureInfo = Thread.CurrentThread.CurrentCulture
 
         Try
             wbXl = appXL.Workbooks.Add    ' creamos un libro
@@ -862,6 +863,8 @@ ErrorFunctionCll:
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
+        Finally
+            Thread.CurrentThread.CurrentCulture = CulturaAnterior
         End Try
 
     End Sub
@@ -1756,6 +1759,11 @@ ErrRutina:
         Dim Forma As Form = Caja()
         If Hilo.IsAlive AndAlso Forma IsNot Nothing AndAlso Forma.IsHandleCreated Then Forma.Invoke(New Delegado(Sub() Forma.Close()))
         If Not Hilo.Join(3000) Then Hilo.Abort()
+    End Sub
+
+    '// Suelta un objeto de Excel; solo un objeto COM lleva ReleaseComObject (lo demas queda al recolector)
+    Public Sub LiberaObjetoCom(Objeto As Object)
+        If Runtime.InteropServices.Marshal.IsComObject(Objeto) Then Runtime.InteropServices.Marshal.ReleaseComObject(Objeto)
     End Sub
 
 End Module
