@@ -533,6 +533,8 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.Fra_Pedidos.Controls.Add(Me.gpImp)
         Me.Fra_Pedidos.Controls.Add(Me.gpConceptos)
         Me.Fra_Pedidos.Controls.Add(Me.TxtConcepto)
+        Me.Fra_Pedidos.Controls.Add(Me.CmbDepartamento)
+        Me.Fra_Pedidos.Controls.Add(Me.Label29)
         Me.Fra_Pedidos.Controls.Add(Me.Label28)
         Me.Fra_Pedidos.Controls.Add(Me.TxtNomProveedor)
         Me.Fra_Pedidos.Controls.Add(Me.BtnBuscaProv)
@@ -708,7 +710,7 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.TxtNomProveedor.ReadOnly = True
         Me.TxtNomProveedor.Location = New System.Drawing.Point(340, 46)
         Me.TxtNomProveedor.Name = "TxtNomProveedor"
-        Me.TxtNomProveedor.Size = New System.Drawing.Size(350, 20)
+        Me.TxtNomProveedor.Size = New System.Drawing.Size(190, 20)
         Me.TxtNomProveedor.TabIndex = 56
         '
         'Label28
@@ -746,8 +748,6 @@ Partial Class frmPedidosSinInvRH_Ant
         Me.gpConceptos.Controls.Add(Me.chkSublibro)
         Me.gpConceptos.Controls.Add(Me.cboSucDet)
         Me.gpConceptos.Controls.Add(Me.Label6)
-        Me.gpConceptos.Controls.Add(Me.CmbDepartamento)
-        Me.gpConceptos.Controls.Add(Me.Label29)
         Me.gpConceptos.Text = "Conceptos de gasto"
         Me.gpConceptos.Enabled = False
         Me.gpConceptos.Location = New System.Drawing.Point(8, 74)
@@ -759,28 +759,28 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.Label29.AutoSize = True
         Me.Label29.Text = "Depto"
-        Me.Label29.Location = New System.Drawing.Point(8, 21)
+        Me.Label29.Location = New System.Drawing.Point(540, 49)
         Me.Label29.Name = "Label29"
         Me.Label29.TabIndex = 60
         '
         'CmbDepartamento
         '
-        Me.CmbDepartamento.Location = New System.Drawing.Point(55, 18)
+        Me.CmbDepartamento.Location = New System.Drawing.Point(580, 46)
         Me.CmbDepartamento.Name = "CmbDepartamento"
-        Me.CmbDepartamento.Size = New System.Drawing.Size(130, 21)
+        Me.CmbDepartamento.Size = New System.Drawing.Size(110, 21)
         Me.CmbDepartamento.TabIndex = 61
         '
         'Label6
         '
         Me.Label6.AutoSize = True
         Me.Label6.Text = "Sucursal"
-        Me.Label6.Location = New System.Drawing.Point(195, 21)
+        Me.Label6.Location = New System.Drawing.Point(8, 21)
         Me.Label6.Name = "Label6"
         Me.Label6.TabIndex = 62
         '
         'cboSucDet
         '
-        Me.cboSucDet.Location = New System.Drawing.Point(250, 18)
+        Me.cboSucDet.Location = New System.Drawing.Point(70, 18)
         Me.cboSucDet.Name = "cboSucDet"
         Me.cboSucDet.Size = New System.Drawing.Size(80, 21)
         Me.cboSucDet.TabIndex = 63
@@ -789,7 +789,7 @@ Partial Class frmPedidosSinInvRH_Ant
         '
         Me.chkSublibro.Text = "Sublibro empleado"
         Me.chkSublibro.UseVisualStyleBackColor = True
-        Me.chkSublibro.Location = New System.Drawing.Point(345, 18)
+        Me.chkSublibro.Location = New System.Drawing.Point(165, 18)
         Me.chkSublibro.Name = "chkSublibro"
         Me.chkSublibro.Size = New System.Drawing.Size(150, 20)
         Me.chkSublibro.TabIndex = 64
