@@ -778,3 +778,14 @@ SELECT @Id_Perfil = Id_Perfil FROM Gob_Perfiles WHERE Perfil = 'ADMINISTRADOR'
 INSERT INTO Formas (Id_Modulo, Forma, Descripcion, Grupo, Tipo, Orden) VALUES (@Id_Modulo, 'ErpNominas_Checadores_Copiar_Empleados_Detalle', N'Copiar empleado entre checadores', 'OPERACIONES', 'WIN', 12)
 INSERT INTO Gob_PerfilesDet (Id_Perfil, Id_Forma, InsertarDatos, ActualizarDatos, EliminarDatos, LeerDatos) SELECT @Id_Perfil, Id_Forma, 1, 1, 1, 1 FROM Formas WHERE Id_Modulo = @Id_Modulo AND Forma = 'ErpNominas_Checadores_Copiar_Empleados_Detalle'
 GO
+
+-- =============================================================================================
+-- i24
+-- =============================================================================================
+
+-- Pagina de autorizacion por web de las ordenes de compra (FrmComSolicitaAutorizacion arma sus
+-- ligas con ella): el ERP web de esta maquina, el de ChecadasWeb_Url
+INSERT INTO net_parametros (parametro, valor, valor2, descripcion, sistemas)
+VALUES ('RUTA_WEB_AUTORIZA', 'http://127.0.0.1:8089/autorizaciones', 'http://127.0.0.1:8089/autorizaciones',
+        'RUTA EN DONDE SE ENCUENTRA LA PAGINA DE AUTORIZACION DE PEDIDOS', 'NETCOMPRAS_NETCONTROL_NETMICROERP')
+GO

@@ -154,6 +154,7 @@ Module Erp_funciones_varias_publicas
                         Case UCase("ESTADO") : glb_estado = Trim(Rs.Item("valor"))
                         Case UCase("PAIS") : glb_pais = Trim(Rs.Item("valor"))
                         Case UCase("CODIGO_POSTAL") : glb_c_codigopostal = Trim(Rs.Item("valor"))
+                        Case UCase("RUTA_WEB_AUTORIZA") : GlbRUTA_LINK_AUT_ORDENCOMPRA = Trim(Rs.Item("valor"))
 
                     End Select
 
@@ -172,6 +173,7 @@ Module Erp_funciones_varias_publicas
                         Case UCase("ESTADO") : glb_estado = Trim(Rs.Item("valor2"))
                         Case UCase("PAIS") : glb_pais = Trim(Rs.Item("valor2"))
                         Case UCase("CODIGO_POSTAL") : glb_c_codigopostal = Trim(Rs.Item("valor2"))
+                        Case UCase("RUTA_WEB_AUTORIZA") : GlbRUTA_LINK_AUT_ORDENCOMPRA = Trim(Rs.Item("valor2"))
 
                     End Select
 
