@@ -3571,7 +3571,7 @@ CREATE TYPE dbo.TipoDetallePedidoSinInv AS TABLE (
     Impuestos       FLOAT,
     Retenciones     FLOAT,
     Subtotal        FLOAT,
-    Sublibro        NVARCHAR(20),
+    Sublibro        INT,
     ctactb_Sublibro NVARCHAR(30),
     Nombre_Sublibro NVARCHAR(200),
     Aplica_Imp      NVARCHAR(1),
