@@ -480,7 +480,7 @@ Public Class PedidosTests
             Try
                 Assert.True(SqlServerFixture.PuertoAbierto(smtp, puerto, 20))
                 Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas enviar la solicitud", DialogResult.Yes).
-                                             MsgBox("registrado Correctamente", DialogResult.OK).MsgBox("Autorizacion por Web", DialogResult.OK).
+                                             MsgBox("registrado Correctamente", DialogResult.OK).
                                              MsgBox("Se Envio Correctamente", DialogResult.OK).MsgBox("Autorizacion Enviada", DialogResult.OK)
                     cc.Al("FrmComSolicitaAutorizacion", Sub(d)
                                                             Dialogos.Add(d)
@@ -492,7 +492,7 @@ Public Class PedidosTests
                     Dim g = EnIndice(f, pedido)
                     g.CurrentCell = g.CurrentRow.Cells("ColAutorizado")
                     Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColAutorizado").Index, g.CurrentRow.Index))
-                    Assert.True(cc.Mensajes.Count = 5, String.Join(" // ", cc.Mensajes))
+                    Assert.True(cc.Mensajes.Count = 4, String.Join(" // ", cc.Mensajes))
                 End Using
                 Dim id = CInt(Valor("SELECT Id_Autorizacion FROM Pedidos WHERE Pedido = @p0", pedido))
                 Assert.Equal("PENDIENTE", CStr(Valor("SELECT Estatus FROM ComHistorialAutorizaciones WHERE Id_Autorizacion = @p0 AND Movimiento = @p1", id, pedido)))
@@ -502,6 +502,10 @@ Public Class PedidosTests
                 Assert.Contains("To: supervisor@misanix.local", texto)
                 Dim cuerpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(String.Concat(texto.Substring(texto.IndexOf(vbLf & vbLf)).Where(Function(ch) Not Char.IsWhiteSpace(ch)))))
                 Assert.Contains("AUTORIZACION - NOMINA - " & pedido, cuerpo)
+                ' Las ligas de aprobar y rechazar empiezan con la pagina de autorizacion de net_parametros
+                Dim ruta = CStr(Valor("SELECT valor FROM net_parametros WHERE parametro = 'RUTA_WEB_AUTORIZA'"))
+                Assert.StartsWith("http://", ruta)
+                Assert.Equal(2, cuerpo.Split({"href=""" & ruta & "/"}, StringSplitOptions.None).Length - 1)
             Finally
                 smtp.Kill()
             End Try
@@ -633,5 +637,69 @@ Public Class PedidosTests
             d.Dispose()
         Next
         Dialogos.Clear()
+    End Sub
+
+    ''' <summary>Orden nueva desde Nuevo en la pantalla dada: sucursal, proveedor del selector, departamento ADMON y
+    ''' concepto; luego dos renglones de gastos de administracion, y se guarda.</summary>
+    Private Sub UnaOrdenNuevaConDosRenglonesSeGuardaEn(Of T As Form)(forma As String)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("creado correctamente", DialogResult.OK).
+                                     MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            cc.Al("frmSelProveedor", AddressOf Escoger)
+            Dim f = Abrir(Of T)(forma)
+            C(Of Button)(f, "CmdNuevo").PerformClick()
+            C(Of ComboBox)(f, "cboSuc").Text = "01"
+            C(Of Button)(f, "BtnBuscaProv").PerformClick()
+            Dim depto = C(Of ComboBox)(f, "CmbDepartamento")
+            Assert.True(depto.Enabled)
+            depto.Text = "ADMON"
+            C(Of TextBox)(f, "TxtConcepto").Text = "GASTOS DE OFICINA"
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
+            For Each importe In {"700", "300"}
+                C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.02"
+                C(Of TextBox)(f, "txtConceptoDetalle").Text = "GASTOS DE ADMINISTRACION"
+                C(Of TextBox)(f, "txtImporte").Text = importe
+                C(Of Button)(f, "cmdAgregarDet").PerformClick()
+            Next
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal(3, cc.Mensajes.Count)
+            Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0 AND ctactb_concepto = '6100.02'", pedido)))
+            Assert.Equal(1000D, CDec(Valor("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0 AND Depto = 'ADMON'", pedido)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaOrdenNuevaConDosRenglonesSeGuarda()
+        UnaOrdenNuevaConDosRenglonesSeGuardaEn(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+    End Sub
+
+    <Fact>
+    Public Sub UnaOrdenNuevaConDosRenglonesSeGuardaEnLaFormaAnterior()
+        UnaOrdenNuevaConDosRenglonesSeGuardaEn(Of frmPedidosSinInvRH_Ant)("frmPedidosSinInvRH_Ant")
+    End Sub
+
+    <Fact>
+    Public Sub ElDetalleConUnRenglonSinEmpleadoSeExportaAExcel()
+        Dim pedido = Orden("T-EXP2", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "ADMON"
+            C(Of ComboBox)(f, "cboSucDet").Text = "01"
+            C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.02"
+            C(Of TextBox)(f, "txtConceptoDetalle").Text = "GASTOS DE ADMINISTRACION"
+            C(Of TextBox)(f, "txtImporte").Text = "250"
+            C(Of Button)(f, "cmdAgregarDet").PerformClick()
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdConsultar").PerformClick()
+            Dim antes = XlApp.LastSavedPath
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.NotEqual(antes, XlApp.LastSavedPath)
+            Dim hoja = ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing)
+            Assert.Contains(hoja, Function(r) r.Contains("GASTOS DE ADMINISTRACION") AndAlso r.Contains("250"))
+            Assert.Equal(2, cc.Mensajes.Count)
+        End Using
     End Sub
 End Class
