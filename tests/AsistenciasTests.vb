@@ -111,8 +111,7 @@ Public Class AsistenciasTests
                                                              Contestador.Control(Of TextBox)(d, "TxtEmpleado").Text = CStr(beto)
                                                              Contestador.Control(Of Button)(d, "CmdAceptar").PerformClick()
                                                          End Sub)
-            g.CurrentCell = g.Rows(2).Cells("ColEmpleado")
-            Invocar(f, "Grid_CellContentDoubleClick", g, New DataGridViewCellEventArgs(g.Columns("ColEmpleado").Index, 2))
+            DobleClic(g, "ColEmpleado", 2)
             Assert.Equal(CStr(beto), g.Rows(2).Cells("ColEmpleado").Value)
             Assert.Equal("102|" & beto, Filas("SELECT clave_checador, id_empleado FROM nominas_checadores_empleados WHERE checador = 1 AND clave_checador = '102'").Single())
 
@@ -229,7 +228,7 @@ Public Class AsistenciasTests
                                                  Dialogos.Add(d)
                                                      Dim g = Contestador.Control(Of DataGridView)(d, "Grid")
                                                      detalle.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Fecha").Value) & "|" & CStr(r.Cells("Entrada").Value) & "|" & CStr(r.Cells("RetardoE").Value)))
-                                                     Invocar(d, "Grid_CellContentDoubleClick", g, New DataGridViewCellEventArgs(0, 0))
+                                                     DobleClic(g, g.Columns(0).Name, 0)
                                                      Contestador.Control(Of Button)(d, "BtnExportarAExcel").PerformClick()
                                                      detalle.Add(String.Join(",", ExportarYReportesTests.Renglones(Microsoft.Office.Interop.Excel.Application.LastSavedPath, Nothing).Skip(1).Select(Function(r) r(0) & " " & r(4))))
                                                      d.Close()
@@ -451,11 +450,11 @@ Public Class AsistenciasTests
                 f.TxtRutaArchivoDat.Text = dat
                 Pulsar(f, "BtnCargarAsistencias")
                 Assert.Equal({"201", "202"}, f.GridUsuariosChecador.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ColClaveChecador").Value)))
-                Invocar(f, "Grid_CellContentDoubleClick", f.GridUsuariosChecador, New DataGridViewCellEventArgs(f.GridUsuariosChecador.Columns("ColClaveChecador").Index, 0))
+                DobleClic(f.GridUsuariosChecador, "ColClaveChecador", 0)
                 Assert.Equal(3, c.Mensajes.Count)
             End Using
             Using c = contestar(DialogResult.Yes)
-                Invocar(f, "Grid_CellContentDoubleClick", f.GridUsuariosChecador, New DataGridViewCellEventArgs(f.GridUsuariosChecador.Columns("ColClaveChecador").Index, 1))
+                DobleClic(f.GridUsuariosChecador, "ColClaveChecador", 1)
                 Assert.Equal(3, c.Mensajes.Count)
             End Using
             Assert.Equal({"USER" & vbTab & "201" & vbTab & "ANA NUEVO" & vbTab & "1234" & vbTab & "3" & vbTab & "1"}, File.ReadAllLines(dispositivo))

@@ -167,7 +167,7 @@ Public Class ComisionesTests
             Assert.Equal(1, grid.Rows.Count)
             Assert.Equal("1,200.00", Ctl(Of TextBox)(f, "txtRetribucionTotal").Text)
 
-            Lanzar(grid, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(1, 0))
+            DobleClic(grid, grid.Columns(1).Name, 0)
             Assert.Equal(1, Ctl(Of TabControl)(f, "SSTab").SelectedIndex)
             Assert.Equal("LUIS PEREZ SOTO", Ctl(Of TextBox)(f, "txtVendedor").Text)
             Dim detalle = Ctl(Of DataGridView)(f, "dgDetalle")

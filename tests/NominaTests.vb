@@ -73,9 +73,9 @@ Public Class NominaTests
     End Function
 
     ''' <summary>Un clic en el contenido de una celda, como lo da el grid.</summary>
-    Private Shared Sub ClicCelda(f As Form, grid As DataGridView, columna As String, renglon As Integer, Optional evento As String = "OnCellContentClick")
+    Private Shared Sub ClicCelda(f As Form, grid As DataGridView, columna As String, renglon As Integer)
         grid.CurrentCell = grid.Rows(renglon).Cells(columna)
-        GetType(DataGridView).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).
             Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(columna).Index, renglon)})
     End Sub
 
@@ -226,7 +226,7 @@ Public Class NominaTests
                     Assert.Equal(1, cuenta())
                     Dim grid = Contestador.Control(Of DataGridView)(g, "GridAsistencias")
                     Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColFecha").Value) = "05/11/2026").Index
-                    ClicCelda(g, grid, "ColBorrar", renglon, "OnCellContentDoubleClick")
+                    DobleClic(grid, "ColBorrar", renglon)
                 End Sub)
             Assert.Equal(1, c.Mensajes.Count)
             Assert.Contains("Deseas eliminar movimientos del dia : (05/11/2026)", c.Mensajes(0))
@@ -272,7 +272,7 @@ Public Class NominaTests
                     Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
                     Dim grid = Contestador.Control(Of DataGridView)(p, "GridPercepciones")
                     Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "BONO" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
-                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                    DobleClic(grid, "ColConcepto", renglon)
                 End Sub)
             Assert.Single(c.Mensajes)
             Assert.Contains("Eliminar movimiento : ( BONO )", c.Mensajes(0))
@@ -297,7 +297,7 @@ Public Class NominaTests
                     Contestador.Control(Of Button)(p, "CmdRefrescar").PerformClick()
                     Dim grid = Contestador.Control(Of DataGridView)(p, "GridDeducciones")
                     Dim renglon = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColConcepto").Value) = "FONACOT" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index
-                    ClicCelda(p, grid, "ColConcepto", renglon, "OnCellContentDoubleClick")
+                    DobleClic(grid, "ColConcepto", renglon)
                 End Sub)
             Assert.Single(c.Mensajes)
         End Using

@@ -60,13 +60,6 @@ Public Class PrestamosTests
         End If
     End Sub
 
-    ''' <summary>Doble clic en el contenido de una celda (la celda queda como actual).</summary>
-    Private Shared Sub DobleClic(g As DataGridView, columna As String, renglon As Integer)
-        g.CurrentCell = g.Rows(renglon).Cells(columna)
-        GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).
-            Invoke(g, {New DataGridViewCellEventArgs(g.Columns(columna).Index, renglon)})
-    End Sub
-
     Private Shared Function Valores(sql As String, ParamArray p() As Object) As List(Of Object())
         Dim filas As New List(Of Object())
         Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())

@@ -13,6 +13,8 @@ Public Class ServidorPrograma
     Public Sub New()
         Dim raiz = SqlServerFixture.Raiz()
         Sql = New SqlServerFixture({Path.Combine(raiz, "db", "schema.sql"), Path.Combine(raiz, "db", "seed.sql")})
+        ' Lo que el arranque del programa instala (My.MyApplication.OnCreateMainForm)
+        Erp_DobleClicCeldas.Glb_InstalaDobleClicCeldas()
     End Sub
 
     ''' <summary>Llena el dialogo de conexion con este servidor y lo acepta.</summary>

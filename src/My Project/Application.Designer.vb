@@ -22,6 +22,7 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             ' Las pantallas escriben y leen fechas como dd/MM/yyyy (configuracion regional de Mexico)
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("es-MX")
+            Global.misaNix.Erp_DobleClicCeldas.Glb_InstalaDobleClicCeldas()
             Me.MainForm = Global.misaNix.frmLogin
         End Sub
     End Class
