@@ -593,4 +593,34 @@ Public Class EmpleadosTests
             f.Close()
         Next
     End Sub
+
+    <Fact>
+    Public Sub ElEmpleadoDeUnaIncidenciaYUnaEmpresaSeEligenConDobleClicEnSuSelector()
+        Dim abierto = False
+        Using c = New Contestador().Al("Erp_Sel_Empleado", Sub(d)
+                                                               Contestador.Control(Of TextBox)(d, "TxtFiltro").Text = "GARCIA"
+                                                               Boton(d, "CmdRefrescar").PerformClick()
+                                                               Dim cerrado = False
+                                                               AddHandler d.FormClosing, Sub() cerrado = True
+                                                               DobleClic(Contestador.Control(Of DataGridView)(d, "Grid"), "ColNombreEmpleado", 0)
+                                                               ' el doble clic cierra el selector; si no, se cierra aqui y la prueba falla
+                                                               abierto = Not cerrado
+                                                               If abierto Then d.Close()
+                                                           End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Empleados_Incidencias)("Operaciones", c)
+            Boton(f, "CmdAgregar").PerformClick()
+            Boton(f, "CmdBuscaEmpleado").PerformClick()
+            Assert.False(abierto)
+            Assert.Equal({"2", "LUIS GARCIA RUIZ"}, {f.TxtClaveEmpleado.Text, f.TxtNombreEmpleado.Text})
+
+            Dim s As New Erp_Sel_Empresa()
+            s.Show()
+            Boton(s, "cmdRefrescar").PerformClick()
+            Dim g = Contestador.Control(Of DataGridView)(s, "Grid")
+            DobleClic(g, "ColEmpresa", Celdas(g, "Colid_Empresa").IndexOf("01"))
+            Assert.True(s.IsDisposed)
+            Assert.Equal("01|ACTIVO", NetVariables.Glb_Id_Empresa & "|" & NetVariables.Glb_Estatus_Empresa)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
 End Class

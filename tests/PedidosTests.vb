@@ -634,4 +634,63 @@ Public Class PedidosTests
         Next
         Dialogos.Clear()
     End Sub
+
+    <Fact>
+    Public Sub ElDobleClicEnLaAccionDeUnaOrdenActualizadaLaImprime()
+        Dim pedido = Orden("T-DCL", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
+            Dim g = EnIndice(Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH"), pedido)
+            DobleClic(g, "ColAccion", g.CurrentRow.Index)
+            Assert.Equal("SI", CStr(Valor("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Single(Application.OpenForms.OfType(Of Erp_Visor_Reportes))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ElDobleClicEnLaAccionDeLaFormaAnteriorPideImprimirLaOrden()
+        Dim pedido = Orden("T-DCA", "Actualizad", "SI")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.No)
+            Dim f = Abrir(Of frmPedidosSinInvRH_Ant)("frmPedidosSinInvRH_Ant")
+            C(Of Button)(f, "CmdRefrescar").PerformClick()
+            Dim g = C(Of DataGridView)(f, "Grid")
+            DobleClic(g, "ColAccion", g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Index)
+            Assert.Contains(cc.Mensajes, Function(m) m.Contains("Deseas Generar El Reporte del Pedido : T-DCA"))
+            Assert.DoesNotContain(cc.Mensajes, Function(m) m.Contains("Error"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LosSelectoresDeLaOrdenSeEligenConDobleClic()
+        Dim pedido = Orden("T-SELD", "Captura", "PENDIENTE")
+        Dim abiertos As New List(Of String)
+        Dim doble As Action(Of Form) = Sub(d)
+                                           Dialogos.Add(d)
+                                           Dim g = C(Of DataGridView)(d, "Grid")
+                                           If g.Rows.Count = 0 Then C(Of Button)(d, "cmdRefrescar").PerformClick()
+                                           Dim cerrado = False
+                                           AddHandler d.FormClosing, Sub() cerrado = True
+                                           DobleClic(g, g.Columns.Cast(Of DataGridViewColumn).First(Function(col) col.Visible).Name, g.Rows.Count - 1)
+                                           ' el doble clic cierra el selector; si no, se cierra aqui y la prueba falla
+                                           If Not cerrado Then abiertos.Add(d.Name) : d.Close()
+                                       End Sub
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("esta dado de BAJA", DialogResult.No)
+            cc.Al("frmSelProveedor", doble).Al("FrmSelCtaCtbConceptos", doble).Al("frmSelEmpleado_ctatctb", doble).Al("frmSelTipoImpuestos", doble)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of Button)(f, "BtnBuscarEmpleado").PerformClick()
+            C(Of Button)(f, "btnBuscarImpuesto").PerformClick()
+            Dim elegidos = {"txt_Id_Empleado", "txt_CtactbImpuesto"}.Select(Function(n) C(Of TextBox)(f, n).Text).ToArray()
+            Assert.Equal({CStr(NetVariables.Glb_Id_Empleado), Trim(NetVariables.Glb_CtaCtbImpuesto)}, elegidos)
+            Assert.DoesNotContain("", elegidos)
+            C(Of TextBox)(f, "TxtCodProveedor").Text = ""
+            C(Of Button)(f, "BtnBuscaProv").PerformClick()
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "ADMON"
+            Manejador(f, "CmbDepartamento_LostFocus", Nothing, EventArgs.Empty)
+            C(Of Button)(f, "BtnBuscarConcepto").PerformClick()
+            Assert.Equal({"100", "6100.02"}, {"TxtCodProveedor", "TxtCtactb_Concepto"}.Select(Function(n) C(Of TextBox)(f, n).Text))
+            Assert.DoesNotContain(cc.Mensajes, Function(m) m.Contains("Error"))
+        End Using
+        Assert.Empty(abiertos)
+    End Sub
 End Class

@@ -413,4 +413,20 @@ Public Class PrestamosTests
         Formas.ErpNominas_Cambiar_Fecha_Prestamo = Nothing
         Threading.Thread.CurrentThread.CurrentCulture = Cultura
     End Sub
+
+    <Fact>
+    Public Sub ElDobleClicEnElFolioDeUnPrestamoAutorizadoAbreSuProgramacionDeDescuentos()
+        Dim id = NuevoEmpleado("UGO FOLIO", 700D, Date.Today.AddYears(-3))
+        Dim prestamo = NuevoPrestamo(id, "AUTORIZADO", 1000D, 5, 200D)
+        Dim visto As String = Nothing
+        Using c = New Contestador().MsgBox("deseas programar los descuentos", DialogResult.Yes)
+            c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
+                                                   visto = DirectCast(d, ErpNominas_Pagos_Prestamos).TxtPrestamo.Text
+                                                   Clic(d, "CmdCancela")
+                                               End Sub)
+            DobleClic(Consulta(Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES"), "UGO FOLIO"), "ColMovimiento", 0)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(CStr(prestamo), visto)
+    End Sub
 End Class
