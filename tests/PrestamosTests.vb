@@ -60,13 +60,6 @@ Public Class PrestamosTests
         End If
     End Sub
 
-    ''' <summary>Doble clic en el contenido de una celda (la celda queda como actual).</summary>
-    Private Shared Sub DobleClic(g As DataGridView, columna As String, renglon As Integer)
-        g.CurrentCell = g.Rows(renglon).Cells(columna)
-        GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).
-            Invoke(g, {New DataGridViewCellEventArgs(g.Columns(columna).Index, renglon)})
-    End Sub
-
     Private Shared Function Valores(sql As String, ParamArray p() As Object) As List(Of Object())
         Dim filas As New List(Of Object())
         Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
@@ -442,5 +435,21 @@ Public Class PrestamosTests
         Formas.ErpNominas_Pagos_Prestamos = Nothing
         Formas.ErpNominas_Cambiar_Fecha_Prestamo = Nothing
         Threading.Thread.CurrentThread.CurrentCulture = Cultura
+    End Sub
+
+    <Fact>
+    Public Sub ElDobleClicEnElFolioDeUnPrestamoAutorizadoAbreSuProgramacionDeDescuentos()
+        Dim id = NuevoEmpleado("UGO FOLIO", 700D, Date.Today.AddYears(-3))
+        Dim prestamo = NuevoPrestamo(id, "AUTORIZADO", 1000D, 5, 200D)
+        Dim visto As String = Nothing
+        Using c = New Contestador().MsgBox("deseas programar los descuentos", DialogResult.Yes)
+            c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
+                                                   visto = DirectCast(d, ErpNominas_Pagos_Prestamos).TxtPrestamo.Text
+                                                   Clic(d, "CmdCancela")
+                                               End Sub)
+            DobleClic(Consulta(Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES"), "UGO FOLIO"), "ColMovimiento", 0)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(CStr(prestamo), visto)
     End Sub
 End Class
