@@ -592,8 +592,7 @@ Public Class NominaTests
             Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
             For renglon = 0 To 1
                 ' El clic del usuario deja el foco en la lista, y el de Regresar en su boton
-                Assert.True(f.Grid.Focus())
-                ClicCelda(f, f.Grid, "Col_NOMINA_ID", renglon)
+                Raton.Clic(f.Grid, "Col_NOMINA_ID", renglon)
                 Assert.Equal({f.Tab2}, f.SSTAB.TabPages.Cast(Of TabPage))
                 Assert.Equal(CStr(f.Grid.Rows(renglon).Cells("Col_NOMINA_ID").Value), f.TxtNomina.Text)
                 Dim regresar = Contestador.Control(Of Button)(f, "cmdRegresar")
