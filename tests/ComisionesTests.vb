@@ -93,17 +93,6 @@ Public Class ComisionesTests
         control.GetType().GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(control, {args})
     End Sub
 
-    ''' <summary>Todos los controles de una forma, hijos despues de su padre.</summary>
-    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Todos(h)))
-    End Function
-
-    ''' <summary>Contesta el dialogo de guardar de Mono: escribe la ruta y pulsa Guardar.</summary>
-    Private Shared Sub Guardar(dialogo As Form, ruta As String)
-        Todos(dialogo).OfType(Of ComboBox).First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
-        Todos(dialogo).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ElEstadoDeComisionDeUnAgenteMuestraSuDetalleLoExportaYGeneraElPdfFirmado()
         Dim pdf = Path.Combine(Path.GetTempPath(), "edo-comision-" & Guid.NewGuid().ToString("N") & ".pdf")
@@ -115,7 +104,7 @@ Public Class ComisionesTests
                                       d.Close()
                                   End Sub)
             c.MsgBox("generar el estado de cuenta", DialogResult.Yes).MsgBox("Error al generar el PDF", DialogResult.OK)
-            c.Al("Guardar captura como PDF", Sub(d) Guardar(d, pdf)).MsgBox("generado correctamente", DialogResult.OK)
+            c.Al("Guardar captura como PDF", Sub(d) Contestador.Archivo(d, pdf, "Save")).MsgBox("generado correctamente", DialogResult.OK)
             c.Al("frmComision_modalDash", Sub(m)
                                               agente = Ctl(Of TextBox)(m, "txtAgente").Text
                                               retribucion = Ctl(Of TextBox)(m, "TxtRetribucionTot").Text

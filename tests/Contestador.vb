@@ -37,6 +37,17 @@ Public Class Contestador
         Return DirectCast(f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), T)
     End Function
 
+    ''' <summary>Todos los controles de una forma, hijos despues de su padre.</summary>
+    Public Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
+    ''' <summary>Contesta el dialogo de archivo de Mono (DialogForm): escribe la ruta en su caja de nombre y pulsa su boton (Save, Open).</summary>
+    Public Shared Sub Archivo(dialogo As Form, ruta As String, boton As String)
+        Todos(dialogo).OfType(Of ComboBox).First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+        Todos(dialogo).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = boton).PerformClick()
+    End Sub
+
     Public Shared Function TextoDe(f As Form) As String
         Dim campo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
         Return f.Text & " | " & If(campo Is Nothing, "", CStr(campo.GetValue(f)))

@@ -426,10 +426,7 @@ Public Class EmpleadosTests
         End Using
         Dim vista As Image = Nothing
         ' El dialogo de abrir archivo de Mono: nombre del archivo y boton Open
-        Using c = New Contestador().Al("DialogForm", Sub(d)
-                                                         Todos(d).First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.Text = "").Text = foto
-                                                         CType(Todos(d).First(Function(x) TypeOf x Is Button AndAlso x.Text = "Open"), Button).PerformClick()
-                                                     End Sub).
+        Using c = New Contestador().Al("DialogForm", Sub(d) Contestador.Archivo(d, foto, "Open")).
                                  Al("frmVisorImagen", Sub(v)
                                                           vista = Contestador.Control(Of PictureBox)(v, "picAmpliado").Image
                                                           v.Close()
@@ -470,10 +467,6 @@ Public Class EmpleadosTests
         Dim sistema = GetType(Configuration.ConfigurationManager).GetProperty("ConfigurationSystem", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
         sistema.GetType().GetField("cfg", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(sistema, Nothing)
     End Sub
-
-    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Todos(x)))
-    End Function
 
     ' ------------------------------------------------------------------ recodificacion (T17)
 

@@ -605,10 +605,6 @@ Public Class NominaTests
         End Using
     End Sub
 
-    Private Shared Function Controles(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controles(x)))
-    End Function
-
     ''' <summary>
     ''' El layout se guarda donde el usuario lo elige en el dialogo de Mono (la ruta en su caja de
     ''' nombre y Save): sin BOM, un byte por letra (Ñ incluida) y cada registro del ancho del banco.
@@ -622,10 +618,7 @@ Public Class NominaTests
         Dim archivo = Path.Combine(carpeta, banco.ToLower() & ".txt")
         ' Bancomer escribe el nombre sin acentos (MUNOZ); Scotiabank, con ellos
         Dim nombre = "MUÑOZ " & banco
-        Using c = New Contestador().Al("DialogForm", Sub(d)
-                                                         Controles(d).OfType(Of ComboBox).First(Function(x) x.Text.StartsWith("Nomina-")).Text = archivo
-                                                         Controles(d).OfType(Of Button).First(Function(x) x.Text = "Save").PerformClick()
-                                                     End Sub).
+        Using c = New Contestador().Al("DialogForm", Sub(d) Contestador.Archivo(d, archivo, "Save")).
                                     MsgBox("Deseas generar", DialogResult.Yes).MsgBox("seleccionar la opcion de tipo de pago", DialogResult.Yes).
                                     MsgBox("generado correctamente", DialogResult.OK).MsgBox("Error", DialogResult.OK)
             Dim layout As Form

@@ -53,10 +53,6 @@ Public Class SatTests
         Return filas
     End Function
 
-    Private Shared Function Descendientes(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Descendientes(h)))
-    End Function
-
     ''' <summary>
     ''' Cada pestaña: refresca, compara la primera columna del grid con la tabla del mismo nombre y
     ''' exporta a Excel la que se muestra.
@@ -66,7 +62,7 @@ Public Class SatTests
             For i = 0 To pestañas.TabCount - 1
                 pestañas.SelectedIndex = i
                 Dim tabla = pestañas.TabPages(i).Text.ToLowerInvariant()
-                Dim grid = Descendientes(pestañas.TabPages(i)).OfType(Of DataGridView).Single()
+                Dim grid = Contestador.Todos(pestañas.TabPages(i)).OfType(Of DataGridView).Single()
                 Contestador.Control(Of Button)(forma, "cmdRefrescar").PerformClick()
                 Dim esperado = Consulta("SELECT * FROM " & tabla).Select(Function(f) Trim(CStr(f(0)))).OrderBy(Function(s) s).ToList()
                 Dim enGrid = grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
