@@ -26,21 +26,9 @@ Public Class AsistenciasTests
         End Get
     End Property
 
-    Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Filas(sql As String, ParamArray valores() As Object) As List(Of String)
         Dim r As New List(Of String)
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
+        Using cmd = LoginTests.Comando(sql, valores)
             Using lector = cmd.ExecuteReader()
                 While lector.Read()
                     r.Add(String.Join("|", Enumerable.Range(0, lector.FieldCount).Select(Function(c) Convert.ToString(lector(c)))))
@@ -55,7 +43,7 @@ Public Class AsistenciasTests
         LoginTests.Ejecutar("IF NOT EXISTS (SELECT 1 FROM Nom_Departamentos WHERE Cve_Depto = '01') INSERT INTO Nom_Departamentos (Cve_Depto, Descripcion) VALUES ('01', 'OPERACION'); " &
                             "IF NOT EXISTS (SELECT 1 FROM Nom_Puestos WHERE Id_Puesto = 1) INSERT INTO Nom_Puestos (Id_Puesto, Descripcion, Cve_Depto) VALUES (1, 'AUXILIAR', '01')")
         LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Nombre, Estatus, Id_Sucursal, Cve_Depto, Tipo, Id_Puesto) VALUES (@p0, 'ACTIVO', '01', '01', 'SEMANAL', 1)", nombre)
-        Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
+        Dim id = CInt(LoginTests.Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
         LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
         Return id
     End Function
@@ -273,7 +261,7 @@ Public Class AsistenciasTests
             f.txtObservaciones.Text = "CITA MEDICA"
             c.MsgBox("ingresado correctamente", DialogResult.OK)
             Pulsar(f, "CmdAceptar")
-            Dim id = CInt(Escalar("SELECT MAX(IdPermiso) FROM rh.Permisos"))
+            Dim id = CInt(LoginTests.Escalar("SELECT MAX(IdPermiso) FROM rh.Permisos"))
             Assert.Equal({"2026-12-10|2026-12-11|True|True|3|CITA MEDICA|True"},
                          Filas("SELECT CONVERT(NVARCHAR(10), DiaInicio, 120), CONVERT(NVARCHAR(10), DiaFin, 120), RangoFechas, TodoElDia, TipoPermiso, Observaciones, Estatus FROM rh.Permisos WHERE IdPermiso = @p0", id))
             Assert.Equal({CStr(ana), CStr(luis)}, Filas("SELECT IdEmpleado FROM rh.PermisosEmpleados WHERE IdPermiso = @p0 ORDER BY IdEmpleado", id))
@@ -309,7 +297,7 @@ Public Class AsistenciasTests
             f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id).Selected = True
             c.MsgBox("cancelar este permiso", DialogResult.Yes).MsgBox("cancelado exitosamente", DialogResult.OK)
             Pulsar(f, "cmdEliminar")
-            Assert.Equal("False", CStr(Escalar("SELECT Estatus FROM rh.Permisos WHERE IdPermiso = @p0", id)))
+            Assert.Equal("False", CStr(LoginTests.Escalar("SELECT Estatus FROM rh.Permisos WHERE IdPermiso = @p0", id)))
 
         End Using
         Assert.Equal({"05/12/2026,12/12/2026,19/12/2026,26/12/2026"}, sabados)

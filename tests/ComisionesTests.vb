@@ -18,15 +18,6 @@ Public Class ComisionesTests
         servidor.Conectar()
     End Sub
 
-    Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Entra con el usuario dado y abre la pantalla de su renglon del menu COMISIONES.</summary>
     Private Shared Function Abrir(Of T As Form)(Optional usuario As String = "admin", Optional contraseña As String = "admin") As T
         Dim login = Formas.frmLogin
@@ -195,11 +186,11 @@ Public Class ComisionesTests
             Ctl(Of Button)(f, "btnAplicar").PerformClick()
             Assert.Single(c.Mensajes)
 
-            Dim id = Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'LUIS PEREZ SOTO'")
+            Dim id = LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'LUIS PEREZ SOTO'")
             Dim mes = DateAdd(DateInterval.Month, -1, Date.Today)
-            Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 1 AND Completado = 1", id, mes.Year, mes.Month)))
-            Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 3 AND Completado = 0", id, mes.Year, mes.Month)))
-            Assert.Equal(2, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0", id)))
+            Assert.Equal(1, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 1 AND Completado = 1", id, mes.Year, mes.Month)))
+            Assert.Equal(1, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0 AND Ejercicio = @p1 AND Mes = @p2 AND Id_Capacitacion = 3 AND Completado = 0", id, mes.Year, mes.Month)))
+            Assert.Equal(2, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores WHERE Id_Asesor = @p0", id)))
             ' La lista del asesor se vuelve a leer con lo guardado
             Assert.Equal({True, False}, {CBool(caps.Rows(0).Cells("Tomada").Value), CBool(caps.Rows(0).Cells("Pendiente").Value)})
             Assert.Equal({False, True}, {CBool(caps.Rows(2).Cells("Tomada").Value), CBool(caps.Rows(2).Cells("Pendiente").Value)})
@@ -253,13 +244,13 @@ Public Class ComisionesTests
     Public Sub SinZonasNoHayAsesoresYAplicarAvisaSinGuardar()
         Using c = New Contestador().MsgBox("No hay un registro seleccionado", DialogResult.OK)
             Dim f = Abrir(Of FrmCapacitacionesAsesores)()
-            Dim antes = CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores"))
+            Dim antes = CInt(LoginTests.Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores"))
             Ctl(Of CheckBox)(f, "ChkZonas").Checked = False
             Ctl(Of Button)(f, "cmdRefrescar").PerformClick()
             Assert.Equal(0, Ctl(Of DataGridView)(f, "dgv_asesores").Rows.Count)
             Ctl(Of Button)(f, "btnAplicar").PerformClick()
             Assert.Single(c.Mensajes)
-            Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores")))
+            Assert.Equal(antes, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM com.Capacitaciones_Asesores")))
         End Using
     End Sub
 

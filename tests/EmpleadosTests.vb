@@ -28,15 +28,6 @@ Public Class EmpleadosTests
         Return CType(Contestador.Control(Of TabControl)(mdi, "TabControlX").SelectedTab.Tag, T)
     End Function
 
-    Friend Shared Function Dato(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Boton(f As Object, nombre As String) As Button
         Return Contestador.Control(Of Button)(f, nombre)
     End Function
@@ -61,7 +52,7 @@ Public Class EmpleadosTests
             Elegir(g, "ColClave", "01")
             Dim r = g.CurrentRow
             Assert.Equal("VENTAS", r.Cells("ColNombre").Value)
-            Assert.Equal(Dato("SELECT COUNT(*) FROM Nom_Empleados E JOIN Nom_Rel_Emp_Emp R ON R.Id_Empleado = E.Id_Empleado AND R.Id_Empresa = '01' AND R.Estatus = 1 WHERE E.Cve_Depto = '01' AND E.Tipo = 'FIJO' AND E.Estatus = 'ACTIVO'").ToString(), r.Cells("ColEmpFijos").Value)
+            Assert.Equal(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Empleados E JOIN Nom_Rel_Emp_Emp R ON R.Id_Empleado = E.Id_Empleado AND R.Id_Empresa = '01' AND R.Estatus = 1 WHERE E.Cve_Depto = '01' AND E.Tipo = 'FIJO' AND E.Estatus = 'ACTIVO'").ToString(), r.Cells("ColEmpFijos").Value)
             Assert.Empty(c.Mensajes)
         End Using
     End Sub
@@ -83,7 +74,7 @@ Public Class EmpleadosTests
             Assert.Equal(2, c.Mensajes.Count)
             Assert.Contains("clave del departamento", c.Mensajes(0))
             Assert.Contains("nombre del departamento", c.Mensajes(1))
-            Assert.Equal("ALMACEN|QUINCENAL|ACTIVO", Dato("SELECT descripcion + '|' + frecuencia_pago + '|' + estatus FROM Nom_Departamentos WHERE cve_depto = '91'"))
+            Assert.Equal("ALMACEN|QUINCENAL|ACTIVO", LoginTests.Escalar("SELECT descripcion + '|' + frecuencia_pago + '|' + estatus FROM Nom_Departamentos WHERE cve_depto = '91'"))
             Assert.Contains("91", Celdas(Contestador.Control(Of DataGridView)(f, "Grid"), "ColClave"))
         End Using
     End Sub
@@ -99,8 +90,8 @@ Public Class EmpleadosTests
             f.TxtNombre.Text = "COMPRAS NACIONALES"
             Contestador.Control(Of TextBox)(f, "TxtLimiteEmpleados").Text = "7"
             Boton(f, "CmdAceptar").PerformClick()
-            Assert.Equal("COMPRAS NACIONALES|7", Dato("SELECT descripcion + '|' + CAST(limite_empleados AS NVARCHAR(5)) FROM Nom_Departamentos WHERE cve_depto = '92'"))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM registro_eventos WHERE evento = 'SE MODIFICO UN DEPARTAMENTO DE NOMINA CON NOMBRE COMPRAS NACIONALES'"))
+            Assert.Equal("COMPRAS NACIONALES|7", LoginTests.Escalar("SELECT descripcion + '|' + CAST(limite_empleados AS NVARCHAR(5)) FROM Nom_Departamentos WHERE cve_depto = '92'"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM registro_eventos WHERE evento = 'SE MODIFICO UN DEPARTAMENTO DE NOMINA CON NOMBRE COMPRAS NACIONALES'"))
             Assert.Empty(c.Mensajes)
         End Using
     End Sub
@@ -115,7 +106,7 @@ Public Class EmpleadosTests
             Assert.Equal("QUINCENAL", Contestador.Control(Of ComboBox)(f, "CmbFrecuenciaPago").Text)
             Assert.False(f.TxtNombre.Enabled)
             Boton(f, "CmdAceptar").PerformClick()
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM registro_eventos WHERE evento LIKE 'SE CONSULTO UN DEPARTAMENTO DE NOMINA CON NOMBRE : ADMINISTRACION'"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM registro_eventos WHERE evento LIKE 'SE CONSULTO UN DEPARTAMENTO DE NOMINA CON NOMBRE : ADMINISTRACION'"))
             Assert.Equal("", f.TxtNombre.Text)
             Assert.Empty(c.Mensajes)
         End Using
@@ -133,8 +124,8 @@ Public Class EmpleadosTests
             Boton(f, "CmdEliminar").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
             Assert.Contains("empleados registrados", c.Mensajes(0))
-            Assert.Equal("ACTIVO", Dato("SELECT estatus FROM Nom_Departamentos WHERE cve_depto = '01'"))
-            Assert.Equal("ELIMINADO", Dato("SELECT estatus FROM Nom_Departamentos WHERE cve_depto = '93'"))
+            Assert.Equal("ACTIVO", LoginTests.Escalar("SELECT estatus FROM Nom_Departamentos WHERE cve_depto = '01'"))
+            Assert.Equal("ELIMINADO", LoginTests.Escalar("SELECT estatus FROM Nom_Departamentos WHERE cve_depto = '93'"))
             Assert.DoesNotContain("93", Celdas(g, "ColClave"))
         End Using
     End Sub
@@ -148,7 +139,7 @@ Public Class EmpleadosTests
             Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
             Elegir(g, "ColId_Puesto", "1")
             Assert.Equal("VENDEDOR", g.CurrentRow.Cells("ColPuesto").Value)
-            Assert.Equal(Dato("SELECT COUNT(*) FROM Nom_Empleados E JOIN Nom_Rel_Emp_Emp R ON R.Id_Empleado = E.Id_Empleado AND R.Id_Empresa = '01' AND R.Estatus = 1 WHERE E.Id_Puesto = 1 AND E.Estatus = 'ACTIVO'").ToString(), g.CurrentRow.Cells("ColEmpleados").Value)
+            Assert.Equal(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Empleados E JOIN Nom_Rel_Emp_Emp R ON R.Id_Empleado = E.Id_Empleado AND R.Id_Empresa = '01' AND R.Estatus = 1 WHERE E.Id_Puesto = 1 AND E.Estatus = 'ACTIVO'").ToString(), g.CurrentRow.Cells("ColEmpleados").Value)
             Assert.Empty(c.Mensajes)
         End Using
     End Sub
@@ -168,7 +159,7 @@ Public Class EmpleadosTests
             sueldo.Value = 280
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Equal({"ya existe", "se registro"}, c.Mensajes.Select(Function(m) If(m.Contains("ya existe"), "ya existe", If(m.Contains("se registro"), "se registro", m))))
-            Assert.Equal("280|ACTIVO", Dato("SELECT CAST(CAST(sueldo_diario AS INT) AS NVARCHAR(10)) + '|' + estatus FROM Nom_Puestos WHERE descripcion = 'CHOFER'"))
+            Assert.Equal("280|ACTIVO", LoginTests.Escalar("SELECT CAST(CAST(sueldo_diario AS INT) AS NVARCHAR(10)) + '|' + estatus FROM Nom_Puestos WHERE descripcion = 'CHOFER'"))
         End Using
     End Sub
 
@@ -176,7 +167,7 @@ Public Class EmpleadosTests
 
     ''' <summary>Un empleado de prueba del departamento 01, asignado o no a la empresa 01.</summary>
     Private Shared Function NuevoEmpleado(nombre As String, Optional asignado As Boolean = True, Optional checa As Integer = 1) As String
-        Dim id = CInt(Dato("SELECT MAX(Id_Empleado) + 1 FROM Nom_Empleados"))
+        Dim id = CInt(LoginTests.Escalar("SELECT MAX(Id_Empleado) + 1 FROM Nom_Empleados"))
         LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Nom, App, Apm, Sexo, Cve_Depto, Cve_DeptoGasto, Id_Puesto, Tipo, FechaIngreso, Id_Sucursal, NSS, Curp, Rfc, c_Pais) " &
                             "VALUES (@p0, '01', @p1, @p1, 'PRUEBA', 'PRUEBA', 'M', '01', 'G1', 1, 'FIJO', '20220301', '01', 'NSS' + CAST(@p0 AS NVARCHAR(5)), 'CURP00000000000000', 'RFC', 'MEX')", id, nombre)
         If asignado Then LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empresa, Id_Empleado, Estatus, ChecaAsistencia) VALUES ('01', @p0, 1, @p1)", id, checa)
@@ -250,15 +241,15 @@ Public Class EmpleadosTests
             Dim f = Abrir(Of ErpNominas_Abc_Empleados)("General", c)
             Capturar(f, "PEDRO", "77700011122")
             Boton(f, "CmdAceptar").PerformClick()
-            Dim id = CInt(Dato("SELECT Id_Empleado FROM Nom_Empleados WHERE NSS = '77700011122'"))
-            Assert.Equal("PEDRO SALAS VEGA|02|G2|3|02|EVENTUAL|410|ACTIVO|admin", Dato("SELECT Nombre + '|' + Cve_Depto + '|' + Cve_DeptoGasto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) + '|' + Id_Sucursal + '|' + Tipo + '|' + CAST(CAST(SueldoReal AS INT) AS NVARCHAR(10)) + '|' + Estatus + '|' + id_usuario FROM Nom_Empleados WHERE Id_Empleado = @p0", id))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = @p0 AND Id_Empresa = '01' AND Estatus = 1", id))
+            Dim id = CInt(LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE NSS = '77700011122'"))
+            Assert.Equal("PEDRO SALAS VEGA|02|G2|3|02|EVENTUAL|410|ACTIVO|admin", LoginTests.Escalar("SELECT Nombre + '|' + Cve_Depto + '|' + Cve_DeptoGasto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) + '|' + Id_Sucursal + '|' + Tipo + '|' + CAST(CAST(SueldoReal AS INT) AS NVARCHAR(10)) + '|' + Estatus + '|' + id_usuario FROM Nom_Empleados WHERE Id_Empleado = @p0", id))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = @p0 AND Id_Empresa = '01' AND Estatus = 1", id))
             Assert.Contains(id.ToString(), Celdas(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado"))
             Capturar(f, "OTRO", "77700011122")
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Equal(3, c.Mensajes.Count)
             Assert.Contains("NSS de Empleado Ingresado ya se Encuentra Registrado", c.Mensajes(2))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Empleados WHERE NSS = '77700011122'"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Empleados WHERE NSS = '77700011122'"))
         End Using
     End Sub
 
@@ -275,7 +266,7 @@ Public Class EmpleadosTests
             Contestador.Control(Of TextBox)(f, "txtAPM").Text = "LUNA"
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
-            Assert.Equal("ROSA PRUEBA LUNA|5512345678|01|1", Dato("SELECT Nombre + '|' + tel_celular + '|' + Cve_Depto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e501))
+            Assert.Equal("ROSA PRUEBA LUNA|5512345678|01|1", LoginTests.Escalar("SELECT Nombre + '|' + tel_celular + '|' + Cve_Depto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e501))
         End Using
     End Sub
 
@@ -308,8 +299,8 @@ Public Class EmpleadosTests
             Elegir(g, "ColEmpleado", e503)
             Contestador.Control(Of Button)(f, "Button1").PerformClick()
             Assert.Equal(4, c.Mensajes.Count)
-            Assert.Equal("INACTIVO|ACTIVO|1", Dato("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e502 & " AND V.Evento = 'Baja Empleado Administrativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e502))
-            Assert.Equal("ACTIVO|INACTIVO|1", Dato("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e503 & " AND V.Evento = 'Baja Empleado Operativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e503))
+            Assert.Equal("INACTIVO|ACTIVO|1", LoginTests.Escalar("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e502 & " AND V.Evento = 'Baja Empleado Administrativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e502))
+            Assert.Equal("ACTIVO|INACTIVO|1", LoginTests.Escalar("SELECT Estatus + '|' + EstatusOpe + '|' + CAST((SELECT COUNT(*) FROM Nom_EventosEmpleados V WHERE V.Id_Empleado = " & e503 & " AND V.Evento = 'Baja Empleado Operativa') AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e503))
             Elegir(g, "ColEmpleado", e503)
             Assert.Equal(Color.DarkOrange, g.CurrentRow.DefaultCellStyle.BackColor)
             Assert.NotEqual("", g.CurrentRow.Cells("FumOperativo").Value)
@@ -326,7 +317,7 @@ Public Class EmpleadosTests
             Assert.Equal(Color.LightGray, g.CurrentRow.DefaultCellStyle.BackColor)
             ClicEmpleado(f, "ColAsignado", e504)
             Assert.Single(c.Mensajes)
-            Assert.Equal(1, Dato("SELECT Estatus FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e504 & " AND Id_Empresa = '01'"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT Estatus FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e504 & " AND Id_Empresa = '01'"))
             Elegir(g, "ColEmpleado", e504)
             Assert.Equal(Color.White, g.CurrentRow.DefaultCellStyle.BackColor)
         End Using
@@ -338,7 +329,7 @@ Public Class EmpleadosTests
         Using c = New Contestador().MsgBox("asistencia será obligatoria", DialogResult.OK)
             ClicEmpleado(Empleados(c), "ColAsistencia", e505)
             Assert.Single(c.Mensajes)
-            Assert.Equal(True, Dato("SELECT ChecaAsistencia FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e505))
+            Assert.Equal(True, LoginTests.Escalar("SELECT ChecaAsistencia FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e505))
         End Using
     End Sub
 
@@ -355,7 +346,7 @@ Public Class EmpleadosTests
             Dim f = Empleados(c)
             ClicEmpleado(f, "totalConceptos", e506)
             Assert.Equal({"6100-001", "6100-002"}, cuentas)
-            Assert.Equal("COMISIONES|G1|True", Dato("SELECT Concepto + '|' + Cve_Depto + '|' + CASE WHEN Activo = 1 THEN 'True' ELSE 'False' END FROM Nom_CuentasEmpleado WHERE Id_Empleado = " & e506 & " AND Cuenta = '6100-002'"))
+            Assert.Equal("COMISIONES|G1|True", LoginTests.Escalar("SELECT Concepto + '|' + Cve_Depto + '|' + CASE WHEN Activo = 1 THEN 'True' ELSE 'False' END FROM Nom_CuentasEmpleado WHERE Id_Empleado = " & e506 & " AND Cuenta = '6100-002'"))
             Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
             Elegir(g, "ColEmpleado", e506)
             Assert.Equal("1", g.CurrentRow.Cells("totalConceptos").Value)
@@ -375,7 +366,7 @@ Public Class EmpleadosTests
             Dim f = Empleados(c)
             ClicEmpleado(f, "Total_Sucursales", e507)
             Assert.Single(c.Mensajes)
-            Assert.Equal("01-02", Dato("SELECT Id_Empresa + '-' + Id_Sucursal FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = " & e507))
+            Assert.Equal("01-02", LoginTests.Escalar("SELECT Id_Empresa + '-' + Id_Sucursal FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = " & e507))
             Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
             Elegir(g, "ColEmpleado", e507)
             Assert.Equal("1", g.CurrentRow.Cells("Total_Sucursales").Value)
@@ -485,12 +476,12 @@ Public Class EmpleadosTests
                 Boton(f, "CmdAceptar").PerformClick()
             Next
             Assert.Equal(2, c.Mensajes.Count)
-            Assert.Equal("HUGO", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 8801"))
-            Assert.Equal(0, Dato("SELECT COUNT(*) FROM Nom_Empleados WHERE Id_Empleado = @p0", CInt(e)))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM nominas_movimientos WHERE id_empleado = 8801"))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Pagos_Vacaciones WHERE id_empleado = 8801"))
-            Assert.Equal(1, Dato("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = 8801 AND Estatus = 1"))
-            Assert.Equal("LUIS GARCIA RUIZ", Dato("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 2"))
+            Assert.Equal("HUGO", LoginTests.Escalar("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 8801"))
+            Assert.Equal(0, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Empleados WHERE Id_Empleado = @p0", CInt(e)))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM nominas_movimientos WHERE id_empleado = 8801"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Pagos_Vacaciones WHERE id_empleado = 8801"))
+            Assert.Equal(1, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = 8801 AND Estatus = 1"))
+            Assert.Equal("LUIS GARCIA RUIZ", LoginTests.Escalar("SELECT Nombre FROM Nom_Empleados WHERE Id_Empleado = 2"))
         End Using
     End Sub
 
@@ -499,7 +490,7 @@ Public Class EmpleadosTests
     <Fact>
     Public Sub UnaIncidenciaSeModificaYSeElimina()
         LoginTests.Ejecutar("INSERT INTO NomEmpleados_incidencias (tipo_incidencia, empleado, fecha, fecha_alta, comentarios) VALUES ('OTRA INCIDENCIA', '2', GETDATE(), GETDATE(), 'PRIMERA')")
-        Dim id = Dato("SELECT MAX(incidencia) FROM NomEmpleados_incidencias").ToString()
+        Dim id = LoginTests.Escalar("SELECT MAX(incidencia) FROM NomEmpleados_incidencias").ToString()
         Using c = New Contestador().MsgBox("se modifico", DialogResult.OK).MsgBox("Deseas eliminar", DialogResult.Yes)
             Dim f = Abrir(Of ErpNominas_Abc_Empleados_Incidencias)("Operaciones", c)
             Boton(f, "CmdRefrescar").PerformClick()
@@ -508,12 +499,12 @@ Public Class EmpleadosTests
             Boton(f, "CmdModificar").PerformClick()
             f.TxtComentarios.Text = "CORREGIDA"
             Boton(f, "CmdAceptar").PerformClick()
-            Assert.Equal("CORREGIDA", Dato("SELECT comentarios FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
+            Assert.Equal("CORREGIDA", LoginTests.Escalar("SELECT comentarios FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
             Elegir(g, "ColIncidencia", id)
             Boton(f, "CmdEliminar").PerformClick()
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
-            Assert.Equal(0, Dato("SELECT COUNT(*) FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
+            Assert.Equal(0, LoginTests.Escalar("SELECT COUNT(*) FROM NomEmpleados_incidencias WHERE incidencia = @p0", CInt(id)))
             Assert.DoesNotContain(id, Celdas(g, "ColIncidencia"))
         End Using
     End Sub
@@ -535,7 +526,7 @@ Public Class EmpleadosTests
             f.TxtComentarios.Text = "NUEVA"
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Single(c.Mensajes)
-            Assert.Equal("CAMBIO DE SALARIO|2", Dato("SELECT tipo_incidencia + '|' + empleado FROM NomEmpleados_incidencias WHERE comentarios = 'NUEVA'"))
+            Assert.Equal("CAMBIO DE SALARIO|2", LoginTests.Escalar("SELECT tipo_incidencia + '|' + empleado FROM NomEmpleados_incidencias WHERE comentarios = 'NUEVA'"))
         End Using
     End Sub
 
@@ -572,7 +563,7 @@ Public Class EmpleadosTests
             Assert.Single(c.Mensajes)
             Assert.False(g.Columns("ColAnti").Visible)
             Assert.True(g.Columns("ColNombre").Visible)
-            Assert.Equal("NO", Dato("SELECT valor FROM usuarios_grids_vistas WHERE formulario = 'ErpNominas_Abc_Departamentos' AND columna = 'ColAnti'"))
+            Assert.Equal("NO", LoginTests.Escalar("SELECT valor FROM usuarios_grids_vistas WHERE formulario = 'ErpNominas_Abc_Departamentos' AND columna = 'ColAnti'"))
         End Using
     End Sub
 
@@ -606,7 +597,7 @@ Public Class EmpleadosTests
                                                               End Sub)
             ClicEmpleado(Empleados(c), "Total_Sucursales", e)
             Assert.Single(c.Mensajes)
-            Assert.Equal(2, Dato("SELECT COUNT(*) FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = @p0 AND Id_Sucursal IN ('01', '02')", CInt(e)))
+            Assert.Equal(2, LoginTests.Escalar("SELECT COUNT(*) FROM Nom_SucursalesProrrateoEmp WHERE Id_Empleado = @p0 AND Id_Sucursal IN ('01', '02')", CInt(e)))
         End Using
     End Sub
 

@@ -23,13 +23,26 @@ Public Class LoginTests
     End Sub
 
     Friend Shared Sub Ejecutar(sql As String, ParamArray valores() As Object)
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
+        Using cmd = Comando(sql, valores)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
+
+    ''' <summary>El primer valor de una consulta con parametros @p0, @p1 ...</summary>
+    Friend Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
+        Using cmd = Comando(sql, valores)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Un comando de la conexion del programa con los parametros @p0, @p1 ...</summary>
+    Friend Shared Function Comando(sql As String, valores() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
+        For i = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, valores(i))
+        Next
+        Return cmd
+    End Function
 
     ''' <summary>Un usuario nuevo con el perfil y grupo del administrador sembrado.</summary>
     Private Shared Sub CrearUsuario(usuario As String, estatus As Integer, diasContraseña As Integer)

@@ -28,21 +28,12 @@ Public Class NominaTests
                             "IF NOT EXISTS (SELECT 1 FROM Nom_DeptoGastos WHERE Cve_Depto = 'GN') INSERT INTO Nom_DeptoGastos (Cve_Depto, Descripcion) VALUES ('GN', 'GASTOS NOMINA')")
     End Sub
 
-    Private Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Un empleado activo del departamento N1 en la empresa 01; regresa su clave.</summary>
     Private Shared Function Empleado(nombre As String, sueldo As Decimal, Optional tarjeta As String = "1234567890", Optional banco As String = "BANCOMER") As Integer
         LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Id_Empleado, Nombre, Id_Empresa, Id_Sucursal, Rfc, Id_Puesto, Cve_Depto, Cve_DeptoGasto, Tipo, Estatus, EstatusOpe, Tipo_Pago, Banco, Tarjeta, Cuenta, Clabe, SueldoReal, SueldoNominal, FechaIngreso) " &
                             "SELECT (SELECT ISNULL(MAX(Id_Empleado), 0) + 1 FROM Nom_Empleados), @p0, '01', '01', 'XAXX010101000', Id_Puesto, 'N1', 'GN', 'FIJO', 'ACTIVO', 'ACTIVO', 'BANCO', @p2, @p3, '12345678901', '012180001234567891', @p1, @p1, '2020-01-01' FROM Nom_Puestos WHERE Descripcion = 'OPERADOR NOMINA'",
                             nombre, sueldo, banco, tarjeta)
-        Dim id = CInt(Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
+        Dim id = CInt(LoginTests.Escalar("SELECT MAX(Id_Empleado) FROM Nom_Empleados WHERE Nombre = @p0", nombre))
         LoginTests.Ejecutar("INSERT INTO Nom_Rel_Emp_Emp (Id_Empleado, Id_Empresa, Estatus) VALUES (@p0, '01', 1)", id)
         Return id
     End Function
@@ -147,20 +138,20 @@ Public Class NominaTests
             Assert.Equal({"La información ha sido sincronizada satisfactoriamente "}, c.Mensajes.Select(Function(m) m.Split("|"c)(1).Trim() & " "))
         End Using
         ' Las nominas 1 y 2 (aplicadas) con sus 10 renglones; la 3 no esta aplicada
-        Assert.Equal(10, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Id_Empresa = '01' AND Nomina_Id IN (1, 2)")))
-        Assert.Equal(0, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Nomina_Id = 3")))
-        Assert.Equal("PEREZ|JUAN|SUELDO|2100.00", CStr(Escalar("SELECT Apellido_Paterno + '|' + Nombres + '|' + Nombre + '|' + CONVERT(NVARCHAR(20), Importe) FROM Nom_Nominas_Microsip WHERE Pago_Nomina_Id = 11 AND Concepto_No_Id = 1")))
+        Assert.Equal(10, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Id_Empresa = '01' AND Nomina_Id IN (1, 2)")))
+        Assert.Equal(0, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip WHERE Nomina_Id = 3")))
+        Assert.Equal("PEREZ|JUAN|SUELDO|2100.00", CStr(LoginTests.Escalar("SELECT Apellido_Paterno + '|' + Nombres + '|' + Nombre + '|' + CONVERT(NVARCHAR(20), Importe) FROM Nom_Nominas_Microsip WHERE Pago_Nomina_Id = 11 AND Concepto_No_Id = 1")))
     End Sub
 
     <Fact>
     Public Sub UnMesSinNominasEnMicrosipLoAvisaYNoGuardaNada()
-        Dim antes = CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip"))
+        Dim antes = CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip"))
         Using c = New Contestador().MsgBox("No se encontro", DialogResult.OK).MsgBox("Error", DialogResult.OK)
             Sincronizar("ENERO", c)
             Assert.Single(c.Mensajes)
             Assert.Contains("No se encontro informacion para sincronizar", c.Mensajes(0))
         End Using
-        Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip")))
+        Assert.Equal(antes, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Nominas_Microsip")))
     End Sub
 
     <Fact>
@@ -212,7 +203,7 @@ Public Class NominaTests
     <Fact>
     Public Sub UnaAsistenciaSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA ASISTENCIA", 150)
-        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0 AND Fecha = '2026-11-05' AND Hora = 'Asist'", id))
+        Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0 AND Fecha = '2026-11-05' AND Hora = 'Asist'", id))
         Asistencia(id, "2026-11-04")
         Using c = New Contestador().MsgBox("Eliminar movimientos", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
             DesdeLaLista("RAYA ASISTENCIA", "ColVerAsistencias", "ErpNominas_Agregar_General", c,
@@ -232,7 +223,7 @@ Public Class NominaTests
             Assert.Contains("Deseas eliminar movimientos del dia : (05/11/2026)", c.Mensajes(0))
         End Using
         Assert.Equal(0, cuenta())
-        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+        Assert.Equal(1, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
     End Sub
 
     <Fact>
@@ -251,13 +242,13 @@ Public Class NominaTests
             Assert.Single(c.Mensajes)
             Assert.Contains("no es posible ingresarle otro movimiento con la misma fecha", c.Mensajes(0))
         End Using
-        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
+        Assert.Equal(1, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Movimientos WHERE Id_Empleado = @p0", id)))
     End Sub
 
     <Fact>
     Public Sub UnaPercepcionSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA PERCEPCION", 150)
-        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Percepciones WHERE Id_Empleado = @p0 AND Concepto = 'BONO' AND Percepcion = 300 AND Fecha = '2026-11-06'", id))
+        Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Percepciones WHERE Id_Empleado = @p0 AND Concepto = 'BONO' AND Percepcion = 300 AND Fecha = '2026-11-06'", id))
         Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
             DesdeLaLista("RAYA PERCEPCION", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
                 Sub(d)
@@ -283,7 +274,7 @@ Public Class NominaTests
     <Fact>
     Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA DEDUCCION", 150)
-        Dim cuenta = Function() CInt(Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
+        Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
         Using c = New Contestador().MsgBox("Eliminar la deduccion", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
             DesdeLaLista("RAYA DEDUCCION", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
                 Sub(d)
@@ -564,7 +555,7 @@ Public Class NominaTests
                 End Sub, ptu:=True)
             Assert.Empty(c.Mensajes)
         End Using
-        Assert.Equal(1550D, CDec(Escalar("SELECT SUM(np.Percepcion) FROM Nom_Percepciones np INNER JOIN Nom_Empleados ne ON ne.Id_Empleado = np.Id_Empleado WHERE ne.Nombre = 'PTU PERCEPCION' AND np.Concepto = 'PTU'")))
+        Assert.Equal(1550D, CDec(LoginTests.Escalar("SELECT SUM(np.Percepcion) FROM Nom_Percepciones np INNER JOIN Nom_Empleados ne ON ne.Id_Empleado = np.Id_Empleado WHERE ne.Nombre = 'PTU PERCEPCION' AND np.Concepto = 'PTU'")))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -29,15 +29,6 @@ Public Class PedidosTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
     End Sub
 
-    Private Shared Function Valor(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Corre el manejador de evento privado de la forma (un clic en la celda de un grid).</summary>
     Private Shared Sub Manejador(f As Object, nombre As String, ParamArray args() As Object)
         f.GetType().GetMethod(nombre, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(f, args)
@@ -64,7 +55,7 @@ Public Class PedidosTests
 
     Private Shared ReadOnly Property Empleado1 As String
         Get
-            Return CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = '000001'"))
+            Return CStr(LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = '000001'"))
         End Get
     End Property
 
@@ -104,12 +95,12 @@ Public Class PedidosTests
             C(Of Button)(f, "CmdRevisar").PerformClick()
             Assert.Equal(2, cc.Mensajes.Count)
             Dim sql = "SELECT CAST(Enero_Importe AS INT) FROM gto.PresupuestoGastos WHERE Agrupacion = 'Sucursal' AND Para = '01' AND Autorizacion = 1"
-            Assert.Equal(3500, CInt(Valor(sql)))
+            Assert.Equal(3500, CInt(LoginTests.Escalar(sql)))
             ' Ya autorizado: otra carga del mismo renglon no lo cambia
             Manejador(f, "dgv_Filtros_CellDoubleClick", filtros, New DataGridViewCellEventArgs(0, 0))
             detalle.Rows(0).Cells(4).Value = 1D
             C(Of Button)(f, "CmdRevisar").PerformClick()
-            Assert.Equal(3500, CInt(Valor(sql)))
+            Assert.Equal(3500, CInt(LoginTests.Escalar(sql)))
         End Using
     End Sub
 
@@ -126,7 +117,7 @@ Public Class PedidosTests
             Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
             Dim filtros = C(Of DataGridView)(f, "dgv_Filtros")
             Manejador(f, "dgv_Filtros_CellContentClick", filtros, New DataGridViewCellEventArgs(1, 0))
-            Assert.Equal(150D, CDec(Valor("SELECT Litros FROM gto.LitrosPresupuesto WHERE Empleado = @p0 AND Mes = 1", Empleado1)))
+            Assert.Equal(150D, CDec(LoginTests.Escalar("SELECT Litros FROM gto.LitrosPresupuesto WHERE Empleado = @p0 AND Mes = 1", Empleado1)))
             Assert.Equal(200D, CDec(C(Of DataGridView)(f, "dgv_Filtros").Rows(0).Cells(1).Value))
             Assert.Empty(cc.Mensajes)
         End Using
@@ -149,7 +140,7 @@ Public Class PedidosTests
     <Fact>
     Public Sub ElPresupuestoSeCargaDesdeUnArchivoDeExcel()
         Dim archivo = Path.Combine(Path.GetTempPath(), "presupuesto_" & Guid.NewGuid().ToString("N") & ".xlsx")
-        Dim empleado2 = CStr(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = @p0", "000002"))
+        Dim empleado2 = CStr(LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE s_Empleado = @p0", "000002"))
         Using p As New ExcelPackage(New FileInfo(archivo))
             Dim h = p.Workbook.Worksheets.Add("Presupuesto")
             h.Cells(1, 1).Value = "Empleado" : h.Cells(1, 2).Value = "Concepto"
@@ -167,7 +158,7 @@ Public Class PedidosTests
                                            End Sub)
             Dim f = Abrir(Of frmCargaPrespuestosGts)("frmCargaPrespuestosGts")
             C(Of Button)(f, "btn_Importar").PerformClick()
-            Assert.Equal(1200D, CDec(Valor("SELECT Diciembre_Importe FROM gto.PresupuestoGastos WHERE Agrupacion = 'Empleado' AND Para = @p0 AND Subcuenta = '6100.01.01'", empleado2)))
+            Assert.Equal(1200D, CDec(LoginTests.Escalar("SELECT Diciembre_Importe FROM gto.PresupuestoGastos WHERE Agrupacion = 'Empleado' AND Para = @p0 AND Subcuenta = '6100.01.01'", empleado2)))
             Assert.Contains(C(Of DataGridView)(f, "dgv_Filtros").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = empleado2)
             Assert.Single(cc.Mensajes)
         End Using
@@ -212,7 +203,7 @@ Public Class PedidosTests
             Dim f = NuevaOrden(cc)
             Dim pedido = C(Of TextBox)(f, "TxtPedido").Text
             Assert.Equal("100", C(Of TextBox)(f, "TxtCodProveedor").Text)
-            Assert.Equal("Captura", CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("Captura", CStr(LoginTests.Escalar("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido)))
             cc.MsgBox("modificar el pedido", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
             Assert.Equal("NOMINA EMPLEADOS", C(Of TextBox)(f, "TxtNomProveedor").Text)
             Assert.True(C(Of CheckBox)(f, "chkSublibro").Checked)
@@ -245,10 +236,10 @@ Public Class PedidosTests
                     Assert.False(r.Read())
                 End Using
             End Using
-            Assert.Equal(1060D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
-            Assert.Equal(100D, CDec(Valor("SELECT Impuestos_Ret FROM Pedidos WHERE Pedido = @p0", pedido)))
-            Assert.Equal("RECURSOS HUMANOS", CStr(Valor("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
-            Assert.Equal("1180.01", CStr(Valor("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
+            Assert.Equal(1060D, CDec(LoginTests.Escalar("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(100D, CDec(LoginTests.Escalar("SELECT Impuestos_Ret FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("RECURSOS HUMANOS", CStr(LoginTests.Escalar("SELECT Depto FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("1180.01", CStr(LoginTests.Escalar("SELECT ctactb_Imp FROM pedidosimpuestos WHERE Pedido = @p0 AND Tipo_Imp = 'A'", pedido)))
             Assert.Contains(C(Of DataGridView)(f, "Grid").Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
         End Using
     End Sub
@@ -276,7 +267,7 @@ Public Class PedidosTests
     End Function
 
     Private Shared Function Estatus(pedido As String) As String
-        Return CStr(Valor("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido))
+        Return CStr(LoginTests.Escalar("SELECT Estatus FROM Pedidos WHERE Pedido = @p0", pedido))
     End Function
 
     <Fact>
@@ -351,7 +342,7 @@ Public Class PedidosTests
     <Fact>
     Public Sub UnaNominaDeMicrosipSeCargaEnLaOrdenYSeProrrateaEntreSucursales()
         Dim pedido = Orden("T-MSP", "Captura", "PENDIENTE")
-        Dim alvarez = CInt(Valor("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'ALVAREZ RUIZ ANA'"))
+        Dim alvarez = CInt(LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = 'ALVAREZ RUIZ ANA'"))
         For Each r In {New Object() {alvarez, 1, "P", 1000}, New Object() {alvarez, 2, "D", 100}, New Object() {CInt(Empleado1), 1, "P", 500}}
             LoginTests.Ejecutar("INSERT INTO Nom_Nominas_Microsip (Id_Empresa, Nomina_Id, Fecha_Pago, Pago_Nomina_Id, Tipo_Nom, Dias_Periodo, Empleado_Id, Numero, Concepto_No_Id, Nombre, Naturaleza, Importe) " &
                                 "VALUES ('01', 9001, @p0, 1, 'N', 15, @p1, @p1, @p2, 'CONCEPTO', @p3, @p4)", Date.Today, r(0), r(1), r(2), r(3))
@@ -369,13 +360,13 @@ Public Class PedidosTests
             EnIndice(f, pedido)
             C(Of Button)(f, "CmdModificar").PerformClick()
             C(Of Button)(f, "cmdCargarNomina").PerformClick()
-            Assert.Equal(9001, CInt(Valor("SELECT Nomina_Id FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(9001, CInt(LoginTests.Escalar("SELECT Nomina_Id FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Equal(2, C(Of DataGridView)(f, "GridArti").Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
-            Assert.Equal(1400D, CDec(Valor("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1400D, CDec(LoginTests.Escalar("SELECT Total FROM Pedidos WHERE Pedido = @p0", pedido)))
             C(Of Button)(f, "cmdProrratear").PerformClick()
-            Assert.Equal(3, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
-            Assert.Equal(1400D, CDec(Valor("SELECT SUM(Costo) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
-            Assert.Equal(360D, CDec(Valor("SELECT Costo FROM PedidoServicios WHERE Pedido = @p0 AND Id_Sucursal = '02'", pedido)))
+            Assert.Equal(3, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1400D, CDec(LoginTests.Escalar("SELECT SUM(Costo) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal(360D, CDec(LoginTests.Escalar("SELECT Costo FROM PedidoServicios WHERE Pedido = @p0 AND Id_Sucursal = '02'", pedido)))
             Assert.Equal(3, C(Of DataGridView)(f, "GridArti").Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
             Assert.Equal(3, cc.Mensajes.Count)
         End Using
@@ -421,8 +412,8 @@ Public Class PedidosTests
             Assert.True(C(Of GroupBox)(f, "gpConceptos").Enabled)
             C(Of TextBox)(f, "TxtConcepto").Text = "NOMINA QUINCENA CORREGIDA"
             C(Of Button)(f, "CmdAceptar").PerformClick()
-            Assert.Equal("NOMINA QUINCENA CORREGIDA", CStr(Valor("SELECT Observ1 FROM Pedidos WHERE Pedido = @p0", pedido)))
-            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+            Assert.Equal("NOMINA QUINCENA CORREGIDA", CStr(LoginTests.Escalar("SELECT Observ1 FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal(1, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
             Assert.Equal(3, cc.Mensajes.Count)
         End Using
     End Sub
@@ -442,7 +433,7 @@ Public Class PedidosTests
             Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
             EnIndice(f, pedido)
             C(Of Button)(f, "CmdReporte").PerformClick()
-            Assert.Equal("SI", CStr(Valor("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("SI", CStr(LoginTests.Escalar("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
             Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
             Dim rpt = CType(visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             Assert.EndsWith("rptPedidosSinInv_.rpt", rpt.FileName)
@@ -492,8 +483,8 @@ Public Class PedidosTests
                     Manejador(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(g.Columns("ColAutorizado").Index, g.CurrentRow.Index))
                     Assert.True(cc.Mensajes.Count = 4, String.Join(" // ", cc.Mensajes))
                 End Using
-                Dim id = CInt(Valor("SELECT Id_Autorizacion FROM Pedidos WHERE Pedido = @p0", pedido))
-                Assert.Equal("PENDIENTE", CStr(Valor("SELECT Estatus FROM ComHistorialAutorizaciones WHERE Id_Autorizacion = @p0 AND Movimiento = @p1", id, pedido)))
+                Dim id = CInt(LoginTests.Escalar("SELECT Id_Autorizacion FROM Pedidos WHERE Pedido = @p0", pedido))
+                Assert.Equal("PENDIENTE", CStr(LoginTests.Escalar("SELECT Estatus FROM ComHistorialAutorizaciones WHERE Id_Autorizacion = @p0 AND Movimiento = @p1", id, pedido)))
                 Dim correos = Directory.GetFiles(buzon, "*", SearchOption.AllDirectories)
                 Assert.Single(correos)
                 Dim texto = File.ReadAllText(correos(0))
@@ -501,7 +492,7 @@ Public Class PedidosTests
                 Dim cuerpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(String.Concat(texto.Substring(texto.IndexOf(vbLf & vbLf)).Where(Function(ch) Not Char.IsWhiteSpace(ch)))))
                 Assert.Contains("AUTORIZACION - NOMINA - " & pedido, cuerpo)
                 ' Las ligas de aprobar y rechazar empiezan con la pagina de autorizacion de net_parametros
-                Dim ruta = CStr(Valor("SELECT valor FROM net_parametros WHERE parametro = 'RUTA_WEB_AUTORIZA'"))
+                Dim ruta = CStr(LoginTests.Escalar("SELECT valor FROM net_parametros WHERE parametro = 'RUTA_WEB_AUTORIZA'"))
                 Assert.StartsWith("http://", ruta)
                 Assert.Equal(2, cuerpo.Split({"href=""" & ruta & "/"}, StringSplitOptions.None).Length - 1)
             Finally
@@ -550,8 +541,8 @@ Public Class PedidosTests
             C(Of Button)(f, "CmdAceptar").PerformClick()
             Assert.Equal(2, cc.Mensajes.Count)
         End Using
-        Assert.Equal(1000D, CDec(Valor("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0", pedido)))
-        Assert.Equal("COMISIONES", CStr(Valor("SELECT Concepto FROM PedidoServicios WHERE Pedido = @p0 AND Renglon = 2", pedido)))
+        Assert.Equal(1000D, CDec(LoginTests.Escalar("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0", pedido)))
+        Assert.Equal("COMISIONES", CStr(LoginTests.Escalar("SELECT Concepto FROM PedidoServicios WHERE Pedido = @p0 AND Renglon = 2", pedido)))
         File.Delete(archivo)
     End Sub
 
@@ -661,8 +652,8 @@ Public Class PedidosTests
             Next
             C(Of Button)(f, "CmdAceptar").PerformClick()
             Assert.Equal(3, cc.Mensajes.Count)
-            Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0 AND ctactb_concepto = '6100.02'", pedido)))
-            Assert.Equal(1000D, CDec(Valor("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0 AND Depto = 'ADMON'", pedido)))
+            Assert.Equal(2, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM PedidoServicios WHERE Pedido = @p0 AND ctactb_concepto = '6100.02'", pedido)))
+            Assert.Equal(1000D, CDec(LoginTests.Escalar("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0 AND Depto = 'ADMON'", pedido)))
         End Using
     End Sub
 
@@ -672,7 +663,7 @@ Public Class PedidosTests
         Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
             Dim g = EnIndice(Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH"), pedido)
             DobleClic(g, "ColAccion", g.CurrentRow.Index)
-            Assert.Equal("SI", CStr(Valor("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
+            Assert.Equal("SI", CStr(LoginTests.Escalar("SELECT EstatusImp FROM Pedidos WHERE Pedido = @p0", pedido)))
             Assert.Single(Application.OpenForms.OfType(Of Erp_Visor_Reportes))
         End Using
     End Sub

@@ -62,10 +62,7 @@ Public Class PrestamosTests
 
     Private Shared Function Valores(sql As String, ParamArray p() As Object) As List(Of Object())
         Dim filas As New List(Of Object())
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To p.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, p(i))
-            Next
+        Using cmd = LoginTests.Comando(sql, p)
             Using r = cmd.ExecuteReader()
                 While r.Read()
                     Dim v(r.FieldCount - 1) As Object

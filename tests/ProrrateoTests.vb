@@ -16,22 +16,10 @@ Public Class ProrrateoTests
         servidor.Conectar()
     End Sub
 
-    Private Shared Function Leer(sql As String, ParamArray valores() As Object) As Object
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>La primera columna de cada renglon, en texto.</summary>
     Private Shared Function Lista(sql As String, ParamArray valores() As Object) As List(Of String)
         Dim l As New List(Of String)
-        Using cmd As New SqlCommand(sql, Conexiones.Glb_cnnServer())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
+        Using cmd = LoginTests.Comando(sql, valores)
             Using r = cmd.ExecuteReader()
                 While r.Read()
                     l.Add(CStr(r(0)))
@@ -42,7 +30,7 @@ Public Class ProrrateoTests
     End Function
 
     Private Shared Function IdEmpleado(nombre As String) As Integer
-        Return CInt(Leer("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = @p0", nombre))
+        Return CInt(LoginTests.Escalar("SELECT Id_Empleado FROM Nom_Empleados WHERE Nombre = @p0", nombre))
     End Function
 
     ''' <summary>Entra como admin y abre la pantalla desde su renglon del menu.</summary>
@@ -129,7 +117,7 @@ Public Class ProrrateoTests
             Assert.Equal("100.0000", Contestador.Control(Of Label)(f, "LblBalanza").Text)
             Assert.StartsWith("Reparto segun los litros vendidos", Contestador.Control(Of TextBox)(f, "TxtMotivo").Text)
             ' Solo en la pantalla: el esquema sigue como estaba
-            Assert.Equal(60D, CDec(Leer("SELECT d.Porcentaje FROM Nom_ProrrateoEsquemaDet d JOIN Nom_ProrrateoEsquema q ON q.Id_Esquema = d.Id_Esquema WHERE q.Clave = 'GENERAL' AND q.Estatus = 'VIGENTE' AND d.Id_Sucursal = '01'")))
+            Assert.Equal(60D, CDec(LoginTests.Escalar("SELECT d.Porcentaje FROM Nom_ProrrateoEsquemaDet d JOIN Nom_ProrrateoEsquema q ON q.Id_Esquema = d.Id_Esquema WHERE q.Clave = 'GENERAL' AND q.Estatus = 'VIGENTE' AND d.Id_Sucursal = '01'")))
         End Using
     End Sub
 
@@ -148,9 +136,9 @@ Public Class ProrrateoTests
             Assert.True(publicar.Enabled)
             publicar.PerformClick()
             Assert.Contains("Se publico la version 1 del esquema ZONA_NORTE", c.Mensajes.Single())
-            Dim id = CInt(Leer("SELECT Id_Esquema FROM Nom_ProrrateoEsquema WHERE Clave = 'ZONA_NORTE' AND Estatus = 'VIGENTE' AND Version = 1 AND Nombre = 'ZONA NORTE' AND Fuente = 'MANUAL'"))
+            Dim id = CInt(LoginTests.Escalar("SELECT Id_Esquema FROM Nom_ProrrateoEsquema WHERE Clave = 'ZONA_NORTE' AND Estatus = 'VIGENTE' AND Version = 1 AND Nombre = 'ZONA NORTE' AND Fuente = 'MANUAL'"))
             Assert.Equal({"01=70.0000", "02=30.0000"}, Lista("SELECT Id_Sucursal + '=' + CAST(Porcentaje AS NVARCHAR(20)) FROM Nom_ProrrateoEsquemaDet WHERE Id_Esquema = @p0 ORDER BY Id_Sucursal", id))
-            Assert.Equal("Alta del esquema ZONA_NORTE", CStr(Leer("SELECT Motivo FROM Nom_ProrrateoHistorial WHERE Tipo = 'ESQUEMA' AND Referencia = 'ZONA_NORTE'")))
+            Assert.Equal("Alta del esquema ZONA_NORTE", CStr(LoginTests.Escalar("SELECT Motivo FROM Nom_ProrrateoHistorial WHERE Tipo = 'ESQUEMA' AND Referencia = 'ZONA_NORTE'")))
             Assert.Contains("ZONA_NORTE", Filas(Grid(f, "GridEsquemas"), "Clave"))
         End Using
     End Sub
@@ -161,15 +149,15 @@ Public Class ProrrateoTests
         Using c = Escribir(New Contestador(), "Agregar empleado", CStr(castro)).MsgBox("Empleado agregado", DialogResult.OK).MsgBox("Cambios guardados", DialogResult.OK)
             Dim f = Config("TabEmpleados")
             Btn(f, "CmdAgregarEmpleado").PerformClick()
-            Assert.Equal("GENERAL 0.0000 01 True", CStr(Leer("SELECT Clave + ' ' + CAST(PctBase AS NVARCHAR(20)) + ' ' + Id_SucursalBase + ' ' + CASE WHEN Activo = 1 THEN 'True' ELSE 'False' END FROM Nom_ProrrateoEmpleado WHERE Id_Empleado = @p0", castro)))
+            Assert.Equal("GENERAL 0.0000 01 True", CStr(LoginTests.Escalar("SELECT Clave + ' ' + CAST(PctBase AS NVARCHAR(20)) + ' ' + Id_SucursalBase + ' ' + CASE WHEN Activo = 1 THEN 'True' ELSE 'False' END FROM Nom_ProrrateoEmpleado WHERE Id_Empleado = @p0", castro)))
             Dim emps = Grid(f, "GridEmpleados")
             Dim fila = emps.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ColEmpId").Value) = castro)
             fila.Cells("ColEmpPctBase").Value = "25"
             Btn(f, "CmdGuardarEmpleados").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
             Assert.Contains("1 empleado(s) actualizados", c.Mensajes(1))
-            Assert.Equal(25D, CDec(Leer("SELECT PctBase FROM Nom_ProrrateoEmpleado WHERE Id_Empleado = @p0", castro)))
-            Assert.Equal("GENERAL / 25.0000%", CStr(Leer("SELECT ValorNuevo FROM Nom_ProrrateoHistorial WHERE Tipo = 'EMPLEADO' AND Referencia = @p0", CStr(castro))))
+            Assert.Equal(25D, CDec(LoginTests.Escalar("SELECT PctBase FROM Nom_ProrrateoEmpleado WHERE Id_Empleado = @p0", castro)))
+            Assert.Equal("GENERAL / 25.0000%", CStr(LoginTests.Escalar("SELECT ValorNuevo FROM Nom_ProrrateoHistorial WHERE Tipo = 'EMPLEADO' AND Referencia = @p0", CStr(castro))))
         End Using
     End Sub
 
@@ -179,12 +167,12 @@ Public Class ProrrateoTests
             Dim f = Config("TabCuentas")
             Contestador.Control(Of TextBox)(f, "TxtCuentaNueva").Text = "6103.16"
             Btn(f, "CmdAltaCuenta").PerformClick()
-            Assert.Equal("TIEMPO EXTRA", CStr(Leer("SELECT Descripcion FROM Nom_ProrrateoCuenta WHERE CuentaBase = '6103.16' AND Activo = 1")))
+            Assert.Equal("TIEMPO EXTRA", CStr(LoginTests.Escalar("SELECT Descripcion FROM Nom_ProrrateoCuenta WHERE CuentaBase = '6103.16' AND Activo = 1")))
             Dim cuentas = Grid(f, "GridCuentas")
             cuentas.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColCtaCuenta").Value) = "6103.16").Cells("ColCtaActivo").Value = False
             Btn(f, "CmdGuardarCuentas").PerformClick()
             Assert.Contains("1 cuenta(s) actualizadas", c.Mensajes.Single())
-            Assert.Equal(0, CInt(Leer("SELECT COUNT(*) FROM Nom_ProrrateoCuenta WHERE CuentaBase = '6103.16' AND Activo = 1")))
+            Assert.Equal(0, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_ProrrateoCuenta WHERE CuentaBase = '6103.16' AND Activo = 1")))
         End Using
     End Sub
 
@@ -197,7 +185,7 @@ Public Class ProrrateoTests
             Btn(f, "CmdCalcular").PerformClick()
             Assert.Empty(c.Mensajes)
             Dim periodo = Format(DateAdd(DateInterval.Month, -1, Date.Today), "yyyyMM")
-            Dim id = CInt(Leer("SELECT MAX(Id_Corrida) FROM Nom_ProrrateoCorrida WHERE Periodo = @p0 AND Estatus = 'PREVIEW' AND Renglones = 4 AND Importe = 8000", periodo))
+            Dim id = CInt(LoginTests.Escalar("SELECT MAX(Id_Corrida) FROM Nom_ProrrateoCorrida WHERE Periodo = @p0 AND Estatus = 'PREVIEW' AND Renglones = 4 AND Importe = 8000", periodo))
             Assert.Equal("6103.15." & ana & " 01 10,000.00 6,000.00 0.00 4,000.00",
                          Filas(Grid(f, "GridDetalle"), "ColCuenta", "ColSucDet", "ColSaldoDet", "ColObjDet", "ColDebe", "ColHaber").First())
             Assert.Equal(4, Grid(f, "GridDetalle").Rows.Count)
@@ -215,10 +203,10 @@ Public Class ProrrateoTests
             Btn(f, "CmdCalcular").PerformClick()
             Btn(f, "CmdGenerar").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
-            Dim poliza = CStr(Leer("SELECT Poliza FROM Nom_ProrrateoCorrida WHERE Estatus = 'GENERADA'"))
+            Dim poliza = CStr(LoginTests.Escalar("SELECT Poliza FROM Nom_ProrrateoCorrida WHERE Estatus = 'GENERADA'"))
             Assert.Matches("^D\d{6}$", poliza)
             Assert.Contains("Se genero la poliza " & poliza & " con 4 renglones", c.Mensajes(1))
-            Assert.Equal("CAPTURA 4 8000 8000", CStr(Leer("SELECT p.Estatus + ' ' + CAST(COUNT(*) AS NVARCHAR(10)) + ' ' + CAST(CAST(SUM(d.Debe) AS INT) AS NVARCHAR(20)) + ' ' + CAST(CAST(SUM(d.Haber) AS INT) AS NVARCHAR(20)) FROM Nom_ProrrateoPoliza p JOIN Nom_ProrrateoPolizaDet d ON d.Id_Poliza = p.Id_Poliza WHERE p.Poliza = @p0 GROUP BY p.Estatus", poliza)))
+            Assert.Equal("CAPTURA 4 8000 8000", CStr(LoginTests.Escalar("SELECT p.Estatus + ' ' + CAST(COUNT(*) AS NVARCHAR(10)) + ' ' + CAST(CAST(SUM(d.Debe) AS INT) AS NVARCHAR(20)) + ' ' + CAST(CAST(SUM(d.Haber) AS INT) AS NVARCHAR(20)) FROM Nom_ProrrateoPoliza p JOIN Nom_ProrrateoPolizaDet d ON d.Id_Poliza = p.Id_Poliza WHERE p.Poliza = @p0 GROUP BY p.Estatus", poliza)))
             Assert.Contains("GENERADA  -  poliza " & poliza, Contestador.Control(Of Label)(f, "LblCorrida").Text)
             Assert.False(Btn(f, "CmdGenerar").Enabled)
         End Using
@@ -231,11 +219,11 @@ Public Class ProrrateoTests
             Dim f = Nomina()
             Btn(f, "CmdCalcular").PerformClick()
             Btn(f, "CmdGenerar").PerformClick()
-            Dim id = CInt(Leer("SELECT Id_Corrida FROM Nom_ProrrateoCorrida WHERE Estatus = 'GENERADA'"))
+            Dim id = CInt(LoginTests.Escalar("SELECT Id_Corrida FROM Nom_ProrrateoCorrida WHERE Estatus = 'GENERADA'"))
             Btn(f, "CmdCancelarCorrida").PerformClick()
             Assert.Contains("La corrida " & id & " quedo cancelada, con su poliza", c.Mensajes.Last())
-            Assert.Equal("CANCELADA Se calculo con el esquema viejo", CStr(Leer("SELECT Estatus + ' ' + MotivoCancela FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @p0", id)))
-            Assert.Equal("CANCELADA", CStr(Leer("SELECT Estatus FROM Nom_ProrrateoPoliza WHERE Id_Corrida = @p0", id)))
+            Assert.Equal("CANCELADA Se calculo con el esquema viejo", CStr(LoginTests.Escalar("SELECT Estatus + ' ' + MotivoCancela FROM Nom_ProrrateoCorrida WHERE Id_Corrida = @p0", id)))
+            Assert.Equal("CANCELADA", CStr(LoginTests.Escalar("SELECT Estatus FROM Nom_ProrrateoPoliza WHERE Id_Corrida = @p0", id)))
             Assert.Equal(0, Grid(f, "GridDetalle").Rows.Count)
         End Using
     End Sub
@@ -268,7 +256,7 @@ Public Class ProrrateoTests
             Assert.False(Erp_Prorrateo.NOM_SP_ProrrateoPublicarEsquema("MALO", "MALO", "MANUAL", Nothing, "Reparto incompleto", det, id))
             Assert.Equal(0, id)
             Assert.Contains("suma 90.0000, tiene que sumar 100", c.Mensajes.Single())
-            Assert.Equal(0, CInt(Leer("SELECT COUNT(*) FROM Nom_ProrrateoEsquema WHERE Clave = 'MALO'")))
+            Assert.Equal(0, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_ProrrateoEsquema WHERE Clave = 'MALO'")))
         End Using
     End Sub
 
@@ -279,7 +267,7 @@ Public Class ProrrateoTests
             Contestador.Control(Of TextBox)(f, "TxtCuentaNueva").Text = "9999.99"
             Btn(f, "CmdAltaCuenta").PerformClick()
             Assert.Contains("no existe en el plan contable de 01", c.Mensajes.Single())
-            Assert.Equal(0, CInt(Leer("SELECT COUNT(*) FROM Nom_ProrrateoCuenta WHERE CuentaBase = '9999.99'")))
+            Assert.Equal(0, CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_ProrrateoCuenta WHERE CuentaBase = '9999.99'")))
         End Using
     End Sub
 
