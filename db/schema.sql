@@ -115,6 +115,11 @@ CREATE TABLE Gob_Usuarios (
     EsVendedor          NVARCHAR(2)    NOT NULL DEFAULT 'NO'
 )
 GO
+-- Nombres de los usuarios con el nombre del esquema anterior (la orden de nomina anterior lee el
+-- nombre del comprador: id = Pedidos.Id_Comprador)
+CREATE VIEW Nombresusuarioweb AS
+SELECT Id AS id, Nombre FROM Gob_Usuarios
+GO
 
 
 -- =============================================================================================

@@ -704,15 +704,18 @@ Public Class PedidosTests
     End Sub
 
     <Fact>
-    Public Sub ElDobleClicEnLaAccionDeLaFormaAnteriorPideImprimirLaOrden()
+    Public Sub ElDobleClicEnLaAccionDeLaFormaAnteriorImprimeLaOrdenConSuComprador()
         Dim pedido = Orden("T-DCA", "Actualizad", "SI")
-        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.No)
+        LoginTests.Ejecutar("UPDATE Pedidos SET Id_Comprador = (SELECT Id FROM Gob_Usuarios WHERE Usuario = 'supervisor') WHERE Pedido = @p0", pedido)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("no presenta un estatus de captura", DialogResult.OK).MsgBox("Deseas Generar El Reporte", DialogResult.Yes)
             Dim f = Abrir(Of frmPedidosSinInvRH_Ant)("frmPedidosSinInvRH_Ant")
             C(Of Button)(f, "CmdRefrescar").PerformClick()
             Dim g = C(Of DataGridView)(f, "Grid")
             DobleClic(g, "ColAccion", g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ColPedido").Value) = pedido).Index)
             Assert.Contains(cc.Mensajes, Function(m) m.Contains("Deseas Generar El Reporte del Pedido : T-DCA"))
             Assert.DoesNotContain(cc.Mensajes, Function(m) m.Contains("Error"))
+            Dim visor = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Single()
+            Assert.Equal("'Autorizacion = 0-SUPERVISOR DE COMPRAS'", CStr(visor.Visor.Grid.Rows(0).Cells("Autorizacion").Value))
         End Using
     End Sub
 
