@@ -203,7 +203,7 @@ Partial Public Class frmPedidosSinInvRH
             filaTemp.Add(CStr(fila.Cells("ColDepto").Value.ToString))
             filaTemp.Add(CStr(fila.Cells("ColSucDet").Value.ToString))
             filaTemp.Add(CStr(fila.Cells("ColDescripcion").Value.ToString))
-            filaTemp.Add(CInt(fila.Cells("ColSublibro").Value.ToString))
+            filaTemp.Add(CInt(Val(fila.Cells("ColSublibro").Value.ToString)))
             filaTemp.Add(CStr(fila.Cells("ColNombreSublibro").Value.ToString))
             ' Decimal.Parse uses the current culture's decimal separator.
             filaTemp.Add(Decimal.Parse(fila.Cells("ColImporte").Value.ToString))

@@ -691,6 +691,9 @@ Public Class PedidosTests
             C(Of TextBox)(f, "txtConceptoDetalle").Text = "GASTOS DE ADMINISTRACION"
             C(Of TextBox)(f, "txtImporte").Text = "250"
             C(Of Button)(f, "cmdAgregarDet").PerformClick()
+            ' el renglon aun sin guardar (empleado vacio) se exporta con empleado 0, como ya guardado
+            C(Of Button)(f, "Button1").PerformClick()
+            Assert.Contains(ExportarYReportesTests.Renglones(XlApp.LastSavedPath, Nothing), Function(r) r.Contains("GASTOS DE ADMINISTRACION") AndAlso r(4) = "0")
             C(Of Button)(f, "CmdAceptar").PerformClick()
             EnIndice(f, pedido)
             C(Of Button)(f, "CmdConsultar").PerformClick()
