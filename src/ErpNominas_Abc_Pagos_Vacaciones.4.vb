@@ -150,7 +150,7 @@ error_click:
                     ' The values must follow the grid's column order. A change to the columns
                     ' requires the same change here, or the values land under the wrong headings.
                     Grid.Rows.Add(New Object() {Trim(TxtMovto.Text), Trim(TxtCodEmpleado.Text), Trim(TxtNombreEmpleado.Text),
-                                       Format(DpFechaPrestamo.Value, "dd/MM/yyyy"), Format(DpFechaIngreso.Value, "dd/MM/yyyy"), Format(DpFechaIni.Value, "dd/MM/yyyy"), Format(DpFechaFin.Value, "dd/MM/yyyy"),
+                                       Format(DpFechaIngreso.Value, "dd/MM/yyyy"), Format(DpFechaPrestamo.Value, "dd/MM/yyyy"), Format(DpFechaIni.Value, "dd/MM/yyyy"), Format(DpFechaFin.Value, "dd/MM/yyyy"),
                                        Trim(CmbAños.Text), Trim(CmbDias.Text), Trim(TxtObservaciones.Text),
                                       "0", "0", "0.00", Trim(CmbDias.Text), Trim(TxtDepartamento.Text), Trim(CmbEstatus.Text),
                                        Trim(Erp_funciones_variables_globales.glb_nombre_equipo_pc), Format(Date.Now, "dd/MM/yyyy"), Trim(Glb_Id_Usuario)})

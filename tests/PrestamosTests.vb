@@ -252,7 +252,8 @@ Public Class PrestamosTests
 
     <Fact>
     Public Sub UnPeriodoVacacionalSeAgregaListaConSusDiasModificaConsultaYElimina()
-        Dim id = NuevoEmpleado("OLGA VACACIONES", 600D, Date.Today.AddYears(-3).AddDays(-20))
+        Dim ingreso = Date.Today.AddYears(-3).AddDays(-20)
+        Dim id = NuevoEmpleado("OLGA VACACIONES", 600D, ingreso)
         Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes)
             Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("OPERACIONES")
             Clic(f, "CmdAgregar")
@@ -263,6 +264,8 @@ Public Class PrestamosTests
             f.TxtObservaciones.Text = "TERCER ANIVERSARIO"
             f.CmbEstatus.Text = "ACTIVO"
             Clic(f, "CmdAceptar")
+            Dim nueva = f.Grid.Rows(f.Grid.Rows.Count - 1)
+            Assert.Equal({Format(ingreso, "dd/MM/yyyy"), Format(Date.Today, "dd/MM/yyyy")}, {CStr(nueva.Cells("ColFechaIng").Value), CStr(nueva.Cells("ColFecha_Base").Value)})
             Dim mov = CInt(Valores("SELECT movimiento FROM Nom_Pagos_Vacaciones WHERE id_empleado = @p0 AND años = 3 AND dias = 10", id).Single()(0))
 
             LoginTests.Ejecutar("INSERT INTO Nom_Percepciones (id_empresa, concepto, id_empleado, movimiento, fecha, percepcion, dias_pago, fum) VALUES ('01', 'VACACIONES', @p0, @p1, GETDATE(), 1200, 2, GETDATE()); " &
