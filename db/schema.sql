@@ -2636,7 +2636,7 @@ CREATE PROCEDURE NOM_SP_Empleados
 AS
 BEGIN
     SET NOCOUNT ON
-    SELECT CASE WHEN R.Estatus = 1 THEN 1 ELSE 0 END AS asignado,
+    SELECT CAST(CASE WHEN R.Estatus = 1 THEN 1 ELSE 0 END AS BIT) AS asignado,
            CAST(CASE WHEN R.Estatus = 1 AND R.ChecaAsistencia = 1 THEN 1 ELSE 0 END AS BIT) AS ChecaAsistencia,
            NE.Id_Empleado AS id_empleado, NE.Ctactb_Empleado AS ctactb_empleado, NE.Nombre AS nombre,
            NE.Id_Sucursal AS id_sucursal, NE.CtaGastos AS ctaGastos,

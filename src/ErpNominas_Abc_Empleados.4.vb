@@ -137,8 +137,8 @@ Partial Public Class ErpNominas_Abc_Empleados
                 ' Values are positional and must follow the grid's column order exactly. Adding or
                 ' moving a column shifts every later value.
                 Grid.Rows.Add(id_empleado("asignado"), id_empleado("ChecaAsistencia"), Trim(id_empleado("id_empleado")), Trim(id_empleado("ctactb_empleado")), Trim(id_empleado("nombre")), Trim(id_empleado("id_sucursal")), Trim(id_empleado("ctaGastos")), Trim(id_empleado("totalConceptos")), Trim(id_empleado("Prorrateos")), Trim(id_empleado("DeptoGasto")), Trim(id_empleado("Depto")), Trim(id_empleado("tipo")), Trim(id_empleado("Puesto")), Trim(Fecha), Trim(id_empleado("NSS")), Trim(id_empleado("rfc")), Trim(id_empleado("curp")), Format(id_empleado("fechaingreso"), "dd/MM/yyyy"), FormatNumber(id_empleado("SalarioDiarioInt"), 2), Trim(id_empleado("estatus")), Trim(id_empleado("FumAdmin")), Trim(id_empleado("EstatusOpe")), Trim(id_empleado("FumOpe")), Format(id_empleado("fum"), "dd/MM/yyyy HH:mm"), Trim(id_empleado("id_usuario")))
-                ' Rows whose asignado is not 1 are greyed.
-                If id_empleado("asignado") <> 1 Then
+                ' Rows whose asignado is not True are greyed.
+                If id_empleado("asignado") <> True Then
                     Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightGray
                     Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.ForeColor = Color.DarkGray
                 Else

@@ -314,12 +314,12 @@ Public Class EmpleadosTests
             Dim f = Empleados(c)
             Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
             Elegir(g, "ColEmpleado", e504)
-            Assert.Equal(Color.LightGray, g.CurrentRow.DefaultCellStyle.BackColor)
+            Assert.Equal({Color.LightGray, False}, {g.CurrentRow.DefaultCellStyle.BackColor, g.CurrentRow.Cells("ColAsignado").Value})
             ClicEmpleado(f, "ColAsignado", e504)
             Assert.Single(c.Mensajes)
             Assert.Equal(1, LoginTests.Escalar("SELECT Estatus FROM Nom_Rel_Emp_Emp WHERE Id_Empleado = " & e504 & " AND Id_Empresa = '01'"))
             Elegir(g, "ColEmpleado", e504)
-            Assert.Equal(Color.White, g.CurrentRow.DefaultCellStyle.BackColor)
+            Assert.Equal({Color.White, True}, {g.CurrentRow.DefaultCellStyle.BackColor, g.CurrentRow.Cells("ColAsignado").Value})
         End Using
     End Sub
 
