@@ -6,6 +6,9 @@ dotnet build stubs/SqlServer/SqlServer.vbproj -c Release -v q -nologo
 dotnet build stubs/ChecadasWeb/ChecadasWeb.vbproj -c Release -v q -nologo
 dotnet build tests/misaNix.Tests.vbproj -c Release -v q -nologo
 export MONO_IOMAP=all
+# Mono's file dialog opens on the desktop folder when it has no last folder (a new machine) and
+# refuses to save while that folder is missing, so it is made as a desktop session has it.
+mkdir -p "$HOME/Desktop"
 runner="$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
 # A class takes seconds; a run still going after 5 minutes is stuck (Mono can hang unloading the
 # test AppDomain) and is ended, which counts as a run that died.
