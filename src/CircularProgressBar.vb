@@ -118,7 +118,7 @@ Public Class CircularProgressBar : Inherits Control
 
         ' Completed share of the range as degrees; with range 0 to 100 and value 25 the sweep is
         ' 90.
-        Dim angle As Single = CSng(360 * ((_value - _minimum) / (_maximum - _minimum)))
+        Dim angle As Single = CSng(If(_maximum = _minimum, 0.0, 360 * ((_value - _minimum) / (_maximum - _minimum))))
 
         Using pen As New Pen(_progressColor, LineWidth)
             pen.StartCap = LineCap.Round 'Estilo radondeado
@@ -132,11 +132,12 @@ Public Class CircularProgressBar : Inherits Control
         Dim font As New Font("Segoe UI", fontSize, FontStyle.Bold)
 
         ' CInt rounds halves to even: value 1 in range 0 to 8 gives 12.5, shown as 12%.
-        Dim percentage As Integer = CInt(((_value - _minimum) / (_maximum - _minimum)) * 100)
+        Dim percentage As Integer = CInt(If(_maximum = _minimum, 0.0, ((_value - _minimum) / (_maximum - _minimum)) * 100))
         Dim text As String = String.Format("{0}%", percentage)
 
         Dim textSize As SizeF = g.MeasureString(text, font)
         Dim location As New PointF((Me.Width - textSize.Width) / 2, (Me.Height - textSize.Height) / 2)
         g.DrawString(text, font, Brushes.Black, location)
+        font.Dispose()
     End Sub
 End Class
