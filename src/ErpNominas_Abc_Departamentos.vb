@@ -320,6 +320,7 @@ L0:     : MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al cargar los val
 
         Exit Sub
 L0:     : Me.Cursor = Cursors.Default
+        If PLector IsNot Nothing AndAlso Not PLector.IsClosed Then PLector.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al rellenar el grid de departamentos de nomina")
     End Sub
 
@@ -374,6 +375,7 @@ L0:     : Me.Cursor = Cursors.Default
         End If
 
 L0:     : TraerDatos_Nom_Departamentos = False
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al traer los datos del departamento")
     End Function
 
