@@ -223,6 +223,8 @@ hayerror:
     Private Sub DesActivaControles()
         txtId_Empleado.Enabled = False
         txtNombre.Enabled = False
+        txtAPP.Enabled = False
+        txtAPM.Enabled = False
         CmbSucursal.Enabled = False
         CboSexo.Enabled = False
 
@@ -230,6 +232,7 @@ hayerror:
         cmbColonia.Enabled = False
         TxtRFC.Enabled = False
         TxtCurp.Enabled = False
+        TxtIMSS.Enabled = False
 
         TxtCorreoElectronico.Enabled = False
 
@@ -307,6 +310,8 @@ hayerror:
         pic_Logo.Image = Nothing
         txtId_Empleado.Text = ""
         txtNombre.Text = ""
+        txtAPP.Text = ""
+        txtAPM.Text = ""
         CboSexo.Text = "M"
 
         TxtRFC.Text = ""
@@ -335,12 +340,17 @@ hayerror:
 
         NumSalDiarioReal.Value = 0
         NumSalDiarioInt.Value = 0
+        NumSalDiarioNom.Value = 0
         Lbl_FechasEmpleado.Text = ""
 
         DpFechaIngreso.Value = Strings.Format(Date.Today, "dd/MM/yyyy")
+        dpFechaBaja.Value = Strings.Format(Date.Today, "dd/MM/yyyy")
 
 
         TxtCuentaBanco.Text = ""
+        TxtClabe.Text = ""
+        TxtTarjeta.Text = ""
+        CmbBanco.Text = ""
 
         ChkACTA.Checked = False
         ChkIFE.Checked = False
