@@ -64,6 +64,7 @@ Partial Public Class ErpNominas_Abc_Empleados
         comando.Dispose()
         Exit Function
 L0:
+        If Not sdr Is Nothing Then sdr.Close()
         GeneraReporteEmpleados = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraReporteEmpleados )")
 
@@ -116,6 +117,8 @@ L0:
         GeneraListaAsistencias = True
         Exit Function
 L2:
+        If Not sdr Is Nothing Then sdr.Close()
+        Me.Cursor = Cursors.Default
         GeneraListaAsistencias = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListasAsistencias )")
     End Function
@@ -380,6 +383,7 @@ L0:
         Exit Function
 
 L5:
+        If Not Sdr Is Nothing Then Sdr.Close()
         Me.Cursor = Cursors.Default
         TraerDatos_NomEmpleados = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al traer los datos del empleado")
