@@ -181,6 +181,9 @@ Partial Public Class ErpNominas_Abc_Empleados
         Exit Sub
 Error_al_cargar_datos_Grid:
         Me.Cursor = Cursors.Default
+        If Not id_empleado Is Nothing AndAlso Not id_empleado.IsClosed Then
+            id_empleado.Close()
+        End If
         ' Any failure while loading ends here with the message, and the normal cursor is restored.
         MsgBox(Err.Description, vbCritical, "Error al cargar la informacion en el grid")
     End Sub
