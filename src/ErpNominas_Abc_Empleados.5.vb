@@ -473,10 +473,12 @@ Partial Public Class ErpNominas_Abc_Empleados
 
                 ' Image.FromFile keeps the file open for as long as the picture box holds the
                 ' image.
+                Dim imagenAnterior As Image = pic_Logo.Image
                 pic_Logo.Image = Image.FromFile(openFileDialog.FileName)
+                If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
 
                 ' CargaBlobImagen is an Async Sub, so it is not awaited here. Any failure while
-                ' reading or uploading the file is raised on the UI context, not in the Catch
+                ' reading or uploading the file is reported inside CargaBlobImagen, not in the Catch
                 ' below, and the picture is already shown before the upload finishes.
                 CargaBlobImagen(openFileDialog.FileName)
             End If
@@ -500,6 +502,7 @@ Partial Public Class ErpNominas_Abc_Empleados
     ''' entirely in memory.
     ''' </summary>
     Private Async Sub CargaBlobImagen(ByVal rutaXMLIMAGE As String)
+        Try
         Dim newBlobProfilePerfil As New ABC_Blobs_Perfil
 
         ' Lee el contenido del archivo en un array de bytes
@@ -512,6 +515,9 @@ Partial Public Class ErpNominas_Abc_Empleados
         Dim full_path As String = "profile/IMAGE/" & nombreArchivoPDF
 
         Dim urlsImagePDF = Await newBlobProfilePerfil.UploadFilesAsyncProfile(nombreArchivoPDF, "IMAGE", fileBytes, "profile")
+        Catch ex As Exception
+            MsgBox("Error al subir la imagen, intente de nuevo", MsgBoxStyle.Critical, "Imagen")
+        End Try
 
     End Sub
 
