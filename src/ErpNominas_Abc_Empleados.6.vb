@@ -13,7 +13,9 @@ Partial Public Class ErpNominas_Abc_Empleados
                     ' Dispose the previous image to release its GDI+ resources before replacing
                     ' it.
                     If Me.pic_Logo.Image IsNot Nothing Then Me.pic_Logo.Image.Dispose()
-                    Me.pic_Logo.Image = System.Drawing.Image.FromStream(ms)
+                    Using img As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        Me.pic_Logo.Image = New System.Drawing.Bitmap(img)
+                    End Using
                 End Using
             Catch ex As Exception
                 MessageBox.Show("No se pudo cargar la imagen. El formato podría no ser compatible.", "Error de Imagen", MessageBoxButtons.OK, MessageBoxIcon.Error)
