@@ -171,7 +171,7 @@ Err_RellenaGrid:
         Dim iNoDias As Integer = 0
         Dim iImporteTotal As Decimal = 0
 
-        If Grid.Columns(e.ColumnIndex).Name.Trim.ToUpper = "COL_NOMINA_ID" And Grid.CurrentCell.RowIndex < Grid.Rows.Count And Grid.Rows.Count >= 1 Then
+        If Grid.Columns(e.ColumnIndex).Name.Trim.ToUpper = "COL_NOMINA_ID" AndAlso Grid.CurrentCell IsNot Nothing AndAlso Grid.CurrentCell.RowIndex < Grid.Rows.Count AndAlso Grid.Rows.Count >= 1 Then
             If Grid.Rows.Count < 1 Then
                 MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", MsgBoxStyle.Information, "Celda Invalida")
                 Exit Sub
