@@ -67,7 +67,7 @@ Partial Public Class ErpNominas_Abc_Pagos_Vacaciones
         Sql = Sql + " And    r.id_empresa = npv.id_empresa"
         Sql = Sql + " And    r.id_empresa= @id_empresa"
 
-        If Trim(CboEstatusConsultaPeriodo.Text) <> "" And Trim(CboEstatusConsultaPeriodo.Text) <> "TODOS" And Trim(CboEstatusConsulta.Text) <> "TODAS" Then
+        If Trim(CboEstatusConsultaPeriodo.Text) <> "" And Trim(CboEstatusConsultaPeriodo.Text) <> "TODOS" And Trim(CboEstatusConsultaPeriodo.Text) <> "TODAS" Then
             Sql = Sql + " And npv.estatus = @estatus_periodo"
         End If
 
@@ -210,6 +210,7 @@ Partial Public Class ErpNominas_Abc_Pagos_Vacaciones
 
 ErrorAlTraer:
         TraerDatos_nominas_Periodo = False
+        If DrSet IsNot Nothing AndAlso Not DrSet.IsClosed Then DrSet.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al traer los datos del periodo vacacional")
 
     End Function
@@ -435,10 +436,8 @@ ErrorAlEliminar:
                               Trim(Registro!id_usuario))
                 If Trim(Registro!estatus) = "CANCELADO" Then
                     Grid.Rows.Item(glb_contador).DefaultCellStyle.BackColor = Color.LightPink
-                End If
-
-                '08 FEBRERO 2019 
-                If Trim(Registro!dias_restantes) = 0 Then
+                    '08 FEBRERO 2019 
+                ElseIf Trim(Registro!dias_restantes) = 0 Then
                     'Pinta a color BLANCO a los dias que ya se pagaron                
                     Grid.Rows.Item(glb_contador).DefaultCellStyle.BackColor = Color.White
                 Else
@@ -466,6 +465,8 @@ ErrorAlEliminar:
 
         Exit Sub
 ErrorAlIniciar:
+        If Registro IsNot Nothing AndAlso Not Registro.IsClosed Then Registro.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al rellenar el grid")
 
