@@ -137,8 +137,8 @@ error_click:
     Private Sub CmdAceptar_Click(sender As Object, e As EventArgs) Handles CmdAceptar.Click
 
 
-        If AccionPeriodosVacaciones = -1 Then
-            If Len(Trim(TxtObservaciones.Text)) < 0 Then
+        If AccionPeriodosVacaciones = 1 Or AccionPeriodosVacaciones = 2 Then
+            If Len(Trim(TxtObservaciones.Text)) = 0 Then
                 MsgBox("La descripcion del periodo es obligatorio, verifica la descripcion", vbCritical, "Falta la descripcion del periodo")
                 Exit Sub
             End If
@@ -291,15 +291,12 @@ error_click:
 
         Mes = Month(DpFechaIni.Value)
         ' The end date is the start plus 364 days, so the period closes the day before the
-        ' anniversary. A start in January or February of a leap year adds 365 because the 29th of
-        ' February falls inside that span. The leap rule is: divisible by 4 and not by 100, or
-        ' divisible by 400.
+        ' anniversary. A start in January or February of a leap year, or from March onwards of the
+        ' year before a leap year, adds 365 because the 29th of February falls inside that span.
+        ' The leap rule is: divisible by 4 and not by 100, or divisible by 400.
+        If Mes >= 3 Then Año = Año + 1
         If ((Año Mod 4) = 0 And (Año Mod 100) <> 0 Or (Año Mod 400) = 0) Then
-            If Mes >= 3 Then
-                Dias = 364
-            Else
-                Dias = 365
-            End If
+            Dias = 365
         Else
             Dias = 364
         End If
