@@ -251,6 +251,8 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
 ' Any error while filling the grid restores the cursor and shows the error text in a message box.
 CarError:
         Me.Cursor = Cursors.Default
+        If Not DrBuscar Is Nothing AndAlso Not DrBuscar.IsClosed Then DrBuscar.Close()
+        If Not CmdBuscar Is Nothing Then CmdBuscar.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error al rellenar el grid de los prestamos")
 
     End Sub
@@ -546,6 +548,8 @@ CarError:
 ' not-found message too.
 CarError:
         TraerDatos_nominas_prestamos = False
+        If Not DrReglas Is Nothing AndAlso Not DrReglas.IsClosed Then DrReglas.Close()
+        If Not CmdBuscar Is Nothing Then CmdBuscar.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al traer los datos del prestamo")
 
     End Function
