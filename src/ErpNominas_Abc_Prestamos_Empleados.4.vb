@@ -43,9 +43,9 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
         Me.TxtSDI.Text = Trim(glb_SueldoReal_empleado)
         Me.TxtFechaIngreso.Text = Trim(glb_fecha_ingreso_empleado)
 
-        ' Both Text operands are converted implicitly, so empty or non-numeric text raises a
-        ' conversion error. This handler has no error trap.
-        Me.TxtSueldo.Text = FormatNumber(TxtSDI.Text * CmbDias.Text, 2)
+        ' The Text operands are converted with Valor, as in the day-count handler. This handler
+        ' has no error trap.
+        Me.TxtSueldo.Text = FormatNumber(Valor(TxtSDI.Text) * Valor(CmbDias.Text), 2)
 
         If Trim(CmbTipoPrestamo.Text) = "SEMANAL" Then
             ' Payment capacity is 30% of the daily pay above the minimum wage, times 7 days, times
@@ -53,11 +53,11 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
             ' 200) * 0.3 * 7 = 210 per period. SEMANAL gives 210 * 10 = 2100, any other type gives
             ' 210 * 5 = 1050. With 4 requested periods the result is 840. A negative result means
             ' the pay is below the minimum.
-            TxtPeriodoNormal.Text = FormatNumber((((TxtSueldo.Text / 7) - TxtSalarioMinimo.Text) * 0.3 * 7) * 10, 2)
+            TxtPeriodoNormal.Text = FormatNumber((((Valor(TxtSueldo.Text) / 7) - Valor(TxtSalarioMinimo.Text)) * 0.3 * 7) * 10, 2)
         Else
-            TxtPeriodoNormal.Text = FormatNumber((((TxtSueldo.Text / 7) - TxtSalarioMinimo.Text) * 0.3 * 7) * 5, 2)
+            TxtPeriodoNormal.Text = FormatNumber((((Valor(TxtSueldo.Text) / 7) - Valor(TxtSalarioMinimo.Text)) * 0.3 * 7) * 5, 2)
         End If
-        TxtPeriodoSolicitado.Text = FormatNumber((((TxtSueldo.Text / 7) - TxtSalarioMinimo.Text) * 0.3 * 7) * TxtPeriodos.Text, 2)
+        TxtPeriodoSolicitado.Text = FormatNumber((((Valor(TxtSueldo.Text) / 7) - Valor(TxtSalarioMinimo.Text)) * 0.3 * 7) * Valor(TxtPeriodos.Text), 2)
 
     End Sub
 
@@ -107,7 +107,7 @@ MyError:
     ''' </summary>
     Private Sub CmbDias_LostFocus(sender As Object, e As EventArgs) Handles CmbDias.LostFocus
 
-        Me.TxtSueldo.Text = FormatNumber(TxtSDI.Text * CmbDias.Text, 2)
+        Me.TxtSueldo.Text = FormatNumber(Valor(TxtSDI.Text) * Valor(CmbDias.Text), 2)
         If Trim(CmbTipoPrestamo.Text) = "SEMANAL" Then
             TxtPeriodoNormal.Text = FormatNumber(((Valor(TxtSueldo.Text) / 7 - Valor(TxtSalarioMinimo.Text)) * 0.3 * 7) * 10, 2)
         Else
@@ -195,7 +195,7 @@ MyError:
         Cmd.Parameters.AddWithValue("@estatus", Trim(CmbEstatusPrestamo.Text))
         ' fum is stored to the minute.
         Cmd.Parameters.AddWithValue("@fum", Format(Date.Now, "yyyy/MM/dd HH:mm"))
-        Cmd.Parameters.AddWithValue("@id_usuario", Trim(NetVariables.Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@id_usuario", Trim(NetVariables.Glb_Id_Usuario))
         Inserta_nominas_prestamos = Cmd.ExecuteNonQuery()
         Cmd.Dispose()
 
