@@ -4,8 +4,8 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
     '-------------------------------------------------------------------------------
     Private Sub Grid_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
         ' A count of one or less is treated as having no loan rows, so nothing is read from the
-        ' grid.
-        If Grid.Rows.Count <= 1 Then
+        ' grid. The same applies when the current cell is in the empty new-entry row.
+        If Grid.Rows.Count <= 1 OrElse Grid.CurrentCell Is Nothing OrElse Grid.Rows(Grid.CurrentCell.RowIndex).IsNewRow Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
         End If
@@ -51,7 +51,7 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
         '--------
     End Sub
     Private Sub CmdProgramarPago_Click(sender As Object, e As EventArgs) Handles CmdProgramarPago.Click
-        If Grid.Rows.Count <= 1 Then
+        If Grid.Rows.Count <= 1 OrElse Grid.CurrentCell Is Nothing OrElse Grid.Rows(Grid.CurrentCell.RowIndex).IsNewRow Then
             MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
         End If
@@ -94,26 +94,26 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
     Private Sub DpFechaIniConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaIniConsulta.KeyDown
         ' Page Down moves the date one day forward and Page Up moves it one day back.
         If e.KeyCode = Keys.Next Then
-            DpFechaIniConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1), "dd/MM/yyyy")
+            DpFechaIniConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFechaIniConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, -1), "dd/MM/yyyy")
+            DpFechaIniConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
     End Sub
     Private Sub DpFechaFinConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaFinConsulta.KeyDown
         If e.KeyCode = Keys.Next Then
-            DpFechaFinConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1), "dd/MM/yyyy")
+            DpFechaFinConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFechaFinConsulta.Value = Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, -1), "dd/MM/yyyy")
+            DpFechaFinConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
     End Sub
     Private Sub DpFecha_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFecha.KeyDown
         If e.KeyCode = Keys.Next Then
-            DpFecha.Value = Format(Funcion_Incrementa_fecha(DpFecha.Value, 1), "dd/MM/yyyy")
+            DpFecha.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFecha.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFecha.Value = Format(Funcion_Incrementa_fecha(DpFecha.Value, -1), "dd/MM/yyyy")
+            DpFecha.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFecha.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         End If
     End Sub
     Private Sub Numero_Enter(sender As Object, e As EventArgs) Handles TxtAdeudoAnterior.Enter, TxtDescuentoActual.Enter, TxtImportePrestamo.Enter, TxtPeriodos.Enter
