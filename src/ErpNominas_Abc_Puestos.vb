@@ -327,11 +327,12 @@ L0:
 
         ' The yellow totals row is always the last row, so Grid.Rows.Count is one more than
         ' glb_contador.
-        Grid.Rows.Add("", FormatNumber(TotalEmpleados, 0), "", "", "", "")
+        Grid.Rows.Add("", "", FormatNumber(TotalEmpleados, 0), "", "", "", "")
         Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Yellow
 
         Exit Sub
 L0:
+        If Registro IsNot Nothing AndAlso Not Registro.IsClosed Then Registro.Close()
         Barra.Value = Barra.Maximum
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, vbCritical, "Error ( RellenaGrid )")
@@ -420,6 +421,7 @@ L0:
         ' Returns before L0, so the error message runs only on failure.
         Return True
 L0:
+        If Registro IsNot Nothing AndAlso Not Registro.IsClosed Then Registro.Close()
         TraerDatos_Nom_Puestos = False
         MsgBox(Err.Description, vbCritical, "Error al traer los datos del puesto")
 
@@ -451,13 +453,16 @@ L0:
         Sqlstmt += " @Estatus,           "
         Sqlstmt += " '" & Format(Date.Now, "yyyy/MM/dd HH:mm") & "',"
         Sqlstmt += " @Id_Usuario)            "
+        Sqlstmt += " ; Set @Id_Puesto = SCOPE_IDENTITY() "
 
         Dim sqlCmd As New SqlCommand(Sqlstmt, Glb_cnnServer)
         sqlCmd.Parameters.AddWithValue("@Descripcion", Trim(TxtPuesto.Text))
         sqlCmd.Parameters.AddWithValue("@Sueldo_Diario", Valor(NumSalarioDiario.Value))
         sqlCmd.Parameters.AddWithValue("@Estatus", Trim(CmbEstatus.Text))
         sqlCmd.Parameters.AddWithValue("@Id_Usuario", Trim(Glb_Usuario))
+        sqlCmd.Parameters.Add("@Id_Puesto", System.Data.SqlDbType.BigInt).Direction = System.Data.ParameterDirection.Output
         IntAfectados = sqlCmd.ExecuteNonQuery()
+        TxtId_Puesto.Text = Trim(sqlCmd.Parameters("@Id_Puesto").Value.ToString)
         sqlCmd.Dispose()
         Return IntAfectados
 L0:
@@ -548,7 +553,7 @@ L0:
                                   FormatNumber(Valor(NumSalarioDiario.Value), 2), _
                                   Trim(CmbEstatus.Text), _
                                   Format(Date.Now, "dd/MM/yyyy HH:mm"), _
-                                  Trim(Glb_Id_Usuario))
+                                  Trim(Glb_Usuario))
 
                     Limpiar_valores()
                     SSTab.SelectedTab = TabConsulta
