@@ -179,9 +179,17 @@ L0:     MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al cargar los datos
         End If
 
         If Inserta_nominas_Deducciones() = True Then
-            ' Appends the saved entry locally with movement "0", matching the value the insert
-            ' writes, instead of reloading from the database.
-            GridDeducciones.Rows.Add(Format(DpFechaIniDeducciones.Value, "dd/MM/yyyy"), Trim(TxtCodEmpleadoDeducciones.Text), Trim(TxtNombreEmpleadoDeducciones.Text), Trim(CmbConcepto.Text), Trim(TxtDepartamentoDeducciones.Text), Trim(TxtImporteDeducciones.Text), "0", "Borrar")
+            ' Places the saved entry locally above the totals row with movement "0", matching the
+            ' value the insert writes, instead of reloading from the database.
+            Dim FilaTot As Integer = GridDeducciones.Rows.Count - 1
+            Dim NomDepto As String = Trim(DameValorTabla("Nom_Departamentos", "cve_depto = '" & LiteralSql(Trim(TxtDepartamentoDeducciones.Text)) & "'", "descripcion", Nothing) & "")
+            If NomDepto = "" Then NomDepto = "SIN_DEPTO"
+            If FilaTot >= 0 AndAlso Trim(GridDeducciones.Rows(FilaTot).Cells("ColFecha").Value & "") = "" Then
+                GridDeducciones.Rows.Insert(FilaTot, Format(DpFechaIniDeducciones.Value, "dd/MM/yyyy"), Trim(TxtCodEmpleadoDeducciones.Text), Trim(TxtNombreEmpleadoDeducciones.Text), Trim(CmbConcepto.Text), NomDepto, FormatNumber(CDbl(TxtImporteDeducciones.Text), 2), "0", "Borrar")
+                GridDeducciones.Rows(FilaTot + 1).Cells("ColDeduccion").Value = FormatNumber(CDbl(GridDeducciones.Rows(FilaTot + 1).Cells("ColDeduccion").Value) + CDbl(TxtImporteDeducciones.Text), 2)
+            Else
+                GridDeducciones.Rows.Add(Format(DpFechaIniDeducciones.Value, "dd/MM/yyyy"), Trim(TxtCodEmpleadoDeducciones.Text), Trim(TxtNombreEmpleadoDeducciones.Text), Trim(CmbConcepto.Text), NomDepto, FormatNumber(CDbl(TxtImporteDeducciones.Text), 2), "0", "Borrar")
+            End If
         End If
 
         ' Runs whether or not the insert succeeded; on failure the insert has already shown its
