@@ -134,6 +134,9 @@ L0:
 
         If Len(VarVaca) >= 1 Or _
             Len(VarAsist) >= 1 Or _
+            Len(VarFalta) >= 1 Or _
+            Len(VarDomi) >= 1 Or _
+            Len(VarFest) >= 1 Or _
             Len(VarAnti) >= 1 Then
 
             ' Unchecked movement types add empty strings to the IN list, so only the checked codes
@@ -206,6 +209,8 @@ L0:
 
         Exit Sub
 L0:
+        If Leer IsNot Nothing Then Leer.Close()
+        Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGrid )")
     End Sub
 
@@ -588,9 +593,9 @@ L0:
             Exit Sub
         End If
 
-        InsertaMovtoAsistencia(Trim(TxtCodEmpleadoAsistencias.Text), _
+        If Not InsertaMovtoAsistencia(Trim(TxtCodEmpleadoAsistencias.Text), _
                                Format(DpFechaAsistencias.Value, "yyyy/MM/dd"), _
-                               Trim(CmbTipoMovtoAsistencias.Text))
+                               Trim(CmbTipoMovtoAsistencias.Text)) Then Exit Sub
 
         ' Viernes and Sabado can only be checked on a Thursday (see CmbTipoMovto_LostFocus).
         ' Adding 1 and 2 days therefore gives the Friday and Saturday, each recorded as Anti.
@@ -671,12 +676,12 @@ L0:
     Private Sub DpFecha_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaAsistencias.KeyDown
         If e.KeyCode = Keys.PageDown Then
             ' PageDown moves one day forward and PageUp one day back. The round trip through
-            ' dd/MM/yyyy text for CDate assumes a day-first culture and drops the time part.
-            DpFechaAsistencias.Value = CDate(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, 1), "dd/MM/yyyy"))
+            ' dd/MM/yyyy text is parsed with that same layout and drops the time part.
+            DpFechaAsistencias.Value = DateTime.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
         End If
 
         If e.KeyCode = Keys.PageUp Then
-            DpFechaAsistencias.Value = CDate(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, -1), "dd/MM/yyyy"))
+            DpFechaAsistencias.Value = DateTime.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
         End If
     End Sub
 
