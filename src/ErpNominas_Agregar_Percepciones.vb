@@ -210,6 +210,7 @@ L0:
         Exit Function
 L0:
         ChecaLimiteDisponible = 0
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         MsgBox(Err.Description, vbCritical, "Error ( ChecaLimiteDisponible )")
     End Function
     Private Function ChecaLimiteUsado() As Double
@@ -347,7 +348,7 @@ L0:
         'Filtro por el departamento
         sql += Crear_filtro_nominas_departamentos(LstDeptos)
         'Filtro por el concepto de percepcion
-        If Trim(CboConceptoConsulta.Text) <> "TODOS" Then
+        If Trim(CboConceptoConsulta.Text) <> "" And Trim(CboConceptoConsulta.Text) <> "TODOS" Then
             sql += " And np.concepto = '" & Trim(CboConceptoConsulta.Text) & "'"
         End If
         sql += " Order By r.id_empresa, ne.id_sucursal, np.fecha, ne.nombre                "
@@ -385,6 +386,7 @@ L0:
         Exit Sub
 L0:
         Cursor = Cursors.Default
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al rellenar el grid de percepciones")
     End Sub
     Dim Nom_Empleado As String
