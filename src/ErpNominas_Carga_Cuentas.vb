@@ -50,8 +50,7 @@ Public Class ErpNominas_Carga_Cuentas
     End Sub
 
     Private Sub ErpNominas_Carga_Cuentas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim rd As SqlClient.SqlDataReader
-        rd = Conexiones.Nom_SP_CargaCuentasGtosEmpleado(_idEmpleado)
+        Using rd As SqlClient.SqlDataReader = Conexiones.Nom_SP_CargaCuentasGtosEmpleado(_idEmpleado)
         listaCtas = New List(Of CtasEmpleado)
         ' With no rows the grid is not bound and the title keeps its designer text.
         If rd.HasRows Then
@@ -74,6 +73,7 @@ Public Class ErpNominas_Carga_Cuentas
             End While
             BindGrid()
         End If
+        End Using
     End Sub
 
     Private Sub TableLayoutPanel1_Paint(sender As Object, e As PaintEventArgs) Handles TableLayoutPanel1.Paint
