@@ -214,6 +214,8 @@ L0:     MsgBox(Err.Description, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Erro
         '
         Exit Sub
 L0:
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
+        If CmdConsulta IsNot Nothing Then CmdConsulta.Dispose()
         Me.Cursor = System.Windows.Forms.Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error ( RellenaGrid )")
     End Sub
