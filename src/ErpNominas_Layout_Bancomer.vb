@@ -45,6 +45,9 @@ L0:
                 If File.Exists(NombreDeArchivo) = True Then
                     MsgBox("El archivo que vas a generar ya existe en la ruta" & Chr(13) & "seleccionada, debes verifica el nombre del archivo", 0 + 16 + 0, "El archivo ya existe en la ruta especificada")
                     fstream = File.Open(NombreDeArchivo, FileMode.Open)
+                    fstream.Close()
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
                 End If
                 fstream = File.Create(NombreDeArchivo)
                 ' Windows-1252, the ANSI code page, with no byte-order mark, so accented names are
@@ -90,6 +93,7 @@ L0:
                 ' The form closes only after the file has been written and closed.
                 Me.Close()
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
                 MsgBox("Error al guardar la informacion en el archivo," & Chr(13) & " Verifica que la Informacion Sea Correcta " & ex.ToString, 16, Application.ProductName)
                 If fstreamw IsNot Nothing Then
                     fstreamw.Close()
