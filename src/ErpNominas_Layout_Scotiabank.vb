@@ -140,6 +140,7 @@ L0:
             ' A file that fails partway stays on disk, and the next attempt will ask before
             ' overwriting it.
             If Dest IsNot Nothing Then Dest.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -269,7 +270,7 @@ L0:
         Importe = Importe
         Nombre = Formato(Trim(Nombre), 40)
         BancoDestino = Formato(BancoDestino, 3)
-        PlazaDestino = Formato(BancoDestino, 3)
+        PlazaDestino = Formato(PlazaDestino, 3)
 
         Dim vstCadena As String = ""
 
