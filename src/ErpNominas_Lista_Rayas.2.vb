@@ -396,7 +396,7 @@ Error_Renamed:
         LblListados.Text = Var_Total_Empleados_Listados
 
         'Totales
-        Grid.Rows.Add("", "", "", "TOTALES:", "", 0, "", _
+        Grid.Rows.Add("", "", "", "TOTALES:", "", Var_Total_Dias_Trabajados, "", _
                       FormatNumber(Var_Sueldo_Totales, 2), _
                       FormatNumber(Var_Percepciones_Totales, 2), _
                       FormatNumber(Var_Deducciones_Totales, 2), FormatNumber(Var_Total, 2), _
@@ -413,6 +413,8 @@ Error_Renamed:
         Exit Sub
 
 Error_Renamed:
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
+        If Cmp IsNot Nothing Then Cmp.Dispose()
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGrid )")
     End Sub
