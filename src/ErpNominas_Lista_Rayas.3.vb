@@ -138,6 +138,7 @@ Partial Public Class ErpNominas_Lista_Rayas
 
 errores:
         Me.Cursor = Cursors.Default
+        If Not Registros Is Nothing Then Registros.Close()
         GeneraListaRayas = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaRayas )")
     End Function
@@ -242,6 +243,8 @@ errores:
         Exit Function
 
 errores:
+        Me.Cursor = Cursors.Default
+        If Not Registros Is Nothing Then Registros.Close()
         GeneraListaBancos = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaBancos )")
     End Function
@@ -340,6 +343,8 @@ errores:
         Exit Function
 
 errores:
+        Me.Cursor = Cursors.Default
+        If Not Registros Is Nothing Then Registros.Close()
         Registros = Nothing
         GeneraListaBancosDet = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaBancosDet )")
@@ -480,6 +485,8 @@ errores:
         Exit Function
 
 errores:
+        Me.Cursor = Cursors.Default
+        If Not Registros Is Nothing Then Registros.Close()
         GeneraLAYOUTNOMINABANCOMER = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al generar el LAYOUT DE DISPERSION DE NOMINA BANCOMER")
     End Function
