@@ -164,6 +164,8 @@ Partial Public Class ErpNominas_Lista_Rayas
         Exit Function
 Error_Renamed:
         Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         GeneraLAYOUTNOMINASCOTIABANK = False
         MsgBox(Err.Description, vbCritical, "Error ( GeneraLAYOUTNOMINASCOTIABANK )")
     End Function
@@ -195,7 +197,7 @@ Error_Renamed:
                 ' The cents are taken from the fractional part of the amount. For example 1234.56
                 ' gives 0.56, and removing "0." leaves "56", so the text reads NumeroToLetra(1234)
                 ' PESOS 56/100.
-                Dim CantArreglarCentavosGrati As Double = FormatNumber(ImportePercepcionesGrati - Fix(ImportePercepcionesGrati), 2)
+                Dim CantArreglarCentavosGrati As String = FormatNumber(ImportePercepcionesGrati - Fix(ImportePercepcionesGrati), 2)
 
                 rowTemp.Item("cve_empleado") = Trim(Dr("id_empleado"))
                 rowTemp.Item("nombre") = Trim(Dr("nombre"))
@@ -215,6 +217,9 @@ Error_Renamed:
         Cmd.Dispose()
         Exit Function
 Error_Renamed:
+        Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         GeneraListaRECIBOSNOMINA = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraListaRECIBOSNOMINA )")
     End Function
@@ -244,7 +249,7 @@ Error_Renamed:
                 ' vacaciones and prima_vacacional. For example 900 − 80 + 100 + 200 + 50 = 1170.
                 ' Percepciones and pension do not enter it.
                 Dim Total As Double = SueldoSeman_Cant + ImportePercepcionesGrati + Dr("vacaciones") + Dr("prima_vacacional")
-                Dim CantArreglarCentavos As Double = FormatNumber(Total - Fix(Total), 2)
+                Dim CantArreglarCentavos As String = FormatNumber(Total - Fix(Total), 2)
 
                 rowTemp.Item("Cve_Empleado") = Trim(Dr("id_empleado"))
                 rowTemp.Item("Nombre") = Trim(Dr("nombre"))
@@ -265,6 +270,9 @@ Error_Renamed:
         Exit Function
 
 Error_Renamed:
+        Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         GeneraListaRECIBOSNOMINATOTAL = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaRECIBOSNOMINATOTAL )")
     End Function
@@ -295,7 +303,7 @@ Error_Renamed:
                 ' The net here follows the same formula as the bank layout but is not rounded.
                 Dim SueldoNetoCant As Double = (DiasTrabajados * DrTemp("SueldoReal")) + DrTemp("gratificaciones") + DrTemp("percepciones") - DrTemp("deducciones") - DrTemp("pension")
                 Dim ImportePercepcionesGrati As Double = DrTemp("gratificaciones")
-                Dim Total As Double = SueldoNetoCant + ImportePercepcionesGrati
+                Dim Total As Double = SueldoNetoCant
                 '//Llenar la tabla para el reporte.
                 rowTemp.Item("Cve_Empleado") = Trim(DrTemp("id_empleado"))
                 rowTemp.Item("Nombre") = Trim(DrTemp("nombre"))
@@ -350,12 +358,13 @@ Error_Renamed:
                 glb_nombre_reporte_crystal = "rptListaRayasRes.rpt"
 
                 Dim Reporte As New Erp_Visor_Reportes
-                ' The Departamentos formula shows the departments picked in LstDeptos.
-                glb_objeto_reporte.DataDefinition.FormulaFields.Item("Departamentos").Text = Erp_Nominas.Crear_filtro_nominas_departamentos(LstDeptos)
+                glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument()
 
                 ' Reports are loaded from GlbRutaAccesoReportes, then a folder named after the
                 ' application title, then the .rpt file name.
                 glb_objeto_reporte.Load(NetVariables.GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
+                ' The Departamentos formula shows the departments picked in LstDeptos.
+                glb_objeto_reporte.DataDefinition.FormulaFields.Item("Departamentos").Text = Erp_Nominas.Crear_filtro_nominas_departamentos(LstDeptos)
                 Reporte.Visor.ReportSource = glb_objeto_reporte
                 Reporte.Text = "Reporte de rayas por departamento"
                 Reporte.WindowState = FormWindowState.Maximized
