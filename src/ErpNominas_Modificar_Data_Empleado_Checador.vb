@@ -47,6 +47,7 @@ Public Class ErpNominas_Modificar_Data_Empleado_Checador
                     glb_tipo_empleado = ""
                     glb_password_empleado = ""
                     Me.Close()
+                    Exit Sub
                 End If
                 Dim iEliminador As Integer = MsgBox("!! Atencion !! Estas a punto de eliminar el registro del" & Chr(13) &
                                                     "empleado : " & Trim(Me.TxtNombreEmpleado.Text) & ". " & Chr(13) &
@@ -88,6 +89,7 @@ Public Class ErpNominas_Modificar_Data_Empleado_Checador
                 If AxCZKEM1.DeleteEnrollData(1, sEliminaDatos, 1, 12) = True Then
                     Transaction.Commit()
                     AxCZKEM1.RefreshData(1)
+                    AxCZKEM1.EnableDevice(1, True)
                     MsgBox("¡¡¡ Listo ¡¡¡ el empleado con la clave en el checador :  " & Trim(Me.NumClaveEnChecador.Value) & Chr(13) &
                           "y con el nombre : " & Trim(Me.TxtNombreEmpleado.Text) & Chr(13) &
                           "Fue eliminado del dispositivo de forma correcta.", MsgBoxStyle.Information,
@@ -111,6 +113,7 @@ Public Class ErpNominas_Modificar_Data_Empleado_Checador
                     AxCZKEM1.SSR_DeleteEnrollData(1, sEliminaDatos, 9) Then
                     Transaction.Commit()
                     AxCZKEM1.RefreshData(1)
+                    AxCZKEM1.EnableDevice(1, True)
                     MsgBox("¡¡¡ Listo ¡¡¡ el empleado con la clave en el checador :  " & Trim(Me.NumClaveEnChecador.Value) & Chr(13) &
                           "y con el nombre : " & Trim(Me.TxtNombreEmpleado.Text) & Chr(13) &
                           "Fue eliminado del dispositivo de forma correcta.", MsgBoxStyle.Information,
@@ -128,6 +131,7 @@ Public Class ErpNominas_Modificar_Data_Empleado_Checador
                     Dim iCodigoError As Integer
                     Transaction.Rollback()
                     AxCZKEM1.GetLastError(iCodigoError)
+                    AxCZKEM1.EnableDevice(1, True)
                     glb_elimino_huella_empleado = False
                     Me.Cursor = Cursors.Default
                     MsgBox("Ocurrio un error al eliminar la informacion del usuario." & Chr(13) &
@@ -188,6 +192,7 @@ Public Class ErpNominas_Modificar_Data_Empleado_Checador
             ' Any exception, whether from the device, the database or a conversion, undoes the
             ' link deletion. The form stays open so the user can retry.
             Transaction.Rollback()
+            AxCZKEM1.EnableDevice(1, True)
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al actualizar los datos del empleado en el checador")
         End Try
