@@ -55,7 +55,7 @@ L0:
   Private Sub ErpNominas_Percepciones_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
     On Error Resume Next
     ' The grid fills the form height above the docked filter panel.
-    Grid.Height = Me.Height - FrameAcciones.Height - 3
+    Grid.Height = Me.ClientSize.Height - FrameAcciones.Height - 3
   End Sub
 
   Private Sub BtnExportarAExcel_Click(sender As Object, e As EventArgs) Handles BtnExportarAExcel.Click
@@ -302,6 +302,8 @@ L0:
             ' helper returns 1.
             If Elimina_TablaOFI("nominas_percepciones", "id_empleado = '" & TextoSql(Trim(glb_empleado)) & "' And concepto = '" & TextoSql(Trim(glb_concepto)) & "' And fecha = '" & TextoSql(Trim(FechaIni)) & "' And id_empresa = '" & TextoSql(Trim(Glb_Id_Empresa)) & "'", Nothing) = 1 Then
               Grid.Rows.RemoveAt(Grid.CurrentCell.RowIndex)
+              Grid.Rows(Grid.Rows.Count - 1).Cells.Item("ColImporte").Value = FormatNumber(CDec(Grid.Rows(Grid.Rows.Count - 1).Cells.Item("ColImporte").Value) - CDec(Descuento), 2)
+              Me.Text = "(" + Trim(Grid.Rows.Count - 1) + ") PERCEPCIONES"
             End If
           End If
         End If
