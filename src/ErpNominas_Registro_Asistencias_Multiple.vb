@@ -197,8 +197,7 @@ L0:     MsgBox(Err.Description, vbCritical, "Error al cargar los valores inicial
                                  Trim(Lector("fest")), _
                                  Trim(Lector("domi")))
                 ' These checks run in this order. A row with an attendance gets a read-only check
-                ' cell, but if the row also has an advance, Sunday or holiday, a later block makes
-                ' the cell editable again.
+                ' cell, and the later blocks for an advance, Sunday or holiday keep it read-only.
                 If Trim(LCase(Lector("asist"))) = "asist" Then
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").Style.BackColor = Color.LightPink
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = True
@@ -206,17 +205,17 @@ L0:     MsgBox(Err.Description, vbCritical, "Error al cargar los valores inicial
                 End If
                 If Trim(LCase(Lector("anti"))) = "anti" Then
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").Style.BackColor = Color.LightPink
-                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = False
+                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = (Trim(LCase(Lector("asist"))) = "asist")
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColAnti").Style.BackColor = Color.LightGreen
                 End If
                 If Trim(LCase(Lector("domi"))) = "domi" Then
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").Style.BackColor = Color.LightPink
-                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = False
+                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = (Trim(LCase(Lector("asist"))) = "asist")
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColDomi").Style.BackColor = Color.LightGreen
                 End If
                 If Trim(LCase(Lector("fest"))) = "fest" Then
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").Style.BackColor = Color.LightPink
-                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = False
+                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColChkAsistencia").ReadOnly = (Trim(LCase(Lector("asist"))) = "asist")
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColFest").Style.BackColor = Color.LightGreen
                 End If
 
@@ -241,6 +240,7 @@ L0:     MsgBox(Err.Description, vbCritical, "Error al cargar los valores inicial
         Me.Cursor = Cursors.Default
         Exit Sub
 L0:     Me.Cursor = Cursors.Default
+        If Lector IsNot Nothing AndAlso Not Lector.IsClosed Then Lector.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (RellenaGrid)")
     End Sub
 
