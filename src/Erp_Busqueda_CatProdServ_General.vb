@@ -96,7 +96,7 @@ ErrorCarga:
             Cad_Sql1 = Cad_Sql1 + " And descripcion Like ('%' + @Filtro + '%')    "
         End If
 
-        Cad_Sql1 = Cad_Sql1 + " Union             "
+        Cad_Sql1 = Cad_Sql1 + " Union All         "
         Cad_Sql1 = Cad_Sql1 + " Select Count(*)   "
         Cad_Sql1 = Cad_Sql1 + " From c_claveprodserv      "
         Cad_Sql1 = Cad_Sql1 + " Where descripcion <> ''   "
@@ -131,7 +131,7 @@ ErrorCarga:
             Cad_Sql1 = Cad_Sql1 + " And descripcion Like ('%' + @Filtro + '%') )  "
         End If
 
-        Cad_Sql1 = Cad_Sql1 + " Union  Select Count(*)    "
+        Cad_Sql1 = Cad_Sql1 + " Union All Select Count(*) "
         Cad_Sql1 = Cad_Sql1 + " From c_clases_prod_serv   "
         Cad_Sql1 = Cad_Sql1 + " Where descripcion <> ''   "
         Cad_Sql1 = Cad_Sql1 + " And nivel In ('2')        "
@@ -161,7 +161,7 @@ ErrorCarga:
             Cad_Sql1 = Cad_Sql1 + " And descripcion Like ('%' + @Filtro + '%') )   "
         End If
 
-        Cad_Sql1 = Cad_Sql1 + " Union  Select Count(*)    "
+        Cad_Sql1 = Cad_Sql1 + " Union All Select Count(*) "
         Cad_Sql1 = Cad_Sql1 + " From c_clases_prod_serv   "
         Cad_Sql1 = Cad_Sql1 + " Where descripcion <> ''   "
         Cad_Sql1 = Cad_Sql1 + " And nivel In ('1')        "
@@ -258,8 +258,8 @@ ErrorCuentas:
             Cad_Sql1 = Cad_Sql1 + " descripcion Like ('XXX999HHH')) "
         Else
             If Trim(TxtFiltroBusquedaGeneral.Text) <> "" Then
-                Cad_Sql1 = Cad_Sql1 + " And descripcion Like ('%' + @Filtro + '%')                 "
-                Cad_Sql1 = Cad_Sql1 + " or palabras_similares Like ('%' + @Filtro + '%')           "
+                Cad_Sql1 = Cad_Sql1 + " And (descripcion Like ('%' + @Filtro + '%')                "
+                Cad_Sql1 = Cad_Sql1 + " or palabras_similares Like ('%' + @Filtro + '%'))          "
             End If
         End If
 
@@ -293,8 +293,8 @@ ErrorCuentas:
             Cad_Sql1 = Cad_Sql1 + " descripcion Like 'XXX999HHH') "
         Else
             If Trim(TxtFiltroBusquedaGeneral.Text) <> "" Then
-                Cad_Sql1 = Cad_Sql1 + " And descripcion Like ('%' + @Filtro + '%')            "
-                Cad_Sql1 = Cad_Sql1 + " or palabras_similares Like ('%' + @Filtro + '%')      "
+                Cad_Sql1 = Cad_Sql1 + " And (descripcion Like ('%' + @Filtro + '%')           "
+                Cad_Sql1 = Cad_Sql1 + " or palabras_similares Like ('%' + @Filtro + '%'))     "
             End If
         End If
 
@@ -345,6 +345,11 @@ ErrorCuentas:
             Cmd1.Dispose()
             CmdRefrescar.Enabled = True
             CmdSalir.Enabled = True
+            CmdLimpiarDatos.Enabled = True
+            BtnAbortar.Enabled = False
+            TextoEspera.Visible = False
+            TxtContadorNodos.Visible = False
+            TreeViewClaves.Visible = True
             MsgBox("No se encontraron coincidencias para el producto o servicio" + vbCr +
                    "a buscar, intenta reducir el criterio o realizar otraa busqueda.", MsgBoxStyle.Information, "Sin resultados en la busqueda de claves de productos y servicios")
             Exit Sub
@@ -468,9 +473,16 @@ ErrorCuentas:
         Me.Text = "Busqueda de codigos de productos y servicios en el catalogo del SAT : (" & ContadorNodos & ") claves localizadas"
         Exit Sub
 ErrCuentaACliente:
+        If Dr1 IsNot Nothing Then Dr1.Close()
         Cmd1.Dispose()
         CmdRefrescar.Enabled = True
         CmdSalir.Enabled = True
+        CmdLimpiarDatos.Enabled = True
+        BtnAbortar.Enabled = False
+        TextoEspera.Visible = False
+        TxtContadorNodos.Visible = False
+        TreeViewClaves.Visible = True
+        Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( CargaClavesProdServTipoZ )")
     End Sub
 
