@@ -144,6 +144,7 @@ ManejoError:
                             Exit Sub
                         End If
                     End If
+                    RellenaGridc_CodigoPostal()
                     Exit Sub
                 End If
                 ' This is reached only when the trimmed filter is not empty.
