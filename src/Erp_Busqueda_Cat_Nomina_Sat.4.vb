@@ -235,6 +235,7 @@ Partial Public Class Erp_Busqueda_Cat_Nomina_Sat
 Error_Renamed:
         Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
         ' OkOnly is 0, so the style is just Critical. Adding the two enum values yields an
         ' Integer, which is why it is converted back to MsgBoxStyle.
         MsgBox(Err.Description, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Error al rellenar la tabla de los bancos")
@@ -363,6 +364,7 @@ Error_Renamed:
 Error_Renamed:
         Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
         MsgBox(Err.Description, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Error al rellenar la tabla de los tipos de deducciones")
 
     End Sub
@@ -536,6 +538,7 @@ Error_Renamed:
 Error_Renamed:
         Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Error al rellenar tipos de regimenes")
     End Sub
 #End Region
@@ -650,6 +653,7 @@ Error_Renamed:
 Error_Renamed:
         Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
         MsgBox(Err.Description, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Error al consultar periodicidades de pagos")
     End Sub
 #End Region
