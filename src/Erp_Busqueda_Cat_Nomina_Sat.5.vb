@@ -70,6 +70,8 @@ Partial Public Class Erp_Busqueda_Cat_Nomina_Sat
 Error_Renamed:
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
+        If reader IsNot Nothing Then reader.Close()
+        If cmd IsNot Nothing Then cmd.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al rellenar catalogo de riesgos de puestos")
 
     End Sub
