@@ -206,7 +206,7 @@ Err_Renamed:
         ' Any error while setting the height is ignored, so the tab control keeps its previous
         ' height.
         On Error Resume Next
-        SsTab.Height = Me.Height - Panel_Inferior.Height
+        SsTab.Height = Me.ClientSize.Height - Panel_Inferior.Height
     End Sub
 
     Private Sub MenuExportarTablaAExcel_Click(sender As Object, e As EventArgs) Handles MenuExportarTablaAExcel.Click
