@@ -122,8 +122,8 @@ Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
         Sqlc = Sqlc & " fecha_fin_de_vigencia      "
         Sqlc = Sqlc & " From c_patenteaduanal      "
         If Trim(txtFiltrosCatalogos.Text) <> "" And Trim(txtFiltrosCatalogos.Text) <> "TODOS" And Trim(txtFiltrosCatalogos.Text) <> "TODAS" Then
-            Sqlc = Sqlc & " Where c_aduana Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')  "
-            Sqlc = Sqlc & " Or patente Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')      "
+            Sqlc = Sqlc & " Where c_patenteaduanal Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')  "
+            Sqlc = Sqlc & " Or c_patenteaduanal Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')      "
         End If
         Sqlc = Sqlc & " Order by c_patenteaduanal "
 
@@ -302,6 +302,7 @@ Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
 ' Restores the cursor and fills the bar so the form does not stay busy after a failure. Style 16
 ' shows the critical icon.
 ErrorHandler:
+        If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
         MsgBox(Err.Description, 16, "Error ( RellenaGridc_aduana )")
