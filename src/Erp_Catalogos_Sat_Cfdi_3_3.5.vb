@@ -58,6 +58,8 @@ Err_Renamed:
         ' cursor showing.
         Me.Cursor = Cursors.Default
         Me.Barra.Value = Me.Barra.Maximum
+        If Reader IsNot Nothing Then Reader.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGridc_Pais )")
     End Sub
     Private Sub RellenaGridc_PatenteAduanal()
@@ -103,6 +105,8 @@ Err_Renamed:
 Err_Renamed:
         Me.Cursor = Cursors.Default
         Me.Barra.Value = Me.Barra.Maximum
+        If Reader IsNot Nothing Then Reader.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGridc_patenteaduanal )")
     End Sub
     Private Sub RellenaGridc_FormaPago()
