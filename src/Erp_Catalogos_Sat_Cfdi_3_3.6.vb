@@ -15,8 +15,8 @@ Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
         ' Global counter is reset here because the title reports it as this catalog's row count.
         glb_contador = 0
         Dim Consulta_sql As String = ""
-        Dim Reg As SqlDataReader
-        Dim cmd As SqlCommand
+        Dim Reg As SqlDataReader = Nothing
+        Dim cmd As SqlCommand = Nothing
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -74,6 +74,8 @@ Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
 
         Exit Sub
 Error_Al_Consultar_Datos:
+        If Not Reg Is Nothing Then Reg.Close()
+        If Not cmd Is Nothing Then cmd.Dispose()
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
         MsgBox(Err.Description, vbCritical, "Error ( RellenaGridc_tasaocuota )")
@@ -88,8 +90,8 @@ Error_Al_Consultar_Datos:
 
         glb_contador = 0
         Dim Consulta_sql As String = ""
-        Dim Reg As SqlDataReader
-        Dim cmd As SqlCommand
+        Dim Reg As SqlDataReader = Nothing
+        Dim cmd As SqlCommand = Nothing
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -136,6 +138,8 @@ Error_Al_Consultar_Datos:
 
         Exit Sub
 Error_Al_Consultar_Datos:
+        If Not Reg Is Nothing Then Reg.Close()
+        If Not cmd Is Nothing Then cmd.Dispose()
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
         MsgBox(Err.Description, vbCritical, "Error ( RellenaGridc_regimenfiscal )")
