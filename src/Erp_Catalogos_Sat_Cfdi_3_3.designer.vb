@@ -559,6 +559,7 @@ Partial Class Erp_Catalogos_Sat_Cfdi_3_3
         Me.Gridc_CodigoPostal.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Gridc_CodigoPostal.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Colc_CodigoPostal, Me.ColEstado, Me.ColMunicipio, Me.Colc_Localidad})
         Me.Gridc_CodigoPostal.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Gridc_CodigoPostal.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.Gridc_CodigoPostal.Location = New System.Drawing.Point(3, 3)
         Me.Gridc_CodigoPostal.Name = "Gridc_CodigoPostal"
         DataGridViewCellStyle39.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
