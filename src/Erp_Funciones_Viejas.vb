@@ -28,7 +28,7 @@ Module Erp_Funciones_Viejas
         cmd.Parameters.AddWithValue("@unidad", Trim(VarUnidad))
         cmd.Parameters.AddWithValue("@usuario_hosting", Trim(glb_usuario_hosting))
 
-        Dim dr As SqlClient.SqlDataReader
+        Dim dr As SqlClient.SqlDataReader = Nothing
 
         dr = cmd.ExecuteReader()
 
@@ -60,6 +60,9 @@ Module Erp_Funciones_Viejas
 ' Shows the error and returns an empty string, so callers cannot tell a failure from a missing
 ' unit.
 L0:
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+        If cmd IsNot Nothing Then cmd.Dispose()
+
         Salida = ""
 
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( DameDescripcionUnidad )")
@@ -78,7 +81,7 @@ L0:
         Sql = Sql & " Select id_usuario, nombre  "
         Sql = Sql & " From  usuarios_nombres     "
 
-        Sql = Sql & " Where tipo_perfil = 'ADMINISTRADOR'"
+        Sql = Sql & " Where tipo_perfil = @tipo_perfil"
 
         Sql = Sql & " Order By orden asc, id_usuario Asc "
 
@@ -91,9 +94,12 @@ L0:
         End If
 
         Dim cmd As New SqlClient.SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddWithValue("@tipo_perfil", Trim(VarTipo))
         Dim dr As SqlClient.SqlDataReader
 
         dr = cmd.ExecuteReader()
+
+        Try
 
         If dr.HasRows Then
 
@@ -114,9 +120,13 @@ L0:
 
         End If
 
+        Finally
+
         dr.Close()
 
         cmd.Dispose()
+
+        End Try
 
     End Sub
 
