@@ -129,6 +129,7 @@ L0:
 
         Exit Sub
 L4:
+        If Dr IsNot Nothing Then Dr.Close()
         Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error ( pubRellenarDivisiones_Gastos )")
     End Sub
@@ -206,6 +207,7 @@ L4:
 
         Exit Sub
 L0:
+        If Dr IsNot Nothing Then Dr.Close()
         Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error ( PubRellenarCmbDepartamentos_Gastos )")
     End Sub
@@ -285,6 +287,7 @@ L0:
 
         Exit Sub
 L0:
+        If Dr IsNot Nothing Then Dr.Close()
         Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error ( PubRellenarCmbFamilias_Gastos )")
     End Sub
@@ -368,9 +371,8 @@ L0:
             End If
             If Trim(VarTipo) <> "" And Trim(VarTipo) <> "TODOS" And Trim(VarTipo) <> "TODAS" Then
                 Sql = Sql + " And cc.tipo_costo   = @tipo_costo   "
+                Params.Add(New SqlParameter("@tipo_costo", Trim(VarTipo)))
             End If
-            Sql = Sql + " And cc.tipo_costo	 = @tipo_costo"
-            Params.Add(New SqlParameter("@tipo_costo", Trim(VarTipo)))
             Sql = Sql + " And c.afectable	 = 'SI'         "
             Sql = Sql + " And cc.estatus      = 'ACTIVO'     "
             Sql = Sql + " And cc.glb_usuario_hosting = @glb_usuario_hosting"
@@ -420,6 +422,7 @@ L0:
 
         Exit Sub
 L0:
+        If Dr IsNot Nothing Then Dr.Close()
         Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error al carga los centros de costos")
     End Sub
@@ -465,6 +468,8 @@ L0:
 
         Exit Sub
 L0:
+        If Dr IsNot Nothing Then Dr.Close()
+        If Cmd IsNot Nothing Then Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error al cargar los departamentos de la nomina")
     End Sub
 
