@@ -162,6 +162,7 @@ L0:
         Exit Sub
 L0:
         Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         MsgBox(Err.Description, vbCritical + vbOKOnly, "Error ( RellenaGrid )")
         Exit Sub
 
@@ -236,6 +237,7 @@ L0:
 
             Trans_Sql.Rollback()
             MsgBox("Error al actualizar columnas, transaccion cancelada por completo", vbCritical + vbOKOnly, "Edicion Cancelada")
+            Cursor = Cursors.Default
             Exit Sub
 
         End If
@@ -250,6 +252,8 @@ L0:
         Exit Sub
 L0:
         Cursor = Cursors.Default
+        If Trans_Sql IsNot Nothing AndAlso Trans_Sql.Connection IsNot Nothing Then Trans_Sql.Rollback()
+        If Trans_Sql IsNot Nothing Then Trans_Sql.Dispose()
         MsgBox(Err.Description, vbCritical + vbOKOnly, "Error ( ActualizarColumnas )")
 
     End Sub
@@ -272,16 +276,20 @@ L0:
 
         Dim Sql_Del As String
         Sql_Del = ""
-        ' The delete removes every "SI" row of this user under the hosting user, not only the rows
-        ' of this form and grid.
+        ' The delete removes every "SI" row of this user under the hosting user for this form and
+        ' grid only.
         Sql_Del &= " Delete from usuarios_grids_vistas "
         Sql_Del &= " Where id_usuario = @id_usuario "
+        Sql_Del &= " And   formulario = @formulario "
+        Sql_Del &= " And   grid = @grid "
         Sql_Del &= " And   glb_usuario_hosting = @usuario_hosting"
         Sql_Del &= " And   valor = 'SI' "
 
         ' With a Nothing transaction, as at load, the delete and inserts commit one by one.
         Dim Comando As New SqlClient.SqlCommand(Sql_Del, Conexiones.Glb_cnnServer, TransaSql)
         Comando.Parameters.AddWithValue("@id_usuario", Trim(Glb_Id_Usuario))
+        Comando.Parameters.AddWithValue("@formulario", Trim(TxtFormularioConsulta.Text))
+        Comando.Parameters.AddWithValue("@grid", Trim(TxtGridConsulta.Text))
         Comando.Parameters.AddWithValue("@usuario_hosting", Trim(glb_usuario_hosting))
         Comando.ExecuteNonQuery()
         Comando.Dispose()
@@ -289,7 +297,7 @@ L0:
         For i = 0 To UBound(Columnas, 1)
             ' The column name is passed twice, as name and as description. The order is the
             ' 0-based position in the filter.
-            If Conexiones.InsertaColumna(Trim(TxtFormularioConsulta.Text),
+            If Replace(Trim(Columnas(i)), "'", "") <> "" AndAlso Conexiones.InsertaColumna(Trim(TxtFormularioConsulta.Text),
                                          Replace(Trim(Columnas(i)), "'", ""),
                                          Replace(Trim(Columnas(i)), "'", ""),
                                          Trim(TxtGridConsulta.Text),
