@@ -255,6 +255,7 @@ Err_EliminaAntiAsistEmpleado:
         cmd.Dispose()
         Exit Sub
 Err_Rellenar_lista_nominas_departamentos:
+        If dr_deptos IsNot Nothing AndAlso Not dr_deptos.IsClosed Then dr_deptos.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al cargar los departamentos de la nomina")
     End Sub
     Public Sub CargaPuestosNomina(ByVal Combo As ComboBox, Optional ByVal Cve_Depto As String = "", Optional ByVal Todos As Boolean = False)
@@ -395,7 +396,7 @@ Err_Rellenar_lista_periodos_vacacionales_empleado:
         If dr_fechas.HasRows Then
             dr_fechas.Read()
             If CInt(dr_fechas!registros) >= 1 Then
-                Cadena = "1er: " & Format(dr_fechas!primera, "dd/MM/yyyy") & ", Ult: " & Format(dr_fechas!ultima) & Chr(13) & " Dias: " & Trim(dr_fechas!registros)
+                Cadena = "1er: " & Format(dr_fechas!primera, "dd/MM/yyyy") & ", Ult: " & Format(dr_fechas!ultima, "dd/MM/yyyy") & Chr(13) & " Dias: " & Trim(dr_fechas!registros)
             End If
         End If
         dr_fechas.Close()
@@ -592,6 +593,7 @@ Err_Rellenar_lista_periodos_vacacionales_empleado:
         Texto = Replace(Texto, "|", " ")
 
         Texto = Replace(Texto, "Ñ", "N")
+        Texto = Replace(Texto, "ñ", "N")
         Texto = Replace(Texto, "á", "A")
         Texto = Replace(Texto, "é", "E")
         Texto = Replace(Texto, "í", "I")
@@ -677,7 +679,7 @@ ErrorNZ:
         VL_Sql = VL_Sql & " CoalEsce(Sum(importe),0) As Total "
         VL_Sql = VL_Sql & " From  Nom_Movimientos_Nomina  "
         VL_Sql = VL_Sql & " Where id_empresa = @id_empresa "
-        VL_Sql = VL_Sql & " and cve_empleado = @cve_empleado "
+        VL_Sql = VL_Sql & " and id_empleado = @cve_empleado "
         VL_Sql = VL_Sql & " And   movimiento   = @movimiento       "
         Dim cmd As New SqlCommand(VL_Sql, Glb_cnnServer)
         cmd.Parameters.AddWithValue("@id_empresa", Trim(Glb_Id_Empresa))
@@ -686,12 +688,12 @@ ErrorNZ:
         Dim dr_fechas As SqlDataReader
         dr_fechas = cmd.ExecuteReader
         Cadena = "Prestamo no Localizado"
-        If Not dr_fechas.HasRows Then
+        If dr_fechas.HasRows Then dr_fechas.Read()
+        If Not dr_fechas.HasRows OrElse CInt(dr_fechas!Pagos) = 0 Then
             dr_fechas.Close()
             cmd.Dispose()
             Return Cadena
         End If
-        dr_fechas.Read()
         Cadena = "Numero de Pagos    = " & Trim(dr_fechas!Pagos) & "    Total Del Prestamo = " & FormatNumber(dr_fechas!Total, 2) & Chr(13) & "Fecha de Inicio        = " & Format(dr_fechas!Primera, "dd/MM/yyyy") & Chr(13) & "Fecha de Termino    = " & Format(dr_fechas!Ultima, "")
 
         dr_fechas.Close()
