@@ -167,6 +167,7 @@ L0:
         Exit Sub
 L0:
         Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGrid )")
     End Sub
 
