@@ -50,7 +50,7 @@ L0:
         On Error Resume Next
         ' The grid is docked to the top, so its height is set here to fill the space above the
         ' bottom panel.
-        Grid.Height = Me.Height - Panel_Inferior.Height
+        Grid.Height = Me.ClientSize.Height - Panel_Inferior.Height
     End Sub
     Private Function EstableceSql() As String
         Dim Sql As String = ""
@@ -166,6 +166,8 @@ L0:
 
 L0:
         Cursor = Cursors.Default
+        If Not dr Is Nothing Then dr.Close()
+        If Not Cmd Is Nothing Then Cmd.Dispose()
         MsgBox(Err.Description, vbCritical, "Error ( RellenaGrid )")
 
     End Sub
