@@ -192,6 +192,7 @@ Module Erp_funciones_varias_publicas
 ' new values.
 error_get_parametros:
 
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GlbNet_Parametros )")
         Exit Sub
 
@@ -424,10 +425,12 @@ ErrerRevisaParametros:
             ConexionFTP.ContentLength = ConexionInfo.Length
             Dim TamBuffer As Integer = 2048
             Dim Buffer(TamBuffer) As Byte
+            Dim ContenidoArchivo As System.IO.FileStream = Nothing
+            Dim FlujoP As System.IO.Stream = Nothing
             Try
 
-                Dim ContenidoArchivo As System.IO.FileStream = ConexionInfo.OpenRead()
-                Dim FlujoP As System.IO.Stream = ConexionFTP.GetRequestStream()
+                ContenidoArchivo = ConexionInfo.OpenRead()
+                FlujoP = ConexionFTP.GetRequestStream()
                 ' Read returns 0 only at end of file, which ends the loop. Each chunk is at most
                 ' TamBuffer (2048) bytes.
                 Dim contLongitud As Integer = ContenidoArchivo.Read(Buffer, 0, TamBuffer)
@@ -444,6 +447,9 @@ ErrerRevisaParametros:
                 MsgBox(ex.Message & vbCr & Dialogo, MsgBoxStyle.Critical, "Error al subir el archivo seleccionado al servidor")
                 Return False
 
+            Finally
+                If FlujoP IsNot Nothing Then FlujoP.Close()
+                If ContenidoArchivo IsNot Nothing Then ContenidoArchivo.Close()
             End Try
 
         Catch ex As Exception
@@ -471,6 +477,7 @@ ErrerRevisaParametros:
             request.Method = Net.WebRequestMethods.Ftp.ListDirectory
 
             Dim response As Net.FtpWebResponse = DirectCast(request.GetResponse(), Net.FtpWebResponse)
+            response.Close()
 
             Return True
 
@@ -542,7 +549,7 @@ ErrerRevisaParametros:
 
 
         For Each Item In LstDeptos.SelectedItems
-            StListaDeptos = StListaDeptos & "'" & Trim(Item.ToString) & "',"
+            StListaDeptos = StListaDeptos & "'" & Replace(Trim(Item.ToString), "'", "''") & "',"
         Next
 
         If Len(StListaDeptos) >= 1 Then
@@ -622,6 +629,8 @@ ErrerRevisaParametros:
 
             If EsBisiesto(Año) = True Then
                 Dias = 29
+            Else
+                Dias = 28
             End If
         End If
 
