@@ -52,8 +52,9 @@ Public Class FrmCapacitacionesAsesores
             cmb_Ejercicio_Obj.Items.Add(i.ToString)
         Next
         ' Selects the month before the current one. In March, mes is 2 and index 1 is "Febrero".
-        cmb_Perido_Obj.SelectedIndex = mes - 1
-        cmb_Ejercicio_Obj.Text = año.ToString
+        ' In January the previous month is December of the year before.
+        cmb_Perido_Obj.SelectedIndex = If(mes = 0, 11, mes - 1)
+        cmb_Ejercicio_Obj.Text = If(mes = 0, año - 1, año).ToString
     End Sub
 
     Private Sub lbRegion_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbRegion.SelectedIndexChanged
