@@ -55,9 +55,8 @@ L0:     MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "E
 
     Public Sub Mail()
         On Error GoTo L0
-        ' This local hides the class field, so the subject sent is always "Autorización", not the
-        ' text built in cmdSend_Click.
-        Dim Asunto As String = "Autorización"
+        ' Uses the subject built in cmdSend_Click, and "Autorización" when none was built.
+        If Trim(Asunto) = "" Then Asunto = "Autorización"
         Dim BodyCorreo As String
         Dim RutaServidor As String = GlbRUTA_LINK_AUT_ORDENCOMPRA
         ' An empty route only warns. Execution continues, and the links start with "/" plus the
