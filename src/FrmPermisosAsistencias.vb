@@ -54,6 +54,7 @@ Public Class FrmPermisosAsistencias
     Private Sub LimpiarInfo()
         Me.txtIdempleado.Clear()
         Me.txtNombreEmpleado.Clear()
+        Me.chkTodosEmpleados.Checked = False
         Me.Grid.Rows.Clear()
         ' Checked is set to the opposite value first so that CheckedChanged always fires. That
         ' leaves the end date disabled and the hour pickers disabled, which means a single full
@@ -129,13 +130,13 @@ Public Class FrmPermisosAsistencias
         End If
     End Sub
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
-        ' The duplicate check and the added row use glb_empleado and glb_nomEmpleadoSelmodal, not
-        ' the text boxes. They still hold whatever the last employee search returned.
+        ' The duplicate check and the added row use the id and name text boxes, which hold either
+        ' the last search result or what the user typed.
         If Not String.IsNullOrWhiteSpace(txtIdempleado.Text.Trim()) Or Not String.IsNullOrWhiteSpace(txtNombreEmpleado.Text.Trim()) Then
             Dim empleadoYaExiste As Boolean = False
             For Each fila As DataGridViewRow In Me.Grid.Rows
                 If Not fila.IsNewRow AndAlso fila.Cells(0).Value IsNot Nothing Then
-                    If fila.Cells(0).Value.ToString() = glb_empleado.ToString() Then
+                    If fila.Cells(0).Value.ToString() = txtIdempleado.Text.Trim() Then
                         empleadoYaExiste = True
                         Exit For
                     End If
@@ -144,7 +145,7 @@ Public Class FrmPermisosAsistencias
             If Not empleadoYaExiste Then
                 ' The row layout is id, name, vacation count, and button text. Column 0 is the one
                 ' read when saving.
-                Me.Grid.Rows.Add(glb_empleado, glb_nomEmpleadoSelmodal, 0, "X")
+                Me.Grid.Rows.Add(txtIdempleado.Text.Trim(), txtNombreEmpleado.Text.Trim(), 0, "X")
                 Me.txtIdempleado.Clear()
                 Me.txtNombreEmpleado.Clear()
             Else
@@ -429,7 +430,7 @@ Public Class FrmPermisosAsistencias
                                         {"@iError", 0},
                                         {"@msg", ""}}
             Dim dt As DataTable = _consultasGenericasRH.GetConsultaSP(consultaarmada)
-            If dt.Rows.Count > 0 Then
+            If dt.Rows.Count > 0 AndAlso dt.AsEnumerable().Count(Function(row) row.Field(Of Integer)(0) = 1) = 1 Then
                 MsgBox("Registro modificado correctamente")
             Else
                 MsgBox("Error en el registro del permiso")
@@ -471,7 +472,7 @@ Public Class FrmPermisosAsistencias
                                                                   {"@iError", 0},
                                                                   {"@msg", ""}}
                 Dim dt As DataTable = _consultasGenericasRH.GetConsultaSP(consultaarmada)
-                ' Cancel and update treat any returned row as success, unlike insert, which checks
+                ' Cancel treats any returned row as success, unlike insert and update, which check
                 ' the first column.
                 If dt.Rows.Count > 0 Then
                     MessageBox.Show("El permiso ha sido cancelado exitosamente.", "Permiso Cancelado", MessageBoxButtons.OK, MessageBoxIcon.Information)
