@@ -75,6 +75,7 @@ Public Class FrmSelCtaCtbConceptos
 
         Grid.Rows.Clear()
         Dim Conteo As Integer = 0
+        Dim Lector As SqlClient.SqlDataReader = Nothing
         Me.Cursor = Cursors.WaitCursor
         Grid.Rows.Clear()
 
@@ -86,7 +87,8 @@ Public Class FrmSelCtaCtbConceptos
             .Parameters.AddWithValue("@IdEmpresa", Trim(Glb_Id_Empresa))
             .Parameters.AddWithValue("@CtactbGastos", Trim(Glb_Ctactb_Gastos))
             .Parameters.AddWithValue("@Filtro", Trim(txtFiltro.Text))
-            With .ExecuteReader
+            Lector = .ExecuteReader
+            With Lector
                 If .HasRows Then
                     Do While .Read
                         Grid.Rows.Add(New Object() {
@@ -108,6 +110,7 @@ Public Class FrmSelCtaCtbConceptos
         Grid.Focus()
         Exit Sub
 L0:
+        If Lector IsNot Nothing AndAlso Not Lector.IsClosed Then Lector.Close()
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGrid )")
     End Sub
