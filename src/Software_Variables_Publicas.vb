@@ -300,7 +300,7 @@ ErrorHandler:
             glb_huesped_cliente_relacionado  = Trim(DrSql.Item("cliente"))
             glb_tel_celular_huesped          = Trim(DrSql.Item("tel_celular"))
             glb_email_facturas_huesped       = Trim(DrSql.Item("email_facturas"))
-            glb_estatus_cliente              = Trim(DrSql.Item("estatus"))
+            glb_estatus_huesped              = Trim(DrSql.Item("estatus"))
             DrSql.Close()
             mycmd.Dispose()
             Return True
