@@ -39,6 +39,10 @@ Partial Module VOficina
             Sel_Sql = Sel_Sql & " Neto		= (Select CoalEsce(Sum(Total),0)             "
             Sel_Sql = Sel_Sql & " From PedidosControlDet Where id_Empresa = PedidosControl.Id_Empresa And Pedido = PedidosControl.Pedido )   "
 
+            Sel_Sql = Sel_Sql & " Where PedidosControl.id_empresa  = @Empresa    "
+            Sel_Sql = Sel_Sql & " And   PedidosControl.Id_Sucursal = @Sucursal   "
+            Sel_Sql = Sel_Sql & " And   PedidosControl.Pedido      = @Pedido     "
+
             ' The store copy carries only count, quantity, cost and net. Discount and tax are
             ' written only to the main header.
             Sel_Sql2 = Sel_Sql2 & " Update PedidosTiendaControl Set    "
@@ -251,9 +255,13 @@ Err_DameRenglonFacturasDet:
         Sel_Sql = Sel_Sql & " Select Estatus,Fecha  "
         Sel_Sql = Sel_Sql & " From NetFacturas      "
         Sel_Sql = Sel_Sql & " Where Movimiento = @Movimiento "
+        Sel_Sql = Sel_Sql & " And Id_empresa  = @Empresa   "
+        Sel_Sql = Sel_Sql & " And id_Sucursal = @Sucursal  "
 
         Rs_name = New SqlCommand(Sel_Sql, Glb_cnnServer)
         Rs_name.Parameters.AddWithValue("@Movimiento", Trim(VarMovimiento))
+        Rs_name.Parameters.AddWithValue("@Empresa", Trim(VarEmpresa))
+        Rs_name.Parameters.AddWithValue("@Sucursal", Trim(VarSucursal))
         Rs = Rs_name.ExecuteReader
 
         DameValorDocumentoVenta = ""
