@@ -396,7 +396,7 @@ OErr:
 
         ssql = ""
         ssql = ssql & " Select "
-        ssql = ssql & " Coalesce(Max(clave),'01') As Clave        "
+        ssql = ssql & " Coalesce(Max(clave),'00') As Clave        "
         ssql = ssql & " From Gob_empresas     "
         ssql = ssql & " Where clave <> '' "
         ssql = ssql & " And id_usuario = @Id_Empresa"
