@@ -23,6 +23,7 @@ Partial Module VOficina
                 Try
                     ' Crear Instancia del formulario
                     Dim oFormType As Object = executingAssembly.CreateInstance(vsNombre)
+                    oform = TryCast(oFormType, System.Windows.Forms.Form)
 
                     With oFormType
                         ' Establecer el MDI
@@ -103,7 +104,10 @@ Err_pubRellenarCboDeudores:
         Cmm.Parameters.AddWithValue("@clave", Trim(Depto))
         Dr = Cmm.ExecuteReader
 
-        If Dr.HasRows = False Then Return _CuentaGasto
+        If Dr.HasRows = False Then
+            Dr.Close()
+            Return _CuentaGasto
+        End If
 
         While Dr.Read
             _CuentaGasto = CStr(Dr("campo1"))
@@ -135,7 +139,10 @@ Err_TraeCtaGastoxDepto:
         Cmm.Parameters.AddWithValue("@clave", Trim(Depto))
         Dr = Cmm.ExecuteReader
 
-        If Dr.HasRows = False Then Return _CuentaEmpleado
+        If Dr.HasRows = False Then
+            Dr.Close()
+            Return _CuentaEmpleado
+        End If
 
         While Dr.Read
             _CuentaEmpleado = CStr(Dr("campo1"))
@@ -195,7 +202,7 @@ Err_ExisteGrupoArticulos:
         ' Verificar que no exista más de 2 decimales 
         If Not e.Handled AndAlso indexOfDecimal >= 0 Then
             Dim DecimalPortion As String = CajaTexto.Text.Substring(indexOfDecimal + 1)
-            e.Handled = (DecimalPortion.Length = 2) ' Desactivar la entrada si ya tiene 2 decimales
+            e.Handled = (DecimalPortion.Length = 2 AndAlso CajaTexto.SelectionStart > indexOfDecimal) ' Desactivar la entrada si ya tiene 2 decimales
 
         End If
     End Sub
@@ -397,9 +404,9 @@ Err_SP_ReporteCFDI_33_X:
 
     Public Function DiasHab(Año As Integer, Mes As Integer, Dia As Integer) As Integer
         Dim Contador As Integer = 0
-        Dim i As Date = DateSerial(Año, Mes, 0)
+        Dim i As Date = DateSerial(Año, Mes, 1)
         Dim ffin = DateSerial(Año, Mes, Dia)
-        While i <> ffin
+        While i <= ffin
             If i.DayOfWeek <> DayOfWeek.Sunday Then Contador += 1
             i = i.AddDays(1)
         End While
@@ -408,7 +415,7 @@ Err_SP_ReporteCFDI_33_X:
 
     Public Function DiasHab(Año As Integer, Mes As Integer) As Integer
         Dim Contador As Integer = 0
-        Dim ffin = DateSerial(Año, Mes, 0)
+        Dim ffin = DateSerial(Año, Mes, 1)
         Dim fsig = DateSerial(Año, Mes + 1, 0)
 
         If (fsig < Now) Then
@@ -418,7 +425,7 @@ Err_SP_ReporteCFDI_33_X:
         End If
 
         Dim i As Date = ffin
-        While i <> fsig
+        While i <= fsig
             If i.DayOfWeek <> DayOfWeek.Sunday Then Contador += 1
             i = i.AddDays(1)
             If (i <= Now) Then
@@ -487,7 +494,7 @@ Err_SP_ReporteCFDI_33_X:
         Dim remainder = Math.Abs(rounded - (value * scale))
         Dim test = (Math.Floor(value * scale * 10) Mod 10)
 
-        If (remainder < 0.5 AndAlso rounded Mod 2 = 0 AndAlso test = 5) Then
+        If (remainder < 0.5 AndAlso rounded Mod 2 = 0 AndAlso test = 5 AndAlso Math.Floor(value * scale * 10) = value * scale * 10) Then
 
 
             'Round down to make even.
