@@ -81,6 +81,7 @@ Partial Module VOficina
         End If
 
 handler:
+        If rst IsNot Nothing AndAlso Not rst.IsClosed Then rst.Close()
         PubParametroAuto = ""
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al Manejar Parametros")
     End Function
