@@ -33,13 +33,14 @@ Partial Module VOficina
             ft.ContentLength = infoFichero.Length
             Dim buffLength As Integer = 2048
             Dim buff(buffLength) As Byte
+            Dim fs As System.IO.FileStream = Nothing
 
             Try
 
                 Dim contentLen As Integer
 
                 Dialogo = Dialogo + " Voy a realizar: fs = infoFichero.OpenRead()"
-                Dim fs As System.IO.FileStream = infoFichero.OpenRead()
+                fs = infoFichero.OpenRead()
                 Dialogo = Dialogo + " He realizado: fs = infoFichero.OpenRead()"
                 Dim strm As IO.Stream = ft.GetRequestStream()
                 contentLen = fs.Read(buff, 0, buffLength)
@@ -55,6 +56,8 @@ Partial Module VOficina
 
             Catch ex As Exception
 
+                If fs IsNot Nothing Then fs.Close()
+                ft.Abort()
                 MsgBox(ex.Message + vbCr + Dialogo, MsgBoxStyle.Critical, "Error al Actualizar Reportes en el Servidor FTP")
                 Return False
 
@@ -144,6 +147,7 @@ Partial Module VOficina
 
 falla:
 
+        If drSpss IsNot Nothing Then drSpss.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al validar seguridad de areas por usuario en la tabla 'areas_parapago")
 
     End Function
@@ -190,6 +194,7 @@ falla:
 
 falla:
 
+        If drSpss IsNot Nothing Then drSpss.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al Rellenar Afectaciones Contables ")
 
 
