@@ -381,7 +381,7 @@ Partial Module VOficina
 
                                 .Read()
 
-                                Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuentactb1")) + Xs_Longitud
+                                Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuentactb1") & "") + Xs_Longitud
                                 .Close()
                             End With
                         End With
@@ -440,11 +440,11 @@ Partial Module VOficina
                                 ' Character 8 selects Cuenta3 or Cuenta2; any other digit falls
                                 ' back to Cuenta1.
                                 If Mid(Trim(LCase(Xs_Detalle)), 8, 1) = "3" Then
-                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta3")) + Xs_Longitud
+                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta3") & "") + Xs_Longitud
                                 ElseIf Mid(Trim(LCase(Xs_Detalle)), 8, 1) = "2" Then
-                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta2")) + Xs_Longitud
+                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta2") & "") + Xs_Longitud
                                 Else
-                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta1")) + Xs_Longitud
+                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta1") & "") + Xs_Longitud
                                 End If
 
                                 .Close()
