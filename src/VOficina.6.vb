@@ -56,6 +56,9 @@ Partial Module VOficina
                         Case "TRAREC"
                             SwTraRec = False
 
+                        Case "SALIDA"
+                            SwSalida = False
+
                         Case "MERMAS"
                             SwMermas = False
 
@@ -111,6 +114,7 @@ Partial Module VOficina
 
 ' Items added before the failure stay in the combo.
 Err_RellenarCbo:
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al Rellenar Grupos")
     End Sub
 
@@ -159,6 +163,7 @@ Err_RellenarCbo:
         Rs = Nothing
         Return True
 Err_Saldos_Anteriores:
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al Buscar Saldos Anteriores")
         Exit Function
     End Function
@@ -531,7 +536,7 @@ Err_ComboProveedores:
         SQLConsulta = SQLConsulta & " where tipodocto ='COTIZACION' AND P.estatus ='CAPTURA' AND d.Articulo=@Articulo"
         SQLConsulta = SQLConsulta & " and p.id_empresa=@EmpresaT and p.id_sucursal =@SucursalT"
         SQLConsulta = SQLConsulta & " Select E.CostoProm , E.Existencia,        "
-        SQLConsulta = SQLConsulta & " (@CantPedidaTaller + @CantPedida) as Fincada "
+        SQLConsulta = SQLConsulta & " (Coalesce(@CantPedidaTaller,0) + Coalesce(@CantPedida,0)) as Fincada "
         SQLConsulta = SQLConsulta & " From Existencias E                        "
         SQLConsulta = SQLConsulta & " Where E.Id_Empresa    = @Empresa     "
         ' The store is looked up in Gob_Rel_DirEmpSuc from company and branch; if that lookup
@@ -579,6 +584,7 @@ Err_ComboProveedores:
         Exit Function
 Err_TraerValorArticuloAlmacen:
         TraerValorArticuloAlmacen = 0
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( TraerValorArticuloAlmacen )")
         Exit Function
     End Function
