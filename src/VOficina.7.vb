@@ -113,6 +113,8 @@ Partial Module VOficina
                 ValoresInsert = ValoresInsert & "'" & Format(Now, "yyyy/MM/dd HH:mm:ss") & "',"
                 ValoresInsert = ValoresInsert & "'" & Replace(Trim(Glb_Usuario), "'", "''") & "'"
 
+                rsExist.Close()
+
                 ' Inserta_CostosArtOFI returns the affected row count, or -1 after its own message
                 ' box, so any value of 0 or less means no row was created.
                 If Inserta_CostosArtOFI(ValoresInsert, Transa) <= 0 Then
@@ -911,11 +913,12 @@ ErrorRellenar:
         Sql = ""
         Sql = Sql & " Select CoalEsce (Count(*),0) As Cuenta, "
         Sql = Sql & " Cve_Documento,    "
-        Sql = Sql & " Cve_Movimiento    "
+        Sql = Sql & " Cve_Movimiento,   "
+        Sql = Sql & " Cve_Aplico        "
         Sql = Sql & " From NetCliAplicacion     "
         Sql = Sql & " Where Cve_Documento   = @Documento "
         Sql = Sql & " Or Cve_Aplico         = @Documento "
-        Sql = Sql & " Group By cve_documento, cve_movimiento                    "
+        Sql = Sql & " Group By cve_documento, cve_movimiento, cve_aplico        "
 
         ' The result starts at -1, so any path that does not reach the assignment to 1 reports "no
         ' application".
@@ -945,6 +948,7 @@ ErrorRellenar:
         Exit Function
 
 Error_HasRows:
+        If Not IsNothing(Rs) Then Rs.Close()
         DocumentoClienteNetTieneAplicacion = -1
 
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al checar aplicaciones del documento ")
