@@ -15,12 +15,13 @@ Partial Module VOficina
         Sql1 = "" : Sql = ""
         Sql1 += " Select CoalEsce(Count(*),0) As Cuenta,   "
         Sql1 += " Cve_Documento,            "
-        Sql1 += " Cve_Movimiento            "
+        Sql1 += " Cve_Movimiento,           "
+        Sql1 += " Cve_Aplico                "
         Sql1 += " From NetProAplicacion     "
 
         Sql = Sql1 + " Where Cve_Documento   = @Cve_Documento "
         Sql = Sql + " Or Cve_Aplico         = @Cve_Documento "
-        Sql = Sql + " Group By cve_documento, cve_movimiento                    "
+        Sql = Sql + " Group By cve_documento, cve_movimiento, cve_aplico        "
 
         DocumentoProveedorNetTieneAplicacion = -1
 
@@ -28,9 +29,12 @@ Partial Module VOficina
         Cmd.Parameters.AddWithValue("@Cve_Documento", Trim(Var_Cve_Documento))
         Rs = Cmd.ExecuteReader
 
+        DocumentoProveedorNetTieneAplicacion = 0
+
         If Rs.HasRows = True Then
 
             Rs.Read()
+            DocumentoProveedorNetTieneAplicacion = Rs!Cuenta
 
             If Accion = "MODIFICAR" Then
                 Cve_Movimiento = Trim(Rs!Cve_Aplico)
@@ -45,6 +49,7 @@ Partial Module VOficina
         Exit Function
 Err_DocumentoProveedorNetTieneAplicacion:
         DocumentoProveedorNetTieneAplicacion = -1
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error al checar aplicaciones del documento")
     End Function
 
@@ -235,7 +240,10 @@ Err_DocumentoProveedorNetTieneAplicacion:
 
             SqlSaldo = " Update Clientes Set "
             SqlSaldo = SqlSaldo & " Saldo = saldo + " & Val(Cargo) & " - " & Val(Abono)
-            SqlSaldo = SqlSaldo & " Where Id_Cliente = '" & id_cliente & "' "
+            SqlSaldo = SqlSaldo & " Where Id_Cliente = @Id_Cliente "
+            Dim Cmd6 As New SqlClient.SqlCommand(SqlSaldo, Glb_cnnServer)
+            Cmd6.Parameters.AddWithValue("@Id_Cliente", Trim(id_cliente))
+            Cmd6.ExecuteNonQuery()
 
             pubActSaldoCLIOFI = RecAfe
         End If
@@ -618,6 +626,7 @@ Err_Inserta_Proveedor:
         Return VarFolio
 
 Err_Sp_INC_TipoDoctos:
+        If Rs_Campos IsNot Nothing AndAlso Not Rs_Campos.IsClosed Then Rs_Campos.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( sp_NetIncTipoDoctosOFI )")
         Return 0
     End Function
