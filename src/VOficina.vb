@@ -18,7 +18,7 @@ Partial Module VOficina
         Sql = Sql & " And Articulo = @Articulo"
 
         Dim Comando As New SqlClient.SqlCommand(Sql, Glb_cnnServer(), Transa)
-        Comando.Parameters.AddWithValue("@Costo", FormatNumber(Costo, 4))
+        Comando.Parameters.AddWithValue("@Costo", FormatNumber(Costo, 4, TriState.UseDefault, TriState.UseDefault, TriState.False))
         Comando.Parameters.AddWithValue("@Estatus", Trim(Estatus))
         Comando.Parameters.AddWithValue("@Ano", Trim(Año))
         Comando.Parameters.AddWithValue("@Mes", Trim(Mes))
@@ -337,6 +337,7 @@ ErrDel:
 
 errtrae:
 
+        If Reader IsNot Nothing AndAlso Not Reader.IsClosed Then Reader.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( DameCostoAlimentoMensual )")
         Return 0
     End Function
@@ -380,7 +381,7 @@ errtrae:
         Comando.Parameters.AddWithValue("@Usuario", Trim(Glb_Usuario))
         Registros = Comando.ExecuteNonQuery
 
-        If EliminaBookAlimentacionPrueba(Transa) = 0 Then
+        If EliminaBookAlimentacionPrueba(Transa) <= 0 Then
             Return 0
         End If
 
@@ -453,9 +454,9 @@ ErrActPru:
             Else
                 pubSaldoIni_Tes = Valor(Reader.Item("saldo2"))
             End If
-            Reader.Close()
 
         End If
+        Reader.Close()
 
 
         If DiaMes <> 1 Then
@@ -632,6 +633,7 @@ ErrInserta:
 
 ErrSaldo:
 
+        If Reader IsNot Nothing AndAlso Not Reader.IsClosed Then Reader.Close()
         pubSaldoFin_Pro = 0
         MsgBox("Error Al traer saldo final del Proveedor " & vbCr & Err.Description, MsgBoxStyle.Critical, "Error (Traer_SaldoFinalProveedor)")
 
@@ -653,7 +655,7 @@ ErrSaldo:
         Comando = New SqlClient.SqlCommand("", Glb_cnnServer)
 
         Sql = ""
-        Sql = Sql & " Select Sum (Total) As Tot      "
+        Sql = Sql & " Select CoalEsce (Sum(Total),0) As Tot      "
         Sql = Sql & " From Pedidos "
         Sql = Sql & " Where Pedido In (" & ParametrosPedidos(Comando, Pedidos) & ")   "
 
