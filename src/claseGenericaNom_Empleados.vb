@@ -122,6 +122,12 @@ error_Renamed:
             xlApp = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, vbOKOnly Or vbCritical, "Error al exportar a Excel")
+            If xlApp IsNot Nothing Then
+                xlApp.DisplayAlerts = False
+                xlApp.Quit()
+                LiberaObjetoCom(xlApp)
+                xlApp = Nothing
+            End If
         End Try
     End Sub
 
@@ -158,11 +164,11 @@ error_Renamed:
         ' Crea una lista para almacenar todos los DataTables
         Dim listaTablas As New List(Of DataTable)()
         ' Carga cada result set en un DataTable
-        Do
+        Do While Not rsTmp.IsClosed
             Dim dataTable As New DataTable()
             dataTable.Load(rsTmp)
             listaTablas.Add(dataTable)
-        Loop While rsTmp.NextResult()
+        Loop
         ' Una vez cerrado el reader, se pueden leer los parámetros de salida.
         Dim iError As Integer = CType(cmdTmp.Parameters("@iError").Value, Integer)
         Dim msg As String = cmdTmp.Parameters("@msg").Value.ToString()
