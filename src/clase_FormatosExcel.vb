@@ -67,7 +67,7 @@ Public Class clase_FormatosExcel
     Public Sub ExportarGridAExcelConFormaTabla(ByVal Grid As DataGridView)
 
         ' Counts only visible columns, so array width matches the packed headers and cells below.
-        Dim app As New Excel.Application, hoja As Excel.Worksheet = app.Workbooks.Add.Sheets.Item(1), totalFilas As Integer = Grid.Rows.Count, totalColumnas As Integer = Grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Count(), datos(totalFilas, totalColumnas - 1) As Object
+        Dim app As New Excel.Application, hoja As Excel.Worksheet = app.Workbooks.Add.Sheets.Item(1), totalFilas As Integer = Grid.Rows.Count - If(Grid.NewRowIndex >= 0, 1, 0), totalColumnas As Integer = Grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Count(), datos(totalFilas, totalColumnas - 1) As Object
 
         ' Cabeceras
         Dim col As Integer = 0
@@ -151,6 +151,12 @@ Public Class clase_FormatosExcel
 
         ' Abrir Excel visible
         app.Visible = True
+
+        ' Liberar objetos
+        LiberaObjetoCom(tabla)
+        LiberaObjetoCom(rng)
+        LiberaObjetoCom(hoja)
+        LiberaObjetoCom(app)
     End Sub
 
 End Class
