@@ -1976,8 +1976,8 @@ err_:
         Dim colInicioLit As Integer = 0
         If bloqueLitrosTitulo IsNot Nothing Then
             ' With 5 data columns the amounts use columns 1 to 6, and the per-liter block starts
-            ' at column 8. nCols is then 13, the width of the title band.
-            colInicioLit = 1 + nCol + 2
+            ' at column 9. nCols is then 14, the width of the title band.
+            colInicioLit = 1 + nCol + 3
             nCols = colInicioLit + nCol
         End If
         EscribirTituloHoja(hoja, titulo1, titulo2, nCols, color)
