@@ -29,6 +29,7 @@ Public Class consultasGenericasPermisosRH
                 cmdSQL.Parameters(paramName).Value = params(paramName)
                 ' Only "@iError" and "@msg" are output parameters. Every other parameter is input.
                 cmdSQL.Parameters(paramName).Direction = If(paramName = "@iError" Or paramName = "@msg", ParameterDirection.Output, ParameterDirection.Input)
+                If cmdSQL.Parameters(paramName).Direction = ParameterDirection.Output AndAlso sqlType = SqlDbType.NVarChar Then cmdSQL.Parameters(paramName).Size = -1
             End If
         Next
 
