@@ -4,8 +4,8 @@ Public Class consultasGlobales
 
     ''' <summary>
     ''' The procedure name is taken from the "nameProcedure" entry. Every other entry becomes a
-    ''' parameter, named by its key. If an error occurs, a message box is shown and the default
-    ''' tuple is returned, with no table, 0 and no message.
+    ''' parameter, named by its key. If an error occurs, a message box is shown and a tuple is
+    ''' returned with no table, the error number and the error description.
     ''' </summary>
     Public Function GetConsultaSP(params As Dictionary(Of String, Object)) As (dtSuccess As DataTable, iError As Integer, msg As String)
         On Error GoTo ErrHand
@@ -61,6 +61,7 @@ Public Class consultasGlobales
         Return (dt, iError, msg)
 ErrHand:
         MsgBox("Error en la consulta (GetConsultaSP). " + Err.Description, MsgBoxStyle.Critical, Application.ProductName)
+        Return (Nothing, Err.Number, Err.Description)
 
     End Function
 
