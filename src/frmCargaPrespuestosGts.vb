@@ -192,7 +192,7 @@ Public Class frmCargaPrespuestosGts
         ' Grid-level ReadOnly is turned off so that the per-column ReadOnly set during loading
         ' decides which cells can be edited.
         dgv_detalle.ReadOnly = False
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             If e.RowIndex >= 0 Then
                 ' Column 0 holds the employee or branch key sent as @Detalle. A double click on
                 ' the button column passes "B", and both detail loaders act only on "N", so the
@@ -538,6 +538,8 @@ Public Class frmCargaPrespuestosGts
                     e.Cancel = True
                     ' Mostrar el mensaje al usuario de una forma que sea clara
                     grid.Rows(e.RowIndex).ErrorText = "Solo se permiten números en esta columna."
+                Else
+                    grid.Rows(e.RowIndex).ErrorText = String.Empty
                 End If
             End If
         End If
@@ -589,6 +591,9 @@ Public Class frmCargaPrespuestosGts
             'Llena el dt empleado
             dtImporta = RellenarDtEmpleado()
         End If
+        If dtImporta Is Nothing Then
+            Exit Sub
+        End If
 
         'Subir cambios a la tbl_final
         Try
@@ -605,8 +610,7 @@ Public Class frmCargaPrespuestosGts
             Dim DtFiltros As DataTable = consultaGenerica.GetConsultaSP(parameters)
 
             CargaImagen(0)
-            ' Shown whenever the call returns without an exception, including when a builder
-            ' stopped early after showing its own error.
+            ' Shown whenever the call returns without an exception.
             MessageBox.Show("Los cambios han sido aplicados exitosamente.", "Proceso Completado", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
@@ -651,7 +655,7 @@ Public Class frmCargaPrespuestosGts
         ' Iteramos por las filas del DataGridView (dgv_detalle)
         Try
             ' A conversion error, such as CDec on a DBNull amount, ends the loop. The message is
-            ' shown, and the rows built so far are still returned and submitted.
+            ' shown, and Nothing is returned so no rows are submitted.
             For Each row As DataGridViewRow In dgv_detalle.Rows
                 ' Ignoramos la fila de nuevo registro (vacía)
                 If row.IsNewRow = False Then
@@ -705,6 +709,7 @@ Public Class frmCargaPrespuestosGts
             Next
         Catch ex As Exception
             MessageBox.Show("Ocurrió un error al procesar los datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return Nothing
         End Try
 
         Return dtEmpleado
@@ -776,6 +781,7 @@ Public Class frmCargaPrespuestosGts
             Next
         Catch ex As Exception
             MessageBox.Show("Ocurrió un error al procesar los datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return Nothing
         End Try
 
         Return dtSucursal
