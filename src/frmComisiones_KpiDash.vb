@@ -131,7 +131,7 @@ Public Class frmComisiones_KpiDash
         Next
 
         Me.dgGral.Columns("CtaPropia_VolumenVta").DefaultCellStyle.BackColor = Color.Azure
-        Me.dgGral.Columns("CtaCaptada_VolumenCob").DefaultCellStyle.BackColor = Color.Azure
+        Me.dgGral.Columns("CtaPropia_VolumenCob").DefaultCellStyle.BackColor = Color.Azure
         Me.dgGral.Columns("CtaPropia_ImporteVta").DefaultCellStyle.BackColor = Color.Azure
         Me.dgGral.Columns("CtaPropia_ImporteCob").DefaultCellStyle.BackColor = Color.Azure
         Me.dgGral.Columns("RetribucionCtaPropia").DefaultCellStyle.BackColor = Color.Azure
@@ -142,8 +142,8 @@ Public Class frmComisiones_KpiDash
         Me.dgGral.Columns("CtaCaptada_ImporteCob").DefaultCellStyle.BackColor = Color.Honeydew
         Me.dgGral.Columns("RetribucionCtaCaptada").DefaultCellStyle.BackColor = Color.Honeydew
 
-        Me.dgGral.Columns("CtaCaptada_VolumenVta").DefaultCellStyle.BackColor = Color.AntiqueWhite
-        Me.dgGral.Columns("CtaCaptada_VolumenCob").DefaultCellStyle.BackColor = Color.AntiqueWhite
+        Me.dgGral.Columns("CtaAsignada_VolumenVta").DefaultCellStyle.BackColor = Color.AntiqueWhite
+        Me.dgGral.Columns("CtaAsignada_VolumenCob").DefaultCellStyle.BackColor = Color.AntiqueWhite
         Me.dgGral.Columns("CtaAsignada_ImporteVta").DefaultCellStyle.BackColor = Color.AntiqueWhite
         Me.dgGral.Columns("CtaAsignada_ImporteCob").DefaultCellStyle.BackColor = Color.AntiqueWhite
         Me.dgGral.Columns("RetribucionCtaAsignada").DefaultCellStyle.BackColor = Color.AntiqueWhite
@@ -188,6 +188,7 @@ Public Class frmComisiones_KpiDash
             End If
 L0:
             miBackWorker.CancelarModal()
+            If Err.Number <> 0 Then MsgBox("No se pudo exportar a Excel: " & Err.Description, MsgBoxStyle.Exclamation, "Exportar a Excel")
         End If
     End Sub
 
@@ -350,15 +351,17 @@ L0:
             cmb_Ejercicio_Obj.Text = Date.Now.Year
         End If
         If cmb_Perido_Obj.Text.Length <= 0 Then
-            cmb_Perido_Obj.Text = Date.Now.Month
+            cmb_Perido_Obj.SelectedIndex = Date.Now.Month - 1
         End If
         ' Assigning the combo text to an Integer throws if the year text is not numeric.
         anio = cmb_Ejercicio_Obj.Text
         ' NumMes receives the month name in upper case.
         Dim mes As Integer = Conexiones.NumMes(UCase(cmb_Perido_Obj.Text))
+        Dim dtr As SqlDataReader = Nothing
+        Try
         cmdRefrescar.Enabled = False
         miBackWorker.IniciarModal(2)
-        Dim dtr As SqlDataReader = Conexiones.COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis(dtVtsEmpleados, anio, mes)
+        dtr = Conexiones.COM_SPR_Comisiones_VtasPorAgente_Gral_Kpis(dtVtsEmpleados, anio, mes)
         Dim tot As Integer = 0
 
 
@@ -479,6 +482,7 @@ L0:
                 sueldoRealAcumulado += CDbl(dtr("SueldoReal"))
                 tot += 1
             End While
+            dtr.Close()
             ' This must run before the CalcularTotalesTabla calls below, because those totals are
             ' read from DatagridData, which this call fills.
             CargarDatos_ventas()
@@ -506,9 +510,12 @@ L0:
 
         Me.Text = My.Application.Info.ProductName & " (" & tot & ") Registros Encontrados "
 
+        Finally
         ' Finalizar progreso y habilitar botón
+        If dtr IsNot Nothing Then dtr.Close()
         miBackWorker.CancelarModal()
         cmdRefrescar.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
@@ -569,6 +576,7 @@ L0:
             DatagridData.DataSource = dtVentas
 
         Else
+            dtr.Close()
             DatagridData.DataSource = Nothing
             DatagridData.Rows.Clear()
         End If
@@ -593,6 +601,7 @@ L0:
             Obj.Mes = Conexiones.NumMes(UCase(cmb_Perido_Obj.Text))
             Obj.Anio = cmb_Ejercicio_Obj.Text
             Obj.ShowDialog()
+            Obj.Dispose()
         End If
 
     End Sub
