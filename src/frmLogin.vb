@@ -168,6 +168,7 @@ Public Class frmLogin
             If Not bCierreYaAvisado Then
                 ' Primera vez: se pregunta antes de cerrar
                 bCierreYaAvisado = True
+                tmrCierreNocturno.Stop()
                 Dim r = MsgBox("Esta sesion lleva abierta desde antes del cierre programado y hay que reiniciarla para tomar la version " & sViva & "." & vbCrLf & vbCrLf & "¿Cerrar ahora?" & vbCrLf & vbCrLf & "   SI  = se cierra en este momento" & vbCrLf & "   NO  = tienes " & MINUTOS_DE_GRACIA & " minutos para guardar, y se cierra solo", vbQuestion + vbYesNo + vbDefaultButton2, "Reiniciar sesion")
                 If r = MsgBoxResult.No Then
                     dLimiteGracia = DateTime.Now.AddMinutes(MINUTOS_DE_GRACIA)
@@ -319,6 +320,7 @@ Public Class frmLogin
                         Glb_MailUsuario = Trim(!Correo)
                         If Trim(Glb_EstatusUsuario) <> "ACTIVO" Then
                             MsgBox("Acceso Denegado. El usuario : " & Trim(Glb_Usuario) & " se encuentra INACTIVO" & Chr(13) & "no puedes iniciar sesion, solicita permisos de acceso al administrador del sistema", MsgBoxStyle.Critical, "Acceso No Autorizado")
+                            .Close()
                             Exit Sub
                         End If
                     End While
@@ -327,12 +329,14 @@ Public Class frmLogin
                         MsgBox("Acceso Denegado. El Modulo Actual: " & Trim(CStr(Me.ProductName)) & " no esta registrado para ser operado" & Chr(13) &
                         "no puedes iniciar sesion, solicita permisos de acceso al administrador" & Chr(13) &
                          "Solicita al administrador permiso de acceso al sistema.", MsgBoxStyle.Critical, "Acceso No Autorizado")
+                        .Close()
                         Exit Sub
                     End If
                     If AccesosPerfil() = False Then
                         MsgBox("Acceso Denegado. El Usuario : " & Trim(Glb_Usuario) & " no tiene permis se acceso al modulo actual " & Chr(13) &
                         "no puedes iniciar sesion, solicita permisos de acceso al administrador" & Chr(13) &
                         "Solicita al administrador permiso de acceso al sistema.", MsgBoxStyle.Critical, "Acceso No Autorizado")
+                        .Close()
                         Exit Sub
                     End If
 
