@@ -176,6 +176,7 @@ Public Class frmNominas_Reporte_Asistencias
 
             If (resultado <> 0) Then
                 MsgBox("Error: " & mensaje, vbCritical)
+                miBackWorker.CancelarModal()
                 Exit Sub
             End If
 
@@ -335,7 +336,7 @@ Public Class frmNominas_Reporte_Asistencias
 
 
                 ' Parsear las variables de entrada a DateTime
-                If String.IsNullOrEmpty(xE) OrElse Not DateTime.TryParse(xE.ToString(), valE) Then
+                If xE Is Nothing OrElse Not DateTime.TryParse(xE.ToString(), valE) Then
                     ' Si xE es vacío o no se puede convertir, asignar un valor predeterminado
                     valE = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, 0, 0, 0)
                 Else
@@ -345,21 +346,21 @@ Public Class frmNominas_Reporte_Asistencias
                     valE = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, valE.Hour, valE.Minute, valE.Second)
                 End If
 
-                If String.IsNullOrEmpty(xCS) OrElse Not DateTime.TryParse(xCS.ToString(), valCS) Then
+                If xCS Is Nothing OrElse Not DateTime.TryParse(xCS.ToString(), valCS) Then
                     ' Si xCS es vacío o no se puede convertir, asignar un valor predeterminado
                     valCS = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, 0, 0, 0)
                 Else
                     valCS = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, valCS.Hour, valCS.Minute, valCS.Second)
                 End If
 
-                If String.IsNullOrEmpty(xCE) OrElse Not DateTime.TryParse(xCE.ToString(), valCE) Then
+                If xCE Is Nothing OrElse Not DateTime.TryParse(xCE.ToString(), valCE) Then
                     ' Si xCE es vacío o no se puede convertir, asignar un valor predeterminado
                     valCE = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, 0, 0, 0)
                 Else
                     valCE = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, valCE.Hour, valCE.Minute, valCE.Second)
                 End If
 
-                If String.IsNullOrEmpty(xS) OrElse Not DateTime.TryParse(xS.ToString(), valS) Then
+                If xS Is Nothing OrElse Not DateTime.TryParse(xS.ToString(), valS) Then
                     ' Si xS es vacío o no se puede convertir, asignar un valor predeterminado
                     valS = New DateTime(fechaShift.Year, fechaShift.Month, fechaShift.Day, 0, 0, 0)
                 Else
