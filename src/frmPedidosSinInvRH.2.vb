@@ -158,9 +158,8 @@ ErrorHandler:
         TxtSubtotal.Text = ""
         TxtTotal.Text = ""
         TxtEstatus.Text = ""
-        ' The formatted string is turned back into a Date with the current culture, so it reads
-        ' correctly only where that culture puts the day first.
-        DpFecha.Value = Format(DateTime.Today, "dd/MM/yyyy")
+        ' Today's date is assigned directly, so it reads the same under any culture.
+        DpFecha.Value = DateTime.Today
         TxtCodProveedor.Text = ""
         TxtNomProveedor.Text = ""
         ' Needs at least one currency item, otherwise setting index 0 throws.
