@@ -83,8 +83,8 @@ Partial Public Class frmPedidosSinInvRH
                 TxtEstatus.Text = Trim(dr.Item("Estatus"))
                 TxtConcepto.Text = Trim(dr.Item("Observ1"))
                 TxtRenglones.Text = FormatNumber(dr.Item("cantidad"), 2)
-                TxtSubtotal.Text = FormatNumber(dr.Item("Total"), 2)
-                TxtTotal.Text = FormatNumber(dr.Item("Subtotal"), 2)
+                TxtSubtotal.Text = FormatNumber(dr.Item("Subtotal"), 2)
+                TxtTotal.Text = FormatNumber(dr.Item("Total"), 2)
                 EstatusPedido = Trim(dr.Item("Estatus"))
             Loop
             ' The detail and tax grids run only after the loop, because both read TxtPedido.Text,
@@ -99,6 +99,7 @@ Partial Public Class frmPedidosSinInvRH
         dr = Nothing
         Exit Function
 L0:
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         dr = Nothing
         TraerDatosPedido = False
         MsgBox(Err.Description, vbOKOnly, "Error (TraerDatosPedido)")
@@ -348,7 +349,6 @@ L0:
         Dim CmdTimeout As Integer
         ' A CommandTimeout of 0 makes ADO.NET wait without a time limit.
         CmdTimeout = 0
-        Glb_cnnServer.Dispose()
         Sql = ""
         ' The Coalesce calls turn NULLs into '' or 0, so the copies below never receive DBNull for
         ' those columns.
