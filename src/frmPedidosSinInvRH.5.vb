@@ -169,7 +169,7 @@ Partial Public Class frmPedidosSinInvRH
                         FrmComSolicitaAutorizacion.txtDeptoAutoriza.Text = "CONTROL"
                         FrmComSolicitaAutorizacion.txtMovimiento.Text = NumPedido
                         FrmComSolicitaAutorizacion.txtConcepto.Text = Grid.Rows(Renglon).Cells("Comentarios").Value
-                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(DateTime.Now, "dd/MM/yyyy hh:mm:ss")
+                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(DateTime.Now, "dd/MM/yyyy HH:mm:ss")
                         FrmComSolicitaAutorizacion.Opacity = 0.9
                         FrmComSolicitaAutorizacion.ShowDialog()
                     End If
@@ -351,6 +351,8 @@ Partial Public Class frmPedidosSinInvRH
         Return Exito
 
 MalGen:
+        Me.Cursor = Cursors.Default
+        If Leer IsNot Nothing Then Leer.Close()
         Leer = Nothing
         GeneraReportePedidoSinInv = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReportePedidosSinInv )")
