@@ -91,6 +91,8 @@ Partial Public Class frmPedidosSinInvRH
         Dr = Nothing
         Exit Function
 L0:
+        Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
         Dr = Nothing
         GeneraReportePedidosSinInventariar = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosSinInventariar )")
