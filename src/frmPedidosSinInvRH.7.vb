@@ -126,9 +126,10 @@ Partial Public Class frmPedidosSinInvRH
         'GridArti
         RowTemDetalle = dtDetallePedido.NewRow
         RowTemDetalle("Pedido") = TxtPedido.Text
-        ' The line number is taken from the current row count, not from the highest existing
-        ' Renglon.
-        RowTemDetalle("Renglon") = dtDetallePedido.Rows.Count + 1
+        ' The line number is taken from the highest existing Renglon, not from the current row
+        ' count.
+        Dim MaxRenglon As Object = dtDetallePedido.Compute("max(Renglon)", "")
+        RowTemDetalle("Renglon") = IIf(IsDBNull(MaxRenglon), 0, MaxRenglon) + 1
         RowTemDetalle("ctactb_Concepto") = TxtCtactb_Concepto.Text
         RowTemDetalle("Sucursal") = cboSucDet.Text
         ' The department is stored trimmed, while the branch is stored as typed.
