@@ -65,9 +65,9 @@ Partial Public Class frmPedidosSinInvRH
             Me.Cursor = Cursors.Default
         Catch ex As Exception
 
-            ' releaseObject starts by closing the workbook, so it is called only when one was
-            ' actually opened.
-            If xlWorkBook Is Nothing <> True Then
+            ' releaseObject closes the workbook only when one was opened, so it is called
+            ' whenever Excel was started.
+            If XlApp Is Nothing <> True Then
                 releaseObject()
             End If
             Me.Cursor = Cursors.Default
@@ -83,7 +83,7 @@ Partial Public Class frmPedidosSinInvRH
     ''' </summary>
     Private Sub releaseObject()
         Try
-            xlWorkBook.Close()
+            If Not xlWorkBook Is Nothing Then xlWorkBook.Close()
             XlApp.Quit()
 
             If Not xlWorkSheet Is Nothing Then LiberaObjetoCom(xlWorkSheet)
@@ -191,6 +191,7 @@ Partial Public Class frmPedidosSinInvRH
         tabla.Columns.Add("Subtotal", GetType(Decimal))
         tabla.Columns.Add("Aplica_Imp", GetType(String))
         tabla.Columns.Add("Aplica_Ret", GetType(String))
+        Try
         For Each fila As DataGridViewRow In GridArti.Rows
             If fila.IsNewRow Then
                 Continue For
@@ -198,7 +199,7 @@ Partial Public Class frmPedidosSinInvRH
             ' Values are added by position, so this order must match the column order of tabla
             ' above.
             Dim filaTemp As New List(Of Object)
-            ' A cell with no value throws on ToString here, before the Try below.
+            ' A cell with no value throws on ToString here; the Catch below reports it.
             filaTemp.Add(CInt(fila.Cells("ColRenglon").Value.ToString()))
             filaTemp.Add(CStr(fila.Cells("ColDepto").Value.ToString))
             filaTemp.Add(CStr(fila.Cells("ColSucDet").Value.ToString))
@@ -214,7 +215,6 @@ Partial Public Class frmPedidosSinInvRH
             filaTemp.Add(CStr(fila.Cells("Col_Apl_Ret").Value.ToString))
             tabla.Rows.Add(filaTemp.ToArray)
         Next
-        Try
             Dim dict As New Dictionary(Of String, Object) From {
                 {"nameProcedure", "dbo.Exporta_DetalleOC_Nomina"},
                 {"@Tabla", tabla}
