@@ -186,7 +186,7 @@ Partial Public Class frmPedidosSinInvRH_Ant
                     FrmComSolicitaAutorizacion.txtDeptoAutoriza.Text = "CONTROL"
                     FrmComSolicitaAutorizacion.txtMovimiento.Text = NumPedido
                     FrmComSolicitaAutorizacion.txtConcepto.Text = Grid.Rows(NumFila).Cells("Comentarios").Value
-                    FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy hh:mm:ss")
+                    FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy HH:mm:ss")
                     FrmComSolicitaAutorizacion.Opacity = 0.9
 
                     FrmComSolicitaAutorizacion.ShowDialog()
@@ -357,6 +357,8 @@ Partial Public Class frmPedidosSinInvRH_Ant
         Datos = Nothing
         Exit Function
 Error1:
+        If Not Datos Is Nothing Then Datos.Close()
+        Me.Cursor = Cursors.Default
         Datos = Nothing
         GeneraReportePedidoSinInv = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosSinInv )")
