@@ -82,6 +82,8 @@ Partial Public Class frmPedidosSinInvRH_Ant
         Exit Function
 ' Errors from the query or from any field read land here.
 MError:
+        Me.Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         dr = Nothing
         GeneraReportePedidosSinInventariar = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosSinInventariar )")
@@ -228,6 +230,8 @@ MError:
         dr = Nothing
         Exit Function
 MError:
+        Me.Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         dr = Nothing
         GeneraReportePedidosResumido = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosResumido )")
