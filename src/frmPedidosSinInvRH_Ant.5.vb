@@ -109,9 +109,10 @@ Partial Public Class frmPedidosSinInvRH_Ant
 
         RowTemDetalle = Me.dtDetallePedido.NewRow
         RowTemDetalle("Pedido") = TxtPedido.Text
-        ' The line number comes from the current row count. Deleting a line does not renumber the
+        ' The line number follows the highest line number in use. Deleting a line does not renumber the
         ' rows that remain.
-        RowTemDetalle("Renglon") = dtDetallePedido.Rows.Count + 1
+        Dim maxRenglon As Object = dtDetallePedido.Compute("max(Renglon)", "")
+        RowTemDetalle("Renglon") = If(IsDBNull(maxRenglon), 0, CInt(maxRenglon)) + 1
         RowTemDetalle("ctactb_Concepto") = TxtCtactb_Concepto.Text
         RowTemDetalle("Sucursal") = cboSucDet.Text
         RowTemDetalle("Departamento") = Trim(CmbDepartamento.Text)
