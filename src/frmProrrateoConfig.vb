@@ -1110,10 +1110,14 @@ Err_CargaEmpleados:
             cIns.Parameters.AddWithValue("@Clave", sEsq)
             cIns.Parameters.AddWithValue("@Sucursal", sSuc)
             cIns.Parameters.AddWithValue("@Usuario", Trim(Glb_Usuario))
-            cIns.ExecuteNonQuery()
+            Dim iFilas As Integer = cIns.ExecuteNonQuery()
 
-            MsgBox(sNombre & " quedo con el esquema " & sEsq & " y 0% en su sucursal." & vbCr & _
-                   "Ajustale el esquema y el porcentaje en la lista.", MsgBoxStyle.Information, "Empleado agregado")
+            If iFilas > 0 Then
+                MsgBox(sNombre & " quedo con el esquema " & sEsq & " y 0% en su sucursal." & vbCr & _
+                       "Ajustale el esquema y el porcentaje en la lista.", MsgBoxStyle.Information, "Empleado agregado")
+            Else
+                MsgBox(sNombre & " ya estaba configurado. Se conservan su esquema y su porcentaje.", MsgBoxStyle.Information, "Empleado ya configurado")
+            End If
             CargaEmpleados()
             ' Setting the search text filters the list to the new employee.
             TxtBuscarEmp.Text = sNumero
