@@ -304,6 +304,7 @@ Public Class frmReporteMensualAsistencias
             ListaAsistenciasMensualXEmp.DTPuestoR = dtPuestoR
 
             ListaAsistenciasMensualXEmp.ShowDialog()
+            ListaAsistenciasMensualXEmp.Dispose()
 
         End If
 
