@@ -117,6 +117,8 @@ Public Class frmSelEmpleado_ctatctb
         End If
 
         Barra.Value = Barra.Maximum 'Termina Barra de Proceso
+        iNumReg = iRenglon
+        Me.Text = My.Application.Info.ProductName + " ( " + CStr(iNumReg) + " Empleados Encontradas )"
         Me.Cursor = Cursors.Default 'Cursor Normal
 
         dr.Close()
@@ -124,6 +126,8 @@ Public Class frmSelEmpleado_ctatctb
         Grid.Focus()
         Exit Sub
 L0:
+        If dr IsNot Nothing Then dr.Close()
+        Me.Cursor = Cursors.Default 'Cursor Normal
         dr = Nothing
         MsgBox(Err.Description, 16, "Error (RellenaGrid)")
     End Sub
@@ -140,7 +144,7 @@ L0:
             Glb_Ctactb_Empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_ctactb_Empleado").Value.ToString())
             Glb_Ctactb_Gastos = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColCtbCtaGastos").Value.ToString())
             Glb_Nombre_Empleado = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_Nombre").Value.ToString())
-            Me.Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_Nombre").Value.ToString()) + " - " + Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_Nombre").Value.ToString())
+            Me.Text = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_Id_Empleado").Value.ToString()) + " - " + Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("Col_Nombre").Value.ToString())
         Else
             ResetVar()
         End If
