@@ -125,12 +125,15 @@ L0:
         Me.Cursor = Cursors.Default
         dr.Close()
         dr = Nothing
+        Cmd.Dispose()
 
         Grid.Focus()
 
         Exit Sub
 Err_Carga:
+        If Not dr Is Nothing Then dr.Close()
         dr = Nothing
+        If Not Cmd Is Nothing Then Cmd.Dispose()
         MsgBox(Err.Description, vbOKOnly, "Error (RellenaGrid)")
         Me.Cursor = Cursors.Default
     End Sub
