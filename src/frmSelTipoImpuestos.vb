@@ -82,6 +82,7 @@ Public Class frmSelTipoImpuestos
             Loop
         End If
         Barra.Value = Barra.Maximum
+        Me.Text = My.Application.Info.ProductName & " ( " & Reg & " Registros Encontrados )"
         Cursor = Cursors.Default
 
         rs.Close()
@@ -89,6 +90,8 @@ Public Class frmSelTipoImpuestos
         Grid.Focus()
         Exit Sub
 Error_Rutina:
+        If rs IsNot Nothing Then rs.Close()
+        Cursor = Cursors.Default
         rs = Nothing
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (RellenaGrid)")
     End Sub
