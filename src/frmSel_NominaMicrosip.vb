@@ -264,7 +264,7 @@ Err_Carga:
             Exit Sub
         ElseIf estado_carga = 2 Then
             If MsgBox(mensaje_duplicado & vbCr & vbCr &
-                      "Deseas cargarla de todos modos?", vbYesNo + vbCritical + vbQuestion + vbDefaultButton2, "Posible carga duplicada") = vbNo Then Exit Sub
+                      "Deseas cargarla de todos modos?", vbYesNo + vbQuestion + vbDefaultButton2, "Posible carga duplicada") = vbNo Then Exit Sub
         End If
 
         ' Applying replaces the order's current detail, so the user confirms with the period,
