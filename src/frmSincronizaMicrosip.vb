@@ -122,6 +122,8 @@ ErrRemLoad:
                        vbInformation + MsgBoxStyle.OkCancel)
                 Me.Close()
                 Exit Sub
+            Else
+                MsgBox("No fue posible sincronizar la información con la BD de Microsip", vbExclamation)
             End If
         Else
             Grid.DataSource = Nothing
@@ -130,6 +132,7 @@ ErrRemLoad:
             Me.Close()
             Exit Sub
         End If
+        Exit Sub
 ErrRem:
         MsgBox(Err.Description, vbCritical)
         Close()
