@@ -7,7 +7,7 @@ Public Class frmSucursalesProrrateo
 
     Private Sub frmSucursalesProrrateo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CargaInformacion()
-        Grid.Columns(0).ReadOnly = False
+        Grid.Columns(0).ReadOnly = True
     End Sub
 
     Private Sub CmdCancela_Click(sender As Object, e As EventArgs) Handles CmdCancela.Click
