@@ -11,13 +11,14 @@ Friend Class modSincronizaChecador
     Dim dtRegistroCheckInOut As New DataTable("dtRegistroCheckInOut")
     Dim iEsta_Conectado_el_checador As Boolean = False
     ''' <summary>
-    ''' Only reset when a connection succeeds. If a later call on the same instance cannot connect,
-    ''' SerialRecordado still gets the serial from the earlier call.
+    ''' Reset for each clock before connecting. If that clock cannot connect, SerialRecordado
+    ''' falls back to the app.config key or the remembered file.
     ''' </summary>
     Dim sSerialDelReloj As String = ""
 
 
     Dim sUltimoErrorHttp As String = "" ' se llena en el catch de HttpPost: codigo/texto que trajo el ERP web
+    Private Shared ReadOnly oCandadoEnvio As New Object
 
     ' ---- ENVIO DE CHECADAS AL ERP WEB --------------------------------------------------------
     ' Este modulo, ademas de bajar las marcadas del reloj a SQL Server, las manda al ERP web.
@@ -55,12 +56,12 @@ Friend Class modSincronizaChecador
         Dim sEstaSincronizado As Integer = 0
         Dim iEstado_del_reloj As Integer = 0
 
-        CrearDt()
+        If dtRegistroCheckInOut.Columns.Count = 0 Then CrearDt()
         Dim Rs_ As SqlClient.SqlDataReader
+        Dim lstChecadores As New System.Collections.Generic.List(Of Object())
         Rs_ = Conexiones.Nom_SP_TrerInformacionChecador(iOpcion) 'enviamos la opcion para traer todos los que se tienen que sincronizar
         If Rs_.HasRows Then
-            ' Each row overwrites the previous one, so only the last row returned is synchronized
-            ' in this call.
+            ' Each row is kept in the list, and every clock returned is synchronized below in turn.
             While Rs_.Read
                 sId_Empresa = Rs_("Id_Empresa")
                 iId_Checador = Rs_("Id_Checador")
@@ -68,10 +69,20 @@ Friend Class modSincronizaChecador
                 sPuerto_Checador = Rs_("Puerto_Checador")
                 sPass_Checador = Rs_("Pass_Checador")
                 sEstaSincronizado = Rs_("EstaSincronizado")
+                lstChecadores.Add(New Object() {sId_Empresa, iId_Checador, sIp_Checador, sPuerto_Checador, sPass_Checador, sEstaSincronizado})
             End While
         End If
         Rs_.Close()
         Rs_ = Nothing
+
+        For Each oChecador As Object() In lstChecadores
+            sId_Empresa = oChecador(0)
+            iId_Checador = oChecador(1)
+            sIp_Checador = oChecador(2)
+            sPuerto_Checador = oChecador(3)
+            sPass_Checador = oChecador(4)
+            sEstaSincronizado = oChecador(5)
+            sSerialDelReloj = ""
 
 
         ' El envio de checadas va INDEPENDIENTE de la lectura del reloj y de que este sincronizado:
@@ -108,13 +119,15 @@ Friend Class modSincronizaChecador
                     AxCZKEM1.EnableDevice(1, True)
                     ' MarcarLectura already ran, so after this early exit the clock is still not
                     ' read again until the margin passes.
-                    Exit Sub
+                    AxCZKEM1.Disconnect()
+                    Continue For
                 End If
 
                 ' The table is a field reused across calls. Without clearing, rows from the
                 ' previous read would be imported again.
                 dtRegistroCheckInOut.Rows.Clear()
                 'Leemos la informacion del registro general de las marcaciones almacenadas en la memoria del checador
+                Try
                 If AxCZKEM1.ReadGeneralLogData(1) Then
                     Dim strFechayHora As String
                     Dim strFecha As Date
@@ -150,9 +163,13 @@ Friend Class modSincronizaChecador
                 Else
                     AxCZKEM1.GetLastError(idwErrorCode)
                 End If
+                Catch ex As Exception
+                    LogWeb("ERROR al leer o importar las marcadas del checador " & iId_Checador & ": " & ex.Message)
+                End Try
                 ' Runs after a successful status check on every path, including a failed read or
                 ' import, so the clock is not left disabled.
                 AxCZKEM1.EnableDevice(1, True) 'habilitamos checador
+                AxCZKEM1.Disconnect()
             Else
                 AxCZKEM1.GetLastError(idwErrorCode)
 
@@ -162,6 +179,7 @@ Friend Class modSincronizaChecador
                 EnviarChecadasAlErpWeb(iId_Checador)
             End If
         End If
+        Next
     End Sub
 
 
@@ -359,9 +377,9 @@ errhandler:
                 ' inclusive, so that row is read again.
                 Dim dtLote = UltimasFilas(dtRescate, iLote)
                 EnviarPorADMS(sSerial, dtLote, iId_Checador, False)
-            Else
+            ElseIf dtRescate IsNot Nothing Then
                 ' Sin historial pendiente: el tramo entregado se extiende hasta el tope.
-                GuardarTramoEntregado(iId_Checador, dRLimite, If(dNuevo = DateTime.MinValue, DateTime.Now, dNuevo))
+                GuardarTramoEntregado(iId_Checador, dRLimite, dNuevo)
             End If
         End If
         ' Always True. Delivery happens on background threads, whose outcome only reaches the log
@@ -426,7 +444,9 @@ errhandler:
         Dim trProceso As New Threading.Thread(
             Sub()
                 Try
-                    EntregarLotes(sSerial, dtChecadas, iId_Checador, bEsLoNuevo)
+                    SyncLock oCandadoEnvio
+                        EntregarLotes(sSerial, dtChecadas, iId_Checador, bEsLoNuevo)
+                    End SyncLock
                 Catch ex As Exception
                     LogWeb("ERROR en el hilo de envio: " & ex.Message)
                 End Try
@@ -489,7 +509,7 @@ errhandler:
                     If dNuevo = DateTime.MinValue Then dNuevo = dDeEsteLote
                     If dDeEsteLoteReciente > dNuevo Then dNuevo = dDeEsteLoteReciente
                 Else
-                    If dViejo = DateTime.MinValue OrElse dDeEsteLote < dViejo Then dViejo = dDeEsteLote
+                    If i >= dtChecadas.Rows.Count AndAlso (dViejo = DateTime.MinValue OrElse dDeEsteLote < dViejo) Then dViejo = dDeEsteLote
                     If dNuevo = DateTime.MinValue Then dNuevo = dDeEsteLoteReciente
                 End If
                 GuardarTramoEntregado(iId_Checador, dViejo, dNuevo)
@@ -626,6 +646,7 @@ errhandler:
             Return dtChecadas
         Catch ex As Exception
             ' Returns Nothing on any failure, unlike an empty table when there are no rows.
+            LogWeb("ERROR al leer checadas de SQL del checador " & iId_Checador & ": " & ex.Message)
             Return Nothing
         End Try
     End Function

@@ -73,6 +73,11 @@ Namespace Global.zkemkeeper
             Return Ok()
         End Function
 
+        Public Sub Disconnect()
+            _archivo = Nothing
+            _marcas = Nothing
+        End Sub
+
         Public Function EnableDevice(ByVal dwMachineNumber As Integer, ByVal bFlag As Boolean) As Boolean
             If Not Conectado() Then Return False
             _habilitado = bFlag
