@@ -78,7 +78,7 @@ Public Class regLogs
 
         ' Recupera los valores de salida
         For Each key In parameterKeys
-            If sqlCmd.Parameters(key).Direction = ParameterDirection.Output Then
+            If sqlCmd.Parameters.Contains(key) AndAlso sqlCmd.Parameters(key).Direction = ParameterDirection.Output Then
                 params(key) = sqlCmd.Parameters(key).Value
             End If
         Next
