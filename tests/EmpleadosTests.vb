@@ -163,6 +163,25 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnPuestoNuevoQuedaConSuClaveEnLaListaYSeModificaDesdeAhi()
+        Using c = New Contestador().MsgBox("se registro", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Puestos)("General", c)
+            Boton(f, "CmdAgregar").PerformClick()
+            f.TxtPuesto.Text = "MENSAJERO"
+            Contestador.Control(Of NumericUpDown)(f, "NumSalarioDiario").Value = 250
+            Boton(f, "CmdAceptar").PerformClick()
+            Dim id = LoginTests.Escalar("SELECT id_puesto FROM Nom_Puestos WHERE descripcion = 'MENSAJERO'").ToString()
+            Assert.Contains("El puesto : " & id & " se registro", c.Mensajes(0))
+            Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColId_Puesto", id)
+            Boton(f, "CmdModificar").PerformClick()
+            Contestador.Control(Of NumericUpDown)(f, "NumSalarioDiario").Value = 300
+            Boton(f, "CmdAceptar").PerformClick()
+            Assert.Equal("300", LoginTests.Escalar("SELECT CAST(CAST(sueldo_diario AS INT) AS NVARCHAR(10)) FROM Nom_Puestos WHERE id_puesto = @p0", CInt(id)))
+            Assert.Single(c.Mensajes)
+        End Using
+    End Sub
+
     ' ------------------------------------------------------------------ empleados (T3)
 
     ''' <summary>Un empleado de prueba del departamento 01, asignado o no a la empresa 01.</summary>
