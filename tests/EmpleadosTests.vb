@@ -307,6 +307,21 @@ Public Class EmpleadosTests
     End Sub
 
     <Fact>
+    Public Sub UnEmpleadoNuevoNoTraeLosApellidosDelConsultadoAntes()
+        Using c = New Contestador().MsgBox("Accion Cancelada", DialogResult.OK)
+            Dim f = Empleados(c)
+            Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado", "2")
+            Boton(f, "CmdConsultar").PerformClick()
+            Boton(f, "CmdCancela").PerformClick()
+            Boton(f, "CmdAgregar").PerformClick()
+            Assert.Equal({"", ""}, {Contestador.Control(Of TextBox)(f, "txtAPP").Text, Contestador.Control(Of TextBox)(f, "txtAPM").Text})
+            Boton(f, "CmdCancela").PerformClick()
+            Assert.False(Contestador.Control(Of TextBox)(f, "txtAPP").Enabled)
+            Assert.Single(c.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LaBajaAdministrativaYLaOperativaQuedanEnElEmpleadoYSusEventos()
         Dim e502 = NuevoEmpleado("BETO")
         Dim e503 = NuevoEmpleado("CARLA")
