@@ -233,8 +233,8 @@ error_Renamed:
         Dim xlWorkBook As Excel.Workbook = xlApp.Workbooks.Add()
         Dim xlWorkSheet As Excel.Worksheet = DirectCast(xlWorkBook.Sheets(1), Excel.Worksheet)
         ' Rows.Count includes the blank new row when the grid allows adding rows, so that row is
-        ' exported too.
-        Dim totalRows As Integer = Grid.Rows.Count
+        ' left out.
+        Dim totalRows As Integer = Grid.Rows.Count - If(Grid.NewRowIndex >= 0, 1, 0)
         Dim visibleColumnsCount As Integer = Grid.Columns.Cast(Of DataGridViewColumn).Count(Function(c) c.Visible)
         ' VB array bounds are upper bounds, so this holds totalRows + 1 rows (header plus data) by
         ' visibleColumnsCount columns. 10 rows and 3 visible columns give an 11 by 3 array written
