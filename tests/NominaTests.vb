@@ -295,6 +295,23 @@ Public Class NominaTests
         Assert.Equal(0, cuenta())
     End Sub
 
+    <Fact>
+    Public Sub LasPercepcionesDelEmpleadoSeVenAlAbrirDesdeLaLista()
+        Dim id = Empleado("RAYA PERCEPCION VISTA", 150)
+        Movimiento("Nom_Percepciones", id, "2026-11-04", "BONO", 75)
+        Dim renglones As String()() = Nothing
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA PERCEPCION VISTA", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim grid = Contestador.Control(Of DataGridView)(d, "GridPercepciones")
+                    renglones = grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Celdas(grid, r.Index, "ColEmpleado", "ColConcepto", "ColPercepcion")).ToArray()
+                End Sub)
+            Assert.Empty(c.Mensajes)
+        End Using
+        ' Al abrir, sin refrescar: la percepcion del periodo y el renglon de totales
+        Assert.Equal({({CStr(id), "BONO", "75.00"}), ({"", "", "75.00"})}, renglones)
+    End Sub
+
     ''' <summary>El visor abierto por el ultimo reporte: nombre del .rpt y renglones de sus datos.</summary>
     Private Shared Function Visor() As CrystalDecisions.Windows.Forms.CrystalReportViewer
         Dim v = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
