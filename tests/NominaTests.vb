@@ -312,6 +312,29 @@ Public Class NominaTests
         Assert.Equal({({CStr(id), "BONO", "75.00"}), ({"", "", "75.00"})}, renglones)
     End Sub
 
+    <Fact>
+    Public Sub UnaDeduccionRegistradaQuedaArribaDeLosTotalesYLosSuma()
+        Dim id = Empleado("RAYA DEDUCCION TOTAL", 150)
+        Movimiento("Nom_Deducciones", id, "2026-11-04", "FONACOT", 30)
+        Dim renglones As String()() = Nothing
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DEDUCCION TOTAL", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Deducciones)
+                    Disparar(p.TxtCodEmpleadoDeducciones, "OnLostFocus")
+                    p.DpFechaIniDeducciones.Value = New Date(2026, 11, 6)
+                    p.CmbConcepto.Text = "FONACOT"
+                    p.TxtImporteDeducciones.Value = 120
+                    Contestador.Control(Of Button)(p, "CmdAceptarDeducciones").PerformClick()
+                    renglones = p.GridDeducciones.Rows.Cast(Of DataGridViewRow).Select(Function(r) Celdas(p.GridDeducciones, r.Index, "ColEmpleado", "ColDepartamento", "ColDeduccion")).ToArray()
+                End Sub)
+            Assert.Empty(c.Mensajes)
+        End Using
+        ' Sin refrescar: la nueva deduccion antes del renglon de totales, con el nombre del
+        ' departamento, y el total ya la incluye
+        Assert.Equal({({CStr(id), "NOMINA", "30.00"}), ({CStr(id), "NOMINA", "120.00"}), ({"", "", "150.00"})}, renglones)
+    End Sub
+
     ''' <summary>El visor abierto por el ultimo reporte: nombre del .rpt y renglones de sus datos.</summary>
     Private Shared Function Visor() As CrystalDecisions.Windows.Forms.CrystalReportViewer
         Dim v = Application.OpenForms.OfType(Of Erp_Visor_Reportes).Last()
