@@ -296,6 +296,20 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub UnPeriodoQueCruzaUnVeintinueveDeFebreroTerminaElDiaAntesDelAniversario()
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("OPERACIONES")
+            Clic(f, "CmdAgregar")
+            ' Del 1 de junio de 2023 al aniversario cae el 29 de febrero de 2024
+            f.DpFechaIni.Value = New Date(2023, 6, 1)
+            Assert.Equal(New Date(2024, 5, 31), f.DpFechaFin.Value.Date)
+            f.DpFechaIni.Value = New Date(2024, 6, 1)
+            Assert.Equal(New Date(2025, 5, 31), f.DpFechaFin.Value.Date)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InfonavitSeProgramaEnDescuentosQuincenalesYUnoSeCambiaDeFecha()
         Dim id = NuevoEmpleado("RAUL INFONAVIT", 500D, Date.Today.AddYears(-1))
         Dim nueva = Date.Today.AddDays(40)
