@@ -95,6 +95,19 @@ Public Class SatTests
     End Sub
 
     <Fact>
+    Public Sub ConTopeDeRenglonesYSinFiltroLosCodigosPostalesSeConsultanSinPreguntar()
+        Dim f = Abrir(Of Erp_Busqueda_Cat_Nomina_Sat)()
+        f.SsTab.SelectedIndex = 1
+        f.CboLimiteValoresConsulta.SelectedItem = "100"
+        Using c = New Contestador().MsgBox("", DialogResult.OK)
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Empty(c.Mensajes)
+        End Using
+        Dim esperado = Consulta("SELECT c_codigopostal FROM c_codigopostal").Select(Function(r) Trim(CStr(r(0)))).OrderBy(Function(s) s)
+        Assert.Equal(esperado, f.Gridc_CodigoPostal.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).OrderBy(Function(s) s))
+    End Sub
+
+    <Fact>
     Public Sub LasPalabrasSeparadasPorComaArmanElArbolYLaClaveElegidaSeCopia()
         Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
         Using c = New Contestador().MsgBox("", DialogResult.OK)
