@@ -108,6 +108,19 @@ Public Class SatTests
     End Sub
 
     <Fact>
+    Public Sub ElFiltroDePatentesAduanalesBuscaPorLaClave()
+        Dim f = Abrir(Of Erp_Catalogos_Sat_Cfdi_3_3)()
+        f.SsTab.SelectedIndex = 9
+        f.txtFiltrosCatalogos.Text = "342"
+        Using c = New Contestador().MsgBox("", DialogResult.OK)
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Empty(c.Mensajes)
+        End Using
+        Assert.Equal({"3420"}, f.Gridc_PatenteAduanal.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.EndsWith("(1)", f.Text)
+    End Sub
+
+    <Fact>
     Public Sub LasPalabrasSeparadasPorComaArmanElArbolYLaClaveElegidaSeCopia()
         Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
         Using c = New Contestador().MsgBox("", DialogResult.OK)
