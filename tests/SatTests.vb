@@ -141,6 +141,20 @@ Public Class SatTests
     End Sub
 
     <Fact>
+    Public Sub UnaBusquedaSinCoincidenciasAvisaYDejaElArbolALaVista()
+        Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
+        Using c = New Contestador().MsgBox("Sin resultados", DialogResult.OK)
+            f.TxtFiltroBusquedaGeneral.Text = "zzzz"
+            Contestador.Control(Of Button)(f, "CmdRefrescar").PerformClick()
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.True(f.TreeViewClaves.Visible)
+        Assert.False(f.TextoEspera.Visible)
+        Assert.True(Contestador.Control(Of Button)(f, "CmdLimpiarDatos").Enabled)
+        Assert.False(Contestador.Control(Of Button)(f, "BtnAbortar").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub UnFiltroDeMenosDeTresLetrasSoloRecomiendaPalabrasMasLargas()
         Dim f = Abrir(Of Erp_Busqueda_CatProdServ_General)()
         Using c = New Contestador().MsgBox("Te recomendamos", DialogResult.OK)
