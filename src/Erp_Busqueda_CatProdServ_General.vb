@@ -212,6 +212,7 @@ ErrorCarga:
         Cmd1.Dispose()
         Return Registros
 ErrorCuentas:
+        If Dr1 IsNot Nothing Then Dr1.Close()
         Cmd1.Dispose()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error al contar claves de productos y sevicios")
         Return Registros
