@@ -354,7 +354,7 @@ Partial Module VOficina
                                 .Read()
                                 ' Only the first two characters of Plaza are used, so "0305" gives
                                 ' "03".
-                                Xs_ClaveCuenta = Xs_ClaveCuenta + Mid(.Item("plaza"), 1, 2) + Xs_Longitud
+                                Xs_ClaveCuenta = Xs_ClaveCuenta + Mid(.Item("plaza") & "", 1, 2) + Xs_Longitud
                                 .Close()
                             End With
                         End With
@@ -548,7 +548,7 @@ Partial Module VOficina
                                     Xb_Existe = True
                                     .Read()
 
-                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta")) + Xs_Longitud
+                                    Xs_ClaveCuenta = Xs_ClaveCuenta + Trim(.Item("cuenta") & "") + Xs_Longitud
                                     .Close()
                                 End If
                             End With
@@ -665,7 +665,7 @@ Partial Module VOficina
                                 Else
                                     .Read()
 
-                                    Xs_ClaveCuenta = Trim(.Item("Cuenta1"))
+                                    Xs_ClaveCuenta = Trim(.Item("Cuenta1") & "")
                                     .Close()
                                 End If
                             End With
