@@ -158,9 +158,8 @@ ErrorHandler:
         TxtSubtotal.Text = ""
         TxtTotal.Text = ""
         TxtEstatus.Text = ""
-        ' The formatted string is turned back into a Date with the current culture, so it reads
-        ' correctly only where that culture puts the day first.
-        DpFecha.Value = Format(DateTime.Today, "dd/MM/yyyy")
+        ' Today's date is assigned directly, so it reads the same under any culture.
+        DpFecha.Value = DateTime.Today
         TxtCodProveedor.Text = ""
         TxtNomProveedor.Text = ""
         ' Needs at least one currency item, otherwise setting index 0 throws.
@@ -482,11 +481,11 @@ Refrescar:
         ' The union is wrapped in a derived table so the ORDER BY sorts both halves together.
         sql = "Select * from (" & Cons
 
-        ' This test is true whenever the status combo holds any text. The CAPTURA part is left out
-        ' only when the combo is empty. With a specific status other than CAPTURA, the pending
+        ' This test is true whether or not the status combo holds any text, so the CAPTURA part is
+        ' always added. With a specific status other than CAPTURA, the pending
         ' part asks for two statuses at once and returns no rows.
         If Trim(UCase(CboEstatusConsulta.Text)) = "TODAS" Or Trim(UCase(CboEstatusConsulta.Text)) = "TODOS" Or
-         Len(Trim(UCase(CboEstatusConsulta.Text))) >= 1 Then
+         Len(Trim(UCase(CboEstatusConsulta.Text))) >= 1 Or Len(Trim(UCase(CboEstatusConsulta.Text))) = 0 Then
 
             sql = sql & " UNION ALL " & Pend
 
@@ -660,6 +659,7 @@ Refrescar:
 Err_Return:
         ' On error the grid keeps whatever rows were added before the failure, and no totals row
         ' is added.
+        If Dr IsNot Nothing Then Dr.Close()
         Dr = Nothing
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum
