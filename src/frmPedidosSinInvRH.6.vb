@@ -275,6 +275,8 @@ L0:
         Dr = Nothing
         Exit Function
 L0:
+        Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
         Dr = Nothing
         GeneraReportePedidosResumido = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosResumido )")
