@@ -756,4 +756,16 @@ Public Class PedidosTests
         End Using
         Assert.Empty(abiertos)
     End Sub
+
+    <Fact>
+    Public Sub LaListaConElEstatusVacioIncluyeLasOrdenesEnCaptura()
+        Dim pedido = Orden("T-VAC", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            C(Of ComboBox)(f, "CboEstatusConsulta").Text = ""
+            Dim g = EnIndice(f, pedido)
+            Assert.Contains(g.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ColPedido").Value) = pedido)
+            Assert.Empty(cc.Mensajes)
+        End Using
+    End Sub
 End Class
