@@ -768,4 +768,31 @@ Public Class PedidosTests
             Assert.Empty(cc.Mensajes)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UnRenglonAgregadoDespuesDeQuitarOtroTomaUnNumeroNuevo()
+        Dim pedido = Orden("T-REN", "Captura", "PENDIENTE")
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Deseas modificar", DialogResult.Yes).MsgBox("ha sido modificado", DialogResult.OK)
+            Dim f = Abrir(Of frmPedidosSinInvRH)("frmPedidosSinInvRH")
+            EnIndice(f, pedido)
+            C(Of Button)(f, "CmdModificar").PerformClick()
+            C(Of ComboBox)(f, "CmbDepartamento").Text = "ADMON"
+            C(Of ComboBox)(f, "cboSucDet").Text = "01"
+            Dim arti = C(Of DataGridView)(f, "GridArti")
+            For Each importe In {"200", "300"}
+                C(Of TextBox)(f, "TxtCtactb_Concepto").Text = "6100.02"
+                C(Of TextBox)(f, "txtConceptoDetalle").Text = "GASTOS DE ADMINISTRACION"
+                C(Of TextBox)(f, "txtImporte").Text = importe
+                C(Of Button)(f, "cmdAgregarDet").PerformClick()
+                ' despues del primero se quita el renglon 1: quedan 2 y el que sigue
+                If importe = "200" Then
+                    arti.CurrentCell = arti.Rows(0).Cells("ColDescripcion")
+                    C(Of Button)(f, "cmdQuitarDet").PerformClick()
+                End If
+            Next
+            C(Of Button)(f, "CmdAceptar").PerformClick()
+            Assert.Equal(2, cc.Mensajes.Count)
+        End Using
+        Assert.Equal(2, CInt(LoginTests.Escalar("SELECT COUNT(DISTINCT Renglon) FROM PedidoServicios WHERE Pedido = @p0", pedido)))
+    End Sub
 End Class
