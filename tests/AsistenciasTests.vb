@@ -368,6 +368,37 @@ Public Class AsistenciasTests
     End Sub
 
     <Fact>
+    Public Sub AlEntrarSeLeenLasChecadasDeCadaRelojDelUsuario()
+        Dim rosa = CrearEmpleado("RELOJES ROSA")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "misaNix-relojes-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        Dim estado = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "EagleERP", "checadas")
+        For Each n In {"lectura_1.txt", "lectura_2.txt"}
+            File.Delete(Path.Combine(estado, n))
+        Next
+        ' el reloj 1 (puerto 4370) y el reloj 2 (puerto 4371) tienen cada uno una marcada de Rosa
+        Dim ayer = Date.Today.AddDays(-1)
+        For Each r In {(4370, ayer.AddHours(8)), (4371, ayer.AddHours(9))}
+            File.WriteAllLines(Path.Combine(carpeta, "zkem_127.0.0.1_" & r.Item1 & ".txt"),
+                               {"USER" & vbTab & rosa & vbTab & "RELOJES ROSA" & vbTab & vbTab & "0" & vbTab & "1",
+                                "LOG" & vbTab & rosa & vbTab & r.Item2.ToString("yyyy-MM-dd HH:mm:ss")})
+        Next
+        LoginTests.Ejecutar("INSERT INTO Nom_Rel_Checador_Usuario (Id_Empresa, Id_Checador, Id_Usuario) VALUES ('01', 2, 'admin')")
+        Try
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", carpeta)
+            Using c As New Contestador()
+                Entrar()
+            End Using
+            Assert.Equal({"1|" & ayer.AddHours(8).ToString("yyyy-MM-dd HH:mm"), "2|" & ayer.AddHours(9).ToString("yyyy-MM-dd HH:mm")},
+                         Filas("SELECT Id_Checador, CONVERT(NVARCHAR(16), FechayHora, 120) FROM Nom_Check_In_Out WHERE EnrollNumber = @p0 ORDER BY Id_Checador", rosa))
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_DATA_DIR", Nothing)
+            LoginTests.Ejecutar("DELETE FROM Nom_Rel_Checador_Usuario WHERE Id_Checador = 2 AND Id_Usuario = 'admin'")
+            Directory.Delete(carpeta, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SinElPermisoActualizaHChecadorElDobleClicNoAbreLaCorreccion()
         Dim ana = CrearEmpleado("SINPERM ANA")
         Checada(ana, "2026-12-07 08:55")
