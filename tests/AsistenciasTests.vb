@@ -305,6 +305,29 @@ Public Class AsistenciasTests
     End Sub
 
     <Fact>
+    Public Sub ElPermisoSeDaAlEmpleadoCuyaClaveSeTeclea()
+        Dim ana = CrearEmpleado("TECLEA ANA"), luis = CrearEmpleado("TECLEA LUIS")
+        Using c As New Contestador()
+            Dim f = Abrir(Of FrmPermisosAsistencias)("Operaciones")
+            Pulsar(f, "cmdNuevo")
+            ' Ana se elige con el buscador de empleados (Erp_Sel_Empleado); la clave de Luis se teclea
+            glb_empleado = CStr(ana)
+            glb_nomEmpleadoSelmodal = "TECLEA ANA"
+            f.txtIdempleado.Text = glb_empleado
+            f.txtNombreEmpleado.Text = glb_nomEmpleadoSelmodal
+            Pulsar(f, "Button1")
+            f.txtIdempleado.Text = CStr(luis)
+            Pulsar(f, "Button1")
+            f.dtpFechaInicio.Value = New Date(2026, 12, 15)
+            c.MsgBox("ingresado correctamente", DialogResult.OK)
+            Pulsar(f, "CmdAceptar")
+            Assert.Single(c.Mensajes)
+        End Using
+        Dim id = CInt(LoginTests.Escalar("SELECT MAX(IdPermiso) FROM rh.Permisos"))
+        Assert.Equal({CStr(ana), CStr(luis)}, Filas("SELECT IdEmpleado FROM rh.PermisosEmpleados WHERE IdPermiso = @p0 ORDER BY IdEmpleado", id))
+    End Sub
+
+    <Fact>
     Public Sub LosHorariosDeLaSucursalSeEditanDesdeElReporte()
         Using c As New Contestador()
             Dim f = Abrir(Of frmNominas_Reporte_Asistencias)("Reportes")
