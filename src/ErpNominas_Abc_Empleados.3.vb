@@ -315,6 +315,7 @@ L0:
             ' NumericUpDown.Value throws if the amount is outside the control's Minimum and
             ' Maximum. That error also goes to L5.
             NumSalDiarioInt.Value = Sdr.Item("SalarioDiarioInt")
+            NumSalDiarioNom.Value = Sdr.Item("SueldoNominal")
             NumSalDiarioReal.Value = Sdr.Item("SueldoReal")
             DpFechaIngreso.Value = Sdr.Item("fechaingreso")
             CmbBanco.Text = Trim(Sdr.Item("banco"))
