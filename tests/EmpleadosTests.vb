@@ -275,6 +275,7 @@ Public Class EmpleadosTests
     <Fact>
     Public Sub UnEmpleadoSeModificaDesdeLaLista()
         Dim e501 = NuevoEmpleado("ROSA")
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET SueldoNominal = 350 WHERE Id_Empleado = @p0", CInt(e501))
         Using c = New Contestador().MsgBox("Modificar El Empleado", DialogResult.Yes).MsgBox("Modificar Empleado", DialogResult.OK)
             Dim f = Empleados(c)
             Elegir(Contestador.Control(Of DataGridView)(f, "Grid"), "ColEmpleado", e501)
@@ -285,7 +286,7 @@ Public Class EmpleadosTests
             Contestador.Control(Of TextBox)(f, "txtAPM").Text = "LUNA"
             Boton(f, "CmdAceptar").PerformClick()
             Assert.Equal(2, c.Mensajes.Count)
-            Assert.Equal("ROSA PRUEBA LUNA|5512345678|01|1", LoginTests.Escalar("SELECT Nombre + '|' + tel_celular + '|' + Cve_Depto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) FROM Nom_Empleados WHERE Id_Empleado = " & e501))
+            Assert.Equal("ROSA PRUEBA LUNA|5512345678|01|1|350", LoginTests.Escalar("SELECT Nombre + '|' + tel_celular + '|' + Cve_Depto + '|' + CAST(Id_Puesto AS NVARCHAR(5)) + '|' + CAST(CAST(SueldoNominal AS INT) AS NVARCHAR(10)) FROM Nom_Empleados WHERE Id_Empleado = " & e501))
         End Using
     End Sub
 
