@@ -4,8 +4,8 @@ Imports System.Reflection
 Imports misaNix
 
 ''' <summary>
-''' Asistencias, relojes checadores y permisos (jobs.md T10, T16, D4, §1 sincronizacion al entrar,
-''' §3.2): cada pantalla se abre desde su renglon del menu de MdiPrincipal.
+''' Asistencias, relojes checadores (y su sincronizacion al entrar) y permisos: cada pantalla se
+''' abre desde su renglon del menu de MdiPrincipal.
 ''' </summary>
 <Collection("Programa")>
 Public Class AsistenciasTests

@@ -5,7 +5,7 @@ Imports misaNix
 Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
-''' Comisiones desde el menu COMISIONES (jobs.md §3.3): tablero de KPIs, estado de comision de un
+''' Comisiones desde el menu COMISIONES: tablero de KPIs, estado de comision de un
 ''' agente, retribucion por ventas y capacitaciones de asesores, sobre el mes sembrado (el anterior).
 ''' </summary>
 <Collection("Programa")>

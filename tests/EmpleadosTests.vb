@@ -2,9 +2,8 @@ Imports System.Data.SqlClient
 Imports misaNix
 
 ''' <summary>
-''' Departamentos, puestos, empleados, incidencias, recodificacion y dialogos de seleccion
-''' (jobs.md T2, T3, T4, T8, T17, D5, D9, D10, Erp_Sel_Empresa, J73, J85), abiertos desde el menu
-''' con el usuario sembrado.
+''' Departamentos, puestos, empleados, incidencias, recodificacion y dialogos de seleccion,
+''' abiertos desde el menu con el usuario sembrado.
 ''' </summary>
 <Collection("Programa")>
 Public Class EmpleadosTests
@@ -42,7 +41,7 @@ Public Class EmpleadosTests
         g.CurrentCell = r.Cells(columna)
     End Sub
 
-    ' ------------------------------------------------------------------ departamentos (T2)
+    ' ------------------------------------------------------------------ departamentos
 
     <Fact>
     Public Sub DepartamentosSeListanConSusEmpleadosFijosYEventuales()
@@ -130,7 +129,7 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
-    ' ------------------------------------------------------------------ puestos (T8)
+    ' ------------------------------------------------------------------ puestos
 
     <Fact>
     Public Sub PuestosSeListanConSusEmpleadosActivos()
@@ -182,7 +181,7 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
-    ' ------------------------------------------------------------------ empleados (T3)
+    ' ------------------------------------------------------------------ empleados
 
     ''' <summary>Un empleado de prueba del departamento 01, asignado o no a la empresa 01.</summary>
     Private Shared Function NuevoEmpleado(nombre As String, Optional asignado As Boolean = True, Optional checa As Integer = 1) As String
@@ -494,7 +493,7 @@ Public Class EmpleadosTests
         sistema.GetType().GetField("cfg", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(sistema, Nothing)
     End Sub
 
-    ' ------------------------------------------------------------------ recodificacion (T17)
+    ' ------------------------------------------------------------------ recodificacion
 
     <Fact>
     Public Sub UnEmpleadoSeRecodificaEnTodasSusTablasYUnaClaveOcupadaSeRechaza()
@@ -520,7 +519,7 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
-    ' ------------------------------------------------------------------ incidencias (T4)
+    ' ------------------------------------------------------------------ incidencias
 
     <Fact>
     Public Sub UnaIncidenciaSeModificaYSeElimina()
@@ -581,7 +580,7 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
-    ' ------------------------------------------------------------------ vistas de columnas (D9)
+    ' ------------------------------------------------------------------ vistas de columnas
 
     <Fact>
     Public Sub UnaColumnaOcultaEnLaVistaSeGuardaYSeAplica()
@@ -602,7 +601,7 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
-    ' ------------------------------------------------------------------ issue 22
+    ' ------------------------------------------------------------------ lista de incidencias
 
     <Fact>
     Public Sub LaListaDeIncidenciasNombraAlEmpleadoDeCadaUna()

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports misaNix
 
 ''' <summary>
-''' Inicio de sesion contra la base sembrada y la ventana principal (jobs.md §1 y §3.1).
+''' Inicio de sesion contra la base sembrada y la ventana principal.
 ''' </summary>
 <Collection("Programa")>
 Public Class LoginTests

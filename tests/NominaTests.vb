@@ -7,7 +7,7 @@ Imports misaNix
 Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
-''' Nomina (issue 11): nominas de Microsip, lista de rayas con sus dialogos, reportes y layouts
+''' Nomina: nominas de Microsip, lista de rayas con sus dialogos, reportes y layouts
 ''' bancarios, lista detallada y su respaldo, aguinaldos y PTU, abiertos desde el menu.
 ''' </summary>
 <Collection("Programa")>

@@ -5,7 +5,7 @@ Imports OfficeOpenXml
 Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
-''' Presupuesto de gastos (jobs.md §3.4) y ordenes de compra de nomina (§3.5) desde el menu de
+''' Presupuesto de gastos y ordenes de compra de nomina desde el menu de
 ''' OPERACIONES, contra la base sembrada.
 ''' </summary>
 <Collection("Programa")>

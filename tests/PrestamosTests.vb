@@ -5,8 +5,8 @@ Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
 ''' Prestamos de nomina, su programacion de descuentos, periodos vacacionales, descuentos
-''' Infonavit/Fonacot y las consultas de percepciones y deducciones (jobs.md T6, T7, T9, T14,
-''' T15, D8), abiertos desde el menu de MdiPrincipal.
+''' Infonavit/Fonacot y las consultas de percepciones y deducciones, abiertos desde el menu de
+''' MdiPrincipal.
 ''' </summary>
 <Collection("Programa")>
 Public Class PrestamosTests

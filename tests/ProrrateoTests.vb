@@ -3,7 +3,7 @@ Imports misaNix
 Imports XlApp = Microsoft.Office.Interop.Excel.Application
 
 ''' <summary>
-''' Prorrateo de nomina entre sucursales (jobs.md §3.6, J74-J84): los esquemas, los empleados y
+''' Prorrateo de nomina entre sucursales: los esquemas, los empleados y
 ''' las cuentas de frmProrrateoConfig y la corrida del mes de frmProrrateoNomina, abiertas desde
 ''' el menu con la base sembrada (esquema GENERAL 60/40, ALVAREZ y BENITEZ prorrateados, la poliza
 ''' de nomina del mes pasado).
