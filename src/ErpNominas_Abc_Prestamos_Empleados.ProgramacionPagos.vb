@@ -94,26 +94,26 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
     Private Sub DpFechaIniConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaIniConsulta.KeyDown
         ' Page Down moves the date one day forward and Page Up moves it one day back.
         If e.KeyCode = Keys.Next Then
-            DpFechaIniConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFechaIniConsulta.Value = Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, 1).Date
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFechaIniConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFechaIniConsulta.Value = Funcion_Incrementa_fecha(DpFechaIniConsulta.Value, -1).Date
         End If
     End Sub
     Private Sub DpFechaFinConsulta_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaFinConsulta.KeyDown
         If e.KeyCode = Keys.Next Then
-            DpFechaFinConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFechaFinConsulta.Value = Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, 1).Date
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFechaFinConsulta.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFechaFinConsulta.Value = Funcion_Incrementa_fecha(DpFechaFinConsulta.Value, -1).Date
         End If
     End Sub
     Private Sub DpFecha_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFecha.KeyDown
         If e.KeyCode = Keys.Next Then
-            DpFecha.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFecha.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFecha.Value = Funcion_Incrementa_fecha(DpFecha.Value, 1).Date
         End If
         If e.KeyCode = Keys.Prior Then
-            DpFecha.Value = Date.ParseExact(Format(Funcion_Incrementa_fecha(DpFecha.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            DpFecha.Value = Funcion_Incrementa_fecha(DpFecha.Value, -1).Date
         End If
     End Sub
     Private Sub Numero_Enter(sender As Object, e As EventArgs) Handles TxtAdeudoAnterior.Enter, TxtDescuentoActual.Enter, TxtImportePrestamo.Enter, TxtPeriodos.Enter

@@ -675,13 +675,12 @@ L0:
 
     Private Sub DpFecha_KeyDown(sender As Object, e As KeyEventArgs) Handles DpFechaAsistencias.KeyDown
         If e.KeyCode = Keys.PageDown Then
-            ' PageDown moves one day forward and PageUp one day back. The round trip through
-            ' dd/MM/yyyy text is parsed with that same layout and drops the time part.
-            DpFechaAsistencias.Value = DateTime.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, 1), "dd/MM/yyyy"), "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
+            ' PageDown moves one day forward and PageUp one day back, keeping only the date part.
+            DpFechaAsistencias.Value = Funcion_Incrementa_fecha(DpFechaAsistencias.Value, 1).Date
         End If
 
         If e.KeyCode = Keys.PageUp Then
-            DpFechaAsistencias.Value = DateTime.ParseExact(Format(Funcion_Incrementa_fecha(DpFechaAsistencias.Value, -1), "dd/MM/yyyy"), "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
+            DpFechaAsistencias.Value = Funcion_Incrementa_fecha(DpFechaAsistencias.Value, -1).Date
         End If
     End Sub
 
