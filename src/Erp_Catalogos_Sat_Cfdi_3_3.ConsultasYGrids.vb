@@ -123,7 +123,6 @@ Partial Public Class Erp_Catalogos_Sat_Cfdi_3_3
         Sqlc = Sqlc & " From c_patenteaduanal      "
         If Trim(txtFiltrosCatalogos.Text) <> "" And Trim(txtFiltrosCatalogos.Text) <> "TODOS" And Trim(txtFiltrosCatalogos.Text) <> "TODAS" Then
             Sqlc = Sqlc & " Where c_patenteaduanal Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')  "
-            Sqlc = Sqlc & " Or c_patenteaduanal Like ('%" & Replace(Trim(txtFiltrosCatalogos.Text), "'", "''") & "%')      "
         End If
         Sqlc = Sqlc & " Order by c_patenteaduanal "
 
