@@ -235,15 +235,9 @@ Refrescar:
         ' The union is wrapped in a derived table so the ORDER BY sorts both halves together.
         sql = "Select * from (" & Cons
 
-        ' This test is true whether or not the status combo holds any text, so the CAPTURA part is
-        ' always added. With a specific status other than CAPTURA, the pending
+        ' The CAPTURA part is always added. With a specific status other than CAPTURA, the pending
         ' part asks for two statuses at once and returns no rows.
-        If Trim(UCase(CboEstatusConsulta.Text)) = "TODAS" Or Trim(UCase(CboEstatusConsulta.Text)) = "TODOS" Or
-         Len(Trim(UCase(CboEstatusConsulta.Text))) >= 1 Or Len(Trim(UCase(CboEstatusConsulta.Text))) = 0 Then
-
-            sql = sql & " UNION ALL " & Pend
-
-        End If
+        sql = sql & " UNION ALL " & Pend
 
         sql = sql & " ) x " & Ordn
 
