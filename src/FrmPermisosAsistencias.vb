@@ -636,6 +636,10 @@ Public Class FrmPermisosAsistencias
                 ' pickers.
                 chkRangoDias.Checked = dt.Rows(0)(5).ToString()
                 chkHoras.Checked = dt.Rows(0)(6).ToString()
+                dtpFechaInicio.Value = dt.Rows(0)(7)
+                dtpFechaFin.Value = dt.Rows(0)(8)
+                dtpHoraInicio.Value = Date.Today.Add(dt.Rows(0)(9))
+                dtpHoraFin.Value = Date.Today.Add(dt.Rows(0)(10))
                 txtObservaciones.Text = dt.Rows(0)(11).ToString()
                 ' The value must match an IdTipoPermiso in the combo's data source.
                 cmbTipoPermiso.SelectedValue = CInt(dt.Rows(0)(12).ToString())

@@ -328,6 +328,28 @@ Public Class AsistenciasTests
     End Sub
 
     <Fact>
+    Public Sub ModificarUnPermisoSinTocarSusFechasYHorasLasConserva()
+        Dim ana = CrearEmpleado("FECHAS ANA")
+        LoginTests.Ejecutar("INSERT INTO rh.Permisos (DiaInicio, DiaFin, HoraInicio, HoraFin, RangoFechas, TodoElDia, TipoPermiso, Observaciones) VALUES ('2026-12-21', '2026-12-23', '09:30', '11:45', 1, 0, 3, 'CURSO')")
+        Dim id = CInt(LoginTests.Escalar("SELECT MAX(IdPermiso) FROM rh.Permisos"))
+        LoginTests.Ejecutar("INSERT INTO rh.PermisosEmpleados (IdPermiso, IdEmpleado) VALUES (@p0, @p1)", id, ana)
+        Using c As New Contestador()
+            Dim f = Abrir(Of FrmPermisosAsistencias)("Operaciones")
+            f.dtp_InicioFiltro.Value = New Date(2026, 12, 1)
+            f.dtp_FinFiltro.Value = New Date(2026, 12, 31)
+            Pulsar(f, "cmdRefrescar")
+            f.DGV_Permisos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = id).Selected = True
+            Pulsar(f, "cmdModificar")
+            f.txtObservaciones.Text = "CURSO IMSS"
+            c.MsgBox("modificado correctamente", DialogResult.OK)
+            Pulsar(f, "CmdAceptar")
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal({"2026-12-21|2026-12-23|09:30:00|11:45:00|True|False|CURSO IMSS"},
+                     Filas("SELECT CONVERT(NVARCHAR(10), DiaInicio, 120), CONVERT(NVARCHAR(10), DiaFin, 120), HoraInicio, HoraFin, RangoFechas, TodoElDia, Observaciones FROM rh.Permisos WHERE IdPermiso = @p0", id))
+    End Sub
+
+    <Fact>
     Public Sub LosHorariosDeLaSucursalSeEditanDesdeElReporte()
         Using c As New Contestador()
             Dim f = Abrir(Of frmNominas_Reporte_Asistencias)("Reportes")
