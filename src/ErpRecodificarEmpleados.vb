@@ -94,6 +94,7 @@ L0:
         Sql = Sql & " nominas_departamentos nd "
         Sql = Sql & " Where ne.cve_depto = nd.cve_depto "
         Sql = Sql & " And ne.id_empresa = nd.id_empresa "
+        Sql = Sql & " And ne.id_empleado <> 0 "
 
         If Len(Trim(TxtFiltro.Text)) >= 1 Then
             Sql = Sql & " And ne.nombre Like @Filtro"

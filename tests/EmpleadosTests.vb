@@ -519,6 +519,23 @@ Public Class EmpleadosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaListaDeRecodificacionSeLlenaConUnEmpleadoDeClaveCeroEnLaEmpresa()
+        LoginTests.Ejecutar("INSERT INTO Nom_Empleados (Id_Empleado, Id_Empresa, Nombre, Cve_Depto, Id_Puesto, Tipo) VALUES (0, '01', 'CLAVE CERO', '01', 1, 'FIJO')")
+        Try
+            Using c As New Contestador()
+                Dim f = Abrir(Of ErpRecodificarEmpleados)("General", c)
+                Boton(f, "cmdRefrescar").PerformClick()
+                Dim g = Contestador.Control(Of DataGridView)(f, "Grid")
+                Assert.Equal({"0"}, Celdas(g, "ColClave").Where(Function(x) x = "0"))
+                Assert.Equal(Color.Yellow, g.Rows(g.Rows.Count - 1).DefaultCellStyle.BackColor)
+                Assert.Empty(c.Mensajes)
+            End Using
+        Finally
+            LoginTests.Ejecutar("DELETE FROM Nom_Empleados WHERE Id_Empleado = 0")
+        End Try
+    End Sub
+
     ' ------------------------------------------------------------------ incidencias
 
     <Fact>
