@@ -212,11 +212,12 @@ L0:
             VarDescuentoFinal = CDbl(FormatNumber((CDbl(TxtTotalDescuento.Text) - CDbl(TxtImportePrestamo.Text)), 2))
 
             ' When the equal payments overshoot, the extra comes off the last payment only. With
-            ' the numbers above, the last payment is 333.32 and the three add up to 1000.00.
+            ' the numbers above, the last payment is 333.32 and the three add up to 1000.00. When
+            ' they fall short (3 of 333.33), the shortfall is added to it: 333.34.
             If VarDescuentoFinal > 0 Then
                 VarDescuentoFinal = CDbl(TxtDescuento.Text) - VarDescuentoFinal
             Else
-                VarDescuentoFinal = CDbl(TxtDescuento.Text) + VarDescuentoFinal
+                VarDescuentoFinal = CDbl(TxtDescuento.Text) - VarDescuentoFinal
             End If
 
             ' Inserts one deduction per period. Every period except the last uses TxtDescuento,

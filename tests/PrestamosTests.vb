@@ -251,6 +251,25 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub CuandoLosDescuentosIgualesNoLleganAlImporteElUltimoCubreLoQueFalta()
+        Dim id = NuevoEmpleado("NOE FALTANTE", 900D, Date.Today.AddYears(-4))
+        Dim prestamo = NuevoPrestamo(id, "AUTORIZADO", 1000D, 3, 333.33D)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes)
+            c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
+                                                   Clic(d, "CmdAceptar")
+                                                   Clic(d, "CmdCancela")
+                                               End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "NOE FALTANTE")
+            g.CurrentCell = g.Rows(0).Cells("ColNombre")
+            Clic(f, "CmdProgramarPago")
+            Assert.DoesNotContain(c.Mensajes, Function(m) m.Contains("Error"))
+        End Using
+        Dim descuentos = Valores("SELECT deduccion FROM Nom_Deducciones WHERE concepto = 'DESCUENTOS PRESTAMOS' AND movimiento = @p0 AND id_empleado = @p1 ORDER BY fecha", prestamo, id)
+        Assert.Equal({333.33D, 333.33D, 333.34D}, descuentos.Select(Function(d) Math.Round(CDec(d(0)), 2)))
+    End Sub
+
+    <Fact>
     Public Sub UnPeriodoVacacionalSeAgregaListaConSusDiasModificaConsultaYElimina()
         Dim ingreso = Date.Today.AddYears(-3).AddDays(-20)
         Dim id = NuevoEmpleado("OLGA VACACIONES", 600D, ingreso)
