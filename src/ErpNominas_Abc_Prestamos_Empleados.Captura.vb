@@ -45,7 +45,7 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColNombreDepartamento").Value = Trim(TxtNombreDepartamento.Text)
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColPeriodoNormal").Value = FormatNumber(TxtPeriodoNormal.Text, 0)
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColPeriodoSolicitado").Value = FormatNumber(TxtPeriodoSolicitado.Text, 0)
-                    Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColImporte").Value = FormatNumber(TxtPrestamo.Text, 2)
+                    Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColImporte").Value = FormatNumber(TxtImportePrestamo.Text, 2)
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColDescuento").Value = FormatNumber(TxtDescuento.Text, 2)
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColPeriodos").Value = Trim(TxtPeriodos.Value)
                     Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColEstatus").Value = Trim(CmbEstatusPrestamo.Text)

@@ -147,6 +147,7 @@ Public Class PrestamosTests
             Salir(f.TxtImportePrestamo)
             Clic(f, "CmdAceptar")
             Assert.Equal({2000D, 200D}, Valores("SELECT importe, descuento FROM Nom_Prestamos WHERE id_empleado = @p0", id).Single().Select(Function(v) CDec(v)))
+            Assert.Equal("2,000.00", g.Rows(0).Cells("ColImporte").Value)
 
             Clic(f, "CmdConsultar")
             Assert.Equal("ANA PRESTAMO", f.TxtNombreEmpleado.Text)
