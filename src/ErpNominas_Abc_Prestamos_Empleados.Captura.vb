@@ -185,7 +185,7 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
 
         Dim sqlcmdsouerdatafile As New SqlClient.SqlCommand(str_queryslq, Glb_cnnServer)
         ' The reader runs on the shared Glb_cnnServer connection and is closed below after the
-        ' loop.
+        ' loop, or at the error label when a row fails.
         Dim DtSqlDatareaderfile As SqlDataReader = sqlcmdsouerdatafile.ExecuteReader
 
         Me.Cursor = Cursors.WaitCursor
@@ -234,6 +234,8 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
         Exit Function
 FinGeneraSolicitudPrestamo:
         GeneraSolicitudPrestamo = False
+        Me.Cursor = Cursors.Default
+        If Not DtSqlDatareaderfile Is Nothing AndAlso Not DtSqlDatareaderfile.IsClosed Then DtSqlDatareaderfile.Close()
         MsgBox(Err.Description, , "Error ( GeneraSolicitudPrestamo )")
     End Function
     Private Sub BtnReporte_Click(sender As Object, e As EventArgs) Handles BtnReporte.Click

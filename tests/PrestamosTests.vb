@@ -190,6 +190,22 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub UnaSolicitudQueFallaAlImprimirseRegresaElCursor()
+        Dim id = NuevoEmpleado("PIA SIN INGRESO", 700D, Date.Today.AddYears(-3))
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET FechaIngreso = NULL WHERE Id_Empleado = @p0", id)
+        NuevoPrestamo(id, "CAPTURA", 1000D, 5, 200D)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "PIA SIN INGRESO")
+            g.CurrentCell = g.Rows(0).Cells("ColNombre")
+            Clic(f, "BtnReporte")
+            ' la pregunta y el error de la solicitud (el empleado no tiene fecha de ingreso)
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal(Cursors.Default, f.Cursor)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnPrestamoProgramadoNoSeImprimeAutorizaRegresaModificaNiElimina()
         Dim id = NuevoEmpleado("LIA PROGRAMADA", 700D, Date.Today.AddYears(-3))
         Dim prestamo = NuevoPrestamo(id, "PROGRAMADO", 1000D, 5, 200D)
