@@ -147,6 +147,7 @@ Public Class PrestamosTests
             Salir(f.TxtImportePrestamo)
             Clic(f, "CmdAceptar")
             Assert.Equal({2000D, 200D}, Valores("SELECT importe, descuento FROM Nom_Prestamos WHERE id_empleado = @p0", id).Single().Select(Function(v) CDec(v)))
+            Assert.Equal("2,000.00", g.Rows(0).Cells("ColImporte").Value)
 
             Clic(f, "CmdConsultar")
             Assert.Equal("ANA PRESTAMO", f.TxtNombreEmpleado.Text)
@@ -185,6 +186,22 @@ Public Class PrestamosTests
             Salir(f.TxtCodEmpleado)
             Assert.Contains(c.Mensajes, Function(m) m.Contains("1 solicitud de prestamo en estatus CAPTURA O AUTORIZADO"))
             Assert.Equal("", f.TxtSueldo.Text.Replace("0", "").Replace(".", ""))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaSolicitudQueFallaAlImprimirseRegresaElCursor()
+        Dim id = NuevoEmpleado("PIA SIN INGRESO", 700D, Date.Today.AddYears(-3))
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET FechaIngreso = NULL WHERE Id_Empleado = @p0", id)
+        NuevoPrestamo(id, "CAPTURA", 1000D, 5, 200D)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "PIA SIN INGRESO")
+            g.CurrentCell = g.Rows(0).Cells("ColNombre")
+            Clic(f, "BtnReporte")
+            ' la pregunta y el error de la solicitud (el empleado no tiene fecha de ingreso)
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal(Cursors.Default, f.Cursor)
         End Using
     End Sub
 
@@ -248,6 +265,25 @@ Public Class PrestamosTests
         Dim descuentos = Valores("SELECT fecha, deduccion FROM Nom_Deducciones WHERE concepto = 'DESCUENTOS PRESTAMOS' AND movimiento = @p0 AND id_empleado = @p1 ORDER BY fecha", prestamo, id)
         Assert.Equal({inicio, inicio.AddDays(14), nueva}, descuentos.Select(Function(d) CDate(d(0)).Date))
         Assert.Equal({333.34D, 333.32D, 333.34D}, descuentos.Select(Function(d) Math.Round(CDec(d(1)), 2)))
+    End Sub
+
+    <Fact>
+    Public Sub CuandoLosDescuentosIgualesNoLleganAlImporteElUltimoCubreLoQueFalta()
+        Dim id = NuevoEmpleado("NOE FALTANTE", 900D, Date.Today.AddYears(-4))
+        Dim prestamo = NuevoPrestamo(id, "AUTORIZADO", 1000D, 3, 333.33D)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes)
+            c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
+                                                   Clic(d, "CmdAceptar")
+                                                   Clic(d, "CmdCancela")
+                                               End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "NOE FALTANTE")
+            g.CurrentCell = g.Rows(0).Cells("ColNombre")
+            Clic(f, "CmdProgramarPago")
+            Assert.DoesNotContain(c.Mensajes, Function(m) m.Contains("Error"))
+        End Using
+        Dim descuentos = Valores("SELECT deduccion FROM Nom_Deducciones WHERE concepto = 'DESCUENTOS PRESTAMOS' AND movimiento = @p0 AND id_empleado = @p1 ORDER BY fecha", prestamo, id)
+        Assert.Equal({333.33D, 333.33D, 333.34D}, descuentos.Select(Function(d) Math.Round(CDec(d(0)), 2)))
     End Sub
 
     <Fact>
