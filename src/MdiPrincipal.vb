@@ -97,10 +97,12 @@ Public Class MdiPrincipal
     '************************Eventos***********************************
     'Mover el formulario
     Private Sub PanelBarraTitulo_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PanelBarraTitulo.MouseMove
-        ' Releasing the mouse capture first lets the system take over the drag, so the borderless
-        ' form moves with the title panel.
-        ReleaseCapture()
-        SendMessage(Me.Handle, &H112&, &HF012&, 0)
+        ' Only a move with the left button held is a drag. Releasing the mouse capture first lets
+        ' the system take over the drag, so the borderless form moves with the title panel.
+        If e.Button = MouseButtons.Left Then
+            ReleaseCapture()
+            SendMessage(Me.Handle, &H112&, &HF012&, 0)
+        End If
     End Sub
 
     Private Sub frmInicioSistema_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
