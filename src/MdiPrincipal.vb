@@ -149,7 +149,7 @@ Public Class MdiPrincipal
         btnSincArcSAT.Visible = False
         BtnSincReportes.Visible = False
         If NetVariables.Glb_iSincronizaArchivosSAT = 1 Then
-            If UCase(Trim(NetVariables.Glb_Modulo)) = "ENETCLIENTES" And UCase(Trim(NetVariables.Glb_Modulo)) = "ENETPUNTOVENTA" Then
+            If UCase(Trim(NetVariables.Glb_Modulo)) = "ENETCLIENTES" Or UCase(Trim(NetVariables.Glb_Modulo)) = "ENETPUNTOVENTA" Then
                 btnSincArcSAT.Visible = True
             End If
         End If
