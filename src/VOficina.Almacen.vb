@@ -13,6 +13,7 @@ Partial Module VOficina
         Dim SwSalida As Boolean = True
         Dim SwMermas As Boolean = True
         Dim SwVentas As Boolean = True
+        Dim SwEntProd As Boolean = True
 
         Dim sqlConsulta As String = ""
         sqlConsulta = sqlConsulta & " Select Tipo, enuso    "
@@ -65,11 +66,12 @@ Partial Module VOficina
                         Case "VENTA"
                             SwVentas = False
 
-                        ' AJUSTE and ENTPROD are matched but change no flag, so marking them
-                        ' unused does not alter the list.
+                        ' AJUSTE is matched but changes no flag, so marking it unused does not
+                        ' alter the list.
                         Case "AJUSTE"
 
                         Case "ENTPROD"
+                            SwEntProd = False
 
                     End Select
                 End If
@@ -103,7 +105,7 @@ Partial Module VOficina
         If SwVentas = True Then
             Combo.Items.Add("VENTAS")
         End If
-        If SwVentas = True Then
+        If SwEntProd = True Then
             Combo.Items.Add("ENTPROD")
         End If
 
