@@ -41,6 +41,12 @@ Public Class ABC_SQL_Azure_Porfile
 
         dtConsulta.Load(tableData)
 
+        ' Output parameters are filled once the reader is consumed; their values go back into
+        ' params, where the caller reads @iError and @msg.
+        For Each parametro As SqlClient.SqlParameter In cmd.Parameters
+            If parametro.Direction = ParameterDirection.Output Then params(parametro.ParameterName) = parametro.Value
+        Next
+
         cmd = Nothing
 
         GetConsultaSP = dtConsulta

@@ -165,4 +165,19 @@ Public Class FotoEmpleadoTests
             File.Delete(cfg)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub UnErrorQueReportaElProcedimientoDeLaCuentaSeAvisa()
+        Const Cabeza = "ALTER PROCEDURE azure.ConsultaConexiones @nameAccount NVARCHAR(100), @iError INT OUTPUT, @msg NVARCHAR(500) OUTPUT AS BEGIN "
+        LoginTests.Ejecutar(Cabeza & "SET @iError = 1 SET @msg = 'La cuenta ' + @nameAccount + ' no esta activa' END")
+        Try
+            Using c = New Contestador().MsgBox("procedimiento almacenado", DialogResult.OK)
+                ' Sin cuenta ni llave el cliente de blobs no se arma; aqui importa el aviso
+                Record.Exception(Function() New ABC_Blobs_Perfil())
+                Assert.Equal({"Error | Error en el procedimiento almacenado: La cuenta archivosjoker no esta activa"}, c.Mensajes)
+            End Using
+        Finally
+            LoginTests.Ejecutar(Cabeza & "SET @iError = 0 SET @msg = '' SELECT Id_Conexion, NameAccount, StorageAccount, AccessKey FROM azure.Conexiones WHERE NameAccount = @nameAccount AND Estatus = 1 END")
+        End Try
+    End Sub
 End Class
