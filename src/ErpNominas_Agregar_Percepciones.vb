@@ -175,6 +175,12 @@ L0:
         Dim deptoLimite As Double = limite_disponible - limite_usado
         'Restamos este nuevo movimiento al limite restante
         Dim limite_autorizado As Decimal = deptoLimite - CDbl(TxtImportePercepciones.Text)
+        If limite_autorizado < 0 Then
+            MsgBox("El importe del movimiento rebasa el limite de percepciones" & vbCr &
+                   "autorizado al departamento del empleado en el dia." & vbCr &
+                   "Limite restante  :  " & FormatNumber(deptoLimite, 2), vbInformation, "Excedes el limite de percepciones")
+            Exit Sub
+        End If
         If Inserta_nominas_percepciones() = True Then
             '** Se agrega al grid
             GridPercepciones.Rows.Add(Format((DpFechaIniPercepciones.Value), "dd/MM/yyyy"), Trim(TxtCodEmpleadoPercepciones.Text), Trim(TxtNombreEmpleadoPercepciones.Text), Trim(CmbConcepto.Text), Trim(TxtDepartamentoPercepciones.Text), Trim(TxtDiasPercepciones.Text), Trim(TxtSalarioPercepciones.Text), Trim(TxtImportePercepciones.Text), "0", "Borrar")
@@ -223,7 +229,9 @@ L0:
         sql += " Inner Join Nom_Percepciones np on ne.id_empleado = np.id_empleado "
         sql += " And np.id_empresa = r.id_empresa "
         sql += " Where np.fecha = '" & Format(DpFechaIniPercepciones.Value, "yyyy/MM/dd") & "'"
+        sql += " And ne.cve_depto = (Select cve_depto From Nom_Empleados Where id_empleado = @id_empleado)"
         Dim cmd As New SqlClient.SqlCommand(sql, Glb_cnnServer)
+        cmd.Parameters.AddWithValue("@id_empleado", Trim(TxtCodEmpleadoPercepciones.Text))
         Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
         ChecaLimiteUsado = 0
         If dr.HasRows = True Then

@@ -272,6 +272,34 @@ Public Class NominaTests
     End Sub
 
     <Fact>
+    Public Sub UnaPercepcionQueRebasaElLimiteDelDepartamentoSeRechaza()
+        Dim id = Empleado("RAYA LIMITE", 150)
+        Movimiento("Nom_Percepciones", id, "2026-11-07", "BONO", 700)
+        ' Lo de otro departamento el mismo dia no cuenta para el limite de N1 (1000)
+        Dim otro = Empleado("OTRO DEPTO LIMITE", 150)
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET Cve_Depto = '01' WHERE Id_Empleado = @p0", otro)
+        Movimiento("Nom_Percepciones", otro, "2026-11-07", "BONO", 2000)
+        Using c = New Contestador().MsgBox("Excedes el limite", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA LIMITE", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    For Each importe In {400, 300}
+                        Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                        p.DpFechaIniPercepciones.Value = New Date(2026, 11, 7)
+                        p.CmbConcepto.Text = "BONO"
+                        Disparar(p.CmbConcepto, "OnLostFocus")
+                        p.TxtImportePercepciones.Value = importe
+                        Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                    Next
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("Limite restante  :  300.00", c.Mensajes(0))
+        End Using
+        ' 700 + 400 rebasa el limite y no se guarda; 700 + 300 lo alcanza justo y se guarda
+        Assert.Equal(1000D, CDec(LoginTests.Escalar("SELECT SUM(Percepcion) FROM Nom_Percepciones WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
     Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA DEDUCCION", 150)
         Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
