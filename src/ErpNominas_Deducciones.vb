@@ -298,10 +298,10 @@ L0:
                     End If
                 Else
                     If MsgBox("Eliminar movimiento : (" & Trim(glb_concepto) & ") a : " & Trim(Glb_Nombre_Empleado) & vbCr & "Del dia : " & Trim(FechaIni), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Eliminar la deduccion del empleado seleccionado") = MsgBoxResult.Yes Then
-                        ' Rows are matched by employee, concept, date and company, not by
-                        ' movement. Quotes are doubled because the values are spliced into the
-                        ' filter text.
-                        If Elimina_TablaOFI("nominas_deducciones", "id_empleado = '" & Replace(Trim(glb_empleado), "'", "''") & "' And concepto = '" & Replace(Trim(glb_concepto), "'", "''") & "' And fecha = '" & Replace(Trim(FechaIni), "'", "''") & "' And id_empresa = '" & Replace(Trim(Glb_Id_Empresa), "'", "''") & "'", Nothing) = 1 Then
+                        ' Rows are matched by employee, concept, date, company and movement.
+                        ' Quotes are doubled because the values are spliced into the filter
+                        ' text.
+                        If Elimina_TablaOFI("nominas_deducciones", "id_empleado = '" & Replace(Trim(glb_empleado), "'", "''") & "' And concepto = '" & Replace(Trim(glb_concepto), "'", "''") & "' And fecha = '" & Replace(Trim(FechaIni), "'", "''") & "' And id_empresa = '" & Replace(Trim(Glb_Id_Empresa), "'", "''") & "' And movimiento = '" & Replace(Trim(glb_movimiento), "'", "''") & "'", Nothing) = 1 Then
                             ' The grid row is removed only when the call returns 1. The totals row
                             ' keeps the old sum until the next refresh.
                             Grid.Rows.RemoveAt(Grid.CurrentCell.RowIndex)

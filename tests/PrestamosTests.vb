@@ -391,6 +391,28 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub DeDosDeduccionesDelMismoConceptoYDiaSeBorraSoloLaElegida()
+        Dim id = NuevoEmpleado("LUIS DOS DEDUCCIONES", 500D, Date.Today.AddYears(-1))
+        ' Un descuento FONACOT programado (movimiento 5) y otro capturado a mano el mismo dia
+        Deduccion("FONACOT", id, Date.Today, 80D, 5)
+        Deduccion("FONACOT", id, Date.Today, 100D, 0)
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes)
+            Dim f = Abrir(Of ErpNominas_Deducciones)("REPORTES")
+            f.CmbId_SucursalConsulta.Text = "01"
+            f.TxtFiltroEmpleado.Text = "LUIS DOS DEDUCCIONES"
+            f.DpFechaIniConsulta.Value = Date.Today.AddDays(-1)
+            f.dpFechaFinConsulta.Value = Date.Today.AddDays(1)
+            f.CboConceptoNominaDet.Text = "TODOS"
+            Clic(f, "CmdRefrescar")
+            Assert.Equal(3, f.Grid.Rows.Count)
+            DobleClic(f.Grid, "ColBorrar", f.Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "0").Index)
+            Assert.Single(c.Mensajes)
+            Assert.Equal(2, f.Grid.Rows.Count)
+        End Using
+        Assert.Equal({80D}, Valores("SELECT deduccion FROM Nom_Deducciones WHERE id_empleado = @p0", id).Select(Function(r) CDec(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub LasPercepcionesSeFiltranPorPeriodoConceptoYSucursalSeBorranYExportan()
         Dim id = NuevoEmpleado("IVAN PERCEPCIONES", 500D, Date.Today.AddYears(-1))
         LoginTests.Ejecutar("INSERT INTO Nom_Conceptos (id_empresa, concepto, tipo) VALUES ('01', 'BONO', 'PERCEPCION'); " &
