@@ -414,7 +414,7 @@ L0:
                 Descuento = 0
             End If
             If MsgBox("Eliminar movimiento : ( " & Trim(glb_concepto) & " ) a : " & Nom_Empleado & vbCr & "Del dia : " & Trim(FechaIni1), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Movimiento") = vbYes Then
-                If Elimina_TablaOFI("Nom_Percepciones", "id_empleado = '" & Trim(glb_empleado) & "' and id_empresa='" & Glb_Id_Empresa & "'" & "And concepto = '" & Trim(glb_concepto) & "' And fecha = '" & Trim(FechaIni) & "'", Nothing) = 1 Then
+                If Elimina_TablaOFI("Nom_Percepciones", "id_empleado = '" & Trim(glb_empleado) & "' and id_empresa='" & Glb_Id_Empresa & "'" & "And concepto = '" & Trim(glb_concepto) & "' And fecha = '" & Trim(FechaIni) & "' And movimiento = '" & Trim(glb_movimiento) & "'", Nothing) = 1 Then
                     RellenaGridPercepciones()
                 End If
             End If

@@ -297,10 +297,9 @@ L0:
         Else
           If MsgBox("Eliminar movimiento : (" + Trim(glb_concepto) + ") a : " + Trim(Glb_Nombre_Empleado) + Chr(13) +
             "Del dia : " + Trim(FechaIni), vbQuestion + vbYesNo, "Eliminar la percepcion del empleado seleccionado") = vbYes Then
-            ' Rows are matched by employee, concept, date and company, not by movement. Every
-            ' entry sharing those four values is deleted. The grid row is removed only when the
-            ' helper returns 1.
-            If Elimina_TablaOFI("nominas_percepciones", "id_empleado = '" & TextoSql(Trim(glb_empleado)) & "' And concepto = '" & TextoSql(Trim(glb_concepto)) & "' And fecha = '" & TextoSql(Trim(FechaIni)) & "' And id_empresa = '" & TextoSql(Trim(Glb_Id_Empresa)) & "'", Nothing) = 1 Then
+            ' Rows are matched by employee, concept, date, company and movement. The grid row is
+            ' removed only when the helper returns 1.
+            If Elimina_TablaOFI("nominas_percepciones", "id_empleado = '" & TextoSql(Trim(glb_empleado)) & "' And concepto = '" & TextoSql(Trim(glb_concepto)) & "' And fecha = '" & TextoSql(Trim(FechaIni)) & "' And id_empresa = '" & TextoSql(Trim(Glb_Id_Empresa)) & "' And movimiento = '" & TextoSql(Trim(glb_movimiento)) & "'", Nothing) = 1 Then
               Grid.Rows.RemoveAt(Grid.CurrentCell.RowIndex)
               Grid.Rows(Grid.Rows.Count - 1).Cells.Item("ColImporte").Value = FormatNumber(CDec(Grid.Rows(Grid.Rows.Count - 1).Cells.Item("ColImporte").Value) - CDec(Descuento), 2)
               Me.Text = "(" + Trim(Grid.Rows.Count - 1) + ") PERCEPCIONES"

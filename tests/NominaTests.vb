@@ -300,6 +300,23 @@ Public Class NominaTests
     End Sub
 
     <Fact>
+    Public Sub DeDosPercepcionesDelMismoConceptoYDiaSeBorraSoloLaElegidaDesdeLaLista()
+        Dim id = Empleado("RAYA DOS PERCEPCIONES", 150)
+        ' Dos periodos vacacionales (movimientos 1 y 2) pagados el mismo dia
+        LoginTests.Ejecutar("INSERT INTO Nom_Percepciones (Id_Empleado, Concepto, Fecha, Percepcion, Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES " &
+                            "(@p0, 'VACACIONES', '2026-11-04', 450, '01', '1', GETDATE(), GETDATE(), 'admin'), (@p0, 'VACACIONES', '2026-11-04', 300, '01', '2', GETDATE(), GETDATE(), 'admin')", id)
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DOS PERCEPCIONES", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim grid = Contestador.Control(Of DataGridView)(d, "GridPercepciones")
+                    DobleClic(grid, "ColConcepto", grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "2").Index)
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(450D, CDec(LoginTests.Escalar("SELECT SUM(Percepcion) FROM Nom_Percepciones WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
     Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA DEDUCCION", 150)
         Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))

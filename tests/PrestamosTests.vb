@@ -441,6 +441,28 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub DeDosPercepcionesDelMismoConceptoYDiaSeBorraSoloLaElegida()
+        Dim id = NuevoEmpleado("ANA DOS PERCEPCIONES", 500D, Date.Today.AddYears(-1))
+        ' Dos periodos vacacionales (movimientos 1 y 2) pagados el mismo dia
+        LoginTests.Ejecutar("INSERT INTO Nom_Percepciones (id_empresa, concepto, id_empleado, movimiento, fecha, percepcion, fum) VALUES ('01', 'VACACIONES', @p0, 1, @p1, 1200, GETDATE()), ('01', 'VACACIONES', @p0, 2, @p1, 600, GETDATE())",
+                            id, Date.Today)
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes)
+            Dim f = Abrir(Of ErpNominas_Percepciones)("REPORTES")
+            f.CmbId_SucursalConsulta.Text = "01"
+            f.TxtFiltroEmpleado.Text = "ANA DOS PERCEPCIONES"
+            f.DpFechaIniConsulta.Value = Date.Today.AddDays(-1)
+            f.dpFechaFinConsulta.Value = Date.Today.AddDays(1)
+            f.CboConceptoNominaDet.Text = "TODOS"
+            Clic(f, "CmdRefrescar")
+            Assert.Equal(3, f.Grid.Rows.Count)
+            DobleClic(f.Grid, "ColBorrar", f.Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "2").Index)
+            Assert.Single(c.Mensajes)
+            Assert.Equal({"1,200.00", "1,200.00"}, f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ColImporte").Value)))
+        End Using
+        Assert.Equal({1200D}, Valores("SELECT percepcion FROM Nom_Percepciones WHERE id_empleado = @p0", id).Select(Function(r) CDec(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub UnPeriodoDeUnEmpleadoMasAntiguoSeConsultaDespuesDeTeclearUnoMasNuevo()
         Dim antiguo = NuevoEmpleado("RAUL ANTIGUO", 500D, New Date(2012, 5, 2))
         Dim nuevo = NuevoEmpleado("SARA NUEVA", 500D, Date.Today.AddYears(-1))
