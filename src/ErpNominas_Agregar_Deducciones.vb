@@ -492,10 +492,9 @@ L0:     Me.Cursor = Cursors.Default
             Mov = MsgBox("Eliminar movimiento : ( " & Trim(glb_concepto) & " ) a : " & Nom_Empleado & vbCr & "Del dia : " & Trim(FechaIni1), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Eliminar la deduccion del empleado")
             If Mov = MsgBoxResult.Yes Then
 
-                ' The filter has no amount or movement. Every entry of that employee, concept and
-                ' date in the company is removed, not only the clicked row. The grid reloads only
-                ' when the call returns 1.
-                If Elimina_TablaOFI("Nom_Deducciones", "id_empleado = '" & LiteralSql(Trim(glb_empleado)) & "' and id_empresa='" & LiteralSql(Glb_Id_Empresa) & "' And concepto = '" & LiteralSql(Trim(glb_concepto)) & "' And fecha = '" & LiteralSql(Trim(FechaIni)) & "' And id_empresa = '" & LiteralSql(Trim(Glb_Id_Empresa)) & "'", Nothing) = 1 Then
+                ' The filter has no amount. Every entry of that employee, concept, date and movement
+                ' in the company is removed. The grid reloads only when the call returns 1.
+                If Elimina_TablaOFI("Nom_Deducciones", "id_empleado = '" & LiteralSql(Trim(glb_empleado)) & "' and id_empresa='" & LiteralSql(Glb_Id_Empresa) & "' And concepto = '" & LiteralSql(Trim(glb_concepto)) & "' And fecha = '" & LiteralSql(Trim(FechaIni)) & "' And id_empresa = '" & LiteralSql(Trim(Glb_Id_Empresa)) & "' And movimiento = '" & LiteralSql(Trim(glb_movimiento)) & "'", Nothing) = 1 Then
                     Call RellenaGridDeducciones()
                 End If
 

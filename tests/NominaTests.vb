@@ -341,6 +341,23 @@ Public Class NominaTests
     End Sub
 
     <Fact>
+    Public Sub DeDosDeduccionesDelMismoConceptoYDiaSeBorraSoloLaElegidaDesdeLaLista()
+        Dim id = Empleado("RAYA DOS DEDUCCIONES", 150)
+        ' Un descuento FONACOT programado (movimiento 5) y otro capturado a mano el mismo dia
+        LoginTests.Ejecutar("INSERT INTO Nom_Deducciones (Id_Empleado, Concepto, Fecha, Deduccion, Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES " &
+                            "(@p0, 'FONACOT', '2026-11-04', 80, '01', '5', GETDATE(), GETDATE(), 'admin'), (@p0, 'FONACOT', '2026-11-04', 100, '01', '0', GETDATE(), GETDATE(), 'admin')", id)
+        Using c = New Contestador().MsgBox("Eliminar la deduccion", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DOS DEDUCCIONES", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
+                Sub(d)
+                    Dim grid = Contestador.Control(Of DataGridView)(d, "GridDeducciones")
+                    DobleClic(grid, "ColConcepto", grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "0" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index)
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(80D, CDec(LoginTests.Escalar("SELECT SUM(Deduccion) FROM Nom_Deducciones WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
     Public Sub LasPercepcionesDelEmpleadoSeVenAlAbrirDesdeLaLista()
         Dim id = Empleado("RAYA PERCEPCION VISTA", 150)
         Movimiento("Nom_Percepciones", id, "2026-11-04", "BONO", 75)
