@@ -272,6 +272,51 @@ Public Class NominaTests
     End Sub
 
     <Fact>
+    Public Sub UnaPercepcionQueRebasaElLimiteDelDepartamentoSeRechaza()
+        Dim id = Empleado("RAYA LIMITE", 150)
+        Movimiento("Nom_Percepciones", id, "2026-11-07", "BONO", 700)
+        ' Lo de otro departamento el mismo dia no cuenta para el limite de N1 (1000)
+        Dim otro = Empleado("OTRO DEPTO LIMITE", 150)
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET Cve_Depto = '01' WHERE Id_Empleado = @p0", otro)
+        Movimiento("Nom_Percepciones", otro, "2026-11-07", "BONO", 2000)
+        Using c = New Contestador().MsgBox("Excedes el limite", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA LIMITE", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim p = CType(d, ErpNominas_Agregar_Percepciones)
+                    For Each importe In {400, 300}
+                        Disparar(p.TxtCodEmpleadoPercepciones, "OnLostFocus")
+                        p.DpFechaIniPercepciones.Value = New Date(2026, 11, 7)
+                        p.CmbConcepto.Text = "BONO"
+                        Disparar(p.CmbConcepto, "OnLostFocus")
+                        p.TxtImportePercepciones.Value = importe
+                        Contestador.Control(Of Button)(p, "cmdAceptarPercepciones").PerformClick()
+                    Next
+                End Sub)
+            Assert.Single(c.Mensajes)
+            Assert.Contains("Limite restante  :  300.00", c.Mensajes(0))
+        End Using
+        ' 700 + 400 rebasa el limite y no se guarda; 700 + 300 lo alcanza justo y se guarda
+        Assert.Equal(1000D, CDec(LoginTests.Escalar("SELECT SUM(Percepcion) FROM Nom_Percepciones WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub DeDosPercepcionesDelMismoConceptoYDiaSeBorraSoloLaElegidaDesdeLaLista()
+        Dim id = Empleado("RAYA DOS PERCEPCIONES", 150)
+        ' Dos periodos vacacionales (movimientos 1 y 2) pagados el mismo dia
+        LoginTests.Ejecutar("INSERT INTO Nom_Percepciones (Id_Empleado, Concepto, Fecha, Percepcion, Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES " &
+                            "(@p0, 'VACACIONES', '2026-11-04', 450, '01', '1', GETDATE(), GETDATE(), 'admin'), (@p0, 'VACACIONES', '2026-11-04', 300, '01', '2', GETDATE(), GETDATE(), 'admin')", id)
+        Using c = New Contestador().MsgBox("Eliminar movimiento", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DOS PERCEPCIONES", "ColVerPercepciones", "ErpNominas_Agregar_Percepciones", c,
+                Sub(d)
+                    Dim grid = Contestador.Control(Of DataGridView)(d, "GridPercepciones")
+                    DobleClic(grid, "ColConcepto", grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "2").Index)
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(450D, CDec(LoginTests.Escalar("SELECT SUM(Percepcion) FROM Nom_Percepciones WHERE Id_Empleado = @p0", id)))
+    End Sub
+
+    <Fact>
     Public Sub UnaDeduccionSeRegistraYSeBorraDesdeLaLista()
         Dim id = Empleado("RAYA DEDUCCION", 150)
         Dim cuenta = Function() CInt(LoginTests.Escalar("SELECT COUNT(*) FROM Nom_Deducciones WHERE Id_Empleado = @p0 AND Concepto = 'FONACOT' AND Deduccion = 120 AND Fecha = '2026-11-06'", id))
@@ -293,6 +338,23 @@ Public Class NominaTests
             Assert.Single(c.Mensajes)
         End Using
         Assert.Equal(0, cuenta())
+    End Sub
+
+    <Fact>
+    Public Sub DeDosDeduccionesDelMismoConceptoYDiaSeBorraSoloLaElegidaDesdeLaLista()
+        Dim id = Empleado("RAYA DOS DEDUCCIONES", 150)
+        ' Un descuento FONACOT programado (movimiento 5) y otro capturado a mano el mismo dia
+        LoginTests.Ejecutar("INSERT INTO Nom_Deducciones (Id_Empleado, Concepto, Fecha, Deduccion, Id_Empresa, Movimiento, Fecha_Alta, Fum, Id_Usuario) VALUES " &
+                            "(@p0, 'FONACOT', '2026-11-04', 80, '01', '5', GETDATE(), GETDATE(), 'admin'), (@p0, 'FONACOT', '2026-11-04', 100, '01', '0', GETDATE(), GETDATE(), 'admin')", id)
+        Using c = New Contestador().MsgBox("Eliminar la deduccion", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            DesdeLaLista("RAYA DOS DEDUCCIONES", "ColVerDeducciones", "ErpNominas_Agregar_Deducciones", c,
+                Sub(d)
+                    Dim grid = Contestador.Control(Of DataGridView)(d, "GridDeducciones")
+                    DobleClic(grid, "ColConcepto", grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColMovimiento").Value) = "0" AndAlso CStr(r.Cells("ColEmpleado").Value) = CStr(id)).Index)
+                End Sub)
+            Assert.Single(c.Mensajes)
+        End Using
+        Assert.Equal(80D, CDec(LoginTests.Escalar("SELECT SUM(Deduccion) FROM Nom_Deducciones WHERE Id_Empleado = @p0", id)))
     End Sub
 
     <Fact>
