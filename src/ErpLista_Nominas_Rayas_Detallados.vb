@@ -270,7 +270,7 @@ L0:
         sSql = sSql & " ne.id_empleado,     ne.cve_depto,      ne.cve_deptoGasto, "
         sSql = sSql & " ne.tipo,         ne.estatus,           ne.nombre,          "
         sSql = sSql & " ne.id_puesto,       ne.SueldoReal,            ne.tarjeta,         "
-        sSql = sSql & " nd.nombre          "
+        sSql = sSql & " nd.nombre,         ne.id_empresa     "
 
         sSql = sSql & " Order By         ne.tarjeta ,          ne.tipo,            "
         sSql = sSql & " ne.cve_depto, ne.cve_deptoGasto,   ne.id_empleado,        "
