@@ -4119,3 +4119,29 @@ GO
 -- =============================================================================================
 CREATE SYNONYM nominas_pagos_vacaciones FOR dbo.Nom_Pagos_Vacaciones
 GO
+
+-- lista
+-- =============================================================================================
+--  Reporte resumido de pedidos (frmPedidosSinInvRH y su forma anterior): un renglon por pedido
+--  del periodo; los importes llegan como texto con dos decimales (FormatNumber)
+-- =============================================================================================
+CREATE TABLE rpt_RepPedidosConInv (
+    Id              INT IDENTITY(1,1) PRIMARY KEY,
+    Id_Empresa      NVARCHAR(10)   NOT NULL,
+    Id_Sucursal     NVARCHAR(10)   NOT NULL,
+    LimiteCompras   NVARCHAR(20)   NOT NULL DEFAULT '',
+    Fecha           DATETIME       NOT NULL,
+    Pedido          NVARCHAR(20)   NOT NULL,
+    Estatus         NVARCHAR(20)   NOT NULL DEFAULT '',
+    Depto           NVARCHAR(30)   NOT NULL DEFAULT '',
+    CentroGastos    NVARCHAR(30)   NULL,
+    Proveedor       NVARCHAR(20)   NOT NULL DEFAULT '',
+    NomProveedor    NVARCHAR(200)  NOT NULL DEFAULT '',
+    Observ1         NVARCHAR(500)  NOT NULL DEFAULT '',
+    Observ2         NVARCHAR(500)  NOT NULL DEFAULT '',
+    Cantidad        NVARCHAR(30)   NOT NULL DEFAULT '',
+    ImpIva          NVARCHAR(30)   NOT NULL DEFAULT '',
+    SubTotal        NVARCHAR(30)   NOT NULL DEFAULT '',
+    Total           NVARCHAR(30)   NOT NULL DEFAULT ''
+)
+GO

@@ -262,6 +262,8 @@ L0:
                 sSql = sSql & "'" & FormatNumber(Dr("ImpIva"), 2) & "',  "
                 sSql = sSql & "'" & FormatNumber(Dr("SubTotal"), 2) & "',"
                 sSql = sSql & "'" & FormatNumber(Dr("Importe"), 2) & "') "
+                Dim CmdInserta As New SqlCommand(sSql, Glb_cnnServer)
+                CmdInserta.ExecuteNonQuery()
 
             Loop
 

@@ -169,8 +169,9 @@ MError:
     End Sub
 
     ''' <summary>
-    ''' Same pattern as the per-pedido version, with summary columns. It returns True only when rows
-    ''' exist and False on any error.
+    ''' Same pattern as the per-pedido version, with summary columns, except that each row's insert
+    ''' is run into rpt_RepPedidosConInv, the table the summary report reads. It returns True only
+    ''' when rows exist and False on any error.
     ''' </summary>
     Private Function GeneraReportePedidosResumido() As Boolean
         On Error GoTo MError
@@ -221,6 +222,8 @@ MError:
                 ' Total is filled from Importe, which the query computes as costo + impiva, e.g.
                 ' 100.00 + 16.00 gives 116.00.
                 strSQL = strSQL & "'" & FormatNumber(dr("Importe"), 2) & "') "                                                       '  TOTAL
+                Dim cmdInserta As New SqlCommand(strSQL, Conexiones.Glb_cnnServer)
+                cmdInserta.ExecuteNonQuery()
             Loop
 
             GeneraReportePedidosResumido = True

@@ -517,6 +517,22 @@ Public Class PedidosTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("frmPedidosSinInvRH", "T-RESN")>
+    <InlineData("frmPedidosSinInvRH_Ant", "T-RESA")>
+    Public Sub ElReporteResumidoGuardaEnSuTablaLasOrdenesDelPeriodo(forma As String, pedido As String)
+        LoginTests.Ejecutar("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Estatus, CentroGastos, Observ1, Cantidad, Costo, ImpIva) " &
+                            "VALUES ('01', '01', @p1, 'SININVENT', @p0, '100', 'Actualizad', 'GENERAL', 'GASTO RESUMIDO', 1, 1000, 160); " &
+                            "INSERT INTO PedidosTienda (Id_Empresa, Id_Sucursal, Pedido) VALUES ('01', '01', @p1)", Date.Today, pedido)
+        Using cc = New Contestador().MsgBox("Error", DialogResult.OK).MsgBox("Reporte Resumido", DialogResult.Yes)
+            Dim f As Form = If(forma = "frmPedidosSinInvRH", CType(Abrir(Of frmPedidosSinInvRH)(forma), Form), Abrir(Of frmPedidosSinInvRH_Ant)(forma))
+            C(Of Button)(f, "BtnReporteResumido").PerformClick()
+            Assert.Single(cc.Mensajes)
+        End Using
+        ' El reporte lee esta tabla: un renglon por orden, con el total (costo + IVA)
+        Assert.Equal("1,160.00", CStr(LoginTests.Escalar("SELECT Total FROM rpt_RepPedidosConInv WHERE Pedido = @p0", pedido)))
+    End Sub
+
     <Fact>
     Public Sub LosRenglonesDeLaOrdenSeImportanDeExcelYSeGuardan()
         Dim pedido = Orden("T-XLS", "Captura", "PENDIENTE")
