@@ -344,7 +344,7 @@ L0:
                     Acumula_listados += dias_trabajados
 
                     Acumula_sueldo += dr_Lector.Item("SueldoReal")
-                    Acumula_sueldo_bruto += ((dias_trabajados * dr_Lector.Item("SueldoReal")) + (dr_Lector.Item("horasextra") * num_pagos)) - dr_Lector.Item("deducciones")
+                    Acumula_sueldo_bruto += ((dias_trabajados * dr_Lector.Item("SueldoReal")) - dr_Lector.Item("deducciones"))
                     Acumula_horas_extra += dr_Lector.Item("horasextra")
                     Acumula_pago_horas += (dr_Lector.Item("horasextra") * num_pagos)
                     ' Sueldo-Deducc column is days × SueldoReal − deducciones, e.g. 6 × 400 − 150

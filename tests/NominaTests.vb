@@ -483,6 +483,26 @@ Public Class NominaTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaListaDetalladaConTodosLosActivosTotalizaElSueldoSinLasHorasExtra()
+        Dim id = Empleado("HORAS EXTRA DETALLE", 80)
+        Asistencia(id, "2026-11-02", "2026-11-03")
+        LoginTests.Ejecutar("INSERT INTO nominas_horas_extra (Id_Empleado, Id_Empresa, Fecha, Horas) VALUES (@p0, '01', '2026-11-03', 4)", id)
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "HORAS EXTRA DETALLE"
+            Contestador.Control(Of CheckBox)(f, "ChkMostrarActivosSinDiasT").Checked = True
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Empty(c.Mensajes)
+            ' Sueldo-Deducc 2 x 80 = 160; las 4 horas extra a 80 / 8 (40) van en Complemento; el
+            ' renglon de totales suma lo mismo que los renglones
+            Assert.Equal({"160.00", "40.00", "200.00"}, Celdas(f.Grid, 0, "ColSueldo", "ColPercepciones", "ColTotal"))
+            Assert.Equal({"160.00", "40.00", "200.00"}, Celdas(f.Grid, 1, "ColSueldo", "ColPercepciones", "ColTotal"))
+        End Using
+    End Sub
+
     Private Shared Function Aguinaldos(nombre As String) As ErpNominas_Lista_Rayas_Aguinaldos
         Dim id = Empleado(nombre, 300)
         Asistencia(id, "2026-12-01", "2026-12-02")
