@@ -579,6 +579,11 @@ L0:
                 Cmd.Dispose()
                 GeneraRespaldoRayas = True
                 Transa.Commit()
+            Else
+                ' The reader and the transaction are released even with nothing to back up;
+                ' otherwise every later command on the shared connection fails.
+                dr_lector.Close()
+                Transa.Rollback()
             End If
 
         Catch ex As Exception

@@ -484,6 +484,25 @@ Public Class NominaTests
     End Sub
 
     <Fact>
+    Public Sub UnRespaldoSinEmpleadosDejaSeguirConsultando()
+        Dim id = Empleado("RESPALDO VACIO DETALLE", 90)
+        Asistencia(id, "2026-11-02")
+        Using c = New Contestador().Al("Descripcion Respaldo", Sub(d) d.DialogResult = DialogResult.OK).
+                                    MsgBox("Deseas Generar el respaldo", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "NADIE SE LLAMA ASI"
+            Contestador.Control(Of Button)(f, "BtnRespaldar").PerformClick()
+            ' Sin empleados no hay respaldo; la consulta siguiente corre como siempre
+            f.TxtFiltroEmpleado.Text = "RESPALDO VACIO DETALLE"
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Single(c.Mensajes)
+            Assert.Equal({CStr(id), "1"}, Celdas(f.Grid, 0, "ColClave", "ColDiasTrab"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LaListaDetalladaConTodosLosActivosTotalizaElSueldoSinLasHorasExtra()
         Dim id = Empleado("HORAS EXTRA DETALLE", 80)
         Asistencia(id, "2026-11-02", "2026-11-03")
