@@ -446,6 +446,7 @@ L0:
 
             ' The .rpt file is read from GlbRutaAccesoReportes\<application title>\ on every
             ' click, so it must sit in that folder.
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaRayas)
             ' Crystal formula text must be a literal, hence the surrounding single quotes.
@@ -1213,6 +1214,7 @@ L0:
             Dim Forma As New Erp_Visor_Reportes
             str_Detalle_reporte = "REPORTE DE PERIODO SEMANAL : " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
 
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaBancos)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"
@@ -1272,6 +1274,7 @@ L0:
             Dim str_Detalle_reporte As String
             str_Detalle_reporte = "REPORTE PERIODO " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
 
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaRayas)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"
@@ -1349,6 +1352,7 @@ L0:
             glb_nombre_reporte_crystal = "rptListaBancosDetallado.rpt"
             Dim Forma As New Erp_Visor_Reportes
             str_Detalle_reporte = "REPORTE DE PERIODO SEMANAL : " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaBancos)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"

@@ -502,6 +502,28 @@ Public Class NominaTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("BtnReporte", "rptListaRayas.rpt")>
+    <InlineData("BtnReporteBancos", "rptListaBancos.rpt")>
+    <InlineData("BtnResumenNomina", "rptListaRayasRES.rpt")>
+    <InlineData("BtnReporteBancosDet", "rptListaBancosDetallado.rpt")>
+    Public Sub LosReportesDeLaListaDetalladaSeVenConSusRenglones(boton As String, reporte As String)
+        Asistencia(Empleado("REPORTE DETALLE", 90), "2026-11-02")
+        ' Como al entrar al programa: aun no se ha abierto ningun reporte
+        glb_objeto_reporte = Nothing
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes).MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "REPORTE DETALLE"
+            Contestador.Control(Of Button)(f, boton).PerformClick()
+            Assert.Single(c.Mensajes)
+            Dim v = Visor()
+            Assert.EndsWith(reporte, CType(v.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).FileName)
+            Assert.Contains(v.Grid.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(x) Convert.ToString(x.Value) = "REPORTE DETALLE"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub LaListaDetalladaConTodosLosActivosTotalizaElSueldoSinLasHorasExtra()
         Dim id = Empleado("HORAS EXTRA DETALLE", 80)
