@@ -270,7 +270,7 @@ L0:
         sSql = sSql & " ne.id_empleado,     ne.cve_depto,      ne.cve_deptoGasto, "
         sSql = sSql & " ne.tipo,         ne.estatus,           ne.nombre,          "
         sSql = sSql & " ne.id_puesto,       ne.SueldoReal,            ne.tarjeta,         "
-        sSql = sSql & " nd.nombre          "
+        sSql = sSql & " nd.nombre,         ne.id_empresa     "
 
         sSql = sSql & " Order By         ne.tarjeta ,          ne.tipo,            "
         sSql = sSql & " ne.cve_depto, ne.cve_deptoGasto,   ne.id_empleado,        "
@@ -344,7 +344,7 @@ L0:
                     Acumula_listados += dias_trabajados
 
                     Acumula_sueldo += dr_Lector.Item("SueldoReal")
-                    Acumula_sueldo_bruto += ((dias_trabajados * dr_Lector.Item("SueldoReal")) + (dr_Lector.Item("horasextra") * num_pagos)) - dr_Lector.Item("deducciones")
+                    Acumula_sueldo_bruto += ((dias_trabajados * dr_Lector.Item("SueldoReal")) - dr_Lector.Item("deducciones"))
                     Acumula_horas_extra += dr_Lector.Item("horasextra")
                     Acumula_pago_horas += (dr_Lector.Item("horasextra") * num_pagos)
                     ' Sueldo-Deducc column is days × SueldoReal − deducciones, e.g. 6 × 400 − 150
@@ -446,6 +446,7 @@ L0:
 
             ' The .rpt file is read from GlbRutaAccesoReportes\<application title>\ on every
             ' click, so it must sit in that folder.
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaRayas)
             ' Crystal formula text must be a literal, hence the surrounding single quotes.
@@ -579,6 +580,11 @@ L0:
                 Cmd.Dispose()
                 GeneraRespaldoRayas = True
                 Transa.Commit()
+            Else
+                ' The reader and the transaction are released even with nothing to back up;
+                ' otherwise every later command on the shared connection fails.
+                dr_lector.Close()
+                Transa.Rollback()
             End If
 
         Catch ex As Exception
@@ -1208,6 +1214,7 @@ L0:
             Dim Forma As New Erp_Visor_Reportes
             str_Detalle_reporte = "REPORTE DE PERIODO SEMANAL : " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
 
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaBancos)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"
@@ -1267,6 +1274,7 @@ L0:
             Dim str_Detalle_reporte As String
             str_Detalle_reporte = "REPORTE PERIODO " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
 
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaRayas)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"
@@ -1344,6 +1352,7 @@ L0:
             glb_nombre_reporte_crystal = "rptListaBancosDetallado.rpt"
             Dim Forma As New Erp_Visor_Reportes
             str_Detalle_reporte = "REPORTE DE PERIODO SEMANAL : " & Trim(Periodo) & ",  TIPO : " & Trim(CboTipoConsulta.Text) & ""
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
             glb_objeto_reporte.SetDataSource(DtrptListaBancos)
             glb_objeto_reporte.DataDefinition.FormulaFields("DetalleReporte").Text = "'" & str_Detalle_reporte & "'"
