@@ -211,14 +211,10 @@ L0:
             ' of 0.02.
             VarDescuentoFinal = CDbl(FormatNumber((CDbl(TxtTotalDescuento.Text) - CDbl(TxtImportePrestamo.Text)), 2))
 
-            ' When the equal payments overshoot, the extra comes off the last payment only. With
-            ' the numbers above, the last payment is 333.32 and the three add up to 1000.00. When
-            ' they fall short (3 of 333.33), the shortfall is added to it: 333.34.
-            If VarDescuentoFinal > 0 Then
-                VarDescuentoFinal = CDbl(TxtDescuento.Text) - VarDescuentoFinal
-            Else
-                VarDescuentoFinal = CDbl(TxtDescuento.Text) - VarDescuentoFinal
-            End If
+            ' The last payment takes the difference: an extra comes off it, a shortfall is added
+            ' to it. With the numbers above it is 333.32 and the three add up to 1000.00; with 3
+            ' of 333.33 (short by 0.01) it is 333.34.
+            VarDescuentoFinal = CDbl(TxtDescuento.Text) - VarDescuentoFinal
 
             ' Inserts one deduction per period. Every period except the last uses TxtDescuento,
             ' and the last uses the adjusted amount. With zero periods nothing is inserted, but
