@@ -709,7 +709,7 @@ Err_Inserta_TipoDoctos:
         Sql += " Select Id_Vendedor                "
         Sql += " From  Vendedores V                "
 
-        Sql += " Where V                "
+        Sql += " Where V.Id_Vendedor <> ''   "
 
         Sql += " Order By Id_Vendedor, Nombre Asc  "
 
