@@ -217,7 +217,7 @@ Partial Class ErpNominas_Lista_Rayas_Aguinaldos
         Me.CboTipoPago.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CboTipoPago.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CboTipoPago.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.CboTipoPago.Items.AddRange(New Object() {"TODOS", "TARJETA", "EFECTIVO"})
+        Me.CboTipoPago.Items.AddRange(New Object() {"TODOS", "TARJETA", "EFECTIVO", "BANCO"})
         Me.CboTipoPago.Location = New System.Drawing.Point(1167, 50)
         Me.CboTipoPago.Margin = New System.Windows.Forms.Padding(4)
         Me.CboTipoPago.Name = "CboTipoPago"

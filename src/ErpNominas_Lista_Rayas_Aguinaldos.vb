@@ -202,6 +202,9 @@ catch_:
                 ' as length 0 and is treated as EFECTIVO. Len of NULL is NULL, so an employee with
                 ' a NULL tarjeta matches neither TARJETA nor EFECTIVO.
                 sSql = sSql & " And RTrim(Len(ne.tarjeta)) >= 1    "
+            ElseIf Trim(Me.CboTipoPago.Text) = "BANCO" Then
+                ' BANCO, which the Scotiabank layout selects, takes everyone not paid in cash.
+                sSql = sSql & " And ne.tipo_pago <> 'EFECTIVO'  "
             Else
                 sSql = sSql & " And RTrim(Len(ne.tarjeta))  = 0    "
             End If

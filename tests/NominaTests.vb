@@ -644,6 +644,25 @@ Public Class NominaTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElLayoutScotiabankDeAguinaldosDejaFueraAQuienCobraEnEfectivo()
+        ' Quien cobra en efectivo no tiene cuenta: con el tipo de pago BANCO que pide el layout no entra
+        Dim id = Empleado("AGUINALDO BANCO EFECTIVO", 300, "")
+        LoginTests.Ejecutar("UPDATE Nom_Empleados SET Tipo_Pago = 'EFECTIVO', Cuenta = '' WHERE Id_Empleado = @p0", id)
+        Movimiento("Nom_Percepciones", id, "2026-12-10", "AGUINALDO", 1000)
+        Using c = New Contestador().MsgBox("Deseas generar", DialogResult.Yes).MsgBox("seleccionar la opcion de tipo de pago", DialogResult.Yes).
+                                    MsgBox("invalido", DialogResult.OK).MsgBox("Error", DialogResult.OK)
+            Dim f = Aguinaldos("AGUINALDO BANCO")
+            Contestador.Control(Of Button)(f, "BtnGenLayoutScotia").PerformClick()
+            Assert.Equal(2, c.Mensajes.Count)
+            Assert.Equal("BANCO", f.CboTipoPago.Text)
+            Dim layout = misaNix.My.MyProject.Forms.ErpNominas_Layout_Scotiabank
+            Assert.Equal(2, layout.Grid.Rows.Count)
+            Assert.Equal("AGUINALDO BANCO", CStr(layout.Grid.Rows(0).Cells(7).Value))
+            Assert.Equal("4,500.00", layout.TxtImportePagos.Text)
+        End Using
+    End Sub
+
     Private Shared Function ListaPtu(nombre As String) As ErpNominas_Lista_PTU
         Dim id = Empleado(nombre, 200)
         Asistencia(id, "2026-05-04")
