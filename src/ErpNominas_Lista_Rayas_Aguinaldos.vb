@@ -239,7 +239,8 @@ catch_:
         Dim sSql As String = EstableceSql()
         Dim Comando As New SqlCommand(sSql, Glb_cnnServer)
         Call AgregaParametros(Comando)
-        ' The reader occupies the shared connection until it is closed after the loop.
+        ' The reader occupies the shared connection until it is closed after the loop, or at
+        ' catch_ when a row fails.
         Dim DtsetBase As SqlDataReader = Comando.ExecuteReader
         glb_contador = 0
         Me.Cursor = Cursors.WaitCursor
@@ -285,6 +286,7 @@ catch_:
         Exit Sub
 catch_:
         Me.Cursor = Cursors.Default
+        If Not DtsetBase Is Nothing AndAlso Not DtsetBase.IsClosed Then DtsetBase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error (RellenaGrid)")
     End Sub
     Private Function GeneraRespaldoRayas() As Boolean
@@ -456,6 +458,7 @@ catch_:
 catch_:
         GeneraListaRayas = False
         Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaRayas )")
     End Function
     Private Function GeneraListaBancos() As Boolean
@@ -529,6 +532,7 @@ catch_:
 catch_:
         GeneraListaBancos = False
         Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaBancos )")
     End Function
     Private Function GeneraLAYOUTNOMINABANCOMER() As Boolean
@@ -587,6 +591,8 @@ catch_:
         Exit Function
 catch_:
         GeneraLAYOUTNOMINABANCOMER = False
+        Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraLAYOUTNOMINABANCOMER )")
     End Function
     Private Function GeneraListaRECIBOSNOMINA() As Boolean
@@ -627,6 +633,8 @@ catch_:
         Exit Function
 catch_:
         GeneraListaRECIBOSNOMINA = False
+        Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaRECIBOSNOMINA )")
     End Function
     Private Function GeneraListaMicrosip() As Boolean
@@ -697,6 +705,8 @@ catch_:
         Exit Function
 catch_:
         GeneraListaMicrosip = False
+        Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraListaMicrosip )")
     End Function
     Private Sub BtnRes_Click(sender As Object, e As EventArgs)
@@ -944,6 +954,7 @@ catch_:
         Exit Function
 catch_:
         Me.Cursor = Cursors.Default
+        If Not Dtsetbase Is Nothing AndAlso Not Dtsetbase.IsClosed Then Dtsetbase.Close()
         GeneraLAYOUTNOMINASCOTIABANK = False
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( GeneraLAYOUTNOMINASCOTIABANK )")
     End Function
