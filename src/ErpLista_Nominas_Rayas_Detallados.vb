@@ -325,9 +325,8 @@ L0:
 
             While dr_Lector.Read
                 Acumula_activos = Acumula_activos + 1
-                ' The hourly rate is SueldoReal / 8, e.g. 400 gives 50. It is computed only while
-                ' num_pagos is still 0.
-                num_pagos = IIf(num_pagos = 0, dr_Lector.Item("SueldoReal") / 8, num_pagos)
+                ' The hourly rate is each employee's own SueldoReal / 8, e.g. 400 gives 50.
+                num_pagos = dr_Lector.Item("SueldoReal") / 8
                 'Dias trabajados
                 dias_trabajados = DiasTrabajados(Trim(dr_Lector.Item("id_empleado")), Transa)
                 ' Percepcion_oculta fills the Complemento column: percepciones plus overtime hours
@@ -532,7 +531,7 @@ L0:
                     sSql = sSql & " id_usuario)  "
                     Dias_trabajados = DiasTrabajados(Trim(dr_lector.Item("id_empleado")), Transa)
                     Sueldo_a_pagar = Dias_trabajados * dr_lector.Item("SueldoReal")
-                    If Num_pagos = 0 Then Num_pagos = CDbl(dr_lector.Item("SueldoReal")) / 8
+                    Num_pagos = CDbl(dr_lector.Item("SueldoReal")) / 8
                     Horas_por_extra_a_pagar = Num_pagos * CDbl(dr_lector.Item("horasextra"))
                     ' This is the same total as the grid: days × SueldoReal + overtime pay +
                     ' percepciones − deducciones.
@@ -629,7 +628,7 @@ L0:
                 rowTemp = DtrptListaRayas.NewRow()
                 Pulsos = DiasTrabajados(Trim(dr_Lector.Item("id_empleado")), Transa)
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal")
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
                 Horas_por_extra_a_pagar = Num_pagos * CDbl(dr_Lector.Item("horasextra"))
 
                 Percepcion_oculta = dr_Lector.Item("percepciones") + Horas_por_extra_a_pagar + Sueldo_a_pagar
@@ -714,7 +713,7 @@ L0:
                 ' complemento is 30 + 2 × 50 = 130, and the total is 2450.
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") + dr_Lector.Item("percepciones") - dr_Lector.Item("deducciones") - dr_Lector.Item("gratificaciones")
 
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
 
                 Pago_horas = Num_pagos * CDbl(dr_Lector.Item("horasextra"))
                 'al proceso de Complemento le sumamos la Gratificacion
@@ -814,7 +813,7 @@ L5:
                 ' Example: 6 × 400 + 100 − 30 = 2470, plus 130 complemento, minus 150, gives 2450.
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") + dr_Lector.Item("percepciones") - dr_Lector.Item("gratificaciones")
 
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
                 Pago_horas = Num_pagos * CDbl(dr_Lector.Item("horasextra"))
 
                 'al proceso de Complemento le sumamos la Gratificacion
@@ -915,7 +914,7 @@ L5:
             While dr_Lector.Read
                 Pulsos = DiasTrabajados(Trim(dr_Lector.Item("id_empleado")), Transa)
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") + dr_Lector.Item("percepciones") - dr_Lector.Item("deducciones") - dr_Lector.Item("gratificaciones")
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
 
                 ' The folio is FormatoNumFolio's prefix for the counter's digit count, followed by
                 ' the counter itself.
@@ -993,7 +992,7 @@ L0:
                 Pulsos = DiasTrabajados(Trim(dr_Lector.Item("id_empleado")), Transa)
 
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") - dr_Lector.Item("deducciones")
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
 
                 Pago_horas = Num_pagos * CDbl(dr_Lector.Item("horasextra"))
                 'se le suma al incentivo el pago por horas extras
@@ -1061,7 +1060,7 @@ L0:
                 rowTemp = DtrptReciboNomina.NewRow()
                 Pulsos = DiasTrabajados(Trim(dr_Lector.Item("id_empleado")), Transa)
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") - dr_Lector.Item("Deducciones")
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
                 Pago_horas = Num_pagos * CDbl(dr_Lector.Item("horasextra"))
                 Horas_por_extra_a_pagar = dr_Lector.Item("gratificaciones") + Pago_horas
                 ' The receipt amount is days × SueldoReal − deducciones + gratificaciones +
@@ -1127,7 +1126,7 @@ L0:
                 ' Sueldo and come back in Complemento.
                 Sueldo_a_pagar = Pulsos * dr_Lector.Item("SueldoReal") + dr_Lector.Item("Percepciones") - dr_Lector.Item("Deducciones") - dr_Lector.Item("Gratificaciones")
 
-                If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
+                Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
                 If Num_pagos = 0 Then Num_pagos = CDbl(dr_Lector.Item("SueldoReal")) / 8
 
                 Pago_horas = Num_pagos * CDbl(dr_Lector.Item("horasextra"))

@@ -606,6 +606,27 @@ Public Class NominaTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LaListaDetalladaPagaLasHorasExtraDeCadaEmpleadoConSuSueldo()
+        Dim uno = Empleado("TARIFA HORA UNO", 80)
+        Dim dos = Empleado("TARIFA HORA DOS", 160)
+        For Each id In {uno, dos}
+            Asistencia(id, "2026-11-02")
+            LoginTests.Ejecutar("INSERT INTO nominas_horas_extra (Id_Empleado, Id_Empresa, Fecha, Horas) VALUES (@p0, '01', '2026-11-03', 4)", id)
+        Next
+        Using c = New Contestador().MsgBox("Error", DialogResult.OK)
+            Dim f = Abrir(Of ErpLista_Nominas_Rayas_Detallados)("Reportes")
+            f.dpFechaIniConsulta.Value = New Date(2026, 11, 2)
+            f.dpFechaFinConsulta.Value = New Date(2026, 11, 8)
+            f.TxtFiltroEmpleado.Text = "TARIFA HORA"
+            Contestador.Control(Of Button)(f, "cmdRefrescar").PerformClick()
+            Assert.Empty(c.Mensajes)
+            ' Las 4 horas extra de cada uno a su propio sueldo / 8: 4 x 10 y 4 x 20
+            Assert.Equal({"TARIFA HORA UNO", "40.00", "120.00"}, Celdas(f.Grid, 0, "ColNombre", "ColPercepciones", "ColTotal"))
+            Assert.Equal({"TARIFA HORA DOS", "80.00", "240.00"}, Celdas(f.Grid, 1, "ColNombre", "ColPercepciones", "ColTotal"))
+        End Using
+    End Sub
+
     Private Shared Function Aguinaldos(nombre As String) As ErpNominas_Lista_Rayas_Aguinaldos
         Dim id = Empleado(nombre, 300)
         Asistencia(id, "2026-12-01", "2026-12-02")
