@@ -970,7 +970,7 @@ L0:
         Dim Sueldo_a_pagar As Double
         Dim Total_a_pagar As Double
         Dim Fraccion As Double
-        Dim Sueldo_por_pagar As Double
+        Dim Sueldo_por_pagar As String
 
         On Error GoTo L0
 
@@ -1039,7 +1039,7 @@ L0:
         Dim Sueldo_a_pagar As Double
         Dim Total_a_pagar As Double
         Dim Fraccion As Double
-        Dim Sueldo_por_pagar As Double
+        Dim Sueldo_por_pagar As String
 
         On Error GoTo L0
 
