@@ -167,6 +167,7 @@ L0:
         sSql = sSql & " ne.nombre , "
         sSql = sSql & " ne.tarjeta, "
         sSql = sSql & " ne.SueldoReal, "
+        sSql = sSql & " ne.SueldoNominal As sueldo_nominal, "
         ' Overtime hours use a plain inclusive date range, not the overlap rule used for the
         ' amounts below.
         sSql = sSql & " (Select CoalEsce(Sum(horas),0) From nominas_horas_extra nhe "
@@ -270,7 +271,7 @@ L0:
         sSql = sSql & " ne.id_empleado,     ne.cve_depto,      ne.cve_deptoGasto, "
         sSql = sSql & " ne.tipo,         ne.estatus,           ne.nombre,          "
         sSql = sSql & " ne.id_puesto,       ne.SueldoReal,            ne.tarjeta,         "
-        sSql = sSql & " nd.nombre,         ne.id_empresa     "
+        sSql = sSql & " nd.nombre,         ne.id_empresa,    ne.SueldoNominal     "
 
         sSql = sSql & " Order By         ne.tarjeta ,          ne.tipo,            "
         sSql = sSql & " ne.cve_depto, ne.cve_deptoGasto,   ne.id_empleado,        "
