@@ -1181,8 +1181,10 @@ L0:
             glb_nombre_reporte_crystal = "rptListaRayasRes.rpt"
             Dim Forma As New Erp_Visor_Reportes
 
-            glb_objeto_reporte.DataDefinition.FormulaFields("Departamentos").Text = "'( " & Replace(Crear_filtro_nominas_departamentos(LstDeptos), "'", "") & "'"
+            glb_objeto_reporte = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             glb_objeto_reporte.Load(GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
+            glb_objeto_reporte.SetDataSource(DtrptListaRayas)
+            glb_objeto_reporte.DataDefinition.FormulaFields("Departamentos").Text = "'( " & Replace(Crear_filtro_nominas_departamentos(LstDeptos), "'", "") & "'"
             Forma.Visor.ReportSource = glb_objeto_reporte
             Forma.Text = "Reporte de Rayas Por Departamento"
             Forma.WindowState = FormWindowState.Maximized

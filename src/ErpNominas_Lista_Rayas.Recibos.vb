@@ -363,8 +363,10 @@ Error_Renamed:
                 ' Reports are loaded from GlbRutaAccesoReportes, then a folder named after the
                 ' application title, then the .rpt file name.
                 glb_objeto_reporte.Load(NetVariables.GlbRutaAccesoReportes & "\" & My.Application.Info.Title & "\" & glb_nombre_reporte_crystal)
-                ' The Departamentos formula shows the departments picked in LstDeptos.
-                glb_objeto_reporte.DataDefinition.FormulaFields.Item("Departamentos").Text = Erp_Nominas.Crear_filtro_nominas_departamentos(LstDeptos)
+                glb_objeto_reporte.SetDataSource(DtrptListaRayas)
+                ' The Departamentos formula shows the departments picked in LstDeptos, as a
+                ' quoted literal without the filter's own apostrophes.
+                glb_objeto_reporte.DataDefinition.FormulaFields.Item("Departamentos").Text = "'( " & Replace(Erp_Nominas.Crear_filtro_nominas_departamentos(LstDeptos), "'", "") & "'"
                 Reporte.Visor.ReportSource = glb_objeto_reporte
                 Reporte.Text = "Reporte de rayas por departamento"
                 Reporte.WindowState = FormWindowState.Maximized
