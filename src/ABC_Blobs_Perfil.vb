@@ -13,8 +13,11 @@ Public Class ABC_Blobs_Perfil
     Private _accesKey As String
     Private ReadOnly _blobServiceClient As BlobServiceClient
     Public Sub New()
-        ' Credentials must be loaded here, before the client below is built from them.
+        ' Credentials must be loaded here, before the client below is built from them. Without
+        ' them no client is built: the photo download returns Nothing and the upload fails in its
+        ' caller's Try.
         TraerLlave()
+        If _storageAccount Is Nothing Then Return
 
         Dim credential = New StorageSharedKeyCredential(_storageAccount, _accesKey)
         Dim blobUri = If(System.Configuration.ConfigurationManager.AppSettings("AzureBlobEndpoint"), "https://{account}.blob.core.windows.net").Replace("{account}", _storageAccount)
@@ -29,13 +32,14 @@ Public Class ABC_Blobs_Perfil
         diccionario.Add("@msg", "N/A")
 
         Dim _dt As DataTable = _Azure_SQL.GetConsultaSP(diccionario)
-        ' @iError and @msg are read back from the dictionary after the call; a nonzero @iError
-        ' skips loading the credentials.
+        ' @iError and @msg are read back from the dictionary after the call; a nonzero @iError,
+        ' a failed query (Nothing, already reported by GetConsultaSP) or no row skips loading the
+        ' credentials.
         If CInt(diccionario("@iError")) <> 0 Then
             Dim mensajeError As String = diccionario("@msg").ToString()
             MsgBox("Error en el procedimiento almacenado: " & mensajeError, MsgBoxStyle.Critical, "Error")
             Return
-        Else
+        ElseIf _dt IsNot Nothing AndAlso _dt.Rows.Count > 0 Then
             ' Columns 2 and 3 of the first row are used as the storage account name and key.
             _storageAccount = _dt.Rows(0)(2).ToString()
             _accesKey = _dt.Rows(0)(3).ToString()
