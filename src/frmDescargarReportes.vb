@@ -44,8 +44,10 @@ Public Class frmDescargarReportes
         ' Parsear la respuesta FTP (porque contiene los nombres y atributos del archivo)
         For Each line As String In lines
             ' Splitting into at most 9 pieces keeps the ninth field whole, so names with spaces
-            ' survive. This expects Unix-style listing lines: permissions first, name ninth.
+            ' survive. This expects Unix-style listing lines: permissions first, name ninth. A line
+            ' with fewer fields (such as a "total" line) names no entry and is skipped.
             Dim tokens() As String = line.Split(New [Char]() {" "c}, 9, StringSplitOptions.RemoveEmptyEntries)
+            If tokens.Length < 9 Then Continue For
             Dim name As String = tokens(8)
             Dim permissions As String = tokens(0)
             Dim localFilePath As String = Path.Combine(localPath, name)

@@ -242,6 +242,68 @@ Public Class SatTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Un servidor que abre cada listado con un renglon "total N" (como /bin/ls -l), aqui pyftpdlib
+    ''' con ese renglon antes de sus entradas: el renglon no nombra archivo y la descarga sigue.
+    ''' </summary>
+    <Fact>
+    Public Sub UnListadoConRenglonDeTotalSeDescargaCompleto()
+        Dim url = New Uri(ConfigurationManager.AppSettings("DescargaFtp_Url"))
+        Dim origen = Path.Combine(SqlServerFixture.Raiz(), "tests", "ftp")
+        Dim destino = Path.Combine(Path.GetTempPath(), "misaNix_reportes_" & Guid.NewGuid().ToString("N"))
+        Dim guion = Path.Combine(Path.GetTempPath(), "misaNix_ftp_total_" & Guid.NewGuid().ToString("N") & ".py")
+        File.WriteAllText(guion, String.Join(vbLf,
+            "import sys",
+            "from pyftpdlib.authorizers import DummyAuthorizer",
+            "from pyftpdlib.filesystems import AbstractedFS",
+            "from pyftpdlib.handlers import FTPHandler",
+            "from pyftpdlib.servers import FTPServer",
+            "class Fs(AbstractedFS):",
+            "    def format_list(self, basedir, listing, ignore_err=True):",
+            "        yield ('total %d\r\n' % len(listing)).encode()",
+            "        yield from AbstractedFS.format_list(self, basedir, listing, ignore_err)",
+            "a = DummyAuthorizer()",
+            "a.add_user(sys.argv[3], sys.argv[4], sys.argv[2])",
+            "FTPHandler.authorizer = a",
+            "FTPHandler.abstracted_fs = Fs",
+            "FTPServer(('127.0.0.1', int(sys.argv[1])), FTPHandler).serve_forever()", ""))
+        Dim ftp = Process.Start(New ProcessStartInfo("/usr/bin/python3",
+            $"""{guion}"" {url.Port} ""{origen}"" {ConfigurationManager.AppSettings("DescargaFtp_Usuario")} {ConfigurationManager.AppSettings("DescargaFtp_Password")}") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Try
+            ftp.BeginOutputReadLine()
+            ftp.BeginErrorReadLine()
+            Assert.True(SqlServerFixture.PuertoAbierto(ftp, url.Port, 30), "el servidor FTP no abrio el puerto " & url.Port)
+            LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '1' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+            Dim mdi = Entrar()
+            Dim abierta As Boolean
+            Using c = New Contestador().MsgBox("Descargar Archivos", DialogResult.Yes).MsgBox("Error", DialogResult.OK).
+                Al("frmDescargarReportes", Sub(d)
+                                               Contestador.Control(Of TextBox)(d, "txtDestino").Text = destino
+                                               Contestador.Control(Of Button)(d, "cmdAceptar").PerformClick()
+                                               ' tras un error la ventana queda abierta: se cierra aqui y la prueba falla
+                                               abierta = d.Visible
+                                               If abierta Then Contestador.Control(Of Button)(d, "cmdCancelar").PerformClick()
+                                           End Sub)
+                Contestador.Control(Of Button)(mdi, "BtnSincReportes").PerformClick()
+                Assert.Single(c.Mensajes)
+            End Using
+            Assert.False(abierta)
+            Dim carpeta = Path.Combine(origen, "REPORTES", "T01", "misaNix")
+            Dim archivos = Function(raiz As String) Directory.GetFiles(raiz, "*", SearchOption.AllDirectories).
+                Select(Function(a) a.Substring(raiz.Length)).OrderBy(Function(a) a).ToList()
+            Assert.Equal(archivos(carpeta), archivos(destino))
+        Finally
+            ' ShowDialog la deja oculta con su dueño; se libera aqui y no en el finalizador
+            Formas.frmDescargarReportes.Dispose()
+            LoginTests.Ejecutar("UPDATE NetParametros SET Valor = '0' WHERE Parametro = 'SINCRONIZA_ARCHIVOS_RPT'")
+            If Not ftp.HasExited Then ftp.Kill()
+            ftp.WaitForExit(5000)
+            File.Delete(guion)
+            If Directory.Exists(destino) Then Directory.Delete(destino, True)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Thread.CurrentThread.CurrentCulture = Cultura
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
