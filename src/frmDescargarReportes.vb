@@ -203,10 +203,10 @@ L0:
         Else
             iOpcThreadLoading = 1
         End If
+        If iOpcThreadLoading = 1 Then thLoading.Abort()
         ' A started Thread cannot be restarted, so a new one is created for each download.
         thLoading = New System.Threading.Thread(AddressOf MostrarBoxLoading)
         Caja = Nothing
-        If iOpcThreadLoading = 1 Then thLoading.Abort()
         thLoading.Start()
     End Sub
 
