@@ -1210,6 +1210,7 @@ ErrPalabras:
 
                     If Dtr.Count <= 0 Then
                         TienePermiso = False
+                        rs.Close()
                         GoTo ErrPermisos
                     Else
                         For Each dr In Dtr
@@ -1238,6 +1239,7 @@ ErrPalabras:
                     NetVariables.Glb_Permiso_Mod = -1
                     NetVariables.Glb_Permiso_Eli = -1
                 End If
+                rs.Close()
                 Return True
             End While
         Else
