@@ -230,8 +230,10 @@ HayError:
         Exit Sub
 
 Hay_Error:
-        ' Rows already added stay in the grid, and the blank trailing row is not appended.
+        ' Rows already added stay in the grid, and the blank trailing row is not appended. The
+        ' reader is closed so it does not stay open on the shared connection.
         Cursor = Cursors.Default
+        If Not DtsCondigos Is Nothing AndAlso Not DtsCondigos.IsClosed Then DtsCondigos.Close()
         DtsCondigos = Nothing
         Cmd = Nothing
         MsgBox(Err.Description, vbCritical, "Error ( RellenaGrid )")
@@ -281,6 +283,7 @@ Hay_Error:
         Return True
 Hayerror:
         TraerDatosIncidencia = False
+        If Not Dts Is Nothing AndAlso Not Dts.IsClosed Then Dts.Close()
         MsgBox(Err.Description, vbCritical, "Error ( TraerDatosIncidencia )")
     End Function
     'Revisado 27 de dic 2022
