@@ -145,7 +145,9 @@ ErrorDatosTotalesChecador:
                 OneLogLength = j + 1 + 1 - i
                 Dim arreglo(OneLogLength - 1) As Byte
                 Array.Copy(buffer, i, arreglo, 0, OneLogLength)
-                GetAttLogFromDat(arreglo, OneLogLength, PIN2, Time_second, DeviceID, Status, Verified, WorkCode)
+                ' A line that could not be read (its error was shown) is left out, so it does not reuse
+                ' the previous line's values.
+                If Not GetAttLogFromDat(arreglo, OneLogLength, PIN2, Time_second, DeviceID, Status, Verified, WorkCode) Then GoTo Actualiza
                 ' The employee is looked up by checador number plus the key read from the clock.
                 ' Single quotes are doubled because the key goes into a quoted SQL filter.
                 glb_empleado = DameValorTabla("nominas_checadores_empleados", "checador = '" & Valor_Int(Mid(CmbNumeroChecador.Text, 1, 3)) & "' And clave_checador = '" & Replace(Trim(PIN2), "'", "''") & "' And glb_usuario_hosting = '" &
@@ -421,7 +423,7 @@ ErrorSelArchivoDatChecador:
 
                 ' The decoded text is converted implicitly to Date, so it must parse under the
                 ' machine's current culture. A text that does not parse raises an error, and the
-                ' handler below shows it.
+                ' handler below shows it and returns False.
                 Time_second = System.Text.Encoding.Default.GetString(StrTmp)
                 Time_secondLength = u
                 Exit For
@@ -479,10 +481,12 @@ ErrorSelArchivoDatChecador:
                 Exit For
             End If
         Next u
-        ' Results come back only through the ByRef parameters. The return value carries nothing.
-        Return Nothing
+        ' Results come back through the ByRef parameters. True means the line was read; False,
+        ' after the error is shown, means it was not.
+        Return True
 ErrorLeerAttLog:
         MsgBox(Err.Description, vbCritical + vbOKOnly, "Ocurrio un error al cargar los valores de las asistencias")
+        Return False
     End Function
 
     Private Sub CmbNumeroChecador_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbNumeroChecador.SelectedIndexChanged

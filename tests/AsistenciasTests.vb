@@ -560,6 +560,40 @@ Public Class AsistenciasTests
         End Try
     End Sub
 
+    ''' <summary>Corre la prueba en es-MX, como el programa al arrancar (My.MyApplication.OnCreateMainForm).</summary>
+    Private Shared Sub EnEsMx(prueba As Action)
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+        Try
+            prueba()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnaChecadaConFechaIlegibleNoSeCargaConLaHoraDeLaAnterior()
+        Dim dat = Path.Combine(Path.GetTempPath(), "misaNix-fecha-" & Guid.NewGuid().ToString("N") & "_attlog.dat")
+        ' la segunda linea trae la fecha como mes/dia/año, que en es-MX no es fecha
+        File.WriteAllText(dat, "      401" & vbTab & "2026-12-07 08:55:10" & vbTab & "1" & vbTab & "0" & vbTab & "1" & vbTab & "0" & vbCrLf &
+                               "      402" & vbTab & "12/25/2026 09:20:00" & vbTab & "1" & vbTab & "0" & vbTab & "1" & vbTab & "0" & vbCrLf)
+        Try
+            EnEsMx(Sub()
+                       Using c As New Contestador()
+                           c.MsgBox("Ocurrio un error", DialogResult.OK).MsgBox("se encontraron", DialogResult.OK)
+                           Dim f = Abrir(Of ErpNominas_Importacion_Manual_Asistencias)("Operaciones")
+                           f.TxtRutaArchivoDat.Text = dat
+                           Pulsar(f, "BtnCargarAsistencias")
+                           Assert.Equal(2, c.Mensajes.Count)
+                           Assert.Equal({"401|2026/12/07 08:55"},
+                                        f.GridUsuariosChecador.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ColClaveChecador").Value & "|" & r.Cells("ColFechayHora").Value))
+                       End Using
+                   End Sub)
+        Finally
+            File.Delete(dat)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()
