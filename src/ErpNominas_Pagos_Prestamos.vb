@@ -344,6 +344,8 @@ L0:
 
         VarClave = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(0).Value.ToString
         Fecha = Grid.Rows(Grid.CurrentCell.RowIndex).Cells(1).Value.ToString
+        ' The yellow totals row has no date: it is not a deduction whose date can change.
+        If Fecha = "" Then Exit Sub
         ' The grid shows dates as dd/MM/yyyy. Characters 7-10, 4-5 and 1-2 are rebuilt into
         ' yyyy/MM/dd before conversion.
         VarFechaVencimiento = Mid(Fecha, 7, 4) + "/" + Mid(Fecha, 4, 2) + "/" + Mid(Fecha, 1, 2)
