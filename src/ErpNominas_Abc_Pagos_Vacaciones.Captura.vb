@@ -35,17 +35,17 @@ Partial Public Class ErpNominas_Abc_Pagos_Vacaciones
         ' the entries.
         Call RellenaComboAños(CmbAños)
         If CmbAños.Items.Count >= 1 Then
-            ' CInt rounds rather than truncates, so 4.60 years selects 5 and therefore 14 vacation
-            ' days, not 12.
-            CmbAños.Text = CInt(TxtAñosLaborales.Text)
+            ' Fix keeps the completed years only, so 4.60 years selects 4 and therefore 12
+            ' vacation days.
+            CmbAños.Text = Fix(TxtAñosLaborales.Text)
         End If
 
 
-        ' The days list is rebuilt with a single entry, the days granted for the computed years.
-        If IsNumeric(CInt(TxtAñosLaborales.Text)) Then
+        ' The days list is rebuilt with a single entry, the days granted for the completed years.
+        If IsNumeric(Fix(TxtAñosLaborales.Text)) Then
             CmbDias.Items.Clear()
-            CmbDias.Items.Add(DiasVacaciones(CInt(TxtAñosLaborales.Text)))
-            CmbDias.Text = DiasVacaciones(CInt(TxtAñosLaborales.Text))
+            CmbDias.Items.Add(DiasVacaciones(Fix(TxtAñosLaborales.Text)))
+            CmbDias.Text = DiasVacaciones(Fix(TxtAñosLaborales.Text))
         Else
 
             CmbDias.Items.Clear()

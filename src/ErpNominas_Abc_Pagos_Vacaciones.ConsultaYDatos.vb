@@ -502,15 +502,15 @@ ErrorAlIniciar:
             RellenaComboAños(CmbAños)
 
             If CmbAños.Items.Count >= 1 Then
-                ' CInt rounds rather than truncates, so 2.74 years selects 3. The same rounded
-                ' value picks the days due below.
-                CmbAños.Text = CInt(TxtAñosLaborales.Text)
+                ' Fix keeps the completed years only, so 2.74 years selects 2. The same whole
+                ' years pick the days due below.
+                CmbAños.Text = Fix(TxtAñosLaborales.Text)
             End If
 
-            If IsNumeric(CInt(TxtAñosLaborales.Text)) = True Then
+            If IsNumeric(Fix(TxtAñosLaborales.Text)) = True Then
                 CmbDias.Items.Clear()
-                CmbDias.Items.Add(DiasVacaciones(CInt(TxtAñosLaborales.Text)))
-                CmbDias.Text = DiasVacaciones(CInt(TxtAñosLaborales.Text))
+                CmbDias.Items.Add(DiasVacaciones(Fix(TxtAñosLaborales.Text)))
+                CmbDias.Text = DiasVacaciones(Fix(TxtAñosLaborales.Text))
             Else
                 CmbDias.Items.Clear()
                 CmbDias.Items.Add("0")

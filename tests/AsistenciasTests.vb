@@ -571,6 +571,17 @@ Public Class AsistenciasTests
         End Try
     End Sub
 
+    ''' <summary>El control pierde el foco (sus manejadores de LostFocus corren).</summary>
+    Private Shared Sub Salir(c As Control)
+        c.Focus()
+        If c.Focused Then
+            c.FindForm().SelectNextControl(c, True, True, True, True)
+            Application.DoEvents()
+        Else
+            GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        End If
+    End Sub
+
     ''' <summary>Empleado ACTIVO de la empresa 01 con sueldo diario de 500 e ingreso en la fecha dada.</summary>
     Private Shared Function EmpleadoConIngreso(nombre As String, ingreso As Date) As Integer
         Dim id = CrearEmpleado(nombre)
@@ -635,6 +646,22 @@ Public Class AsistenciasTests
                        Assert.Empty(c.Mensajes)
                    End Using
                    Assert.Equal({"3|400.00"}, visto)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LasVacacionesSeDanPorLosAñosCumplidosNoPorLosRedondeados()
+        EnEsMx(Sub()
+                   ' 950 dias son 2.60 años: lleva dos años cumplidos
+                   Dim id = EmpleadoConIngreso("VACA REDONDEO", Date.Today.AddDays(-950))
+                   Using c As New Contestador()
+                       Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("Operaciones")
+                       Pulsar(f, "CmdAgregar")
+                       f.TxtCodEmpleado.Text = CStr(id)
+                       Salir(f.TxtCodEmpleado)
+                       Assert.Equal({"VACA REDONDEO", "2.60", "2", "8"}, {f.TxtNombreEmpleado.Text, f.TxtAñosLaborales.Text, f.CmbAños.Text, f.CmbDias.Text})
+                       Assert.Empty(c.Mensajes)
+                   End Using
                End Sub)
     End Sub
 
