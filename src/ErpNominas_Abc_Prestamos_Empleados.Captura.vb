@@ -148,9 +148,9 @@ Partial Public Class ErpNominas_Abc_Prestamos_Empleados
     End Sub
     Private Sub TxtPeriodos_LostFocus(sender As Object, e As EventArgs) Handles TxtPeriodos.LostFocus
         TxtPeriodos.Text = EsNumero(TxtPeriodos.Text, 0)
-        ' Sueldo is SDI times the chosen day count, e.g. 500 * 7 = 3500.00. CDbl raises an
-        ' exception if either text is empty or not numeric.
-        TxtSueldo.Text = FormatNumber(CDbl(TxtSDI.Text) * CDbl(CmbDias.Text), 2)
+        ' Sueldo is SDI times the chosen day count, e.g. 500 * 7 = 3500.00. Valor takes an empty
+        ' or non-numeric text as 0, as in the day-count handler.
+        TxtSueldo.Text = FormatNumber(Valor(TxtSDI.Text) * Valor(CmbDias.Text), 2)
         If Trim(CmbTipoPrestamo.Text) = "SEMANAL" Then
             ' Weekly ceiling is ten weeks of 30% of the daily pay above the minimum wage, times 7.
             ' Example: sueldo 3500, minimum 200 gives (500 - 200) * 0.3 * 7 * 10 = 6300.00.

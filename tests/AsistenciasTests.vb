@@ -665,6 +665,22 @@ Public Class AsistenciasTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SalirDeLosPeriodosDeUnPrestamoNuevoSinEmpleadoNoFalla()
+        EnEsMx(Sub()
+                   Using c As New Contestador()
+                       Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("Operaciones")
+                       Pulsar(f, "CmdAgregar")
+                       ' aun sin empleado (sin sueldo diario)
+                       Assert.Equal("", f.TxtSDI.Text)
+                       f.TxtPeriodos.Value = 4D
+                       Salir(f.TxtPeriodos)
+                       Assert.Equal("0.00", f.TxtSueldo.Text)
+                       Assert.Empty(c.Mensajes)
+                   End Using
+               End Sub)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each d In Dialogos
             d.Dispose()
