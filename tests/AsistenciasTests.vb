@@ -571,24 +571,6 @@ Public Class AsistenciasTests
         End Try
     End Sub
 
-    ''' <summary>El control pierde el foco (sus manejadores de LostFocus corren).</summary>
-    Private Shared Sub Salir(c As Control)
-        c.Focus()
-        If c.Focused Then
-            c.FindForm().SelectNextControl(c, True, True, True, True)
-            Application.DoEvents()
-        Else
-            GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        End If
-    End Sub
-
-    ''' <summary>Empleado ACTIVO de la empresa 01 con sueldo diario de 500 e ingreso en la fecha dada.</summary>
-    Private Shared Function EmpleadoConIngreso(nombre As String, ingreso As Date) As Integer
-        Dim id = CrearEmpleado(nombre)
-        LoginTests.Ejecutar("UPDATE Nom_Empleados SET Id_Empresa = '01', FechaIngreso = @p1, SalarioDiarioInt = 500, SueldoReal = 500 WHERE Id_Empleado = @p0", id, ingreso)
-        Return id
-    End Function
-
     <Fact>
     Public Sub UnaChecadaConFechaIlegibleNoSeCargaConLaHoraDeLaAnterior()
         Dim dat = Path.Combine(Path.GetTempPath(), "misaNix-fecha-" & Guid.NewGuid().ToString("N") & "_attlog.dat")
@@ -610,75 +592,6 @@ Public Class AsistenciasTests
         Finally
             File.Delete(dat)
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub ElDobleClicEnElRenglonDeTotalesDeLosDescuentosDeUnPrestamoNoPideCambiarFecha()
-        EnEsMx(Sub()
-                   Dim id = EmpleadoConIngreso("TOTAL PRESTAMO", Date.Today.AddYears(-3))
-                   LoginTests.Ejecutar("INSERT INTO Nom_Prestamos (prestamo, fecha, id_empresa, id_empleado, tipo_prestamo, importe, periodos, descuento, estatus, fum) " &
-                                       "SELECT COALESCE(MAX(prestamo), 0) + 1, @p0, '01', @p1, 'SEMANAL', 400, 2, 200, 'PROGRAMADO', GETDATE() FROM Nom_Prestamos", Date.Today, id)
-                   Dim prestamo = CInt(LoginTests.Escalar("SELECT MAX(prestamo) FROM Nom_Prestamos"))
-                   For Each d In {Date.Today.AddDays(7), Date.Today.AddDays(14)}
-                       LoginTests.Ejecutar("INSERT INTO Nom_Deducciones (id_empresa, concepto, id_empleado, fecha, deduccion, movimiento, observaciones, fum) VALUES ('01', 'DESCUENTOS PRESTAMOS', @p0, @p1, 200, @p2, 'prueba', GETDATE())", id, d, prestamo)
-                   Next
-                   Dim visto As New List(Of String)
-                   Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes)
-                       c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
-                                                              Dialogos.Add(d)
-                                                              Dim g = DirectCast(d, ErpNominas_Pagos_Prestamos).Grid
-                                                              Try
-                                                                  visto.Add(g.Rows.Count & "|" & CStr(g.Rows(2).Cells("ColImporte").Value))
-                                                                  ' antes: tras el Si, la fecha en blanco tiraba el programa
-                                                                  DobleClic(g, "ColImporte", 2)
-                                                              Finally
-                                                                  Pulsar(d, "CmdCancela")
-                                                              End Try
-                                                          End Sub)
-                       Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("Operaciones")
-                       f.TxtNombreConsulta.Text = "TOTAL PRESTAMO"
-                       f.DpFechaIniConsulta.Value = Date.Today.AddDays(-5)
-                       f.DpFechaFinConsulta.Value = Date.Today.AddDays(5)
-                       Pulsar(f, "CmdRefrescar")
-                       f.Grid.CurrentCell = f.Grid.Rows(0).Cells("ColNombre")
-                       Pulsar(f, "CmdProgramarPago")
-                       ' el renglon de totales no es un descuento: no se pregunta por su fecha
-                       Assert.Empty(c.Mensajes)
-                   End Using
-                   Assert.Equal({"3|400.00"}, visto)
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub LasVacacionesSeDanPorLosAñosCumplidosNoPorLosRedondeados()
-        EnEsMx(Sub()
-                   ' 950 dias son 2.60 años: lleva dos años cumplidos
-                   Dim id = EmpleadoConIngreso("VACA REDONDEO", Date.Today.AddDays(-950))
-                   Using c As New Contestador()
-                       Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("Operaciones")
-                       Pulsar(f, "CmdAgregar")
-                       f.TxtCodEmpleado.Text = CStr(id)
-                       Salir(f.TxtCodEmpleado)
-                       Assert.Equal({"VACA REDONDEO", "2.60", "2", "8"}, {f.TxtNombreEmpleado.Text, f.TxtAñosLaborales.Text, f.CmbAños.Text, f.CmbDias.Text})
-                       Assert.Empty(c.Mensajes)
-                   End Using
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SalirDeLosPeriodosDeUnPrestamoNuevoSinEmpleadoNoFalla()
-        EnEsMx(Sub()
-                   Using c As New Contestador()
-                       Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("Operaciones")
-                       Pulsar(f, "CmdAgregar")
-                       ' aun sin empleado (sin sueldo diario)
-                       Assert.Equal("", f.TxtSDI.Text)
-                       f.TxtPeriodos.Value = 4D
-                       Salir(f.TxtPeriodos)
-                       Assert.Equal("0.00", f.TxtSueldo.Text)
-                       Assert.Empty(c.Mensajes)
-                   End Using
-               End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

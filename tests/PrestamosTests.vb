@@ -521,6 +521,63 @@ Public Class PrestamosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElDobleClicEnElRenglonDeTotalesDeLosDescuentosDeUnPrestamoNoPideCambiarFecha()
+        Dim id = NuevoEmpleado("TOTAL PRESTAMO", 500D, Date.Today.AddYears(-3))
+        Dim prestamo = NuevoPrestamo(id, "PROGRAMADO", 400D, 2, 200D)
+        For Each d In {Date.Today.AddDays(7), Date.Today.AddDays(14)}
+            Deduccion("DESCUENTOS PRESTAMOS", id, d, 200D, prestamo)
+        Next
+        Dim visto As New List(Of String)
+        Using c = New Contestador().MsgBox("Deseas", DialogResult.Yes)
+            c.Al("ErpNominas_Pagos_Prestamos", Sub(d)
+                                                   Dim pagos = DirectCast(d, ErpNominas_Pagos_Prestamos).Grid
+                                                   Try
+                                                       visto.Add(pagos.Rows.Count & "|" & CStr(pagos.Rows(2).Cells("ColImporte").Value))
+                                                       ' antes: tras el Si, la fecha en blanco tiraba el programa
+                                                       DobleClic(pagos, "ColImporte", 2)
+                                                   Finally
+                                                       Clic(d, "CmdCancela")
+                                                   End Try
+                                               End Sub)
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Dim g = Consulta(f, "TOTAL PRESTAMO")
+            g.CurrentCell = g.Rows(0).Cells("ColNombre")
+            Clic(f, "CmdProgramarPago")
+            ' el renglon de totales no es un descuento: no se pregunta por su fecha
+            Assert.Empty(c.Mensajes)
+        End Using
+        Assert.Equal({"3|400.00"}, visto)
+    End Sub
+
+    <Fact>
+    Public Sub SalirDeLosPeriodosDeUnPrestamoNuevoSinEmpleadoNoFalla()
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Abc_Prestamos_Empleados)("OPERACIONES")
+            Clic(f, "CmdAgregar")
+            ' aun sin empleado (sin sueldo diario)
+            Assert.Equal("", f.TxtSDI.Text)
+            f.TxtPeriodos.Value = 4D
+            Salir(f.TxtPeriodos)
+            Assert.Equal("0.00", f.TxtSueldo.Text)
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LasVacacionesSeDanPorLosAñosCumplidosNoPorLosRedondeados()
+        ' 950 dias son 2.60 años: lleva dos años cumplidos
+        Dim id = NuevoEmpleado("VACA REDONDEO", 500D, Date.Today.AddDays(-950))
+        Using c As New Contestador()
+            Dim f = Abrir(Of ErpNominas_Abc_Pagos_Vacaciones)("OPERACIONES")
+            Clic(f, "CmdAgregar")
+            f.TxtCodEmpleado.Text = CStr(id)
+            Salir(f.TxtCodEmpleado)
+            Assert.Equal({"VACA REDONDEO", "2.60", "2", "8"}, {f.TxtNombreEmpleado.Text, f.TxtAñosLaborales.Text, f.CmbAños.Text, f.CmbDias.Text})
+            Assert.Empty(c.Mensajes)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
